@@ -3,7 +3,7 @@ using System.ComponentModel;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using System.Runtime.CompilerServices;
-using AxHost = System.Windows.Forms.AxHost;
+using AxHost = SolreLor.Hosting.AxHost; // the stand-in host: no ActiveX runtime here
 
 
 namespace AxSolreLor
