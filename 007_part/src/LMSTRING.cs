@@ -20,12 +20,12 @@ internal struct LMSTRING
 	[SpecialName]
 	public static unsafe void CopyConstruct(LMSTRING* destination, LMSTRING* source)
 	{
-		Module1.CopyConstructLmString(destination, source);
+		Module1.LmStringCtor(destination, source);
 	}
 
 	[SpecialName]
 	public static unsafe void Destruct(LMSTRING* target)
 	{
-		Module1.DestructLmString(target);
+		Module1.LmStringDtor(target);
 	}
 }
