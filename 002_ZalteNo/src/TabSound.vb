@@ -20,7 +20,7 @@ Public Class TabSound
 
     Private m_blnInitDone As Boolean = False
     Private fi_ToRemove As IO.FileInfo = Nothing   'WVC-1225
-    Dim OpenFile As New ClassOpenFile
+    Dim OpenFile As New RalreRel.ClassOpenFile
     Dim KernelUtil As New Util
 
     '------------------------------------------------------------------------------------ 

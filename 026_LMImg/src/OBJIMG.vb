@@ -1039,7 +1039,7 @@ Public Class OBJImg
         End If
         shadowstyle = ""
         If m_shadow_check Then
-            Dim str As String = "box-shadow:" & m_shadow_hozizontal & "px " & m_shadow_vertical & "px " & m_shadow_blur & "px rgba(" & Right("00" & Hex(m_shadowcolor.R), 2) & "," & Right("00" & Hex(m_shadowcolor.G), 2) & "," & Right("00" & Hex(m_shadowcolor.B), 2) & ",0.5);"
+            Dim str As String = "box-shadow:" & m_shadow_hozizontal & "px " & m_shadow_vertical & "px " & m_shadow_blur & "px rgba(" & m_shadowcolor.R & "," & m_shadowcolor.G & "," & m_shadowcolor.B & ",0.5);"
             shadowstyle = str & "-webkit-" & str & "-moz-" & str
 
         Else

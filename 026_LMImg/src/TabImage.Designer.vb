@@ -490,7 +490,6 @@ Partial Class TabImage
         Me.panBorderParamsWC.Controls.Add(Me.CheckBorderPopup)
         Me.panBorderParamsWC.Controls.Add(Me.Label5)
         Me.panBorderParamsWC.Controls.Add(Me.TextExpHeight)
-        Me.panBorderParamsWC.Controls.Add(Me.chkExpandOnClick)
         Me.panBorderParamsWC.Controls.Add(Me.TextExpWidth)
         Me.panBorderParamsWC.Controls.Add(Me.Label3)
         Me.panBorderParamsWC.Font = Nothing
@@ -504,6 +503,7 @@ Partial Class TabImage
         resources.ApplyResources(Me.Panel6, "Panel6")
         Me.Panel6.BackgroundImage = Nothing
         Me.Panel6.Controls.Add(Me.PanelOutputSize)
+        Me.Panel6.Controls.Add(Me.chkExpandOnClick)
         Me.Panel6.Controls.Add(Me.chkKeepAspect)
         Me.Panel6.Controls.Add(Me.Label11)
         Me.Panel6.Controls.Add(Me.chkCanBeParent)

@@ -241,11 +241,11 @@ Public Class CLink
     Public Function IsCanOpenInNewWindow(ByVal LinkTo As String) As Boolean
         ' Mid with a start of 1 and length 6 returns the whole string when it is shorter, so
         ' short targets are compared safely.
-        If (UCase(Mid(m_branch.LinkTo, 1, 6)) = "GADGET" And (m_branch.GadgetID > 0)) Then
+        If (UCase(Mid(LinkTo, 1, 6)) = "GADGET" And (m_branch.GadgetID > 0)) Then
             Return False
         End If
-        If Len(m_branch.LinkTo) = 0 Then Return False
-        If UCase(Mid(m_branch.LinkTo, 1, 6)) = "MAILTO" Then Return False
+        If Len(LinkTo) = 0 Then Return False
+        If UCase(Mid(LinkTo, 1, 6)) = "MAILTO" Then Return False
         Return True
     End Function
 End Class

@@ -535,7 +535,7 @@ Public Class CManagejQuery
     ''' Leaves the page and content divs open; BuildBottomHTMLPageString closes them along with body
     ''' and html, so the two are used as a pair.
     ''' </summary>
-    Function BuildTopHTMLPageString(ByVal parent As CLMObject) As String
+    Function BuildTopHTMLPageString(Optional ByVal parent As CLMObject = Nothing) As String
         Dim strcontent As String = ""
         strcontent = strcontent & "<!doctype html>" & vbCrLf
         strcontent = strcontent & "<html>" & vbCrLf

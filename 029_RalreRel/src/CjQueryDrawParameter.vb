@@ -8,6 +8,7 @@ Public Class CjQueryDrawParameter
     Public m_data_theme As String = "None"
     Public m_data_icon As String = "None"
     Public m_data_iconpos As String = "left"
+    Public m_data_inline As Boolean = False
     Public m_data_mini As Boolean = False
     Public m_data_iconshadow As Boolean = True
     Public m_data_shadow As Boolean = True

@@ -153,7 +153,7 @@ Public Class FormAnchorPageChooser
         kern.Initialise(Me.Handle, "~~~", "~~~", "~~~", Application.ExecutablePath, "~~~", "~~~", "LMHyp", "", 0, Me.m_kernel.isjQueryMobileVersion())
 
         kern.ScnPath = m_kernel.ScnPath
-        kern.SetSilent(LMTrue)
+        kern.SetSilent(True)
 
         kern.LoadFile(pagename)
         SwitchActiveKernel(kern)

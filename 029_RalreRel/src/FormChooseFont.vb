@@ -187,12 +187,12 @@ Public Class FormChooseFont
         End If
         Me.cboFontFace.Text = strKern
         'GetFontInfos
-        Dim hDC As IntPtr = CType(GetDC(CType(0, IntPtr)), IntPtr)
+        Dim hDC As Graphics = Graphics.FromHwnd(IntPtr.Zero)
         ' Sizes convert between points and screen pixels using the vertical DPI. For example, at
         ' 96 DPI an lfHeight of -16 shows as 12. Going back, 11 points gives 11*96/72 = 14.67,
         ' which becomes -15, and that then reads as 11.25.
-        sr = GetDeviceCaps(hDC, LOGPIXELSY)
-        ReleaseDC(hDC)
+        sr = hDC.DpiY
+        hDC.Dispose()
         'loop through
         '----size
         Me.cboFontSize.Text = CType(-((lf.lfHeight * 72) / sr), String)
@@ -291,9 +291,9 @@ Public Class FormChooseFont
         End If
         Me.cboFontFace.Text = strKern
         'GetFontInfos
-        Dim hDC As IntPtr = CType(GetDC(CType(0, IntPtr)), IntPtr)
-        sr = GetDeviceCaps(hDC, LOGPIXELSY)
-        ReleaseDC(hDC)
+        Dim hDC As Graphics = Graphics.FromHwnd(IntPtr.Zero)
+        sr = hDC.DpiY
+        hDC.Dispose()
         'loop through
         '----size
         Me.cboFontSize.Text = CType(-((lf.lfHeight * 72) / sr), String)

@@ -205,6 +205,12 @@ Public Class ClassLocalizeProject
         GERMAN
         DUTCH
         VIETNAMESE
+        LM_ENGLISH = ENGLISH
+        LM_FRENCH = FRENCH
+        LM_SPANISH = SPANISH
+        LM_GERMAN = GERMAN
+        LM_DUTCH = DUTCH
+        LM_VIETNAMESE = VIETNAMESE
     End Enum
 
     Private Class Paire

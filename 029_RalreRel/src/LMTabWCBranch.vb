@@ -9,7 +9,7 @@ Imports System.Windows.Forms
 ''' branch as it was, then writes the new value into m_branch.
 ''' </summary>
 Public Class LMTabWCBranch
-    Inherits LMUtilRes9.LMTabBranch
+    Inherits LMTabBranch
     Dim ResMan As New ResourceManager("RalreRel.strings", Me.GetType().Assembly())
     Dim OpenFile As New ClassOpenFile
     Dim m_blnInitDone As Boolean = False

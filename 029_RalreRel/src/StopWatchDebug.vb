@@ -1,7 +1,7 @@
 Public Class StopWatchDebug
 
     Private m_start As Date
-    Private m_sw As New Stopwatch()
+    Private m_sw As New System.Diagnostics.Stopwatch()
 
     Public Sub New()
         Me.Start()

@@ -288,7 +288,7 @@ Public Class UCLibColorCombo
         Dim WorkAreaRect As Rectangle
         ' The point is converted with panColor's own handle, so the offsets are read in panColor's
         ' client coordinates.
-        ClientToScreen(panColor.Handle.ToInt32(), PtPrinc)
+        With panColor.PointToScreen(New Point(PtPrinc.X, PtPrinc.Y)) : PtPrinc.X = .X : PtPrinc.Y = .Y : End With
         ' Finds the screen holding the point. If none holds it, the loop ends with the last
         ' screen's working area.
         For I = 0 To System.Windows.Forms.Screen.AllScreens.Length - 1

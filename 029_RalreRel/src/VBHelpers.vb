@@ -5,6 +5,7 @@ Imports System.Text
 Imports System.Linq
 Imports System.Security.Cryptography
 Imports LMUtilCOM9.LMFastCompare
+Imports LMUtilRes9
 
 Public Class VBHelpers
 
@@ -65,9 +66,9 @@ Public Class VBHelpers
     ''' <summary>
     ''' Shops the custon font selection windows
     ''' </summary>
-    Public Function ChooseFont(ByVal kernel As LMHypKernelWrp9.CLMKernel, ByVal logfontstr As String) As Boolean
+    Public Function ChooseFont(ByVal kernel As LMHypKernelWrp9.CLMKernel, ByRef logfontstr As String) As Boolean
         Dim form As New FormChooseFont(kernel)
-        form.ChooseFontStr(logfontstr)
+        Return form.ChooseFontStr(logfontstr)
     End Function
 
 
@@ -76,7 +77,7 @@ Public Class VBHelpers
     ''' </summary>
     Public Function ChooseFontNoColor(ByVal kernel As LMHypKernelWrp9.CLMKernel, ByRef logfontstr As String) As Boolean
         Dim form As New FormChooseFont(kernel)
-        form.ChooseFontNoColorStr(logfontstr)
+        Return form.ChooseFontNoColorStr(logfontstr)
     End Function
 
 

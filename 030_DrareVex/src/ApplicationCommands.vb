@@ -7,6 +7,10 @@ Public Class ApplicationCommands
     Public Shared Save As New Elegant.Ui.Command("Save")
     Public Shared Undo As New Elegant.Ui.Command("Undo")
     Public Shared PageList As New Elegant.Ui.Command("PageList")
+    Public Shared SaveAs As New Elegant.Ui.Command("SaveAs")
+    Public Shared Print As New Elegant.Ui.Command("Print")
+    Public Shared ExitApp As New Elegant.Ui.Command("ExitApp")
+    Public Shared BrowserList As New Elegant.Ui.Command("BrowserList")
     ''' <summary>
     ''' There are exactly ten browser slots, and a further browser needs a new field.
     ''' </summary>

@@ -94,7 +94,7 @@ Public Class BackupManager
 NextFile:
         Next
 
-        For Each dir In dirSrc.GetDirectories
+        For Each dir As System.IO.DirectoryInfo In dirSrc.GetDirectories
             ' The counts from each subfolder are added up, so a cancelled copy still returns the
             ' partial total.
             nNoOfFilesCopied += XCopyBranch(dir.FullName, dst & "\" & dir.Name)

@@ -73,7 +73,7 @@ Public Class CrashReport
             Dim serialNumber As String = ""
             Dim applicationLanguage As String = ""
             m_globalkernel.GetAppliactionLanguage(applicationLanguage)
-            Dim licence As LMHypAppWRP9.CLMLicence = VBHelpers.GetLicence(m_globalkernel)
+            Dim licence As LMHypAppWRP9.CLMLicence = RalreRel.VBHelpers.GetLicence(m_globalkernel)
             Dim licenceIsValid As Boolean = licence.IsValid(LMHypAppWRP9.LICENCETYPE.LIVE) <> 0
             ' Unlicensed copies report "Demo-" plus the batch number; only a licence valid for
             ' LIVE sends the real serial.
@@ -97,7 +97,7 @@ Public Class CrashReport
                 End If
             End If
 
-            Dim logText As String = VBHelpers.GetLogMessages()
+            Dim logText As String = RalreRel.VBHelpers.GetLogMessages()
             Dim myTimeSpan As TimeSpan = Now.Subtract(My.Application.m_startTime)
 
             Dim postData As String = _

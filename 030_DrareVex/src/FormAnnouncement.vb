@@ -77,7 +77,7 @@ Public Class FormAnnouncement
                 productName = My.Application.OpenForms(0).ProductName
             End If
         End If
-        Dim licence As CLMLicence = VBHelpers.GetLicence(m_kernel)
+        Dim licence As CLMLicence = RalreRel.VBHelpers.GetLicence(m_kernel)
         Dim isValidLicence As Boolean = licence.IsValid(LICENCE_MODULE.APPLICATION)
         If isValidLicence Then
             isdemo = 1

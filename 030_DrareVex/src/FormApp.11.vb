@@ -48,7 +48,7 @@ Partial Public Class FormApp
         Dim res As System.Resources.ResourceManager = m_ResManString
         ' The key is read with the fixed en-US culture, so the same value is used whatever the
         ' interface language.
-        Dim key As String = res.GetString("RES_REGKEY", New Globalization.CultureInfo("en-US"))
+        Dim key As String = res.GetString("RES_REGKEY", New System.Globalization.CultureInfo("en-US"))
         Dim i As Integer
         For i = 10 To 249
             If Mid(key, i + 1, 1) <> "2" Then

@@ -5,7 +5,6 @@ Imports Crownwood.Magic.Common
 Imports Crownwood.Magic.Collections
 Imports Crownwood.Magic.Docking
 Imports Elegant.Ui
-Imports Interop
 Imports Microsoft.Win32
 
 Partial Public Class FormApp

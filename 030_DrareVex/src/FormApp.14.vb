@@ -231,7 +231,7 @@ Partial Public Class FormApp
                 If ribFileSave2.Enabled Then Me.ribFileSave_Click(Nothing, Nothing)
                 Return True
             Case Keys.Control Or Keys.P
-                If Me.ribFilePrint2.Enabled Then Me.ribFilePrint_Click(Nothing, Nothing)
+                If Me.ribFilePrint2.Enabled Then Me.printRbnBtn_Click(Nothing, Nothing)
                 Return True
             Case Keys.Control Or Keys.H
                 ribHomeGridVisible.Pressed = Not ribHomeGridVisible.Pressed

@@ -9,7 +9,6 @@ Partial Public Class FormApp
     Inherits System.Windows.Forms.Form
 
     Private Const WM_SETCURSOR As Integer = &H20
-    Private Const WM_PAINT As Integer = &HF
     Private components As IContainer
 
     Private Sub ribProjectAdminUser_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ribProjectAdminUser.KeyUp

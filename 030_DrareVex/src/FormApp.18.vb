@@ -504,6 +504,8 @@ Partial Public Class FormApp
         ' Each call adds another handler, so calling it twice runs Undo and Save twice.
         AddHandler ApplicationCommands.Undo.Executed, AddressOf ribHomeUndo_Click
         AddHandler ApplicationCommands.Save.Executed, AddressOf ribFileSave_Click
+        AddHandler ApplicationCommands.Print.Executed, AddressOf printRbnBtn_Click
+        AddHandler ApplicationCommands.ExitApp.Executed, Sub(s, ev) ExitItem_Click(s, Nothing)
     End Sub
 
     Private Sub ButPassword_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ButPassword.Click

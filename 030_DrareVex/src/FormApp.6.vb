@@ -11,11 +11,11 @@ Imports LMWebCreatorPageRes9.ComComands
 Imports LMUtilRes9.Common
 Imports LMWebCreatorPageRes9.frmPopups
 Imports RalreRel
-Imports Interop.LMHypKernelWrp9
-Imports Interop.LMHypTxtWRP9
-Imports Interop.LMHypPageWRP9
-Imports Interop.LMHypAppWRP9
-Imports Interop.LMAntidoteWRP9
+Imports LMHypKernelWrp9
+Imports LMHypTxtWRP9
+Imports LMHypPageWRP9
+Imports LMHypAppWRP9
+Imports LMAntidoteWRP9
 Imports LMUtilRes9
 
 

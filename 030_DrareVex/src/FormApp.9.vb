@@ -1,6 +1,6 @@
 Imports System.Security.Permissions
 
-Imports ClassLibraries
+Imports DrareVex.ClassLibraries
 
 Imports DrareVex.Utils
 

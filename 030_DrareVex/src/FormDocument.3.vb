@@ -796,7 +796,7 @@ Partial Public Class FormDocument
                             If limg.SupportFileDropped(Filename) Then
                                 '---------------------------
 
-                                Dim VBHelp As New VBHelpers
+                                Dim VBHelp As New RalreRel.VBHelpers
                                 Dim newfile As String
 
                                 Dim height As Integer

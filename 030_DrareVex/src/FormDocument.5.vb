@@ -94,7 +94,7 @@ Partial Public Class FormDocument
                                 ' -1 marks "no bitmap size known", so the image type's default
                                 ' size is used below.
                                 iw = -1 : ih = -1
-                                Dim hlp As New VBHelpers
+                                Dim hlp As New RalreRel.VBHelpers
                                 Dim importimgobj As LMImg.OBJImg
                                 Dim objname As Object
                                 objname = m_kernel.AddObjectNoDlgDim0("LMIMG")
@@ -164,7 +164,7 @@ Partial Public Class FormDocument
 
                             manageobj = New ZalteNo.OBJSnd
                             If manageobj.SupportFileDropped(filenames(i)) Then
-                                Dim hlp As New VBHelpers
+                                Dim hlp As New RalreRel.VBHelpers
                                 Dim dest As String
                                 If hlp.CopyFileSrcToDest(Me, m_kernel, "Sounds", filenames(i), dest) = False Then
                                     m_kernel.UndoPropertyMarkEnd(False)
@@ -215,7 +215,7 @@ Partial Public Class FormDocument
 
                             manageobj = New BrisaRo.OBJFlv
                             If manageobj.SupportFileDropped(filenames(i)) Then
-                                Dim hlp As New VBHelpers
+                                Dim hlp As New RalreRel.VBHelpers
                                 Dim dest As String
                                 If Not hlp.CopyFileSrcToDest(Me, m_kernel, "Videos", filenames(i), dest) Then
                                     m_kernel.UndoPropertyMarkEnd(False)

@@ -19,21 +19,21 @@ Partial Public Class FormDocument
 	''' two message boxes and skipped before SaveClick, so it is not saved.
 	''' </summary>
 	Public Function UpdateNewPages(ByVal path As String, ByVal ext As String) As Long
-		VBHelpers.WriteInitLogMessage("Path= " & path & " | ext= " & ext, False)
-		VBHelpers.WriteInitLogMessage("DirectoryInfo", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("Path= " & path & " | ext= " & ext, False)
+		RalreRel.VBHelpers.WriteInitLogMessage("DirectoryInfo", False)
 
 		Dim dir As New System.IO.DirectoryInfo(path)
 		Dim cnt As Long
 
-		VBHelpers.WriteInitLogMessage("GetFiles", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("GetFiles", False)
 		Dim files() As System.IO.FileInfo = dir.GetFiles()
 		Dim filev As System.IO.FileInfo
 		Dim pag As LMHypPageWRP9.CLMPage
 
-		VBHelpers.WriteInitLogMessage("Entering FOR", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("Entering FOR", False)
 		For Each filev In files
 			If filev.Extension.ToUpper = ".PAG" Then
-				VBHelpers.WriteInitLogMessage("Loading file (" & filev.FullName & ")", False)
+				RalreRel.VBHelpers.WriteInitLogMessage("Loading file (" & filev.FullName & ")", False)
 				Try
 					m_document.LoadFile(filev.FullName)
 				Catch ex As Exception
@@ -42,13 +42,13 @@ Partial Public Class FormDocument
 					Continue For
 				End Try
 
-				VBHelpers.WriteInitLogMessage("SetWebExtension", False)
+				RalreRel.VBHelpers.WriteInitLogMessage("SetWebExtension", False)
 				Try
 					' The page object is looked up after LoadFile. A Nothing result is treated as
 					' a load failure.
 					m_kernel.GetObjectFromName(m_kernel.GetPageObjectName(), pag)
 					If pag Is Nothing Then
-						VBHelpers.WriteInitLogMessage(VBHelpers.GetKernelDump(m_kernel), False)
+						RalreRel.VBHelpers.WriteInitLogMessage(RalreRel.VBHelpers.GetKernelDump(m_kernel), False)
 						MsgBox("Could not load " & filev.FullName, MsgBoxStyle.Critical, "Web Creator 5 - Error loading page")
 						MsgBox("PAGE object is NULL", MsgBoxStyle.Critical, "EXCEPTION TEXT")
 						Continue For
@@ -67,28 +67,28 @@ Partial Public Class FormDocument
 					Continue For
 				End Try
 
-				VBHelpers.WriteInitLogMessage("SaveClick", False)
+				RalreRel.VBHelpers.WriteInitLogMessage("SaveClick", False)
 				' The save runs before ClearLoadedFile, so the new extension is written before the
 				' next file is loaded.
 				m_kernel.SaveClick()
-				VBHelpers.WriteInitLogMessage("ClearLoadedFile", False)
+				RalreRel.VBHelpers.WriteInitLogMessage("ClearLoadedFile", False)
 				m_kernel.ClearLoadedFile()
 
 			End If
 
 		Next
-		VBHelpers.WriteInitLogMessage("Exiting FOR", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("Exiting FOR", False)
 
 
-		VBHelpers.WriteInitLogMessage("GetDirectories", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("GetDirectories", False)
 		Dim subdirs = dir.GetDirectories()
 		Dim subdir As System.IO.DirectoryInfo
-		VBHelpers.WriteInitLogMessage("Entering FOR (2)", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("Entering FOR (2)", False)
 		For Each subdir In subdirs
-			VBHelpers.WriteInitLogMessage("Recursing for " & subdir.FullName, False)
+			RalreRel.VBHelpers.WriteInitLogMessage("Recursing for " & subdir.FullName, False)
 			UpdateNewPages(subdir.FullName, ext)
 		Next
-		VBHelpers.WriteInitLogMessage("Exiting FOR (2)", False)
+		RalreRel.VBHelpers.WriteInitLogMessage("Exiting FOR (2)", False)
 
 		Return cnt
 	End Function

@@ -13,8 +13,6 @@ Imports Elegant.Ui
 Partial Public Class FormDocument
     Inherits System.Windows.Forms.Form
 
-    Const WM_QUERYUISTATE As Int32 = &H129
-    Const WM_GETDLGCODE As Int32 = &H87
     Private Enum PREVIEW_TYPE As Integer
         BROWSER = 0
         MOBILE_VERT = 1

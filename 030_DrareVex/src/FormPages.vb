@@ -962,7 +962,6 @@ Public Class FormPages
     End Sub
     Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         Select Case e.KeyCode
-            Case Keys.EscapePrevious
             Case Keys.Enter 'To RET
                 ListBoxPages.Focus()
             Case Keys.Escape

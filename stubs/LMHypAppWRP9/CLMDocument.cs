@@ -23,8 +23,23 @@ namespace LMHypAppWRP9
 
 		public void GetKernel(ref CLMKernel kernel) { kernel = m_kernel; }
 
-		/// <summary>Loads a page file into the document's kernel.</summary>
-		public void LoadFile(string filename) { m_kernel?.LoadFile(filename); }
+		/// <summary>
+		/// Loads a page file into the document's kernel; for a project file (.lwc, .lmc), the project's
+		/// folders and settings and then its first page.
+		/// </summary>
+		public void LoadFile(string filename)
+		{
+			if (m_kernel == null) return;
+			string ext = Path.GetExtension(filename ?? "").ToLowerInvariant();
+			if (ext == ".lwc" || ext == ".lmc")
+			{
+				var project = new CLMProject(m_kernel);
+				project.LoadFile(filename);
+				if (project.Version == 0) return;
+				filename = project.FirstPageFilename;
+			}
+			m_kernel.LoadFile(filename);
+		}
 
 		/// <summary>Editing (M_NORMAL) or preview mode.</summary>
 		public void SetMode(LMMODE mode) { m_mode = mode; }

@@ -38,12 +38,15 @@ namespace LMHypKernelWrp9
 
 		public bool IsBranchingSomewhere() => !string.IsNullOrEmpty(LinkTo);
 
-		/// <summary>The link target as the jQuery pages use it: a page of the project becomes its web file name.</summary>
+		/// <summary>The link target as the jQuery pages use it: a page of the project becomes its web file ("sub/page.html"), a file of the web folder its relative path.</summary>
 		public string GetLinkToForjQuery()
 		{
 			if (string.IsNullOrEmpty(LinkTo)) return "";
-			// TODO behaviour: a .pag target becomes "#<page web name>" / "<page>.html" as the export writes it.
-			return m_kernel != null ? m_kernel.FileToRelatifPathWeb(LinkTo) + Parameter : LinkTo + Parameter;
+			if (m_kernel == null) return LinkTo + Parameter;
+			string target = m_kernel.FileToAbsolutePath(LinkTo);
+			if (target.EndsWith(".pag", StringComparison.OrdinalIgnoreCase))
+				target = m_kernel.WebNameOfPage(target, m_kernel.GetWebExtensionFromPageFile(target));
+			return m_kernel.FileToRelatifPathWeb(target) + Parameter;
 		}
 
 		/// <summary>Copies every field of the link into dest (a new link when dest is Nothing).</summary>

@@ -1,10 +1,12 @@
 // Stand-in for LMHypKernelWrp9 (interop of the native editing engine, outside code not available
 // here): the kernel's editing commands - creating and deleting objects, clipboard, z-order,
-// alignment, lock/visibility, layout refresh - and its undo stack of page snapshots.
+// alignment, lock/visibility, layout refresh, links - and its undo stack of page snapshots (each
+// object's fields, links and plug-in state through its OBJ's Save/Load, the palette, the script).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
+using System.Windows.Forms;
 
 namespace LMHypKernelWrp9
 {
@@ -32,6 +34,7 @@ namespace LMHypKernelWrp9
 		{
 			string dll = (typeName ?? "").ToUpperInvariant();
 			if (!dll.EndsWith(".DLL", StringComparison.Ordinal)) dll += ".DLL";
+			PushUndo();
 			var obj = CreateWrapper(dll);
 			obj.m_kernel = this;
 			obj.dllname = dll;
@@ -39,6 +42,7 @@ namespace LMHypKernelWrp9
 			obj.ParentName = GetPageObjectName();
 			obj.Info = typeName;
 			int x = 0, y = 0, w = 0, h = 0;
+			if (dll == "LMTXT.DLL") { w = 200; h = 40; }
 			GetDefaultPosition(ref x, ref y, ref w, ref h);
 			obj.x = x; obj.y = y; obj.w = w; obj.h = h;
 			Objects.Add(obj);
@@ -52,27 +56,33 @@ namespace LMHypKernelWrp9
 				if (dw > 0) obj.w = dw;
 				if (dh > 0) obj.h = dh;
 			}
-			// TODO behaviour: the engine's own types (text, group, menu...) get their default fields here.
-
-			m_selection.Clear();
-			m_selection.Add(obj.objectname);
 			SetModified();
-			RaiseEventSelectionChanged();
+			ApplySelection(new[] { obj.objectname });
 			return obj.objectname;
 		}
 
 		/// <summary>Creates an object of the type (the engine's dialog-less creation is used).</summary>
 		public void AddObject(string typeName) { AddObjectNoDlgDim0(typeName); }
 
-		/// <summary>Default position and size of a new object: top-left of the page, 100 x 100.</summary>
+		/// <summary>
+		/// Default place of a new object of size w x h (100 x 100 when not given): near the top-left of
+		/// the page, 20 pixels further down and right for each object already sitting there.
+		/// </summary>
 		public void GetDefaultPosition(ref int x, ref int y, ref int w, ref int h)
 		{
-			x = 10; y = 10; w = 100; h = 100;
+			if (w <= 0) w = 100;
+			if (h <= 0) h = 100;
+			int n = 0;
+			while (n < 50 && Objects.Any(o => !o.IsRoot && o.XRelativeToPage == 10 + 20 * n && o.YRelativeToPage == 10 + 20 * n)) n++;
+			x = 10 + 20 * n; y = 10 + 20 * n;
 		}
 
 		internal void RemoveObject(CLMObject o)
 		{
 			if (o == null || o.IsRoot) return;
+			o.EndEdit();
+			if (o.IsSelected) o.CallManaged("UnSelected");
+			o.RefreshThumnail();
 			foreach (var child in ChildrenOf(o.objectname)) RemoveObject(child);
 			foreach (var member in Objects.Where(m => string.Equals(m.groupName, o.objectname, StringComparison.OrdinalIgnoreCase)).ToList()) member.groupName = "";
 			Objects.Remove(o);
@@ -83,9 +93,11 @@ namespace LMHypKernelWrp9
 		public void DeleteSelectObjets()
 		{
 			if (m_selection.Count == 0) return;
+			foreach (var o in SelectedObjects.ToList()) o.EndEdit();
 			PushUndo();
 			foreach (var o in SelectedObjects.ToList()) RemoveObject(o);
 			SetModified();
+			InvalidateWindow();
 			RaiseEventSelectionChanged();
 		}
 
@@ -96,6 +108,7 @@ namespace LMHypKernelWrp9
 			PushUndo();
 			RemoveObject(o);
 			SetModified();
+			InvalidateWindow();
 			RaiseEventSelectionChanged();
 		}
 
@@ -140,12 +153,30 @@ namespace LMHypKernelWrp9
 		#endregion
 
 		#region clipboard
-		private List<ObjectState> m_clipboard = new List<ObjectState>();
+		/// <summary>
+		/// The objects last copied, in any document of the program: each with its fields, links and a
+		/// frozen copy of its plug-in OBJ. The system clipboard holds a mark in CLIPBOARD_FORMAT_ID.
+		/// </summary>
+		private static List<ObjectState> s_clipboard = new List<ObjectState>();
+		private static int s_clipSerial;
 
+		/// <summary>Copies the selected objects with the objects inside them.</summary>
 		public void CopyClick()
 		{
-			m_clipboard = SelectedObjects.Select(o => ObjectState.Of(o)).ToList();
-			// TODO behaviour: put the objects on the system clipboard too (CLIPBOARD_FORMAT_ID) so another document can paste them.
+			var sel = SelectedObjects.ToList();
+			if (sel.Count == 0) return;
+			var copied = Objects.Where(o => !o.IsRoot && sel.Any(p => ReferenceEquals(p, o) || IsAncestor(p, o))).ToList();
+			var data = CLMObject.SaveManagedStates(copied);
+			s_clipboard = copied.Select(o => ObjectState.Of(o, data)).ToList();
+			foreach (var st in s_clipboard) st.Freeze(this);
+			if (m_view == null) return;
+			try
+			{
+				var d = new DataObject();
+				d.SetData(ClipboardFormatId, "LMHyp:" + (++s_clipSerial).ToString(CultureInfo.InvariantCulture));
+				Clipboard.SetDataObject(d, false);
+			}
+			catch (Exception) { }
 		}
 
 		public void CutClick()
@@ -154,22 +185,48 @@ namespace LMHypKernelWrp9
 			DeleteSelectObjets();
 		}
 
+		/// <summary>
+		/// Pastes the copied objects 10 pixels down and right, under new names (inside the same
+		/// parents when the page has them); each plug-in object gets its own OBJ, assigned from the
+		/// copy through its CopyFrom as the engine does. The pasted objects are selected.
+		/// </summary>
 		public void PasteClick()
 		{
-			if (m_clipboard.Count == 0) return;
+			if (s_clipboard.Count == 0) return;
 			PushUndo();
-			m_selection.Clear();
-			foreach (var st in m_clipboard)
+			var names = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+			var pasted = new List<CLMObject>();
+			foreach (var st in s_clipboard)
 			{
 				var o = st.Create(this);
-				o.objectname = NewObjectName(o.dllname);
-				o.x += 10; o.y += 10;
-				if (FindObject(o.ParentName) == null) o.ParentName = GetPageObjectName();
+				names[st.Props.TryGetValue("objectname", out var n) ? Convert.ToString(n, CultureInfo.InvariantCulture) : ""] = o.objectname = NewObjectName(o.TypeName);
 				Objects.Add(o);
-				m_selection.Add(o.objectname);
+				pasted.Add(o);
+			}
+			var top = new List<string>();
+			foreach (var o in pasted)
+			{
+				if (names.TryGetValue(o.ParentName, out var p)) o.ParentName = p;
+				else
+				{
+					if (FindObject(o.ParentName) == null) o.ParentName = GetPageObjectName();
+					o.x += 10; o.y += 10;
+					top.Add(o.objectname);
+				}
+				o.groupName = names.TryGetValue(o.groupName, out var g) ? g : FindObject(o.groupName) != null ? o.groupName : "";
+				AssignPasted(o);
 			}
 			SetModified();
-			RaiseEventSelectionChanged();
+			ApplySelection(top);
+		}
+
+		/// <summary>The pasted object's OBJ takes the copy's state (CopyFrom).</summary>
+		private static void AssignPasted(CLMObject o)
+		{
+			var src = o.PasteSource;
+			o.PasteSource = null;
+			if (o.ManagedObject != null && src != null)
+				try { o.CallManaged("CopyFrom", src); } catch (Exception) { }
 		}
 		#endregion
 
@@ -290,8 +347,15 @@ namespace LMHypKernelWrp9
 			SetModified(); RaiseEventObjectMoved(false);
 		}
 
-		/// <summary>Opens the link dialog of the selection (the program shows its own link tab).</summary>
-		public void LinkClick() { }
+		/// <summary>
+		/// The link of the single selected object in the engine's link dialogs: a text's selected text
+		/// (LMWebCreatorTxtRes9 ComTxtBranch), another object's link (RalreRel ComBranch).
+		/// </summary>
+		public void LinkClick()
+		{
+			if (m_selection.Count != 1) return;
+			FindObject(m_selection[0])?.EditLink();
+		}
 
 		/// <summary>Opens the page's properties (the program shows its own page tab).</summary>
 		public void PageModifyClick() { }
@@ -305,6 +369,7 @@ namespace LMHypKernelWrp9
 		/// <summary>An object's fields changed: redraw it, and tell the program.</summary>
 		public void ReflectPropertyChange(string name)
 		{
+			FindObject(name)?.RefreshThumnail();
 			SetModified();
 			InvalidateWindow();
 			RaiseEventObjectModified();
@@ -313,6 +378,7 @@ namespace LMHypKernelWrp9
 		/// <summary>An object's size changed: place the objects again and redraw.</summary>
 		public void ReflectSizeChange(string name)
 		{
+			FindObject(name)?.RefreshThumnail();
 			PlaceFloatingBoxs();
 			SetModified();
 			InvalidateWindow();
@@ -344,7 +410,8 @@ namespace LMHypKernelWrp9
 		/// <summary>Lets every plug-in object regenerate its content.</summary>
 		public void RegenerateObjects()
 		{
-			foreach (var o in Objects.ToList()) o.ReGenerate();
+			// The page's own ReGenerate regenerates the page, so it is left out here.
+			foreach (var o in Objects.ToList()) if (!o.IsRoot) o.ReGenerate();
 			InvalidateWindow();
 		}
 
@@ -377,9 +444,11 @@ namespace LMHypKernelWrp9
 			return "";
 		}
 
-		/// <summary>Link target of the object under the point, "" when it has none.</summary>
+		/// <summary>Link target of the object under the point (screen coordinates), "" when it has none.</summary>
 		public string IsLink(int x, int y)
 		{
+			var p = ScreenToPage(x, y);
+			x = p.X; y = p.Y;
 			var o = FindObject(LocateElement(ref x, ref y));
 			if (o == null || o.NBranch == 0) return "";
 			CLMBranch b = null;
@@ -390,7 +459,8 @@ namespace LMHypKernelWrp9
 		/// <summary>A dragged object over the page at (x, y): its size and floating mode for the drop.</summary>
 		public void DragOver(int x, int y, ref int w, ref int h, ref int floating)
 		{
-			// TODO behaviour: show the drop place; in the mobile layout the dropped object floats full width.
+			// The place is kept for a file the engine takes (DropFile).
+			m_dropPoint = ScreenToPage(x, y);
 			if (w <= 0) w = 100;
 			if (h <= 0) h = 100;
 			floating = m_mobile ? 1 : 0;
@@ -404,18 +474,25 @@ namespace LMHypKernelWrp9
 		#endregion
 
 		#region undo
-		/// <summary>A copy of one object's fields and links, with the object it was taken from.</summary>
+		/// <summary>A copy of one object's fields, links and plug-in state, with the object it was taken from.</summary>
 		internal sealed class ObjectState
 		{
 			internal CLMObject Instance;
 			internal Dictionary<string, object> Props;
 			internal List<CLMBranch> Branches;
+			/// <summary>The plug-in's OBJ of the object then, and its own state (what its Save wrote).</summary>
+			internal object Managed;
+			internal byte[] ManagedData;
+			/// <summary>For the clipboard: a detached copy of the OBJ the pasted objects are assigned from.</summary>
+			internal object Frozen;
 
-			internal static ObjectState Of(CLMObject o) => new ObjectState
+			internal static ObjectState Of(CLMObject o, Dictionary<CLMObject, byte[]> managedData) => new ObjectState
 			{
 				Instance = o,
 				Props = CopyProps(o.m_props),
 				Branches = o.m_branches.Select(b => CopyBranch(b, null, null)).ToList(),
+				Managed = o.ManagedObject,
+				ManagedData = managedData != null && managedData.TryGetValue(o, out var d) ? d : null,
 			};
 
 			private static Dictionary<string, object> CopyProps(Dictionary<string, object> from)
@@ -433,39 +510,67 @@ namespace LMHypKernelWrp9
 				return c;
 			}
 
-			/// <summary>Puts the kept fields and links back into the object (undo: the plug-in's OBJ keeps its wrapper).</summary>
+			/// <summary>Puts the kept fields, links and plug-in state back into the object (undo).</summary>
 			internal CLMObject Restore()
 			{
 				Instance.m_props.Clear();
 				foreach (var kv in CopyProps(Props)) Instance.m_props[kv.Key] = kv.Value;
 				Instance.m_branches.Clear();
 				Instance.m_branches.AddRange(Branches.Select(b => CopyBranch(b, Instance.m_kernel, Instance)));
-				// TODO behaviour: restore the plug-in OBJ's own state too (kept through its Save).
+				Instance.ManagedObject = Managed;
+				Instance.LoadManagedState(ManagedData);
+				Instance.RefreshThumnail();
 				return Instance;
 			}
 
-			/// <summary>A new object with the kept fields and links (paste).</summary>
+			/// <summary>Makes the detached OBJ copy (its own OBJ on a copy of the object, loaded with the kept state).</summary>
+			internal void Freeze(CLMKernel k)
+			{
+				if (Managed == null) return;
+				var copy = (CLMObject)Activator.CreateInstance(Instance.GetType());
+				copy.m_kernel = k;
+				foreach (var kv in CopyProps(Props)) copy.m_props[kv.Key] = kv.Value;
+				Frozen = copy.CreateManaged();
+				copy.LoadManagedState(ManagedData);
+			}
+
+			/// <summary>A new object with the kept fields and links and a new OBJ of its type (paste); see PasteSource.</summary>
 			internal CLMObject Create(CLMKernel k)
 			{
 				var o = (CLMObject)Activator.CreateInstance(Instance.GetType());
 				o.m_kernel = k;
 				foreach (var kv in CopyProps(Props)) o.m_props[kv.Key] = kv.Value;
 				o.m_branches.AddRange(Branches.Select(b => CopyBranch(b, k, o)));
-				// TODO behaviour: the copy gets its own OBJ, created and loaded from the original's Save.
+				if (Frozen != null && o.CreateManaged() != null) o.PasteSource = Frozen;
 				return o;
 			}
 		}
 
-		private readonly Stack<List<ObjectState>> m_undo = new Stack<List<ObjectState>>();
+		/// <summary>One undo step: the page's objects, its palette and its script.</summary>
+		internal sealed class UndoStep
+		{
+			internal List<ObjectState> Objects;
+			internal List<MaskColor> Palette;
+			internal string Script;
+		}
+
+		private readonly Stack<UndoStep> m_undo = new Stack<UndoStep>();
 		private int m_markDepth;
 		private bool m_markPushed;
 
-		/// <summary>Keeps the whole page before a change; inside a property mark only the first push counts.</summary>
+		private static MaskColor CopyColor(MaskColor c) => new MaskColor { R = c.R, G = c.G, B = c.B, T = c.T, Name = c.Name };
+
+		/// <summary>Keeps the whole page (objects, palette, script) before a change; inside a property mark only the first push counts.</summary>
 		internal void PushUndo()
 		{
 			if (m_markDepth > 0) { if (m_markPushed) return; m_markPushed = true; }
-			m_undo.Push(Objects.Select(ObjectState.Of).ToList());
-			// TODO behaviour: also keep the palette and the page script (PushUndoPalette / PushUndoScript).
+			var data = CLMObject.SaveManagedStates(Objects);
+			m_undo.Push(new UndoStep
+			{
+				Objects = Objects.Select(o => ObjectState.Of(o, data)).ToList(),
+				Palette = m_palette.Select(CopyColor).ToList(),
+				Script = LMScript,
+			});
 		}
 
 		public void PushUndoModifyObject(CLMObject obj, bool b = false) { PushUndo(); }
@@ -491,17 +596,24 @@ namespace LMHypKernelWrp9
 		/// <summary>1 when there is something to undo, else 0.</summary>
 		public int IsUndoEnable => m_undo.Count > 0 ? 1 : 0;
 
+		/// <summary>Puts the page back as it was before the last change (objects, their plug-in state, palette, script).</summary>
 		public void UndoClick()
 		{
 			if (m_undo.Count == 0) return;
-			var state = m_undo.Pop();
+			foreach (var o in Objects.ToList()) o.EndEdit();
+			m_drag = null;
+			var step = m_undo.Pop();
+			var before = m_selection.ToList();
 			Objects.Clear();
-			foreach (var st in state) Objects.Add(st.Restore());
-			m_selection.RemoveAll(n => FindObject(n) == null);
+			foreach (var st in step.Objects) Objects.Add(st.Restore());
+			LMScript = step.Script;
+			bool paletteChanged = step.Palette.Count != m_palette.Count || step.Palette.Where((c, i) =>
+				c.R != m_palette[i].R || c.G != m_palette[i].G || c.B != m_palette[i].B || c.T != m_palette[i].T || c.Name != m_palette[i].Name).Any();
+			if (paletteChanged) { m_palette.Clear(); m_palette.AddRange(step.Palette); }
 			SetModified();
-			InvalidateWindow();
-			RaiseEventSelectionChanged();
+			ApplySelection(before.Where(n => FindObject(n) != null).ToList());
 			RaiseEventObjectModified();
+			if (paletteChanged) RaiseEventPaletteChanged();
 		}
 		#endregion
 	}

@@ -7,6 +7,7 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Windows.Forms;
 
 namespace LMHypKernelWrp9
 {
@@ -51,11 +52,11 @@ namespace LMHypKernelWrp9
 			return ".\\" + full.Substring(root.Length).Replace('/', '\\');
 		}
 
-		/// <summary>A path of the web folder as the HTML refers to it ("images/a.png"), else unchanged.</summary>
+		/// <summary>A file of the web folder as the current page's HTML refers to it ("images/a.png"), else unchanged.</summary>
 		public string FileToRelatifPathWeb(string file)
 		{
 			if (string.IsNullOrEmpty(file)) return "";
-			string full = Norm(file), root = Norm(WebPath);
+			string full = Norm(file), root = Norm(WebFolderOfPage());
 			if (root == "" || !full.StartsWith(root, StringComparison.OrdinalIgnoreCase)) return file;
 			return full.Substring(root.Length).Replace('\\', '/');
 		}
@@ -70,6 +71,14 @@ namespace LMHypKernelWrp9
 		}
 
 		private static string Norm(string p) => (p ?? "").Replace('\\', '/');
+
+		/// <summary>The folder of the current page's web file (the web folder when no page is loaded), with a separator.</summary>
+		internal string WebFolderOfPage()
+		{
+			string html = "";
+			GetCurrentHTMLName(ref html);
+			return html == "" ? WebPath : html.Substring(0, html.Length - NameOf(html).Length);
+		}
 		#endregion
 
 		#region the current page
@@ -90,19 +99,62 @@ namespace LMHypKernelWrp9
 
 		public double GetCurPageVersion() => m_pageVersion == 0 ? VersionStringToDouble(EngineVersion) : m_pageVersion;
 
-		/// <summary>The web file of the current page: web folder, page name, the page's web extension.</summary>
+		/// <summary>
+		/// The web file of the current page: the page's path under the project folder, placed under
+		/// the web folder with names fit for FTP, and the page's web extension instead of ".pag".
+		/// </summary>
 		public void GetCurrentHTMLName(ref string name)
 		{
-			string ext = PageObject?.S("WebExtension", ".html") ?? ".html";
-			name = WebPath + Path.GetFileNameWithoutExtension(m_pageFilename ?? "") + (ext == "" ? ".html" : ext);
+			name = WebNameOfPage(m_pageFilename, PageObject?.S("WebExtension", ".html"));
 		}
 
-		/// <summary>The web extension (".html", ".php"...) of a page file.</summary>
+		internal string WebNameOfPage(string pagefile, string ext)
+		{
+			if (string.IsNullOrEmpty(pagefile)) return "";
+			if (string.IsNullOrEmpty(ext)) ext = ".html";
+			string rel = FileToRelatifPath(pagefile);
+			rel = rel.StartsWith(".\\") ? rel.Substring(2) : NameOf(pagefile);
+			int dot = rel.LastIndexOf('.');
+			if (dot > Math.Max(rel.LastIndexOf('\\'), rel.LastIndexOf('/'))) rel = rel.Substring(0, dot);
+			return WebPath + NameForFTP(rel + ext).Replace('\\', Path.DirectorySeparatorChar);
+		}
+
+		/// <summary>The last part of a path written with either separator.</summary>
+		internal static string NameOf(string path)
+		{
+			path = path ?? "";
+			return path.Substring(Math.Max(path.LastIndexOf('\\'), path.LastIndexOf('/')) + 1);
+		}
+
+		/// <summary>Characters an FTP server and a browser take (as LMUtilCOM9.CLMUtil.ValidateNameForFTP): others become '_'.</summary>
+		private static string NameForFTP(string name)
+		{
+			var sb = new System.Text.StringBuilder();
+			foreach (char c in name.Normalize(System.Text.NormalizationForm.FormD))
+			{
+				if (CharUnicodeInfo.GetUnicodeCategory(c) == UnicodeCategory.NonSpacingMark) continue;
+				bool ok = (c < 128 && char.IsLetterOrDigit(c)) || c == '.' || c == '-' || c == '_' || c == '\\' || c == '/';
+				sb.Append(ok ? c : '_');
+			}
+			return sb.ToString();
+		}
+
+		/// <summary>The web extension (".html", ".php"...) of a page file: the WEBEXT line of its PAGE block.</summary>
 		public string GetWebExtensionFromPageFile(string pagefile)
 		{
 			if (string.Equals(pagefile, m_pageFilename, StringComparison.OrdinalIgnoreCase) && PageObject != null)
 				return PageObject.S("WebExtension", ".html");
-			// TODO behaviour: read the page file's web extension field.
+			try
+			{
+				bool inPage = false;
+				foreach (var line in File.ReadLines(pagefile ?? ""))
+				{
+					if (line == "PAGE {") inPage = true;
+					else if (inPage && line == "}") break;
+					else if (inPage && line.StartsWith("WEBEXT:") && line.Length > 7) return line.Substring(7);
+				}
+			}
+			catch (Exception) { }
 			return ".html";
 		}
 
@@ -112,11 +164,13 @@ namespace LMHypKernelWrp9
 			NewPage();
 			m_pageFilename = filename ?? "";
 			m_undo.Clear();
-			// TODO behaviour: read the page file ("NAME {" blocks, one value a line): the page's and each
-			// object's fields, links, palette and script, and each plug-in object's own part through its
-			// OBJ's Load(KernFileIO) on the same file handle.
 			m_pageVersion = VersionStringToDouble(EngineVersion);
+			if (string.IsNullOrEmpty(m_scnPath) && m_pageFilename != "")
+				ScnPath = m_pageFilename.Substring(0, m_pageFilename.Length - NameOf(m_pageFilename).Length);
+			if (File.Exists(m_pageFilename)) ReadPageFile(m_pageFilename);
+			PageObject.SetProp("Filename", m_pageFilename);
 			m_modified = false;
+			m_paletteModified = false;
 			PlaceFloatingBoxs();
 			InvalidateWindow();
 			RaiseEventSelectionChanged();
@@ -135,35 +189,34 @@ namespace LMHypKernelWrp9
 			InvalidateWindow();
 		}
 
-		/// <summary>Saves the page file and writes the page's HTML, then raises EventPageSaved.</summary>
+		/// <summary>
+		/// Saves the page file (and the palette file when its colours changed), writes the page's
+		/// HTML, CSS and script into the web folder, then raises EventPageSaved.
+		/// </summary>
 		public void SaveClick()
 		{
 			if (string.IsNullOrEmpty(m_pageFilename)) return;
-			foreach (var o in Objects.ToList()) o.CallManaged("PreSave");
-			// TODO behaviour: write the page file (the page's and objects' blocks, each plug-in's part
-			// through its OBJ's Save(KernFileIO)) and export the page's HTML, CSS and script through the
-			// objects' export methods (ExportCSSObject, ExportHTMLLayoutObjectPre..., ExportToDHTML,
-			// ExportDHTMLOtherScriptPre/Next), with the admin page (LMAdminManagement.adminGenerator)
-			// when the project's admin area is on.
+			foreach (var o in Objects.ToList()) Plugin(o, "PreSave");
+			WritePageFile(m_pageFilename);
+			if (m_paletteModified && File.Exists(PaletteFilename)) SaveTemplateColors(PaletteFilename);
+			m_paletteModified = false;
+			ExportPage();
 			m_modified = false;
 			SendEventSave(m_pageFilename);
 		}
 
 		/// <summary>
-		/// Before the program leaves the page: saves it when it has changes. 1 = the program may go
-		/// on, 0 = it must stop (the user cancelled).
+		/// Before the program leaves the page: a page with changes asks the user (Yes saves it).
+		/// 1 = the program may go on, 0 = it must stop (the user cancelled).
 		/// </summary>
 		public int IsSave()
 		{
-			// TODO behaviour: ask the user (save / don't save / cancel) when the kernel is not silent.
-			if (m_modified) SaveClick();
+			if (!m_modified || string.IsNullOrEmpty(m_pageFilename)) return 1;
+			var answer = MessageBox.Show(m_host?.FindForm(), "The page " + NameOf(m_pageFilename) + " has changed. Save the changes?",
+				m_appName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question);
+			if (answer == DialogResult.Cancel) return 0;
+			if (answer == DialogResult.Yes) SaveClick();
 			return 1;
-		}
-
-		/// <summary>Writes the script file of the page's presentation (jQuery effects).</summary>
-		public void BuildLMPresJS()
-		{
-			// TODO behaviour: generate the presentation script into the web folder.
 		}
 
 		/// <summary>Handle of a bitmap (HBITMAP) of the current page, 0 when none could be drawn.</summary>
@@ -171,6 +224,256 @@ namespace LMHypKernelWrp9
 		{
 			// TODO behaviour: draw the page and its objects (OBJ Draw) into a bitmap.
 			return 0;
+		}
+		#endregion
+
+		#region page file
+		// The page file: blocks opened by "NAME {" and closed by "}", one value a line, UTF-8, CRLF.
+		//   PAGE {        TT:<title>, WEBEXT:<web extension>, then the page's fields "Name:value"
+		//   MASKCOLOR {   the palette file (".\x.LMPAL" or NULL), then "name opacity r g b" per colour
+		//   SCRIPT {      the page's script on one line
+		//   OBJECT {      an object's fields "Name:value" (a list: "Name[]:n" and n lines), its links
+		//                 ("BRANCH {" blocks) and, for a plug-in object, its "TAG {" block: the OBJ's
+		//                 Save/Load lines and a "}" the engine writes and reads.
+		// Values keep line breaks as \n (and \\ for \); paths in the project folder are written ".\...".
+
+		private static readonly HashSet<string> s_notSaved = new HashSet<string>(StringComparer.OrdinalIgnoreCase) { "Filename", "TextFocused", "CaptionTitle", "WebExtension" };
+
+		internal static global::KernFileIO.KernFileIO Fio(FileStream fs)
+		{
+			return new global::KernFileIO.KernFileIO { hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32() };
+		}
+
+		/// <summary>The next line, or null at the end of the file.</summary>
+		private static string ReadLine(global::KernFileIO.KernFileIO fio)
+		{
+			string s = null;
+			try { fio.LoadStringW(ref s); } catch (EndOfStreamException) { return null; }
+			return s;
+		}
+
+		internal static string Esc(string s) => (s ?? "").Replace("\\", "\\\\").Replace("\r", "\\r").Replace("\n", "\\n");
+
+		internal static string Unesc(string s)
+		{
+			var sb = new System.Text.StringBuilder();
+			for (int i = 0; i < s.Length; i++)
+			{
+				char c = s[i];
+				if (c == '\\' && i + 1 < s.Length)
+				{
+					char n = s[++i];
+					sb.Append(n == 'n' ? '\n' : n == 'r' ? '\r' : n);
+				}
+				else sb.Append(c);
+			}
+			return sb.ToString();
+		}
+
+		/// <summary>Calls a member of an object's plug-in OBJ; a failing plug-in does not stop the engine.</summary>
+		internal static object Plugin(CLMObject o, string method, params object[] args)
+		{
+			try { return o.CallManaged(method, args); }
+			catch (System.Reflection.TargetInvocationException) { return null; }
+		}
+
+		private string ValueToFile(object v)
+		{
+			if (v is bool b) return b ? "1" : "0";
+			if (v is string s)
+			{
+				if (m_scnPath != "" && s.Length > m_scnPath.Length && Norm(s).StartsWith(Norm(m_scnPath), StringComparison.OrdinalIgnoreCase)) s = FileToRelatifPath(s);
+				return Esc(s);
+			}
+			if (v is IFormattable f) return f.ToString(null, CultureInfo.InvariantCulture);
+			return null;
+		}
+
+		private object ValueFromFile(string s)
+		{
+			s = Unesc(s);
+			return s.StartsWith(".\\") ? FileToAbsolutePath(s) : s;
+		}
+
+		private void WriteFields(global::KernFileIO.KernFileIO fio, CLMObject o)
+		{
+			foreach (var kv in o.m_props.ToList())
+			{
+				if (s_notSaved.Contains(kv.Key) || kv.Value == null) continue;
+				if (kv.Value is string[] list)
+				{
+					fio.WriteString(kv.Key + "[]:" + list.Length.ToString(CultureInfo.InvariantCulture));
+					foreach (var item in list) fio.WriteString(ValueToFile(item ?? ""));
+					continue;
+				}
+				string v = ValueToFile(kv.Value);
+				if (v != null) fio.WriteString(kv.Key + ":" + v);
+			}
+			foreach (var br in o.m_branches)
+			{
+				fio.WriteString("BRANCH {");
+				foreach (var p in typeof(CLMBranch).GetProperties().Where(p => p.CanWrite))
+				{
+					string v = ValueToFile(p.GetValue(br, null));
+					if (v != null) fio.WriteString(p.Name + ":" + v);
+				}
+				fio.WriteString("}");
+			}
+		}
+
+		/// <summary>Reads a "Name:value" line (or a list) into the object; false when the line is not a field.</summary>
+		private bool ReadField(global::KernFileIO.KernFileIO fio, string line, CLMObject o)
+		{
+			int i = line.IndexOf(':');
+			if (i <= 0) return false;
+			string key = line.Substring(0, i), value = line.Substring(i + 1);
+			if (key.EndsWith("[]"))
+			{
+				int.TryParse(value, NumberStyles.Integer, CultureInfo.InvariantCulture, out int n);
+				var list = new string[Math.Max(n, 0)];
+				for (int k = 0; k < list.Length; k++) list[k] = (string)ValueFromFile(ReadLine(fio) ?? "");
+				o.SetProp(key.Substring(0, key.Length - 2), list);
+			}
+			else o.SetProp(key, ValueFromFile(value));
+			return true;
+		}
+
+		private CLMBranch ReadBranch(global::KernFileIO.KernFileIO fio, CLMObject owner)
+		{
+			var br = new CLMBranch { m_kernel = this, m_owner = owner };
+			string line;
+			while ((line = ReadLine(fio)) != null && line != "}")
+			{
+				int i = line.IndexOf(':');
+				var p = i > 0 ? typeof(CLMBranch).GetProperty(line.Substring(0, i)) : null;
+				if (p == null || !p.CanWrite) continue;
+				try { p.SetValue(br, Convert.ChangeType(ValueFromFile(line.Substring(i + 1)), p.PropertyType, CultureInfo.InvariantCulture), null); }
+				catch (Exception) { }
+			}
+			return br;
+		}
+
+		/// <summary>Reads lines up to the closing "}" of the block (nested blocks included).</summary>
+		private static void SkipBlock(global::KernFileIO.KernFileIO fio)
+		{
+			string line;
+			int depth = 1;
+			while (depth > 0 && (line = ReadLine(fio)) != null)
+			{
+				if (line == "}") depth--;
+				else if (line.EndsWith(" {") && !line.Contains(":")) depth++;
+			}
+		}
+
+		private static bool IsTag(string line) => line.EndsWith(" {") && !line.Contains(":");
+
+		private void WritePageFile(string file)
+		{
+			string tmp = file + "~";
+			using (var fs = new FileStream(tmp, FileMode.Create, FileAccess.ReadWrite))
+			{
+				var fio = Fio(fs);
+				var page = PageObject;
+				fio.WriteString("PAGE {");
+				string title = page.S("CaptionTitle");
+				fio.WriteString("TT:" + (title == "" ? "NULL" : Esc(title)));
+				fio.WriteString("WEBEXT:" + page.S("WebExtension", ".html"));
+				WriteFields(fio, page);
+				fio.WriteString("}");
+				WritePaletteBlock(fio);
+				fio.WriteString("SCRIPT {");
+				fio.WriteString(Esc(LMScript));
+				fio.WriteString("}");
+				foreach (var o in Objects.Skip(1).ToList())
+				{
+					fio.WriteString("OBJECT {");
+					WriteFields(fio, o);
+					string tag = o.ManagedObject == null ? null : Plugin(o, "SetPageMarkerTag") as string;
+					if (!string.IsNullOrEmpty(tag))
+					{
+						fio.WriteString(tag);
+						Plugin(o, "Save", fio);
+						fio.WriteString("}");
+					}
+					fio.WriteString("}");
+				}
+			}
+			File.Copy(tmp, file, true);
+			File.Delete(tmp);
+		}
+
+		private void ReadPageFile(string file)
+		{
+			using (var fs = new FileStream(file, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+			{
+				var fio = Fio(fs);
+				string line;
+				while ((line = ReadLine(fio)) != null)
+				{
+					switch (line.Trim())
+					{
+						case "PAGE {": ReadObjectBody(fio, PageObject, true); break;
+						case "MASKCOLOR {": ReadPaletteBlock(fio); break;
+						case "SCRIPT {":
+							LMScript = Unesc(ReadLine(fio) ?? "");
+							SkipBlock(fio);
+							break;
+						case "OBJECT {": ReadObject(fio); break;
+						default:
+							if (IsTag(line)) SkipBlock(fio);
+							break;
+					}
+				}
+			}
+		}
+
+		/// <summary>The fields and links of the page block (the title and web extension first).</summary>
+		private void ReadObjectBody(global::KernFileIO.KernFileIO fio, CLMObject o, bool page)
+		{
+			string line;
+			while ((line = ReadLine(fio)) != null && line != "}")
+			{
+				if (page && line.StartsWith("TT:")) o.SetProp("CaptionTitle", line == "TT:NULL" ? "" : Unesc(line.Substring(3)));
+				else if (page && line.StartsWith("WEBEXT:")) o.SetProp("WebExtension", line.Substring(7));
+				else if (line == "BRANCH {") o.m_branches.Add(ReadBranch(fio, o));
+				else if (IsTag(line)) SkipBlock(fio);
+				else ReadField(fio, line, o);
+			}
+		}
+
+		/// <summary>
+		/// An object block: its fields; the object of its type; for a plug-in type the OBJ, which is
+		/// initialised with the object and then reads its own "TAG {" block through Load.
+		/// </summary>
+		private void ReadObject(global::KernFileIO.KernFileIO fio)
+		{
+			var fields = new CLMObject();
+			var branches = new List<CLMBranch>();
+			string line, tag = null;
+			while ((line = ReadLine(fio)) != null && line != "}")
+			{
+				if (line == "BRANCH {") branches.Add(ReadBranch(fio, null));
+				else if (IsTag(line)) { tag = line; break; }
+				else ReadField(fio, line, fields);
+			}
+			var o = CreateWrapper(fields.dllname);
+			o.m_kernel = this;
+			foreach (var kv in fields.m_props) o.m_props[kv.Key] = kv.Value;
+			foreach (var b in branches) { b.m_owner = o; o.m_branches.Add(b); }
+			if (o.objectname == "" || FindObject(o.objectname) != null) o.objectname = NewObjectName(o.dllname);
+			Objects.Add(o);
+
+			o.ManagedObject = CreateManagedObject(Path.GetFileNameWithoutExtension(o.dllname));
+			if (o.ManagedObject != null)
+			{
+				Plugin(o, "Init", o);
+				// Init sets the type's defaults; the saved fields win.
+				foreach (var kv in fields.m_props) o.m_props[kv.Key] = kv.Value;
+			}
+			if (tag == null) return;
+			if (o.ManagedObject != null) Plugin(o, "Load", fio);
+			SkipBlock(fio);   // the rest of the "TAG {" block and its "}"
+			SkipBlock(fio);   // the object's "}"
 		}
 		#endregion
 
@@ -185,7 +488,11 @@ namespace LMHypKernelWrp9
 			if (src.Contains("://") || src.StartsWith("mailto:", StringComparison.OrdinalIgnoreCase)) { dest = src; return 1; }
 			string full = FileToAbsolutePath(src);
 			if (Norm(full).StartsWith(Norm(WebPath), StringComparison.OrdinalIgnoreCase) && WebPath != "") { dest = full; return 1; }
-			dest = WebPath + "images" + Path.DirectorySeparatorChar + Path.GetFileName(full.Replace('\\', Path.DirectorySeparatorChar));
+			// Beside the page, in images\<page>_<file> (the program deletes images\<page>_* with the page).
+			string html = "";
+			GetCurrentHTMLName(ref html);
+			string prefix = html == "" ? "" : Path.GetFileNameWithoutExtension(NameOf(html)) + "_";
+			dest = WebFolderOfPage() + "images" + Path.DirectorySeparatorChar + prefix + NameOf(full);
 			return 2;
 		}
 
@@ -293,6 +600,12 @@ namespace LMHypKernelWrp9
 			k.m_regBaseKey = m_regBaseKey;
 			k.m_mobile = m_mobile;
 			k.ScnPath = ScnPath;
+			k.m_webPath = m_webPath;
+			// The project's settings, so that a page saved by the temporary kernel is exported as the document's would be.
+			foreach (var kv in m_appData) k.m_appData[kv.Key] = kv.Value;
+			foreach (var kv in m_globalHn) k.m_globalHn[kv.Key] = kv.Value;
+			k.m_globalMetaTags = m_globalMetaTags; k.m_globalGoogleAnalytics = m_globalGoogleAnalytics;
+			k.SetDHTMLProjectPosition(m_startPage, m_firstPage, m_positionParam, m_positionFlag, m_dimMode, m_alignment, m_fillWidth, m_fillHeight);
 			k.LoadFile(filename);
 			return k;
 		}
@@ -303,15 +616,21 @@ namespace LMHypKernelWrp9
 			kernel = null;
 		}
 
-		/// <summary>Creates the page file from a template page with the title given; true when it was written.</summary>
+		/// <summary>
+		/// Creates the page file from a template page (a page file of the library) with the title
+		/// given (the "TT:" line after "PAGE {"); true when it was written.
+		/// </summary>
 		public bool CreatePageFromTemplate(CLMKernel kernel, string file, string template, string title, int flag)
 		{
 			try
 			{
 				if (string.IsNullOrEmpty(template) || !File.Exists(template)) return false;
+				var lines = File.ReadAllLines(template).ToList();
+				int i = lines.IndexOf("PAGE {");
+				if (i >= 0 && i + 1 < lines.Count && lines[i + 1].StartsWith("TT:")) lines[i + 1] = "TT:" + (string.IsNullOrEmpty(title) ? "NULL" : Esc(title));
+				else if (i >= 0) lines.Insert(i + 1, "TT:" + (string.IsNullOrEmpty(title) ? "NULL" : Esc(title)));
 				Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(file)));
-				File.Copy(template, file, true);
-				// TODO behaviour: set the new page's title (the line after "PAGE {", "TT:" + title).
+				File.WriteAllLines(file, lines, new System.Text.UTF8Encoding(false));
 				return true;
 			}
 			catch (Exception) { return false; }

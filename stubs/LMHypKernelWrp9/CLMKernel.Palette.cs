@@ -30,8 +30,74 @@ namespace LMHypKernelWrp9
 			return names.Select((n, i) => new MaskColor { Name = n, R = (byte)(rgb[i] >> 16), G = (byte)(rgb[i] >> 8), B = (byte)rgb[i] }).ToList();
 		}
 
-		/// <summary>The palette file of the page (the project's folder holds the palettes).</summary>
-		public string PaletteFilename { get; set; } = "";
+		private string m_paletteFile = "";
+		/// <summary>True when the colours changed since the page was loaded (SaveClick then writes the palette file).</summary>
+		private bool m_paletteModified;
+
+		/// <summary>The palette file of the page (the project's folder holds the palettes); setting it takes its colours.</summary>
+		public string PaletteFilename
+		{
+			get => m_paletteFile;
+			set
+			{
+				m_paletteFile = value ?? "";
+				if (ReadPaletteFile(m_paletteFile)) { SetModified(); RaiseEventPaletteChanged(); }
+			}
+		}
+
+		/// <summary>Takes the colours of a palette file ("MASKCOLOR {", "name opacity r g b" lines, "}"); false when it has none.</summary>
+		private bool ReadPaletteFile(string file)
+		{
+			try
+			{
+				if (string.IsNullOrEmpty(file) || !File.Exists(file)) return false;
+				var colors = File.ReadAllLines(file).Select(ParseColor).Where(c => c != null).ToList();
+				if (colors.Count == 0) return false;
+				m_palette.Clear();
+				m_palette.AddRange(colors);
+				return true;
+			}
+			catch (Exception) { return false; }
+		}
+
+		/// <summary>A colour line "name opacity r g b" (opacity = 100 - transparency), or null.</summary>
+		private static MaskColor ParseColor(string line)
+		{
+			var t = (line ?? "").Trim().Split(' ');
+			if (t.Length != 5) return null;
+			if (!int.TryParse(t[1], out int op) || !byte.TryParse(t[2], out byte r) || !byte.TryParse(t[3], out byte g) || !byte.TryParse(t[4], out byte b)) return null;
+			return new MaskColor { Name = t[0], T = 100 - op, R = r, G = g, B = b };
+		}
+
+		private IEnumerable<string> ColorLines() =>
+			m_palette.Select(c => string.Join(" ", c.Name.Replace(' ', '_'), 100 - c.T, c.R, c.G, c.B));
+
+		/// <summary>The page's palette block: the palette file (".\x.LMPAL" or NULL), then the colours.</summary>
+		private void WritePaletteBlock(global::KernFileIO.KernFileIO fio)
+		{
+			fio.WriteString("MASKCOLOR {");
+			fio.WriteString(m_paletteFile == "" ? "NULL" : FileToRelatifPath(m_paletteFile));
+			foreach (var line in ColorLines()) fio.WriteString(line);
+			fio.WriteString("}");
+		}
+
+		/// <summary>Reads the page's palette block: the colours of the palette file when it exists, else those of the block.</summary>
+		private void ReadPaletteBlock(global::KernFileIO.KernFileIO fio)
+		{
+			string file = ReadLine(fio) ?? "}";
+			if (file == "}") return;
+			var colors = new List<MaskColor>();
+			string line;
+			while ((line = ReadLine(fio)) != null && line != "}")
+			{
+				var c = ParseColor(line);
+				if (c != null) colors.Add(c);
+			}
+			m_paletteFile = file == "NULL" ? "" : FileToAbsolutePath(file.Trim());
+			if (ReadPaletteFile(m_paletteFile) || colors.Count == 0) return;
+			m_palette.Clear();
+			m_palette.AddRange(colors);
+		}
 
 		public int GetNMaskColor() => m_palette.Count;
 
@@ -48,6 +114,7 @@ namespace LMHypKernelWrp9
 			var c = m_palette[index];
 			c.R = r; c.G = g; c.B = b; c.T = t; c.Name = name ?? c.Name;
 			SetModified();
+			m_paletteModified = true;
 			RaiseEventPaletteChanged();
 		}
 
@@ -55,6 +122,7 @@ namespace LMHypKernelWrp9
 		{
 			m_palette.Add(new MaskColor { R = (byte)r, G = (byte)g, B = (byte)b, T = t, Name = name ?? "" });
 			SetModified();
+			m_paletteModified = true;
 			RaiseEventPaletteChanged();
 		}
 
@@ -63,6 +131,7 @@ namespace LMHypKernelWrp9
 			if (index < 0 || index >= m_palette.Count) return;
 			m_palette.RemoveAt(index);
 			SetModified();
+			m_paletteModified = true;
 			RaiseEventPaletteChanged();
 		}
 
@@ -104,14 +173,15 @@ namespace LMHypKernelWrp9
 
 		/// <summary>
 		/// Writes the palette as a palette file (.LMPAL in the project folder): "MASKCOLOR {", one
-		/// "name t r g b" line per colour, "}" (FormSelectPalette reads the last three tokens as R G B).
+		/// "name opacity r g b" line per colour (opacity = 100 - transparency, as the program reads
+		/// it back), "}" (FormSelectPalette reads the last three tokens as R G B).
 		/// </summary>
 		public void SaveTemplateColors(string filename)
 		{
 			if (string.IsNullOrEmpty(filename)) return;
 			string f = Path.IsPathRooted(filename) ? filename : Path.Combine(ScnPath ?? "", filename);
 			var lines = new List<string> { "MASKCOLOR {" };
-			lines.AddRange(m_palette.Select(c => string.Join(" ", c.Name.Replace(' ', '_'), c.T, c.R, c.G, c.B)));
+			lines.AddRange(ColorLines());
 			lines.Add("}");
 			File.WriteAllLines(f, lines);
 		}

@@ -3,7 +3,8 @@
 // palette, settings) and its events; ILMKernel, the interface some callers cast to; CLMKernelClass,
 // the creatable class. This file holds the kernel's state, events, settings and the objects of the
 // page; CLMKernel.Edit.cs the editing commands and undo, CLMKernel.Palette.cs the colours,
-// CLMKernel.Page.cs the page files, paths and export.
+// CLMKernel.Page.cs the page files, paths and export, CLMKernel.View.cs the page shown and edited
+// in the host window.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -111,10 +112,13 @@ namespace LMHypKernelWrp9
 			remove { m_sink.m_EventObjectNameChangedDelegate -= value; }
 		}
 
-		/// <summary>Events are not raised while a silent kernel (previews, temporary kernels) works.</summary>
+		/// <summary>
+		/// A silent kernel shows no messages of its own (the program makes the document's kernel silent
+		/// too, and still handles its events); DeactivateEvent stops the events.
+		/// </summary>
 		private bool m_silent;
 		private bool m_eventsOff;
-		private bool Raising => !m_silent && !m_eventsOff;
+		private bool Raising => !m_eventsOff;
 
 		internal void RaiseEventSelectionChanged() { if (Raising) m_sink.EventSelectionChanged(); }
 		internal void RaiseEventObjectModified() { if (Raising) m_sink.EventObjectModified(); }
@@ -164,7 +168,7 @@ namespace LMHypKernelWrp9
 			m_appName = appName ?? "";
 			m_helpFile = helpFile ?? "";
 			m_mobile = mobile != 0;
-			// TODO behaviour: hook the host's Paint/mouse/keyboard so the page is drawn and edited in it.
+			InitView();
 		}
 
 		public void DllInit() { }
@@ -173,6 +177,7 @@ namespace LMHypKernelWrp9
 		public void Dispose()
 		{
 			m_eventsOff = true;
+			DetachView();
 			foreach (var o in Objects) (o.ManagedObject as IDisposable)?.Dispose();
 			Objects.Clear();
 			m_selection.Clear();
@@ -285,7 +290,7 @@ namespace LMHypKernelWrp9
 		{
 			if (key == KEY_ESCAPE)
 			{
-				foreach (var o in Objects) o.SetProp("TextFocused", false);
+				CancelEditing();
 				if (m_host != null) m_host.Capture = false;
 			}
 		}
@@ -318,6 +323,7 @@ namespace LMHypKernelWrp9
 		/// <summary>Clears the page and puts a new page object ("Page") in it.</summary>
 		internal void NewPage()
 		{
+			CancelEditing();
 			foreach (var o in Objects) (o.ManagedObject as IDisposable)?.Dispose();
 			Objects.Clear();
 			m_selection.Clear();
@@ -392,12 +398,11 @@ namespace LMHypKernelWrp9
 			hbitmaps = list.Select(o => o.GetThumnail(w, h)).ToArray();
 		}
 
-		/// <summary>The fields of an object as a name/value dictionary (Nothing when there is no such object).</summary>
-		public void GetObjectPropertiesFromName(string name, ref object properties)
-		{
-			var o = FindObject(name);
-			properties = o == null ? null : new Dictionary<string, object>(o.m_props, StringComparer.OrdinalIgnoreCase);
-		}
+		/// <summary>
+		/// The engine's own property object of an object: none here (Nothing), so the program uses the
+		/// plug-in's property class or the page/text property classes of 012/014 over the object.
+		/// </summary>
+		public void GetObjectPropertiesFromName(string name, ref object properties) { properties = null; }
 
 		/// <summary>Number of header and footer objects of the page (HeaderFooter 1 and 2).</summary>
 		public void GetHeaderFooterCount(ref int headers, ref int footers)
@@ -411,23 +416,9 @@ namespace LMHypKernelWrp9
 		public int GetNSelect() => m_selection.Count;
 		public void GetListNameSelect(ref string[] names) { names = m_selection.ToArray(); }
 
-		public void SetListNameSelect(string[] names)
-		{
-			m_selection.Clear();
-			foreach (var n in names ?? new string[0])
-			{
-				var o = FindObject(n);
-				if (o != null && !o.IsRoot && !IsSelectedName(o.objectname)) m_selection.Add(o.objectname);
-			}
-			RaiseEventSelectionChanged();
-		}
+		public void SetListNameSelect(string[] names) { ApplySelection(names); }
 
-		public void UnSelectAll()
-		{
-			foreach (var n in m_selection) FindObject(n)?.CallManaged("UnSelected");
-			m_selection.Clear();
-			RaiseEventSelectionChanged();
-		}
+		public void UnSelectAll() { ApplySelection(new string[0]); }
 
 		public void SelectAllClick()
 		{

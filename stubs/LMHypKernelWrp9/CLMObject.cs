@@ -5,7 +5,10 @@
 // LMHypTxtWRP9.CLMTxt) derive from it and keep their own fields in the same bag.
 using System;
 using System.Collections.Generic;
+using System.Drawing;
+using System.Drawing.Drawing2D;
 using System.Globalization;
+using System.IO;
 using System.Linq;
 using System.Reflection;
 
@@ -28,6 +31,9 @@ namespace LMHypKernelWrp9
 
 		/// <summary>The plug-in's OBJ (a KernelManageObject.CLMManageObject), or null for the engine's own types.</summary>
 		internal object ManagedObject { get; set; }
+
+		/// <summary>While pasting: the copied OBJ this object's new OBJ is assigned from (CopyFrom).</summary>
+		internal object PasteSource;
 
 		public CLMObject() { }
 
@@ -69,6 +75,17 @@ namespace LMHypKernelWrp9
 			var m = ManagedObject.GetType().GetMethods(BindingFlags.Public | BindingFlags.Instance)
 				.FirstOrDefault(x => string.Equals(x.Name, method, StringComparison.OrdinalIgnoreCase) && x.GetParameters().Length == args.Length);
 			return m?.Invoke(ManagedObject, args);
+		}
+
+		/// <summary>Calls a method found by reflection (the engine's dialogs); an exception it throws comes out as itself.</summary>
+		internal static object Invoke(MethodInfo m, object target, object[] args)
+		{
+			try { return m.Invoke(target, args); }
+			catch (TargetInvocationException ex) when (ex.InnerException != null)
+			{
+				System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw();
+				throw;
+			}
 		}
 
 		/// <summary>A property or field of the plug-in's OBJ (SupportsApparition, SupportsFrame...), or def.</summary>
@@ -261,6 +278,12 @@ namespace LMHypKernelWrp9
 			branch = m_branches[index];
 		}
 
+		/// <summary>Removes a link of the object (the later ones move down).</summary>
+		internal void RemoveBranch(int index)
+		{
+			if (index >= 0 && index < m_branches.Count) m_branches.RemoveAt(index);
+		}
+
 		internal string[] Strings(string key) => GetProp(key) as string[] ?? new string[0];
 
 		public void GetEventsName(ref string[] names) { names = Strings("EventsName"); }
@@ -280,41 +303,186 @@ namespace LMHypKernelWrp9
 		#endregion
 
 		#region text objects
-		/// <summary>Text toolbar command (id) with its value, sent to the text being edited.</summary>
-		public void RaiseTextToolbarEvent(int id, string value)
-		{
-			SetProp("TextToolbar" + id.ToString(CultureInfo.InvariantCulture), value ?? "");
-			// TODO behaviour: apply the command to the text's content (bold, font, size, colour...).
-			m_kernel?.RaiseEventObjectModified();
-		}
+		/// <summary>Text toolbar command (id) with its value, for a text object (LMHypTxtWRP9.CLMTxt); other objects have none.</summary>
+		public virtual void RaiseTextToolbarEvent(int id, string value) { }
 
-		/// <summary>State of a text toolbar command (id) for the text being edited.</summary>
-		public void GetTextToolbarState(int id, ref string state)
-		{
-			state = S("TextToolbar" + id.ToString(CultureInfo.InvariantCulture));
-		}
+		/// <summary>State of a text toolbar command (id) of a text object; "" for other objects.</summary>
+		public virtual void GetTextToolbarState(int id, ref string state) { state = ""; }
 
-		public bool IsTextFocused() => NeedTextToolbar && IsSelected && B("TextFocused");
+		/// <summary>True while the text of this (selected) text object is being edited.</summary>
+		public virtual bool IsTextFocused() => false;
 
 		/// <summary>Pastes the clipboard's text into the text being edited; false when this object does not take it.</summary>
-		public bool Paste()
+		public virtual bool Paste() => false;
+
+		/// <summary>The engine opens the object's own editing (a text's editor) on a double click: true when it did.</summary>
+		protected internal virtual bool EditContent() => false;
+
+		/// <summary>Ends the object's own editing (the text editor), keeping what was typed.</summary>
+		protected internal virtual void EndEdit() { }
+
+		/// <summary>
+		/// The link command of the engine for this object: its main link (branch 0) in the link dialog
+		/// (RalreRel.ComBranch, as the native engine calls it). True when the object has a link to edit.
+		/// </summary>
+		protected internal virtual bool EditLink()
 		{
-			if (!IsTextFocused()) return false;
-			// TODO behaviour: insert the clipboard text into the text's content.
+			if (m_kernel == null || !SupportLink) return false;
+			CLMBranch b = null;
+			GetBranch(0, ref b);
+			var t = Type.GetType("RalreRel.ComBranch, RalreRel", false, true);
+			if (t == null) return true;
+			m_kernel.PushUndoLink(b);
+			object[] args = { b, m_kernel.Language };
+			if (Convert.ToBoolean(Invoke(t.GetMethod("Execute"), Activator.CreateInstance(t), args)))
+				m_kernel.ReflectPropertyChange(objectname);
 			return true;
 		}
 		#endregion
 
 		#region drawing and plug-in
-		/// <summary>Handle of a thumbnail bitmap (HBITMAP) of the object, 0 when there is none.</summary>
+		private IntPtr m_thumb;
+
+		/// <summary>
+		/// Handle of a thumbnail bitmap (HBITMAP, w x h, white background, the object drawn in it),
+		/// kept until the object is regenerated; 0 when no handle can be given (the callers' handles are
+		/// 32-bit: under a 64-bit Mono a GDI+ bitmap pointer does not fit, so they get 0, "no thumbnail").
+		/// </summary>
 		public int GetThumnail(int w, int h)
 		{
-			// TODO behaviour: draw the object through its OBJ's DrawThumbnail into a bitmap and return its handle.
-			return 0;
+			if (m_thumb != IntPtr.Zero) return (int)m_thumb.ToInt64();
+			if (m_kernel == null || w <= 0 || h <= 0 || !CLMKernel.HandlesFit) return 0;
+			try
+			{
+				using (var bmp = RenderThumbnail(w, h)) return CLMKernel.ToHBitmap(bmp, ref m_thumb);
+			}
+			catch (Exception) { return 0; }
 		}
-		public void RefreshThumnail() { }
+
+		/// <summary>The object drawn at w x h on white: the plug-in through its OBJ's DrawThumbnail, the engine's types scaled.</summary>
+		internal Bitmap RenderThumbnail(int w, int h)
+		{
+			var bmp = new Bitmap(w, h);
+			using (var g = Graphics.FromImage(bmp))
+			{
+				g.FillRectangle(Brushes.White, 0, 0, w, h);
+				if (ManagedObject != null) CallManaged("DrawThumbnail", g, w, h);
+				else if (this.w > 0 && this.h > 0)
+				{
+					g.ScaleTransform(w / (float)this.w, h / (float)this.h);
+					DrawContent(g, new Rectangle(0, 0, this.w, this.h));
+				}
+			}
+			return bmp;
+		}
+
+		/// <summary>Forgets the thumbnail, so the next GetThumnail draws the object again.</summary>
+		public void RefreshThumnail()
+		{
+			CLMKernel.FreeHBitmap(m_thumb);
+			m_thumb = IntPtr.Zero;
+		}
+
 		public void Invalidate() { m_kernel?.InvalidateWindow(); }
-		public virtual void ReGenerate() { CallManaged("ReGenerate"); }
+
+		/// <summary>Lets the plug-in rebuild its content (ReGenerate of its OBJ), then redraws it.</summary>
+		public virtual void ReGenerate()
+		{
+			RefreshThumnail();
+			CallManaged("ReGenerate");
+			m_kernel?.InvalidateWindow();
+		}
+
+		/// <summary>
+		/// Draws an object of the engine's own types in r (page coordinates): a light frame with the
+		/// type's name. Plug-in objects draw through their OBJ, the texts themselves (CLMTxt).
+		/// </summary>
+		protected internal virtual void DrawContent(Graphics g, Rectangle r)
+		{
+			if (isGroup) return;
+			using (var pen = new Pen(Color.DarkGray) { DashStyle = DashStyle.Dash })
+				g.DrawRectangle(pen, r.X, r.Y, Math.Max(r.Width - 1, 0), Math.Max(r.Height - 1, 0));
+			string type = dllname.EndsWith(".DLL", StringComparison.OrdinalIgnoreCase) ? dllname.Substring(0, dllname.Length - 4) : dllname;
+			using (var f = new Font("Arial", 8f))
+				g.DrawString(type + " " + objectname, f, Brushes.Gray, r.X + 2, r.Y + 2);
+		}
+		#endregion
+
+		#region plug-in state
+		/// <summary>
+		/// The plug-in's own state of each object (what its OBJ's Save writes through KernFileIO),
+		/// written one after the other in a temporary file; objects without an OBJ are left out.
+		/// </summary>
+		internal static Dictionary<CLMObject, byte[]> SaveManagedStates(IEnumerable<CLMObject> objects)
+		{
+			var result = new Dictionary<CLMObject, byte[]>();
+			var list = objects.Where(o => o.ManagedObject != null).ToList();
+			if (list.Count == 0) return result;
+			string tmp = Path.GetTempFileName();
+			try
+			{
+				var spans = new List<KeyValuePair<CLMObject, int>>();
+				using (var fs = new FileStream(tmp, FileMode.Create, FileAccess.ReadWrite))
+				{
+					var fio = new global::KernFileIO.KernFileIO { hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32() };
+					foreach (var o in list)
+					{
+						try { o.CallManaged("Save", fio); } catch (Exception) { }
+						spans.Add(new KeyValuePair<CLMObject, int>(o, fio.Tell()));
+					}
+				}
+				byte[] all = File.ReadAllBytes(tmp);
+				int from = 0;
+				foreach (var kv in spans)
+				{
+					int to = Math.Min(Math.Max(kv.Value, from), all.Length);
+					var part = new byte[to - from];
+					Array.Copy(all, from, part, 0, part.Length);
+					result[kv.Key] = part;
+					from = to;
+				}
+			}
+			catch (Exception) { }
+			finally { try { File.Delete(tmp); } catch (Exception) { } }
+			return result;
+		}
+
+		/// <summary>Gives the plug-in's OBJ back a state SaveManagedStates kept (its Load reads it through KernFileIO).</summary>
+		internal void LoadManagedState(byte[] data)
+		{
+			if (ManagedObject == null || data == null) return;
+			string tmp = Path.GetTempFileName();
+			try
+			{
+				File.WriteAllBytes(tmp, data);
+				using (var fs = new FileStream(tmp, FileMode.Open, FileAccess.Read))
+				{
+					var fio = new global::KernFileIO.KernFileIO { hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32() };
+					CallManaged("Load", fio);
+				}
+			}
+			catch (Exception) { }
+			finally { try { File.Delete(tmp); } catch (Exception) { } }
+			RefreshThumnail();
+		}
+
+		/// <summary>The type name an object was created with ("LMBOX.DLL" gives "LMBOX").</summary>
+		internal string TypeName => dllname.EndsWith(".DLL", StringComparison.OrdinalIgnoreCase) ? dllname.Substring(0, dllname.Length - 4) : dllname;
+
+		/// <summary>
+		/// Gives the object a new OBJ of its type, initialised with it; the object's fields are kept
+		/// as they were (a plug-in's Init sets its defaults in them). Returns the OBJ, or null.
+		/// </summary>
+		internal object CreateManaged()
+		{
+			var fields = new Dictionary<string, object>(m_props, StringComparer.OrdinalIgnoreCase);
+			ManagedObject = CLMKernel.CreateManagedObject(TypeName);
+			if (ManagedObject == null) return null;
+			try { CallManaged("Init", this); } catch (Exception) { }
+			m_props.Clear();
+			foreach (var kv in fields) m_props[kv.Key] = kv.Value;
+			return ManagedObject;
+		}
 		#endregion
 	}
 }

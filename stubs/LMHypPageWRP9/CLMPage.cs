@@ -13,7 +13,21 @@ namespace LMHypPageWRP9
 	{
 		public string Filename { get => S("Filename"); set => SetProp("Filename", value); }
 		public string CaptionTitle { get => S("CaptionTitle"); set => SetProp("CaptionTitle", value); }
-		public string WebResLang { get => S("WebResLang"); set => SetProp("WebResLang", value); }
+		/// <summary>Language of the page's web resources ("en", "fr"...): the program's language until the page sets one.</summary>
+		public string WebResLang
+		{
+			get
+			{
+				string v = S("WebResLang");
+				if (v != "") return v;
+				CLMKernel k = null;
+				GetKernel(ref k);
+				string lang = "";
+				k?.GetAppliactionLanguage(ref lang);
+				return (lang ?? "").Split('-')[0].ToLowerInvariant();
+			}
+			set => SetProp("WebResLang", value);
+		}
 		public string BGColor { get => S("BGColor"); set => SetProp("BGColor", value); }
 		public string BGColor2 { get => S("BGColor2"); set => SetProp("BGColor2", value); }
 		public int GradientStyle { get => I("GradientStyle"); set => SetProp("GradientStyle", value); }

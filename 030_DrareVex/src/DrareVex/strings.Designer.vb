@@ -1,4 +1,4 @@
-Namespace DrareVex
+Namespace Global.DrareVex
     
     '''<summary>
     '''  A strongly-typed resource class, for looking up localized strings, etc.

@@ -1,0 +1,62 @@
+''' <summary>
+''' The library's dialogs and tabs as the program and the plug-ins open them. These need the
+''' library's form resources.
+''' </summary>
+<TestFixture>
+Public Class DialogTests
+    Private Class FontRow
+        Inherits CFontEditorNoColor
+        Public Kernel As CLMKernel
+        Public Written As String
+        Public Overrides Function GetKernel(ByVal objet As Object) As Object
+            Return Kernel
+        End Function
+        Public Overrides Sub SetValue(ByVal objet As Object, ByVal str As String)
+            Written = str
+        End Sub
+    End Class
+
+    ' Font row of a plug-in's grid ("..." button), over the program's main window: the font chosen
+    ' in the font dialog is written to the object; a cancelled dialog writes nothing.
+    <Test>
+    Public Sub FontChosenInTheDialogIsWrittenToTheObject()
+        Dim obj As CLMObject
+        Dim row As New FontRow()
+        row.Kernel = KernelWithObject(obj)
+        Using mainWindow As New Form()
+            mainWindow.Show()
+            WhenShown(Of FormChooseFont)(Sub(f) f.DialogResult = DialogResult.Cancel)
+            row.EditValue(New GridContext(obj), Nothing, "")
+            Assert.IsNull(row.Written)
+            WhenShown(Of FormChooseFont)(Sub(f)
+                                             Find(Of CheckBox)(f, "chkBold").Checked = True
+                                             f.DialogResult = DialogResult.OK
+                                         End Sub)
+            row.EditValue(New GridContext(obj), Nothing, "")
+            Dim lf As New LMUtilRes9.CLogFont("", 0, 0)
+            lf.fontStr = row.Written
+            Assert.AreEqual(700, lf.lfWeight)
+            Assert.AreEqual(-21, lf.lfHeight)
+        End Using
+    End Sub
+
+    ' The link dialog shows the mobile link tab for a mobile site, the desktop one otherwise.
+    <Test>
+    Public Sub LinkTabFollowsTheKindOfSite()
+        Dim obj As CLMObject
+        Assert.IsInstanceOf(Of LMTabWCBranch)(New LMFactoryTabBranch().CreateLMTabBranch(KernelWithObject(obj)))
+        Assert.IsInstanceOf(Of LMTabjQBranch)(New LMFactoryTabBranch().CreateLMTabBranch(KernelWithObject(obj, True)))
+    End Sub
+
+    ' Colour combo of the plug-ins' tabs: a palette colour with an alpha ("name:AA") shows the
+    ' palette's red, green and blue and AA as its opacity.
+    <Test>
+    Public Sub ColourComboReadsPaletteColourAndAlpha()
+        Dim k As New CLMKernel()
+        Dim combo As New UCLibColorCombo()
+        combo.Init(k)
+        combo.Couleur = "GlobalRollover:80"
+        Assert.AreEqual({&H33, &H66, &HCC}, {combo.R, combo.G, combo.B})
+        Assert.AreEqual(128 / 255, combo.T, 0.000001)
+    End Sub
+End Class

@@ -1,0 +1,55 @@
+''' <summary>Helpers of the library the plug-ins and the program lean on.</summary>
+<TestFixture>
+Public Class HelperTests
+    ' Object names must be usable as script names: letter or _ first, then letters, digits and _,
+    ' and none of the script's reserved words (compared as written).
+    <Test>
+    Public Sub ObjectNamesMustBeScriptNames()
+        Dim vh As New VBHelpers()
+        Assert.IsTrue(vh.IsObjectNameValid(Nothing, "Button_1"))
+        Assert.IsTrue(vh.IsObjectNameValid(Nothing, "_x"))
+        Assert.IsFalse(vh.IsObjectNameValid(Nothing, "1Button"))
+        Assert.IsFalse(vh.IsObjectNameValid(Nothing, "my button"))
+        Assert.IsFalse(vh.IsObjectNameValid(Nothing, "naïve"))
+        Assert.IsFalse(vh.IsObjectNameValid(Nothing, "class"))
+        Assert.IsTrue(vh.IsObjectNameValid(Nothing, "Class"))
+    End Sub
+
+    ' Localising a new project's page (program and page wizard): with no translation database
+    ' (loc.mdb, read through OleDb) the page is written back unchanged.
+    <Test>
+    Public Sub LocalisingWithoutTheDatabaseKeepsThePage()
+        Dim f As String = Path.GetTempFileName()
+        Try
+            Dim text As String = "PAGE {" & vbCrLf & "TT:Home" & vbCrLf & "}" & vbCrLf
+            File.WriteAllText(f, text, System.Text.Encoding.Default)
+            Dim loc As New ClassLocalizeProject()
+            loc.LocalizeFile(f, ClassLocalizeProject.LM_LANG.LM_FRENCH)
+            Assert.AreEqual(text, File.ReadAllText(f, System.Text.Encoding.Default))
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
+
+    ' Swatch combos of the mobile plug-ins: "None" then one entry per theme letter found in the
+    ' theme CSS the program keeps in the kernel.
+    <Test>
+    Public Sub SwatchesComeFromTheThemeCss()
+        Dim k As New CLMKernel()
+        k.SetApplicationData("CSS_Swatchs", ".ui-btn-up-a{color:#fff}.ui-bar-b{}.ui-btn-up-c{color:#000}")
+        Dim items As Collection = New CManagejQuery(k).GetSwatchs()
+        Dim values As New List(Of String)
+        For Each it As CManagejQuery.cItem In items
+            values.Add(it.text & "=" & it.value)
+        Next
+        Assert.AreEqual({"None=None", "A=a", "C=c"}, values.ToArray())
+    End Sub
+
+    ' The mobile button plug-in builds its preview page without naming a parent object.
+    <Test>
+    Public Sub PreviewPageClosesWhatItOpens()
+        Dim k As New CLMKernel()
+        Dim jq As New CManagejQuery(k)
+        Assert.AreEqual("</div>" & vbCrLf & "</div>" & vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf, jq.BuildBottomHTMLPageString())
+    End Sub
+End Class

@@ -1,0 +1,134 @@
+''' <summary>The sound object (ZALTENO): added by the engine, set in its tab, saved, drawn and exported.</summary>
+<TestFixture>
+Public Class SoundTests
+    Private m_dir As String
+
+    <SetUp>
+    Public Sub MakeProjectFolder()
+        m_dir = Path.Combine(Path.GetTempPath(), "zalteno" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(m_dir)
+    End Sub
+
+    <TearDown>
+    Public Sub RemoveProjectFolder()
+        Directory.Delete(m_dir, True)
+    End Sub
+
+    ' A sound added to the page as the ribbon's Sound button does.
+    Private Function AddSound(ByRef k As CLMKernel, Optional ByVal mobile As Boolean = False) As OBJSnd
+        If k Is Nothing Then
+            k = New CLMKernel()
+            k.Initialise(Nothing, "ZalteNoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
+            k.ScnPath = m_dir
+        End If
+        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("ZALTENO")), OBJSnd)
+    End Function
+
+    ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
+    Private Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
+        Dim file As String = Path.Combine(m_dir, name)
+        Using fs As New FileStream(file, If(write, FileMode.Create, FileMode.Open), FileAccess.ReadWrite)
+            Dim fio As New KernFileIO.KernFileIO()
+            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
+            use(fio)
+        End Using
+        Return IO.File.ReadAllLines(file)
+    End Function
+
+    Private Sub Check(ByVal tab As Control, ByVal name As String, ByVal value As Boolean)
+        Dim c As Control = tab.Controls.Find(name, True)(0)
+        If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = value Else CType(c, CheckBox).Checked = value
+    End Sub
+
+    <Test>
+    Public Sub SoundSetInItsTabIsSavedReloadedDrawnAndExported()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k)
+        Dim clip As String = Path.Combine(m_dir, "clip.mp3")
+        IO.File.WriteAllText(clip, "x")
+        snd.m_filename = clip
+        Dim page As New TabPage()
+        snd.ShowTabElement(page)
+        Dim tab As Control = page.Controls(0)
+        Check(tab, "RadioHTML5Video", True)
+        Check(tab, "chkLoop", True)
+        Check(tab, "chkAutoStart", False)
+        Assert.AreEqual(OBJSnd.TechoHTML5Audio, snd.m_technologieflag)
+
+        OnFile("page.txt", True, Sub(f) snd.Save(f))
+        Dim again As OBJSnd = AddSound(k)
+        OnFile("page.txt", False, Sub(f) Assert.IsTrue(again.Load(f)))
+        Assert.AreEqual(clip, again.m_filename)
+        Assert.AreEqual({True, False, True, True}, {again.m_loop, again.m_autostart, again.m_controlbar, again.m_contextmenu})
+        Assert.AreEqual(OBJSnd.TechoHTML5Audio, again.m_technologieflag)
+
+        Using bmp As New Bitmap(300, 32), g As Graphics = Graphics.FromImage(bmp)
+            again.Draw(g, 0, 0, 300, 32)
+            Assert.AreEqual(255, bmp.GetPixel(150, 16).A)
+        End Using
+
+        Dim tabi As Integer
+        Dim id As String = again.ObjectName
+        Dim html As String() = OnFile("page.html", True, Sub(f) again.ExportHTMLLayoutObjectPre(f, "", "", "", id, tabi))
+        Assert.AreEqual("<div id='" & id & "'>", html(0))
+        Assert.AreEqual("  <audio ID='" & id & "Inner' width='300' height='32' loop='true' controls='true' >", html(1))
+        Assert.That(html(2), Does.Match("^    <source src='[^'\\]*clip.mp3' type='audio/mpeg' />$"))
+        Assert.AreEqual({"  </audio>", "</div>"}, html.Skip(3).ToArray())
+        Dim js As String() = OnFile("page.js", True, Sub(f) again.ExportToDHTML(f, id, "'" & id & "'"))
+        Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound('" & id & "',false,'HTML5Video');",
+                         "$(""#" & id & "Inner"").bind('ended', function(){this.play();});"}, js)
+    End Sub
+
+    ' Flash player (the default): without a control bar it is written 0 x 0, its options ride in
+    ' the player's address; an address as clip is written as it is.
+    <Test>
+    Public Sub FlashPlayerWithoutBarTakesItsOptionsInTheAddress()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k)
+        snd.m_filename = "http://example.org/a.mp3"
+        snd.m_controlbar = False
+        snd.m_loop = True
+        Dim tabi As Integer
+        Dim html As String() = OnFile("page.html", True, Sub(f) snd.ExportHTMLLayoutObjectPre(f, "", "", "", "s", tabi))
+        Assert.That(html, Has.Member("   <object ID='sInner' type='application/x-shockwave-flash' data='lmplayer.swf?file=http://example.org/a.mp3&autostart=true&controlbar=false&repeat=always'"))
+        Assert.That(html, Has.Member("   width='0'"))
+        Assert.That(html, Has.Some.StartsWith("   <embed name='sInner' src='http://example.org/a.mp3' scale='tofit' loop='true' autoplay='true' controller='false' EnableContextMenu='true' width='300' height='32'>"))
+        Dim js As String() = OnFile("page.js", True, Sub(f) snd.ExportToDHTML(f, "s", "p"))
+        Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound(p,true,'VideoFlash');"}, js)
+    End Sub
+
+    ' Mobile pages: HTML5 audio only, not started by itself, and the page's script drives it.
+    <Test>
+    Public Sub MobileSoundIsHtml5AudioDrivenByThePage()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k, True)
+        Assert.AreEqual(OBJSnd.TechoHTML5Audio, snd.m_technologieflag)
+        Assert.IsFalse(snd.m_autostart)
+        snd.m_filename = "http://example.org/a.mp3"
+        Dim js As String() = OnFile("page.js", True, Sub(f) snd.ExportToDHTML(f, "s", "base"))
+        Assert.AreEqual("base", js(0))
+        Assert.AreEqual("document.getElementById('s').TogglePlayState = function(){(this.children.item().paused)?this.Play():this.Stop();};", js(4))
+    End Sub
+
+    ' No clip: nothing on the page; a cut block does not load.
+    <Test>
+    Public Sub NoClipWritesNothingAndACutBlockDoesNotLoad()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k)
+        Dim tabi As Integer
+        Assert.IsEmpty(OnFile("page.html", True, Sub(f) snd.ExportHTMLLayoutObjectPre(f, "", "", "", "s", tabi)))
+        Assert.IsEmpty(OnFile("page.js", True, Sub(f) snd.ExportToDHTML(f, "s", "p")))
+        IO.File.WriteAllLines(Path.Combine(m_dir, "cut.txt"), {"NULL", "1 1"})
+        OnFile("cut.txt", False, Sub(f) Assert.IsFalse(snd.Load(f)))
+    End Sub
+
+    ' 030's file drop asks a new, not initialised sound which files it takes; .ogg goes to the video.
+    <Test>
+    Public Sub FileDropTakesSoundFilesOnly()
+        Dim snd As New OBJSnd()
+        Assert.IsTrue(snd.SupportFileDropped("C:\music\a.MP3"))
+        Assert.IsTrue(snd.SupportFileDropped("b.wav"))
+        Assert.IsFalse(snd.SupportFileDropped("c.ogg"))
+        Assert.IsFalse(snd.SupportFileDropped("d.txt"))
+    End Sub
+End Class
