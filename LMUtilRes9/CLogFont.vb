@@ -1,9 +1,10 @@
 Imports System.Globalization
 
 ''' <summary>
-''' A font as the engine keeps it (the LOGFONT fields the program uses) with its colour. Its text
-''' form fontStr is "face height weight italic underline" (spaces of the face name written "~",
-''' height negative in pixels, weight 400 normal / 700 bold); fontcolorStr adds the colour "#RRGGBB".
+''' A font as the engine keeps it: the LOGFONT fields with its colour. Its text form fontStr is the
+''' 13 numeric LOGFONT fields then the face name, comma-separated (height first, negative in pixels;
+''' weight 400 normal / 700 bold; spaces of the face name written "~"); fontcolorStr puts the colour
+''' R,G,B before the face name.
 ''' </summary>
 Public Class CLogFont
     Public lfFaceName As String
@@ -12,6 +13,9 @@ Public Class CLogFont
     Public lfItalic As Byte
     Public lfUnderline As Byte
     Public col As Color = Color.Black
+    ' width, escapement, orientation, (weight, italic, underline), strike-out, charset, out
+    ' precision, clip precision, quality, pitch and family: kept as read.
+    Private m_other() As Integer = {0, 0, 0, 0, 0, 0, 0, 0, 0, 3, 2, 0, 34}
 
     Public Sub New(ByVal face As String, ByVal height As Integer, ByVal weight As Integer)
         lfFaceName = If(face, "").Replace(" ", "~")
@@ -19,9 +23,14 @@ Public Class CLogFont
         lfWeight = weight
     End Sub
 
+    Private Function Fields() As String
+        m_other(0) = lfHeight : m_other(4) = lfWeight : m_other(5) = lfItalic : m_other(6) = lfUnderline
+        Return String.Join(",", m_other)
+    End Function
+
     Public Property fontStr() As String
         Get
-            Return lfFaceName & " " & lfHeight & " " & lfWeight & " " & lfItalic & " " & lfUnderline
+            Return Fields() & "," & lfFaceName
         End Get
         Set(ByVal value As String)
             Parse(value, False)
@@ -30,7 +39,7 @@ Public Class CLogFont
 
     Public Property fontcolorStr() As String
         Get
-            Return fontStr & " #" & col.R.ToString("X2") & col.G.ToString("X2") & col.B.ToString("X2")
+            Return Fields() & "," & col.R & "," & col.G & "," & col.B & "," & lfFaceName
         End Get
         Set(ByVal value As String)
             Parse(value, True)
@@ -39,16 +48,17 @@ Public Class CLogFont
 
     ' Missing fields keep their value.
     Private Sub Parse(ByVal s As String, ByVal withColor As Boolean)
-        Dim t() As String = If(s, "").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-        If t.Length > 0 Then lfFaceName = t(0)
-        If t.Length > 1 Then Integer.TryParse(t(1), NumberStyles.Integer, CultureInfo.InvariantCulture, lfHeight)
-        If t.Length > 2 Then Integer.TryParse(t(2), NumberStyles.Integer, CultureInfo.InvariantCulture, lfWeight)
-        If t.Length > 3 Then Byte.TryParse(t(3), NumberStyles.Integer, CultureInfo.InvariantCulture, lfItalic)
-        If t.Length > 4 Then Byte.TryParse(t(4), NumberStyles.Integer, CultureInfo.InvariantCulture, lfUnderline)
-        Dim rgb As Integer
-        If withColor AndAlso t.Length > 5 AndAlso t(5).StartsWith("#") AndAlso _
-           Integer.TryParse(t(5).Substring(1), NumberStyles.HexNumber, CultureInfo.InvariantCulture, rgb) Then
-            col = Color.FromArgb(255, (rgb >> 16) And 255, (rgb >> 8) And 255, rgb And 255)
+        Dim t() As String = If(s, "").Split(","c)
+        If t.Length < 2 Then Return
+        lfFaceName = t(t.Length - 1)
+        Dim n As Integer = Math.Min(13, t.Length - 1)
+        For i As Integer = 0 To n - 1
+            Integer.TryParse(t(i), NumberStyles.Integer, CultureInfo.InvariantCulture, m_other(i))
+        Next
+        lfHeight = m_other(0) : lfWeight = m_other(4) : lfItalic = CByte(m_other(5) And 255) : lfUnderline = CByte(m_other(6) And 255)
+        Dim r, g, b As Integer
+        If withColor AndAlso t.Length >= 17 AndAlso Integer.TryParse(t(13), r) AndAlso Integer.TryParse(t(14), g) AndAlso Integer.TryParse(t(15), b) Then
+            col = Color.FromArgb(255, r And 255, g And 255, b And 255)
         End If
     End Sub
 

@@ -42,22 +42,20 @@ namespace LMHypAppWRP9
 		}
 
 		/// <summary>Editing (M_NORMAL) or preview mode.</summary>
-		public void SetMode(LMMODE mode) { m_mode = mode; }
+		public void SetMode(LMMODE mode) { m_mode = mode; if (m_kernel != null) m_kernel.Mode = mode; }
 
 		public void SetExtent(int x, int y, int w, int h) { m_kernel?.SetExtent(x, y, w, h); }
 
 		/// <summary>A file dropped on the page: 1 when the engine made an object of it, else 0 (the program handles it).</summary>
 		public int DropFile(string filename)
 		{
-			// TODO behaviour: dropped images/sounds/videos become objects of their type.
-			return 0;
+			return m_kernel?.DropFileOnPage(filename) ?? 0;
 		}
 
 		/// <summary>Pastes clipboard data of a Windows format (text, bitmap file): 1 when pasted, else 0.</summary>
-		public int PasteFromWinFormat(string format, string filename)
+		public int PasteFromWinFormat(string format, ref string filename)
 		{
-			// TODO behaviour: a text becomes a text object, a bitmap an image object.
-			return 0;
+			return m_kernel != null ? m_kernel.PasteFromClipboard(format, ref filename) : 0;
 		}
 
 		public void Dispose()

@@ -222,8 +222,8 @@ namespace LMHypKernelWrp9
 		/// <summary>Handle of a bitmap (HBITMAP) of the current page, 0 when none could be drawn.</summary>
 		public int GetPageHBitmap()
 		{
-			// TODO behaviour: draw the page and its objects (OBJ Draw) into a bitmap.
-			return 0;
+			IntPtr none = IntPtr.Zero;
+			using (var b = RenderPageBitmap()) return ToHBitmap(b, ref none);
 		}
 		#endregion
 

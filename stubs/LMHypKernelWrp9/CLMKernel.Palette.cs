@@ -140,31 +140,52 @@ namespace LMHypKernelWrp9
 		/// colour). "Name:AA" gives the palette colour Name with alpha AA; "ARGB:AARRGGBB" a literal
 		/// colour. An unknown name leaves the outputs as they were.
 		/// </summary>
-		public void FindColorInPalette(string color, ref double opacity, ref int r, ref int g, ref int b, ref int index, int flag)
+		public void FindColorInPalette(string color, ref double opacity, ref int r, ref int g, ref int b, ref int luminosity, int flag)
 		{
+			// "name[:AA][;LL]" or "ARGB:AARRGGBB[LL]": LL (hex) is a lightness 0..100 applied to the colour.
 			color = color ?? "";
+			string lum = null;
+			int i = color.IndexOf(';');
+			if (i >= 0) { lum = color.Substring(i + 1); color = color.Substring(0, i); }
 			if (color.StartsWith("ARGB:", StringComparison.OrdinalIgnoreCase))
 			{
 				string hex = color.Substring(5).PadLeft(8, '0');
+				if (hex.Length >= 10) lum = hex.Substring(8, 2);
 				if (uint.TryParse(hex.Substring(0, 8), NumberStyles.HexNumber, CultureInfo.InvariantCulture, out uint argb))
 				{
 					opacity = ((argb >> 24) & 0xFF) / 255.0;
 					r = (int)((argb >> 16) & 0xFF); g = (int)((argb >> 8) & 0xFF); b = (int)(argb & 0xFF);
 				}
-				index = -1;
-				return;
 			}
-			string name = color, alpha = null;
-			int i = name.IndexOf(':');
-			if (i >= 0) { alpha = name.Substring(i + 1); name = name.Substring(0, i); }
-			i = name.IndexOf(';');
-			if (i >= 0) name = name.Substring(0, i);
-			int k = m_palette.FindIndex(c => string.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase));
-			if (k < 0) return;
-			var pc = m_palette[k];
-			r = pc.R; g = pc.G; b = pc.B; index = k;
-			opacity = alpha != null && int.TryParse(alpha, NumberStyles.HexNumber, CultureInfo.InvariantCulture, out int a)
-				? a / 255.0 : 1.0 - pc.T / 100.0;
+			else
+			{
+				string name = color, alpha = null;
+				i = name.IndexOf(':');
+				if (i >= 0) { alpha = name.Substring(i + 1); name = name.Substring(0, i); }
+				int k = m_palette.FindIndex(c => string.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase));
+				if (k < 0) return;
+				var pc = m_palette[k];
+				r = pc.R; g = pc.G; b = pc.B;
+				opacity = alpha != null && int.TryParse(alpha, NumberStyles.HexNumber, CultureInfo.InvariantCulture, out int a)
+					? a / 255.0 : 1.0 - pc.T / 100.0;
+			}
+			var col = System.Drawing.Color.FromArgb(r, g, b);
+			if (lum != null && int.TryParse(lum, NumberStyles.HexNumber, CultureInfo.InvariantCulture, out int l))
+			{
+				luminosity = Math.Max(0, Math.Min(100, l));
+				double h = col.GetHue() / 360.0, sat = col.GetSaturation(), li = luminosity / 100.0;
+				double q = li < 0.5 ? li * (1 + sat) : li + sat - li * sat, p = 2 * li - q;
+				r = HueToByte(p, q, h + 1.0 / 3); g = HueToByte(p, q, h); b = HueToByte(p, q, h - 1.0 / 3);
+			}
+			else luminosity = (int)Math.Round(col.GetBrightness() * 100);
+		}
+
+		static int HueToByte(double p, double q, double t)
+		{
+			if (t < 0) t += 1;
+			if (t > 1) t -= 1;
+			double v = t < 1.0 / 6 ? p + (q - p) * 6 * t : t < 0.5 ? q : t < 2.0 / 3 ? p + (q - p) * (2.0 / 3 - t) * 6 : p;
+			return (int)Math.Round(v * 255);
 		}
 
 		/// <summary>The 16 custom colours of the colour dialog (as Windows keeps them, 0x00BBGGRR).</summary>
