@@ -8,7 +8,9 @@ if ! dotnet build DrareVex.slnx -nologo -v q; then
   echo "build failed"; echo "0 passed, 1 failed"; exit 1
 fi
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-runner=$(ls "$pkgs"/nunit.consolerunner/3.16.3/tools/nunit3-console.exe)
+# The console runs from bin/, so Application.ExecutablePath finds the files the program ships.
+cp -r "$pkgs"/nunit.consolerunner/3.16.3/tools/. bin/
+runner=bin/nunit3-console.exe
 rm -f bin/TestResult.xml
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" bin/*.Tests.dll --noheader --inprocess \
   --result=bin/TestResult.xml "$@"

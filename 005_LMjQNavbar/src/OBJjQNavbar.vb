@@ -184,7 +184,9 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Sub
 
     Public Overrides Function Save(ByVal fio As KernFileIO.KernFileIO) As Boolean
-        ' Stored as "1" or "0", as with the item active flag.
+        ' Same order as Load: the icon position first, then the fixed flag stored as "1" or "0",
+        ' as with the item active flag.
+        fio.WriteString(m_iconpos)
         fio.WriteString(-CInt(m_fixed))
 
 

@@ -15,7 +15,7 @@ Imports KernelManageObject
 Public Class FormPropertyClass
     Inherits ClassBasePropertiesObject
 
-    Dim m_Form As OBJFormW
+    Dim m_Form As CLMManageObject ' OBJFormW, or 028's OBJSimpleForm, which shares this class
 
     'May Rollover
     Public Sub New(ByVal objet As LMHypKernelWrp9.CLMObject, ByVal manobjet As KernelManageObject.CLMManageObject)

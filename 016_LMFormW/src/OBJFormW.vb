@@ -504,7 +504,7 @@ Public Class OBJFormW
 
         Select Case m_content("config")("technologytype").ToString()
             Case TechnologyDataform
-                s = s + "<form " & "technology='dataform' " & "method=post " & "id='" + ObjectName + "' " & "name='" + ObjectName + " class='action-on-element-container' " & "' action='http://www.forms.example/services/form2email2.asp' >" + vbLf
+                s = s + "<form " & "technology='dataform' " & "method=post " & "id='" + ObjectName + "' " & "name='" + ObjectName + "' class='action-on-element-container' " & "action='http://www.forms.example/services/form2email2.asp' >" + vbLf
             Case TechnologyEmail
                 s = s + "<form " & "technology='email' " & "method=post " & "id='" + ObjectName + "' " & "name='" + ObjectName + "' " & "enctype='text/plain' " & "action='" + EscapeHtml(m_content("config")("action").ToString()) + "' >" + vbLf
             Case TechnologyUrl

@@ -1,0 +1,146 @@
+''' <summary>
+''' The video (013, BrisaRo): dropped on the page as 030's FormDocument does (type "BRISARO", then its
+''' file), set in its tab, drawn, saved with the page and loaded back, and written into the page's
+''' HTML and script; then the branches of its export: the Flash and Windows Media Player markup of the
+''' sound object's players (002) with the video's box and settings, mobile HTML5, no file.
+''' </summary>
+<TestFixture>
+Public Class VideoTests
+    Private m_dir As String
+
+    <SetUp>
+    Public Sub MakeProject()
+        m_dir = Path.Combine(Path.GetTempPath(), "brisaro" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(m_dir)
+        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
+        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    End Sub
+
+    <TearDown>
+    Public Sub DropProject()
+        Directory.Delete(m_dir, True)
+    End Sub
+
+    ' As FormDocument: document, kernel, project, first page.
+    Private Function Open() As CLMKernel
+        Dim k As CLMKernel = Nothing
+        Dim doc As New CLMDocumentClass()
+        doc.Initialise(Nothing, "BrisaRoTests", "", "", "", "", "", "", "", 0, 0)
+        doc.GetKernel(k)
+        Dim project As New CLMProject(k)
+        project.LoadFile(m_dir & "site.lwc")
+        doc.LoadFile(project.FirstPageFilename)
+        Return k
+    End Function
+
+    ' A kernel alone, as a page editor of the web (mobile = False) or jQuery Mobile layout.
+    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
+        Dim k As New CLMKernel()
+        k.Initialise(Nothing, "BrisaRoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
+        k.ScnPath = m_dir
+        Return k
+    End Function
+
+    ' As the file drop: the video added by type name, then given the file.
+    Private Function AddVideo(ByVal k As CLMKernel, ByVal file As String) As OBJFlv
+        Dim video As OBJFlv = CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("BRISARO")), OBJFlv)
+        video.m_filename = file
+        Return video
+    End Function
+
+    ' Runs use on a file writer over m_dir\name; returns the lines written.
+    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
+        Using fs As New FileStream(m_dir & name, FileMode.Create, FileAccess.ReadWrite)
+            Dim fio As New KernFileIO.KernFileIO()
+            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
+            use(fio)
+        End Using
+        Return File.ReadAllLines(m_dir & name)
+    End Function
+
+    Private Sub Check(ByVal tab As Control, ByVal name As String, ByVal value As Boolean)
+        Dim c As Control = tab.Controls.Find(name, True)(0)
+        If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = value Else CType(c, CheckBox).Checked = value
+    End Sub
+
+    ' Dropped clip: its tab picks Windows Media Player (the preview then holds that player alone, in
+    ' the preview's box), loop on, no autostart; the page draws it, saves it, loads it back and
+    ' publishes it with the player's markup and script.
+    <Test>
+    Public Sub DroppedVideoIsSetInItsTabSavedReloadedAndPublished()
+        Dim k As CLMKernel = Open()
+        Dim clip As String = m_dir & "clip.avi"
+        File.WriteAllText(clip, "x")
+        Dim video As OBJFlv = AddVideo(k, clip)
+        Dim id As String = video.ObjectName
+        Using page As New TabPage()
+            video.ShowTabElement(page)
+            Dim tab As TabVideo = CType(page.Controls(0), TabVideo)
+            Dim preview As Control = tab.Controls.Find("panPreview", True)(0)
+            Dim h As Integer = preview.Height
+            Check(tab, "RadioWMP", True)
+            Check(tab, "chkLoop", True)
+            Check(tab, "chkAutoStart", False)
+            Assert.AreEqual({"AxWindowsMediaPlayer", h}, {preview.Controls.Cast(Of Control).Single().GetType().Name, preview.Height})
+            tab.Finish()
+        End Using
+        Assert.AreEqual({OBJFlv.TechoWindowsMediaPlayer, 1, 0}, {video.m_technologieflag, -CInt(video.m_loop), -CInt(video.m_autostart)})
+        Using bmp As New Bitmap(300, 250), g As Graphics = Graphics.FromImage(bmp)
+            video.Draw(g, 0, 0, 300, 250)
+            Assert.AreEqual(Color.Black.ToArgb(), bmp.GetPixel(150, 100).ToArgb())
+        End Using
+        k.SaveClick()
+
+        Dim again As OBJFlv = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJFlv)
+        Assert.AreEqual({clip, "1", "True", "False", "True"}, {again.m_filename, CStr(again.m_technologieflag), CStr(again.m_loop), CStr(again.m_autostart), CStr(again.m_controlbar)})
+        Dim html As String() = File.ReadAllLines(m_dir & "Web/index.html")
+        Assert.That(html, Has.Member("   <object ID='" & id & "Inner' type='application/x-ms-wmp'"))
+        Assert.That(html, Has.Some.Match("^   <param name='src' value='[^']*clip.avi'>$"))
+        Assert.That(html, Has.Member("   <param name='PlayCount' value='9999'>"))
+        Assert.That(html, Has.Member("   <param name='AutoStart' value='false'>"))
+        Assert.That(html, Has.Member("   width='300'"))
+        Assert.That(File.ReadAllLines(m_dir & "Web/index.js"), Has.Some.Match("^LMObjects\[objindex\+\+\] = LMVideoSound\(document, '" & id & "', .*,false,'WMP'\);$"))
+    End Sub
+
+    ' Flash (the default) is the sound object's player: the video's own box and settings reach its
+    ' markup, the options riding in the player's address.
+    <Test>
+    Public Sub FlashVideoIsWrittenWithTheVideosBoxAndSettings()
+        Dim video As OBJFlv = AddVideo(NewKernel(False), "http://example.org/v.flv")
+        video.m_loop = True
+        video.m_contextmenu = False
+        Dim tabs As Integer
+        Dim html As String() = Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs))
+        Assert.That(html, Has.Member("   <object ID='vInner' type='application/x-shockwave-flash' data='lmplayer.swf?file=http://example.org/v.flv&autostart=true&repeat=always'"))
+        Assert.That(html, Has.Member("   <param name=""menu"" value=""false"">"))
+        Assert.That(html, Has.Some.StartsWith("   <embed name='vInner' src='http://example.org/v.flv' scale='tofit' loop='true' autoplay='true' controller='true' EnableContextMenu='false' width='300' height='250'>"))
+        Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound(p,true,'VideoFlash');"}, Written("page.js", Sub(f) video.ExportToDHTML(f, "v", "p")))
+    End Sub
+
+    ' Mobile pages: HTML5 video only, not started by itself, mp4 source alone, inner margins zeroed,
+    ' and the page's script drives it.
+    <Test>
+    Public Sub MobileVideoIsHtml5WithItsMp4Only()
+        Dim video As OBJFlv = AddVideo(NewKernel(True), "http://example.org/v.mp4")
+        Assert.AreEqual({OBJFlv.TechoHTML5Video, 0}, {video.m_technologieflag, -CInt(video.m_autostart)})
+        Dim tabs As Integer
+        Assert.AreEqual({"<div id='v'>", "  <video ID='vInner' width='" & video.m_objectwrp.w & "' height='" & video.m_objectwrp.h & "' controls='true' >",
+                         "    <source src='http://example.org/v.mp4' type='video/mp4' />", "  </video>", "</div>"},
+                        Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs)))
+        Assert.AreEqual({"#vInner,#v{width:100%;}#vInner{margin: 0px 0px !important;}"},
+                        Written("page.css", Sub(f) video.ExportCSSObject(f, "#v{width:100%;}", "", "v", 1, True, 0, 0, 320, 250)))
+        Dim js As String() = Written("page.js", Sub(f) video.ExportToDHTML(f, "v", "base"))
+        Assert.AreEqual({"base", "document.getElementById('v').Play = function(){this.children.item().play();};"}, js.Take(2).ToArray())
+    End Sub
+
+    ' No file: nothing on the page. The file drop asks a new, not initialised video which files it takes.
+    <Test>
+    Public Sub NoFileWritesNothingAndTheDropTakesVideoFilesOnly()
+        Dim video As OBJFlv = AddVideo(NewKernel(False), "")
+        Dim tabs As Integer
+        Assert.IsEmpty(Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs)))
+        Assert.IsEmpty(Written("page.js", Sub(f) video.ExportToDHTML(f, "v", "p")))
+        Assert.AreEqual({True, True, False, False}, {New OBJFlv().SupportFileDropped("C:\v\a.FLV"), New OBJFlv().SupportFileDropped("b.webm"),
+                                                     New OBJFlv().SupportFileDropped("c.mp3"), New OBJFlv().SupportFileDropped("README")})
+    End Sub
+End Class
