@@ -72,7 +72,7 @@ Public Class CTechnologieHTML5Audio
         ' are kept without copying. Other names get an export name and are copied only when
         ' GetExportName returns neither 0 nor 1.
         If filename <> "" Then
-            If (filename.IndexOf("/") >= 0) Then
+            If (filename.IndexOf("/") > 0) Then
                 tmpfn = filename
             ElseIf (filename.IndexOf(m_kernel.WebPath) >= 0) Then
                 tmpfn = filename
@@ -124,7 +124,7 @@ Public Class CTechnologieHTML5Audio
         fn = m_video.m_filename
 
         ' FILENAME
-        If (m_video.m_filename.IndexOf("/") >= 0) Then
+        If (m_video.m_filename.IndexOf("/") > 0) Then
             'Rien
         Else
             fn = ExportFilename(fn)

@@ -71,7 +71,7 @@ Public Class CTechnologieHTML5Video
         ' relative-path conversion. Others are copied to their export name only when GetExportName
         ' returns neither 0 nor 1.
         If filename <> "" Then
-            If (filename.IndexOf("/") >= 0) Then
+            If (filename.IndexOf("/") > 0) Then
                 tmpfn = filename
             ElseIf (filename.IndexOf(m_kernel.WebPath) >= 0) Then
                 tmpfn = filename
@@ -121,7 +121,7 @@ Public Class CTechnologieHTML5Video
         fn = m_video.m_filename
 
         ' FILENAME
-        If (m_video.m_filename.IndexOf("/") >= 0) Then
+        If (m_video.m_filename.IndexOf("/") > 0) Then
             'Rien
         Else
             fn = ExportFilename(fn)

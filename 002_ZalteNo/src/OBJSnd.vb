@@ -121,7 +121,7 @@ Public Class OBJSnd
     ''' <summary>A local clip (not an address) is brought into the project's SOUNDS folder.</summary>
     Public Overrides Sub PreSave()
         If m_filename = "" Then Exit Sub
-        If m_filename.IndexOf("/") >= 0 Then Exit Sub
+        If m_filename.IndexOf("/") > 0 Then Exit Sub
         m_kernel.ImportFileToProject(m_filename, "SOUNDS")
     End Sub
 #End Region

@@ -133,7 +133,7 @@ Public Class CTechnologieQT
         If Me.m_video.m_filename <> "" Then
             ' A name containing "/" is taken as a URL. A name containing WebPath already sits in
             ' the export folder. Either way the name is used without copying.
-            If m_video.m_filename.IndexOf("/") >= 0 Then
+            If m_video.m_filename.IndexOf("/") > 0 Then
                 urlMovie = m_video.m_filename
             ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
                 urlMovie = m_video.m_filename
@@ -327,7 +327,7 @@ Public Class CTechnologieVideoFlash
         'copy file
         Dim urlMovie As String = ""
         If Me.m_video.m_filename <> "" Then
-            If m_video.m_filename.IndexOf("/") >= 0 Then
+            If m_video.m_filename.IndexOf("/") > 0 Then
                 urlMovie = m_video.m_filename
             ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
                 urlMovie = m_video.m_filename
@@ -512,7 +512,7 @@ Public Class CTechnologieWMP
 
         Dim urlMovie As String = ""
         If Me.m_video.m_filename <> "" Then
-            If m_video.m_filename.IndexOf("/") >= 0 Then
+            If m_video.m_filename.IndexOf("/") > 0 Then
                 urlMovie = m_video.m_filename
             ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
                 urlMovie = m_video.m_filename

@@ -141,12 +141,12 @@ Public Class UCItemEditor
                 Else
                     g.DrawString(m_jQListItem.m_caption, f, text, If(cat, 3, 15), 5)
                 End If
+                If Not bidon And m_editor.mis_over Is Me Then
+                    g.FillRectangle(SystemBrushes.Control, DeleteButton)
+                    ControlPaint.DrawBorder(g, DeleteButton, SystemColors.ControlLightLight, ButtonBorderStyle.Outset)
+                    g.DrawString("X", f, Brushes.Red, w - 17, 5)
+                End If
             End Using
-            If Not bidon And m_editor.mis_over Is Me Then
-                g.FillRectangle(SystemBrushes.Control, DeleteButton)
-                ControlPaint.DrawBorder(g, DeleteButton, SystemColors.ControlLightLight, ButtonBorderStyle.Outset)
-                g.DrawString("X", New Font("Arial", 8, FontStyle.Bold), Brushes.Red, w - 17, 5)
-            End If
             If dragOver Then g.FillRectangle(Brushes.Black, 0, 0, w, 2)
         End Sub
     End Class

@@ -151,7 +151,7 @@ Public Class CTechnologieHTML5Video
         ExportFilename = ""
         Dim strtemp As String = ""
         If filename <> "" Then
-            If filename.IndexOf("/") >= 0 Then
+            If filename.IndexOf("/") > 0 Then
                 strtemp = filename
             ElseIf filename.IndexOf(m_kernel.WebPath) >= 0 Then
                 strtemp = filename
@@ -186,7 +186,7 @@ Public Class CTechnologieHTML5Video
         filemp4 = filetemp & ".mp4"
         filewebm = filetemp & ".webm"
         ' Online videos use the sibling names as they are, without export or copy.
-        If m_video.m_filename.IndexOf("/") >= 0 Then ' online
+        If m_video.m_filename.IndexOf("/") > 0 Then ' online
             ' fileogv et filemp4 ne sont pas en ligne
         Else
             fileogv = ExportFilename(fileogv)
@@ -339,7 +339,7 @@ Public Class CTechnologieQT
         ' copy/export vers dossier web
         strtemp = ""
         If m_video.m_filename <> "" Then
-            If m_video.m_filename.IndexOf("/") >= 0 Then
+            If m_video.m_filename.IndexOf("/") > 0 Then
                 strtemp = m_video.m_filename
             ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
                 strtemp = m_video.m_filename

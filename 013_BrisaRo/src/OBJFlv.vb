@@ -176,8 +176,8 @@ Public Class OBJFlv
             Exit Sub
         End If
 
-        ' A path containing "/" is not imported into the project.
-        If m_filename.IndexOf("/") >= 0 Then
+        ' An address (a "/" after the first character) is not imported into the project.
+        If m_filename.IndexOf("/") > 0 Then
             Exit Sub
         End If
 

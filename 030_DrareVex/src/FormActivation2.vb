@@ -9,7 +9,6 @@ Public Class FormActivation2
     Private m_start As Integer = 0
     Private m_demoReg As Boolean = False
 
-    Private Declare Function GetTickCount Lib "Kernel32" () As Integer
 
     Public Sub New(ByVal lic As LMHypAppWRP9.CLMLicence, ByRef kern As LMHypKernelWrp9.CLMKernel)
         MyBase.New()
@@ -190,7 +189,7 @@ Public Class FormActivation2
             Return
         End Try
         m_demoReg = False
-        m_start = GetTickCount()
+        m_start = Environment.TickCount
         Timer1.Start()
     End Sub
 
@@ -313,7 +312,7 @@ Public Class FormActivation2
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim i As Integer
-        i = GetTickCount() - m_start
+        i = Environment.TickCount - m_start
         Try
             ' Elapsed milliseconds go straight into the bar, whose Maximum is CHK_TIMEOUT. A tick
             ' past 15000 ms throws on this assignment; the error is swallowed and the timeout

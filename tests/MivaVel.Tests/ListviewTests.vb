@@ -45,8 +45,8 @@ Public Class ListviewTests
         GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
-    Private Sub ClickRow(ByVal row As Integer, Optional ByVal x As Integer = 20)
-        Raise(CType(MIstruct.root.children(row), MIstruct).m_panel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, 10, 0))
+    Private Sub ClickRow(ByVal row As Integer)
+        Raise(CType(MIstruct.root.children(row), MIstruct).m_panel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 20, 10, 0))
     End Sub
 
     Private Function Find(Of T As Control)(ByVal tab As Control, ByVal name As String) As T
@@ -84,12 +84,21 @@ Public Class ListviewTests
 
         Dim again As OBJjQListview = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJjQListview)
         Assert.AreEqual({"Category1", "Item1", "Item2"}, Captions(again))
+        Assert.AreEqual({ITEM_TYPE.CATEGORY, ITEM_TYPE.ITEM}, {again.GetListItem(0).m_itemType, again.GetListItem(1).m_itemType})
         Assert.AreEqual({"True", "Find a page", "True", "http://example.org/more", "7", "star"},
                         {CStr(again.m_search), again.m_searchQ, CStr(again.m_splitbutton), again.GetListItem(1).m_branchRight.LinkTo,
                          CStr(again.GetListItem(1).m_bubbleCount), again.GetListItem(1).m_data_icon})
         Dim html As String = Web(".html")
-        Console.WriteLine(html)
-        Console.WriteLine(Web(".css"))
+        StringAssert.Contains("<ul id=""" & id & """ data-role=""listview"" data-theme=""" & id & """ data-inset=""true"" data-filter=""true"" data-filter-placeholder = ""Find a page"">" & vbCrLf &
+                              "<li data-theme=""" & id & """ data-role=""list-divider"" class = """">Category1</li>" & vbCrLf &
+                              "<li data-icon=""star"" class = """"><a href=""http://example.org/"" data-transition=""slide"">Item1<span class=""ui-li-count"">7</span></a><a href=""http://example.org/more"" data-transition=""""></a></li>" & vbCrLf &
+                              "<li data-icon=""false"" class = """"><a href=''>Item2</a></li>" & vbCrLf & "</ul>", html)
+        ' Items on the palette's GlobalRollover in white, a gradient 10 points lighter to 10 darker;
+        ' the height is left to the list.
+        Dim css As String = Web(".css")
+        StringAssert.Contains("#" & id & " .ui-li, #" & id & " .ui-li .ui-btn-text a { color: rgb(255, 255, 255);", css)
+        StringAssert.Contains("#" & id & " .ui-li{ background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=#FF5C85D6,endColorstr=#FF2952A3, gradientType=0);", css)
+        Assert.That(css, Does.Not.Contain("height:"))
     End Sub
 
     ' Counts on the categories (auto bubbles) count the items up to the next category; a numbered
@@ -115,16 +124,25 @@ Public Class ListviewTests
             bmp.Save(item.m_imgSrc, Imaging.ImageFormat.Png)
         End Using
         k.SaveClick()
-        Console.WriteLine(Web(".html"))
+        Dim html As String = Web(".html")
+        StringAssert.Contains("<ol id=""" & id & """ data-role=""listview"" data-theme=""" & id & """>", html)
+        StringAssert.Contains(">Category1<span class=""ui-li-count"">2</span></li>", html)
+        StringAssert.Contains(">More<span class=""ui-li-count"">1</span></li>", html)
+        StringAssert.Contains("<a href=''>Photo<img src=""images/index_photo.png"" class=""ui-li-icon""></a></li>" & vbCrLf & "</ol>", html)
+        Assert.IsTrue(File.Exists(m_dir & "Web/images/index_photo.png"))
+
         list.m_auto_categorie = True
         k.SaveClick()
-        Console.WriteLine(Web(".html"))
+        html = Web(".html")
+        StringAssert.Contains(" data-autodividers=""true"">", html)
+        Assert.That(html, Does.Not.Contain("ui-li-count"))
+
         For i As Integer = 1 To list.GetListItemCount()
             list.RemoveListItem(0)
         Next
         k.SaveClick()
-        Console.WriteLine(Web(".html"))
-        Console.WriteLine(list.GetListItemCount())
+        Assert.That(Web(".html"), Does.Not.Contain("listview"))
+        Assert.AreEqual(0, list.GetListItemCount())
     End Sub
 
     ' The tab (030's element panel): the search box is ticked; in the item editor the add-item row
@@ -140,7 +158,7 @@ Public Class ListviewTests
         Using page As New TabPage()
             list.ShowTabElement(page)
             Find(Of CheckBox)(page, "CheckSearch").Checked = True
-            ClickRow(4)
+            ClickRow(5)
             Find(Of TextBox)(page, "txtCaption").Text = "Contact"
             Raise(Find(Of TextBox)(page, "txtCaption"), "OnLostFocus", EventArgs.Empty)
             Find(Of CheckBox)(page, "CheckBubbleVisible").Checked = True
