@@ -102,8 +102,9 @@ Public Class TabIFrame
         Dim mdiParent As System.Windows.Forms.Form
         Dim urlForm As RalreRel.FormURL
         urlForm = New RalreRel.FormURL(m_kernel)
-        ' A source containing a backslash is a site page, so the URL box starts empty.
-        If txtSrc.Text.IndexOf("\") = -1 Then
+        ' A source containing a backslash (under Linux, starting with "/") is a site page, so the
+        ' URL box starts empty.
+        If txtSrc.Text.IndexOf("\") = -1 And txtSrc.Text.IndexOf("/") <> 0 Then
             urlForm.txtURL.Text = txtSrc.Text
         End If
         mdiParent = System.Windows.Forms.Application.OpenForms(0)

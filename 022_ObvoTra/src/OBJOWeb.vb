@@ -55,12 +55,14 @@ Public Class OBJOWeb
 
     ''' <summary>
     ''' The stream must start with "[HTMLCODE]" and end with "[/HTMLCODE]". Each string in between
-    ''' is one line of code. Returns False on a wrong header or on any read error.
+    ''' is one line of code; the code read replaces the object's code (the engine's undo loads into
+    ''' the same object). Returns False on a wrong header or on any read error.
     ''' </summary>
     Public Overrides Function Load(ByVal fio As KernFileIO.KernFileIO) As Boolean
         Dim strtmp As String = ""
         Try
             fio.LoadStringW(strtmp) : If strtmp <> "[HTMLCODE]" Then Return False
+            m_code = ""
             Do
                 fio.LoadStringW(strtmp) : If strtmp = "[/HTMLCODE]" Then Exit Do
                 m_code &= strtmp & vbCrLf

@@ -248,7 +248,8 @@ Public Class OBJPaypal
 
     ''' <summary>
     ''' Uses the page's web language when a page object exists. Otherwise it uses the part of the
-    ''' application language before "-", for example "fr-FR" gives "fr". Callers upper-case the
+    ''' application language before "-", for example "fr-FR" gives "fr". A language without its own
+    ''' PayPal images and address (other than fr, en, de, es, nl) gives "en". Callers upper-case the
     ''' result.
     ''' </summary>
     Function GetLanguageCode() As String
@@ -264,6 +265,7 @@ Public Class OBJPaypal
             sLanguage = lang.Split(CChar("-"))
             code = sLanguage(0)
         End If
+        If Array.IndexOf({"fr", "en", "de", "es", "nl"}, code.ToLower) < 0 Then code = "en"
         Return code
     End Function
 
