@@ -265,6 +265,7 @@ Public Class OBJPaypal
             sLanguage = lang.Split(CChar("-"))
             code = sLanguage(0)
         End If
+        If Array.IndexOf({"fr", "en", "de", "es", "nl"}, code.ToLower) < 0 Then code = "en"
         Return code
     End Function
 

@@ -40,7 +40,7 @@ Public Class FormActivation2
         ' This starts the connection check before the form is shown. The timer only ticks once
         ' ShowDialog runs the message loop.
         DoActivate()
-        Dim intdex = InStrRev(Application.ExecutablePath, "\")
+        Dim intdex = InStrRev(Application.ExecutablePath, IO.Path.DirectorySeparatorChar)
         Dim path = Mid(Application.ExecutablePath, 1, intdex)
 
         Dim imagepath

@@ -17,8 +17,8 @@ Public Class FormLoad
     Public Sub New(ByVal ismobile As Boolean)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
-        ' Position of the last backslash, so the logo is read from the executable's own folder.
-        Dim fic As Object = InStrRev(System.Windows.Forms.Application.ExecutablePath, "\")
+        ' Position of the last directory separator, so the logo is read from the executable's own folder.
+        Dim fic As Object = InStrRev(System.Windows.Forms.Application.ExecutablePath, IO.Path.DirectorySeparatorChar)
         Dim fichier As Object
         fichier = Mid(System.Windows.Forms.Application.ExecutablePath, 1, fic) + "logo mobile.jpg"
         If ismobile Then

@@ -195,7 +195,7 @@ Private Sub ButOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Han
     m_Reader.Close()
     Me.Cursor = Cursors.Default
 
-    Dim PosSlash As Integer = InStrRev(Application.ExecutablePath, "\")
+    Dim PosSlash As Integer = InStrRev(Application.ExecutablePath, IO.Path.DirectorySeparatorChar)
     Dim sAppPath As String = Mid(Application.ExecutablePath, 1, PosSlash)
 
     Dim cfgPath As String = sAppPath & "WC6.lic"

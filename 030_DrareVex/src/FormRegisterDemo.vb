@@ -240,7 +240,7 @@ Public Class FormRegisterDemo
 
             Cursor = Cursors.Default
 
-            pos = InStrRev(Application.ExecutablePath, "\")
+            pos = InStrRev(Application.ExecutablePath, IO.Path.DirectorySeparatorChar)
 
             ' The folder keeps its trailing backslash: "C:\App\WC.exe" gives "C:\App\", then
             ' "C:\App\WC5.lic".
