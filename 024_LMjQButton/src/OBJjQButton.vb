@@ -206,7 +206,7 @@ Public Class OBJjQButton
         End If
 
 
-        jQButtonElement += " style='margin-top:5px;margin-left:5px;margin-right:5px;margin-bottom:5px'"
+        jQButtonElement += " style='margin-top:5px;margin-left:5px;margin-right:5px;margin-bottom:5px' "
 
         Dim br As CLMBranch = Nothing
         m_objectwrp.GetBranch(0, br)

@@ -531,9 +531,9 @@ Public Class OBJBox
         alphaShape = 4
 
         For y = 0 To he - 1
-            Dim rowPtrShadow As System.IntPtr = srcBitsShadow.ToInt32 + y * strideShadow
+            Dim rowPtrShadow As System.IntPtr = srcBitsShadow.ToInt64 + y * strideShadow
             For x = 0 To wi - 1
-                Dim rowPtr As System.IntPtr = rowPtrShadow.ToInt32 + x * alphaShape
+                Dim rowPtr As System.IntPtr = rowPtrShadow.ToInt64 + x * alphaShape
 
                 Dim shadowAlpha As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr, 3)
 
@@ -546,21 +546,21 @@ Public Class OBJBox
                         ni = y + i
                         If ni < 0 Then Continue For
                         If ni >= he Then Continue For
-                        Dim rowPtrShadow2 As System.IntPtr = srcBitsShadow.ToInt32 + ni * strideShadow
-                        Dim rowPtrShape2 As System.IntPtr = srcBitsShape.ToInt32 + ni * strideShadow
+                        Dim rowPtrShadow2 As System.IntPtr = srcBitsShadow.ToInt64 + ni * strideShadow
+                        Dim rowPtrShape2 As System.IntPtr = srcBitsShape.ToInt64 + ni * strideShadow
                         For j = -matmid To matmid
                             If i = 0 And j = 0 Then Continue For
                             nj = x + j
                             If nj < 0 Then Continue For
                             If nj >= wi Then Continue For
                             Try
-                                Dim rowPtr2 As System.IntPtr = rowPtrShape2.ToInt32 + nj * alphaShape
+                                Dim rowPtr2 As System.IntPtr = rowPtrShape2.ToInt64 + nj * alphaShape
                                 Dim shapeAlpha As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr2, 3)
                                 ' Neighbours inside the unshifted shape are left alone. That area
                                 ' was cleared before the blur, and the box covers it.
                                 If shapeAlpha = Ashadow Then Continue For
 
-                                Dim rowPtr3 As System.IntPtr = rowPtrShadow2.ToInt32 + nj * alphaShape
+                                Dim rowPtr3 As System.IntPtr = rowPtrShadow2.ToInt64 + nj * alphaShape
                                 Dim shadowAlpha2 As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr3, 3)
                                 If shadowAlpha2 = Ashadow Then Continue For
 

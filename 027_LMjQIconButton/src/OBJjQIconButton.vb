@@ -207,7 +207,7 @@ Public Class OBJjQIconButton
     Public Function BuildHTMLString(rgbString As String, isWeb As Boolean) As String
         Dim objectruleClass As String = ""
 
-        Dim aString As String = "id='" + ObjectName + "' class='action-on-element-container'"
+        Dim aString As String = "id='" + ObjectName + "' class='action-on-element-container' "
 
         aString = aString + "data-role=""button"" "
 
@@ -753,7 +753,7 @@ Public Class OBJjQIconButton
         hoverRgbaStringLight = "rgba(" & hoverColorLight.R & ", " & hoverColorLight.G & ", " & hoverColorLight.B & ", " & hoverAlpha.ToString("N3", CultureInfo.InvariantCulture) & ")"
         inactiveRgbaStringLight = "rgba(" & inactiveColorLight.R & ", " & inactiveColorLight.G & ", " & inactiveColorLight.B & ", " & hoverAlpha.ToString("N3", CultureInfo.InvariantCulture) & ")"
 
-        hoverRgbaColorLight = "background-color: " & rgbaColor & "background-image: -ms-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -moz-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -o-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -webkit-gradient(linear, left top, left bottom, color-stop(0, " & hoverRgbaStringLight & "), color-stop(1, " & inactiveRgbaStringLight & "));background-image: -webkit-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: linear-gradient(to bottom, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & inactiveHexStartColor & ",endColorstr=" & hoverHexStartColor & ", GradientType=0); -ms-filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & inactiveHexStartColor & ",endColorstr=" & hoverHexStartColor & ", GradientType=0);"
+        hoverRgbaColorLight = "background-color: " & rgbaColor & "; background-image: -ms-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -moz-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -o-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: -webkit-gradient(linear, left top, left bottom, color-stop(0, " & hoverRgbaStringLight & "), color-stop(1, " & inactiveRgbaStringLight & "));background-image: -webkit-linear-gradient(top, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: linear-gradient(to bottom, " & hoverRgbaStringLight & " 0%, " & inactiveRgbaStringLight & " 100%);background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & inactiveHexStartColor & ",endColorstr=" & hoverHexStartColor & ", GradientType=0); -ms-filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & inactiveHexStartColor & ",endColorstr=" & hoverHexStartColor & ", GradientType=0);"
 
         textColorStyle = "color: rgb(" & captionColor.R & ", " & captionColor.G & ", " & captionColor.B & "); text-shadow: 0 0px;"
 
