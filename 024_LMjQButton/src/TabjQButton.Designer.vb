@@ -106,7 +106,7 @@ Partial Class TabjQButton
         'UCjQueryIcon
         '
         resources.ApplyResources(Me.UCjQueryIcon, "UCjQueryIcon")
-        Me.UCjQueryIcon.Label = "Position:"
+        Me.UCjQueryIcon.Label = "Image:"
         Me.UCjQueryIcon.Name = "UCjQueryIcon"
         '
         'UCjQueryIconPos

@@ -227,11 +227,11 @@ Public Class OBJBox
         m_kernel.GetCurrentHTMLName(strhtml)
         dir = New System.IO.FileInfo(strhtml)
 
-        IO.Directory.CreateDirectory(dir.DirectoryName & "\images")
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir.DirectoryName, "images"))
         ' Rendered to a temporary file first. OptimiseFileCompare receives both names and returns
         ' the path used in the CSS url.
-        strhtml = dir.DirectoryName & "\images\" & dir.Name.Substring(0, dir.Name.Length - dir.Extension.Length) & "_" & m_objectwrp.objectname & ".png"
-        strhtmltmp = dir.DirectoryName & "\images\" & dir.Name.Substring(0, dir.Name.Length - dir.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png"
+        strhtml = IO.Path.Combine(dir.DirectoryName, "images", dir.Name.Substring(0, dir.Name.Length - dir.Extension.Length) & "_" & m_objectwrp.objectname & ".png")
+        strhtmltmp = IO.Path.Combine(dir.DirectoryName, "images", dir.Name.Substring(0, dir.Name.Length - dir.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png")
         Try
             GC.WaitForPendingFinalizers() 'close all
             ' The background image is drawn at the export size w×h, which can differ from the size
