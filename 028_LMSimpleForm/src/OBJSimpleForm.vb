@@ -328,7 +328,10 @@ Public Class OBJSimpleForm
 
 	Overrides Function Save(ByVal fio As KernFileIO.KernFileIO) As Boolean
 		Dim content As String
-		content = JsonMapper.ToJson(m_content)
+		' JsonMapper.ToJson(m_content) gives the JSON kept from its last call, without the changes made inside it since
+		Dim writer As New JsonWriter
+		m_content.ToJson(writer)
+		content = writer.ToString
 		fio.WriteString(content)
 		Return True
 	End Function
@@ -753,7 +756,9 @@ Public Class OBJSimpleForm
         Dim jstr As String
         Dim manseq As OBJSimpleForm = DirectCast(obj, OBJSimpleForm)
 
-        jstr = JsonMapper.ToJson(manseq.m_content)
+        Dim writer As New JsonWriter ' fresh JSON, as in Save
+        manseq.m_content.ToJson(writer)
+        jstr = writer.ToString
         m_content = JsonMapper.ToObject(jstr)
     End Sub
 

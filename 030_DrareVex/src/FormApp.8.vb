@@ -620,6 +620,9 @@ Partial Public Class FormApp
         Dim lastHistorique As String
         Dim announce As FormAnnouncement
 
+        ' The first-activation set-up must precede the documents opened below. Where the window
+        ' is shown without being activated (no window manager), it runs from here.
+        If Not m_initialise Then FormApp_Activated(Me, e)
         If Not m_shown Then
             m_shown = True
 

@@ -47,6 +47,8 @@ Module VBHelpers
         Catch 'erreur possible si une autre application accède au presse-papier à ce moment-là
             Return False
         End Try
+        ' An empty clipboard can give no data object at all (Mono): nothing to paste.
+        If dataObj Is Nothing Then Return False
 
         'Vérifie si le format original est disponible
         If dataObj.GetDataPresent(clipboardFormatID) Then Return True

@@ -42,43 +42,151 @@ Public Class BoxTests
         Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
     End Function
 
+    ' A w x h picture of one colour, saved as m_dir\name.
+    Private Function Picture(ByVal name As String, ByVal c As Color) As String
+        Dim file As String = Path.Combine(m_dir, name)
+        Using bmp As New Bitmap(20, 20), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(c)
+            bmp.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        Return file
+    End Function
+
+    ' Runs use on a file writer over m_dir\name; returns the lines written.
+    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
+        Dim file As String = Path.Combine(m_dir, name)
+        Using fs As New FileStream(file, FileMode.Create, FileAccess.ReadWrite)
+            Dim fio As New KernFileIO.KernFileIO()
+            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
+            use(fio)
+        End Using
+        Return IO.File.ReadAllLines(file)
+    End Function
+
+    ' Ribbon (FormDocument MenuItemAddBox_Click): a 300 x 250 box, black with its shadow 9 px down
+    ' and right; the tab's shape list and header box make it a circle with a header band; a
+    ' background image whose name holds a space; the page saves it and loads it back; the export
+    ' puts the drawn box as the div's background.
     <Test>
-    Public Sub Explore()
+    Public Sub BoxFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = NewKernel()
         Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
         Dim id As String = b.ObjectName
-        Console.WriteLine(id & " " & b.m_objectwrp.w & "x" & b.m_objectwrp.h)
-        For Each p As Point In {New Point(0, 0), New Point(100, 100), New Point(294, 244), New Point(299, 249), New Point(288, 100)}
-            Console.WriteLine(p.ToString() & " " & Pixel(b, p.X, p.Y).ToString())
-        Next
+        Assert.AreEqual({300, 250}, {b.m_objectwrp.w, b.m_objectwrp.h})
+        Assert.AreEqual({Color.Black.ToArgb(), 128, 0}, {Pixel(b, 100, 100).ToArgb(), Pixel(b, 294, 244).A, Pixel(b, 299, 249).A})
+
         Using page As New TabPage()
             b.ShowTabElement(page)
-            CType(page.Controls(0).Controls.Find("cbShape", True)(0), ComboBox).SelectedIndex = 3
+            CType(page.Controls(0).Controls.Find("cbShape", True)(0), ComboBox).SelectedIndex = BoxShape.BoxShapeCircle
             CType(page.Controls(0).Controls.Find("chbHeader", True)(0), CheckBox).Checked = True
         End Using
-        Console.WriteLine(b.m_Shape & " " & b.m_Header)
-        b.m_BodyGradientColor1 = "ARGB:FFFF0000"
-        Using bmp As New Bitmap(20, 20)
-            bmp.Save(Path.Combine(m_dir, "my picture.png"))
-        End Using
-        b.m_BodyBGFilename = Path.Combine(m_dir, "my picture.png")
+        b.m_BodyBGFilename = Picture("blue sky.png", Color.Blue)
+        ' As 030's Refresh objects command.
+        b.m_objectwrp.ReGenerate()
+        ' A 238 px circle: the header band (the second colour, white) on top, the image below it.
+        Assert.AreEqual({Color.White.ToArgb(), Color.Blue.ToArgb(), 0}, {Pixel(b, 119, 8).ToArgb(), Pixel(b, 119, 119).ToArgb(), Pixel(b, 5, 5).A})
         k.SaveClick()
-        Console.WriteLine(File.ReadAllText(Path.Combine(m_dir, "index.pag")))
+
         Dim k2 As CLMKernel = NewKernel()
         k2.LoadFile(Path.Combine(m_dir, "index.pag"))
         Dim again As OBJBox = Box(k2, id)
-        Console.WriteLine(again.m_Shape & " " & again.m_Header & " " & again.m_BodyGradientColor1 & " [" & again.m_BodyBGFilename & "]")
-        For Each f As String In Directory.GetFiles(m_dir, "*", SearchOption.AllDirectories)
-            Console.WriteLine(f)
-        Next
-        Console.WriteLine(String.Join(vbLf, Web(".html")))
-        Console.WriteLine(String.Join(vbLf, Web(".css")))
-        Console.WriteLine(String.Join(vbLf, Web(".js")))
-        Using fs As New FileStream(Path.Combine(m_dir, "x.css"), FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            again.ExportCSSObject(fio, "#" & id & "{width:300px;height:250px;}", "", id, 1, True, 0, 0, 300, 250)
+        Assert.AreEqual({"3", "True", Path.Combine(m_dir, "blue sky.png")}, {CStr(again.m_Shape), CStr(again.m_Header), again.m_BodyBGFilename})
+        Assert.That(Web(".html"), Has.Member("<div id='" & id & "'></div>"))
+        Assert.That(Web(".css"), Has.Member("#" & id & "{position:absolute;left:10px;top:10px;width:300px;height:250px;z-index:1;" &
+                                            "padding-top:0px;padding-right:0px;padding-bottom:0px;padding-left:0px;" &
+                                            "background:url('images/index_" & id & ".png');background-repeat:no-repeat;}"))
+        Assert.That(Web(".js"), Has.Member("LMObjects[objindex++] = LMDiv(document, '" & id & "', 10, 10, 300, 250, 1, 0, 'top', 0, null, null, null);"))
+        Using png As New Bitmap(Path.Combine(m_dir, "images", "index_" & id & ".png"))
+            Assert.AreEqual({300, 250, Color.White.ToArgb(), Color.Blue.ToArgb()}, {png.Width, png.Height, png.GetPixel(119, 8).ToArgb(), png.GetPixel(119, 119).ToArgb()})
         End Using
-        Console.WriteLine(File.ReadAllText(Path.Combine(m_dir, "x.css")))
+    End Sub
+
+    ' A square box of auto height holding an element is written as Top, Middle (the children) and
+    ' Bottom divs, with no rule of its own; a circle holding it is one div around it.
+    <Test>
+    Public Sub AutoHeightBoxWithChildrenIsWrittenTopMiddleBottom()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Dim id As String = b.ObjectName
+        Dim text As String = k.AddObjectNoDlgDim0("LMTXT")
+        b.m_objectwrp.AddChild(text)
+        b.m_objectwrp.autoheight = True
+        k.SaveClick()
+        Dim html() As String = Web(".html")
+        Dim i As Integer = Array.IndexOf(html, "<div id='" & id & "'>")
+        Assert.AreEqual({"   <div id='" & id & "Top'></div>", "   <div id='" & id & "Middle'>", "<div id='" & text & "'>"}, html.Skip(i + 1).Take(3).ToArray())
+        Dim j As Integer = Array.IndexOf(html, "   </div>", i)
+        Assert.AreEqual({"   <div id='" & id & "Bottom'></div>", "</div>"}, html.Skip(j + 1).Take(2).ToArray())
+        Assert.IsFalse(Web(".css").Any(Function(c) c.StartsWith("#" & id & "{")))
+
+        b.m_Shape = BoxShape.BoxShapeCircle
+        Dim tabs As Integer
+        Assert.AreEqual({"<div id='" & id & "'>", "</div>"},
+                        Written("page.html", Sub(f)
+                                                 b.ExportHTMLLayoutObjectPre(f, "", "", "", id, tabs)
+                                                 b.ExportHTMLLayoutObjectNext(f, "", tabs)
+                                             End Sub))
+    End Sub
+
+    ' The property grid (030 FormListElements: the element's property class, Init with the kernel
+    ' and the grid) sets the padding, one undo step; the export takes it off the box's size, and in
+    ' a frame the inner Childs div takes the padding and the box's picture.
+    <Test>
+    Public Sub PaddingFromThePropertyGridShrinksTheBoxAndGoesInsideItsFrame()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Dim id As String = b.ObjectName
+        b.m_objectwrp.AddChild(k.AddObjectNoDlgDim0("LMTXT"))
+        Dim grid As BoxPropertyClass = CType(b.GetPropertyClass(), BoxPropertyClass)
+        grid.Init(k, New PropertyGrid())
+        grid.Padding = 10
+        Assert.AreEqual(10, b.m_objectwrp.padding_left)
+        Dim pad As String = "padding-top:10px;padding-right:10px;padding-bottom:10px;padding-left:10px;"
+        Dim url As String = "background:url('images/index_" & id & ".png');background-repeat:no-repeat;}"
+        Assert.AreEqual({"#" & id & "{width:280px;height:230px;" & pad & url},
+                        Written("page.css", Sub(f) b.ExportCSSObject(f, "#" & id & "{width:300px;height:250px;}", "", id, 1, True, 0, 0, 300, 250)))
+        Assert.AreEqual({"#" & id & "{width:280px;height:230px;}", "border:1px;", "#" & id & "Childs {" & pad & "width:280px;height:230px;" & url},
+                        Written("frame.css", Sub(f) b.ExportCSSObject(f, "#" & id & "{width:300px;height:250px;}", "border:1px;", id, 1, True, 0, 0, 300, 250)))
+        Dim tabs As Integer
+        Assert.AreEqual({"<div id='" & id & "'>", "   <span>", "    <div id='" & id & "Childs'>", "      </div>", "   </span>", "</div>"},
+                        Written("frame.html", Sub(f)
+                                                  b.ExportHTMLLayoutObjectPre(f, "<span>", "</span>", "", id, tabs)
+                                                  b.ExportHTMLLayoutObjectNext(f, "</span>", tabs)
+                                              End Sub))
+        k.UndoClick()
+        Dim o As CLMObject = Nothing
+        k.GetObjectFromName(id, o)
+        Assert.AreEqual(0, o.padding_left)
+    End Sub
+    <Test>
+    Public Sub Shot()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Using f As New Form(), page As New TabPage()
+            f.Size = New Size(400, 700)
+            Dim tc As New TabControl()
+            tc.Dock = DockStyle.Fill
+            f.Controls.Add(tc)
+            tc.TabPages.Add(page)
+            b.ShowTabElement(page)
+            page.Controls(0).Dock = DockStyle.Fill
+            f.Show()
+            Application.DoEvents()
+            For n As Integer = 1 To 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            Process.Start("import", "-window root /tmp/lmbox_tab.png").WaitForExit()
+            Console.WriteLine(page.Controls(0).Size.ToString())
+        End Using
+        Using bmp As New Bitmap(300, 250), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.LightGray)
+            b.m_Header = True
+            b.m_Footer = True
+            b.m_BodyGradientStyle = 2
+            b.m_objectwrp.ReGenerate()
+            b.Draw(g, 0, 0, 300, 250)
+            bmp.Save("/tmp/lmbox_draw.png")
+        End Using
     End Sub
 End Class

@@ -93,4 +93,83 @@ Public Class IconButtonTests
         StringAssert.Contains("><div><i class='fa fa-home fa-4x'></i></div></a></span></span>", html)
         StringAssert.Contains("#" & id & "{width: 100% !important; height: 140px;}", Web(".css"))
     End Sub
+    ' A disabled button keeps no link; text outside below the anchor; an image icon without a file
+    ' leaves an empty box; no label gives the empty placeholder; a background wraps it in a "_pan"
+    ' div (the editor preview only).
+    <Test>
+    Public Sub HtmlRulesOfLinkTextAndIcon()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim id As String = b.ObjectName
+        Dim branch As CLMBranch = Nothing
+        b.m_objectwrp.GetBranch(0, branch)
+        branch.LinkTo = "http://example.org/"
+        b.m_disabled = True
+        b.m_jQueryDrawParameter.m_label = "Go"
+        b.m_textPos = OBJjQIconButton.TextPosition.OUTSIDE_BOTTOM
+        b.m_iconType = OBJjQIconButton.IconType.IMAGE
+        Dim html As String = b.BuildHTMLString("", True)
+        Assert.That(html, Does.Not.Contain("href"))
+        StringAssert.Contains("data-disabled=""true"" class = """"><div></div></a><div class='ui-btn-text icon-button-text'>Go</div></span></span>", html)
+
+        b.m_disabled = False
+        b.m_jQueryDrawParameter.m_label = ""
+        b.m_textPos = OBJjQIconButton.TextPosition.INSIDE_BOTTOM
+        b.m_iconType = OBJjQIconButton.IconType.NONE
+        html = b.BuildHTMLString("background-color: rgb(255,0,0);", False)
+        StringAssert.StartsWith("<div id='" & id & "_pan' style='overflow: hidden; background-color: rgb(255,0,0);'><span id='" & id & "_Container'", html)
+        StringAssert.EndsWith("link-enabled ""><div></div><div class='empty-div'></div></a></span></span></div>", html)
+    End Sub
+
+    ' CSS: the frame rule moves to the container without its size; a preset size gives the table
+    ' height and the container the object's width; the pressed state takes the rollover colour as
+    ' its own declaration; an automatic size gets inner padding and no table layout, full width the
+    ' frame's width.
+    <Test>
+    Public Sub CssRulesOfSizeAndColours()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim id As String = b.ObjectName
+        Dim frame As String = "#" & id & "{position:relative;width:86px;height:86px;}"
+        Dim css As String = Written("a.css", Sub(f) b.ExportCSSObject(f, frame, "", id, 1, True, 0, 0, 86, 86))
+        StringAssert.StartsWith("#" & id & "_Container{position:relative;}", css)
+        StringAssert.Contains("#" & id & "{width: 100% !important; height: 86px;}", css)
+        StringAssert.Contains("#" & id & "_Container{table-layout: fixed; width:86px; }", css)
+        Dim a, r, g, bl, l As Integer
+        k.FindColorInPalette("GlobalRollover", a, r, g, bl, l, -1)
+        StringAssert.Contains(".ui-btn-down-" & id & "{background-color: rgba(" & r & ", " & g & ", " & bl & ", ", css)
+        Assert.That(css, Does.Match("\.ui-btn-down-" & id & "\{background-color: rgba\([^)]*\); background-image: -ms-linear-gradient"))
+
+        b.setButtonSize(OBJjQIconButton.ButtonSize.AUTO)
+        b.m_objectwrp.IsFullWidth = True
+        css = Written("b.css", Sub(f) b.ExportCSSObject(f, "#" & id & "{position:relative;width:320px;}", "", id, 1, True, 0, 0, 320, 40))
+        StringAssert.Contains("#" & id & " .ui-btn-inner{padding: 10px; }", css)
+        StringAssert.Contains("#" & id & "_Container {width: 320px;}", css)
+        Assert.That(css, Does.Not.Contain("table-layout"))
+    End Sub
+
+    ' The property grid (030 FormListElements: the element's property class, Init with the kernel
+    ' and the grid): a preset size sets the object's size and the matching icon size in one undo
+    ' step; setting a width (margins included) turns the size to custom, which alone can be resized
+    ' by hand.
+    <Test>
+    Public Sub ButtonSizeFromThePropertyGrid()
+        Dim k As CLMKernel = NewKernel()
+        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim grid As jQIconButtonPropertyClass = CType(b.GetPropertyClass(), jQIconButtonPropertyClass)
+        grid.Init(k, New PropertyGrid())
+        grid.ButtonSize = "Very small"
+        Assert.AreEqual({44, 44, 1}, {b.m_objectwrp.w, b.m_objectwrp.h, b.m_iconSize})
+        k.UndoClick()
+        Dim again As OBJjQIconButton = Button(k, b.ObjectName)
+        Assert.AreEqual({86, 3}, {again.m_objectwrp.w, again.m_iconSize})
+
+        grid = CType(again.GetPropertyClass(), jQIconButtonPropertyClass)
+        grid.Init(k, New PropertyGrid())
+        grid.Width = "120"
+        Assert.AreEqual({"Custom", "100"}, {grid.ButtonSize, CStr(again.m_objectwrp.w)})
+        Dim move, prop, left, top, right, bottom As Boolean
+        again.GetAnchorFlags(move, prop, left, top, right, bottom)
+        Assert.IsTrue(right And bottom)
+    End Sub
 End Class
