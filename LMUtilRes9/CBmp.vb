@@ -126,7 +126,8 @@ Public Class CBmp
     ''' <summary>Writes the picture to a file in the given format.</summary>
     Public Sub Export(ByVal filename As String, ByVal format As ImageFormat)
         If m_bitmap Is Nothing Then Return
-        m_bitmap.Save(filename, format)
+        ' GDI+ takes the path as it is (no MONO_IOMAP), so the separators are the system's.
+        m_bitmap.Save(filename.Replace("\"c, IO.Path.DirectorySeparatorChar), format)
     End Sub
 
     ''' <summary>

@@ -257,29 +257,29 @@ Public Class CManagejQuery
         ' Every shadow pixel at full shadow alpha is a seed that spreads the kernel onto its
         ' neighbours.
         For i = 0 To hi - 1
-            I2 = New IntPtr(iptShadow.ToInt32() + i * Stride)
+            I2 = New IntPtr(iptShadow.ToInt64 + i * Stride)
             For j = 0 To wi - 1
-                ptrTemp = New IntPtr(I2.ToInt32 + j * pixelOffsetY)
+                ptrTemp = New IntPtr(I2.ToInt64 + j * pixelOffsetY)
                 A = System.Runtime.InteropServices.Marshal.ReadByte(ptrTemp, 3)
                 If A = Ashadow Then 'pixel translucent
                     For iOffsetK = -pixelOffsetX To pixelOffsetX
                         iK = i + iOffsetK
                         If iK >= 0 AndAlso iK < hi Then
-                            ptrShadowRow = New IntPtr(iptShadow.ToInt32() + iK * Stride)
+                            ptrShadowRow = New IntPtr(iptShadow.ToInt64 + iK * Stride)
                             ' The shape bitmap is addressed with the shadow's Stride, so both
                             ' bitmaps must share size and pixel format.
-                            I3 = New IntPtr(iptShape.ToInt32() + iK * Stride)
+                            I3 = New IntPtr(iptShape.ToInt64 + iK * Stride)
                             For jOffsetK = -pixelOffsetX To pixelOffsetX
                                 If iOffsetK = 0 And jOffsetK = 0 Then Continue For
                                 jK = j + jOffsetK
                                 If jK >= 0 AndAlso jK < wi Then
                                     Try
-                                        ptrTemp = New IntPtr(I3.ToInt32() + jK * pixelOffsetY)
+                                        ptrTemp = New IntPtr(I3.ToInt64 + jK * pixelOffsetY)
                                         A2 = System.Runtime.InteropServices.Marshal.ReadByte(ptrTemp, 3)
                                         ' Pixels inside the shape are never written, which keeps
                                         ' the button area free of shadow.
                                         If A2 = Ashadow Then Continue For
-                                        ptrTemp = New IntPtr(ptrShadowRow.ToInt32() + jK * pixelOffsetY)
+                                        ptrTemp = New IntPtr(ptrShadowRow.ToInt64 + jK * pixelOffsetY)
                                         A2 = System.Runtime.InteropServices.Marshal.ReadByte(ptrTemp, 3)
                                         If A2 = Ashadow Then Continue For
                                         Amask = matrix(iOffsetK + pixelOffsetX, jOffsetK + pixelOffsetX)

@@ -42,7 +42,7 @@ Public Class BoxTests
         Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
     End Function
 
-    ' A w x h picture of one colour, saved as m_dir\name.
+    ' A 20 x 20 picture of one colour, saved as m_dir\name.
     Private Function Picture(ByVal name As String, ByVal c As Color) As String
         Dim file As String = Path.Combine(m_dir, name)
         Using bmp As New Bitmap(20, 20), g As Graphics = Graphics.FromImage(bmp)
@@ -157,36 +157,5 @@ Public Class BoxTests
         Dim o As CLMObject = Nothing
         k.GetObjectFromName(id, o)
         Assert.AreEqual(0, o.padding_left)
-    End Sub
-    <Test>
-    Public Sub Shot()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
-        Using f As New Form(), page As New TabPage()
-            f.Size = New Size(400, 700)
-            Dim tc As New TabControl()
-            tc.Dock = DockStyle.Fill
-            f.Controls.Add(tc)
-            tc.TabPages.Add(page)
-            b.ShowTabElement(page)
-            page.Controls(0).Dock = DockStyle.Fill
-            f.Show()
-            Application.DoEvents()
-            For n As Integer = 1 To 20
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Next
-            Process.Start("import", "-window root /tmp/lmbox_tab.png").WaitForExit()
-            Console.WriteLine(page.Controls(0).Size.ToString())
-        End Using
-        Using bmp As New Bitmap(300, 250), g As Graphics = Graphics.FromImage(bmp)
-            g.Clear(Color.LightGray)
-            b.m_Header = True
-            b.m_Footer = True
-            b.m_BodyGradientStyle = 2
-            b.m_objectwrp.ReGenerate()
-            b.Draw(g, 0, 0, 300, 250)
-            bmp.Save("/tmp/lmbox_draw.png")
-        End Using
     End Sub
 End Class

@@ -61,7 +61,10 @@ Public Class TextTests
                     input.AcceptButton.PerformClick()
                 ElseIf dlg IsNot Nothing AndAlso Not asked Then
                     asked = True
-                    shown = dlg.Controls.Find("TabLink", True)(0).Controls.Count = 1
+                    ' Under Xvfb with no window manager Mono raises no Activated; the dialog gets the
+                    ' activation a window manager gives it, which fills its tabs.
+                    GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {EventArgs.Empty})
+                    shown = dlg.Controls.Find("txtLink", True).Length = 1
                     Click(dlg, "butURL")
                 ElseIf dlg IsNot Nothing Then
                     driver.Stop()
