@@ -4,7 +4,7 @@
 Public Class ConfigPopup
 
     Private m_kernel As LMHypKernelWrp9.CLMKernel 'Chaque fenêtre a besoin du noyau pour fonctionner
-    Private m_form As OBJFormW 'also we need our form object to update it
+    Private m_form As Object 'OBJFormW or 028's OBJSimpleForm; also we need our form object to update it
     Public m_objwrp As LMHypKernelWrp9.CLMObject 'we need the under OBJwrp for undo/redo purpose
 
     ''' <summary>
@@ -15,7 +15,7 @@ Public Class ConfigPopup
     Private m_ResMan As System.Resources.ResourceManager = New System.Resources.ResourceManager("LMFormW.strings", Me.GetType().Assembly)
 
 
-    Public Sub New(ByVal kernel As LMHypKernelWrp9.CLMKernel, ByVal form As OBJFormW, ByVal objwrp As LMHypKernelWrp9.CLMObject)
+    Public Sub New(ByVal kernel As LMHypKernelWrp9.CLMKernel, ByVal form As Object, ByVal objwrp As LMHypKernelWrp9.CLMObject)
         ' Cet appel est requis par le concepteur.
         InitializeComponent()
         ' The size is set after InitializeComponent, so it replaces the size applied from the

@@ -397,7 +397,10 @@ Public Class OBJFormW
     Public Overrides Function Save(fio As KernFileIO.KernFileIO) As Boolean
         Dim jsonString As String
 
-        jsonString = JsonMapper.ToJson(m_content)
+        ' JsonMapper.ToJson(m_content) gives the JSON kept from its last call, without the changes made inside it since
+        Dim writer As New JsonWriter
+        m_content.ToJson(writer)
+        jsonString = writer.ToString
         fio.WriteString(jsonString)
 
         Return True
@@ -969,7 +972,9 @@ Public Class OBJFormW
 
     Public Overrides Sub CopyFrom(obj As KernelManageObject.CLMManageObject)
         Dim other As OBJFormW = obj
-        Dim str As String = JsonMapper.ToJson(other.m_content)
+        Dim writer As New JsonWriter ' fresh JSON, as in Save
+        other.m_content.ToJson(writer)
+        Dim str As String = writer.ToString
         m_content = JsonMapper.ToObject(str)
     End Sub
 

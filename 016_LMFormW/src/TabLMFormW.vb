@@ -2,7 +2,7 @@ Public Class TabLMFormW
     Inherits UserControl
 
     Public m_objwrp As LMHypKernelWrp9.CLMObject
-    Public m_form As OBJFormW
+    Public m_form As Object ' OBJFormW, or 028's OBJSimpleForm (same form model, late bound)
     Public m_kernel As LMHypKernelWrp9.CLMKernel
     Public lang As String
     Public slang As String
@@ -21,7 +21,7 @@ Public Class TabLMFormW
 
     Private m_blnInitDone As Boolean = False
     Private m_ResMan As System.Resources.ResourceManager
-    Public Sub New(ByVal objmanage As OBJFormW, ByVal obj As LMHypKernelWrp9.CLMObject)
+    Public Sub New(ByVal objmanage As Object, ByVal obj As LMHypKernelWrp9.CLMObject)
         MyBase.New()
 
         ' Item captions for the combos and lists come from the "LMFormW.strings" resources in this
@@ -1277,7 +1277,7 @@ Public Class TabLMFormW
         ' Replaces the checkbox default with a new array holding only the chosen text. Any other
         ' defaults in the array are dropped.
         m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue") = New LitJson.JsonData
-        m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue").InitArray()
+        InitArray(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue"))
         m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue").Add(EditCheckboxDefaultChoice.Text)
         ' REDRAW
         RedrawObject()
