@@ -36,8 +36,9 @@ Public Class KernFileIO
     Public Sub LoadStringW(ByRef s As String)
         Dim line As New MemoryStream()
         Dim buf(CHUNK - 1) As Byte
+        Dim start As Long
         Using fs As FileStream = OpenStream(FileAccess.Read)
-            Dim start As Long = fs.Position
+            start = fs.Position
             Dim found As Boolean = False
             Do
                 Dim n As Integer = fs.Read(buf, 0, CHUNK)
@@ -60,7 +61,10 @@ Public Class KernFileIO
         Dim bytes() As Byte = line.ToArray()
         Dim count As Integer = bytes.Length
         If count > 0 AndAlso bytes(count - 1) = 13 Then count -= 1
-        s = m_encoding.GetString(bytes, 0, count)
+        Dim skip As Integer = 0
+        ' A file written with a byte order mark (e.g. by File.WriteAllText) starts with EF BB BF.
+        If start = 0 AndAlso count >= 3 AndAlso bytes(0) = &HEF AndAlso bytes(1) = &HBB AndAlso bytes(2) = &HBF Then skip = 3
+        s = m_encoding.GetString(bytes, skip, count - skip)
     End Sub
 
     ''' <summary>Current position in the file, in bytes.</summary>

@@ -12,8 +12,10 @@ pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 cp -r "$pkgs"/nunit.consolerunner/3.16.3/tools/. bin/
 runner=bin/nunit3-console.exe
 rm -f bin/TestResult.xml
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" bin/*.Tests.dll --noheader --inprocess \
-  --result=bin/TestResult.xml "$@"
+# A window manager runs in the X server: without one, Mono raises no Form.Activated.
+xvfb-run -a -s "-screen 0 1280x1024x24" bash -c \
+  'matchbox-window-manager -use_titlebar no >/dev/null 2>&1 & sleep 1; mono "$0" "$@"' \
+  "$runner" bin/*.Tests.dll --noheader --inprocess --result=bin/TestResult.xml "$@"
 python3 - <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:

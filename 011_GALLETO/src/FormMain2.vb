@@ -145,7 +145,7 @@ Public Class FormMain2
             If Value Then
                 ' The start tick must be set before ToggleTransferWindow, because ResizeElements
                 ' reads TransferInProgress to choose the window size.
-                m_transferStart = GetTickCount()
+                m_transferStart = Environment.TickCount
                 m_lastUpdate = m_transferStart
                 Me.m_UCProgress.lblFilename.Text = Me.m_resman.GetString("NA")
                 Me.m_UCProgress.lblAllBytes.Text = Me.m_resman.GetString("NA")
@@ -200,6 +200,8 @@ Public Class FormMain2
         ' The kernel is late-bound through Option Strict Off. A mobile project takes mobile.ico
         ' from the executable's folder.
         hosting.m_proj.GetKernel(currentKernel)
+        ' The site uploaded is the project's web folder, where the site is generated.
+        Me.txtLocalDir.Text = currentKernel.WebPath
  
         If currentKernel.isjQueryMobileVersion Then
 
@@ -441,9 +443,9 @@ Public Class FormMain2
             adressToRemove = Replace(adressToRemove, "https://", "")
             AxXceedFtp1.ServerAddress = adressToRemove
 
-            ' The port is always 21 with no firewall; the port stored with the server is not used
-            ' here.
-            AxXceedFtp1.ServerPort = 21
+            ' The port is the one stored with the server (21 unless the connection names another),
+            ' with no firewall.
+            AxXceedFtp1.ServerPort = serverData.port
             AxXceedFtp1.KeepAliveInterval = 15
             AxXceedFtp1.FirewallType = EXFFirewallType.exfFirewallTypeNone
             AxXceedFtp1.FirewallAddress = ""
@@ -1148,13 +1150,13 @@ InvokeExit:
         Me.m_lblAllBytesText = FormatBigNum(m_totalTransfered + e.lBytesTransferred) & " / " & FormatBigNum(m_pbAllMaximum) & "  (" & FormatBigNum(CInt((m_totalTransfered + e.lBytesTransferred) / m_pbAllMaximum * 100)) & "%)"
 
         ' Lines added to avoid flickering
-        If GetTickCount() - m_lastUpdate > 2000 Or (m_totalTransfered = 0 And m_pbCurrentValue = 0) Then
+        If Environment.TickCount - m_lastUpdate > 2000 Or (m_totalTransfered = 0 And m_pbCurrentValue = 0) Then
 
             ' Average speed is the bytes done so far divided by the elapsed seconds. For example,
             ' 3,000,000 bytes after 6,000 ms gives 500,000 B/s, shown as 488 KB/s. The speed and
             ' time texts are refreshed at most every 2 seconds, or on the first event of the
             ' batch.
-            Dim avgSpeed As Long = (m_totalTransfered + m_pbCurrentValue) / ((GetTickCount() - m_transferStart) / 1000)
+            Dim avgSpeed As Long = (m_totalTransfered + m_pbCurrentValue) / ((Environment.TickCount - m_transferStart) / 1000)
             Dim totalLeftSecs As Long
             Dim TotalLeftHrs As Long
             Dim TotalLeftMins As Long
@@ -1194,7 +1196,7 @@ InvokeExit:
             End If
 
 
-            m_lastUpdate = GetTickCount()
+            m_lastUpdate = Environment.TickCount
         End If
 
         ' These values are only stored here; the timer copies them to the controls.

@@ -254,6 +254,9 @@ Public Class ClassLocalizeProject
         ' only rows read before it stay in the tables.
         Try
             Dim exedir As FileInfo = New FileInfo(Application.ExecutablePath)
+            ' Without the file no connection is made (Mono has no OleDb: a connection object throws
+            ' again when it is finalized and ends the program).
+            If Not File.Exists(exedir.Directory.FullName + "\loc.mdb") Then Exit Sub
 
             Dim connection As New OleDbConnection( _
              "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _

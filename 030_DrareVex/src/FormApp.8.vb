@@ -621,8 +621,12 @@ Partial Public Class FormApp
         Dim announce As FormAnnouncement
 
         ' The first-activation set-up must precede the documents opened below. Where the window
-        ' is shown without being activated (no window manager), it runs from here.
-        If Not m_initialise Then FormApp_Activated(Me, e)
+        ' is shown without being activated (no window manager), it runs from here, and the window
+        ' it hid while building is shown again.
+        If Not m_initialise Then
+            FormApp_Activated(Me, e)
+            Me.Visible = True
+        End If
         If Not m_shown Then
             m_shown = True
 

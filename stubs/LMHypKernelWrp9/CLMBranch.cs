@@ -38,15 +38,16 @@ namespace LMHypKernelWrp9
 
 		public bool IsBranchingSomewhere() => !string.IsNullOrEmpty(LinkTo);
 
-		/// <summary>The link target as the jQuery pages use it: a page of the project becomes its web file ("sub/page.html"), a file of the web folder its relative path.</summary>
+		/// <summary>
+		/// The link target as the jQuery pages use it: a page of the project becomes its web file
+		/// ("sub/page.html"), a file of the web folder its relative path, a gadget its call. A link a
+		/// plug-in made itself (New CLMBranchClass, no kernel) is resolved by the kernel exporting the page.
+		/// </summary>
 		public string GetLinkToForjQuery()
 		{
 			if (string.IsNullOrEmpty(LinkTo)) return "";
-			if (m_kernel == null) return LinkTo + Parameter;
-			string target = m_kernel.FileToAbsolutePath(LinkTo);
-			if (target.EndsWith(".pag", StringComparison.OrdinalIgnoreCase))
-				target = m_kernel.WebNameOfPage(target, m_kernel.GetWebExtensionFromPageFile(target));
-			return m_kernel.FileToRelatifPathWeb(target) + Parameter;
+			var k = m_kernel ?? CLMKernel.Exporting;
+			return k == null ? LinkTo + Parameter : k.LinkHref(this);
 		}
 
 		/// <summary>Copies every field of the link into dest (a new link when dest is Nothing).</summary>

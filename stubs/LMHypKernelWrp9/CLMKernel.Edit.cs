@@ -28,7 +28,8 @@ namespace LMHypKernelWrp9
 		/// <summary>
 		/// Creates an object of the type (no dialog, default size) on the page: the engine's own types
 		/// (LMTXT, LMGRP...) or a plug-in type, whose OBJ class is created and initialised with the
-		/// object. Selects it and returns its name.
+		/// object, gives its default size (GetDefaultWH, from 0 x 0; a full-width object without a
+		/// width takes its parent's) and is activated. Places, selects it and returns its name.
 		/// </summary>
 		public string AddObjectNoDlgDim0(string typeName)
 		{
@@ -43,21 +44,22 @@ namespace LMHypKernelWrp9
 			obj.Info = typeName;
 			int x = 0, y = 0, w = 0, h = 0;
 			if (dll == "LMTXT.DLL") { w = 200; h = 40; }
-			GetDefaultPosition(ref x, ref y, ref w, ref h);
-			obj.x = x; obj.y = y; obj.w = w; obj.h = h;
 			Objects.Add(obj);
 
 			obj.ManagedObject = CreateManagedObject(typeName);
 			if (obj.ManagedObject != null)
 			{
 				obj.CallManaged("Init", obj);
-				int dw = obj.w, dh = obj.h;
-				obj.GetDefaultWH(ref dw, ref dh);
-				if (dw > 0) obj.w = dw;
-				if (dh > 0) obj.h = dh;
+				obj.GetDefaultWH(ref w, ref h);
 			}
+			var parent = obj.GetParentObject() ?? PageObject;
+			if (w <= 0 && obj.IsFullWidth != 0) w = parent.w - parent.padding_left - parent.padding_right - obj.margin_left - obj.margin_right;
+			GetDefaultPosition(ref x, ref y, ref w, ref h);
+			obj.x = x; obj.y = y; obj.w = w; obj.h = h;
+			if (obj.floating != 0 || obj.HeaderFooter != 0) PlaceFloatingBoxs();
 			SetModified();
 			ApplySelection(new[] { obj.objectname });
+			ActivateObjects(new[] { obj });
 			return obj.objectname;
 		}
 
@@ -92,7 +94,7 @@ namespace LMHypKernelWrp9
 
 		public void DeleteSelectObjets()
 		{
-			if (m_selection.Count == 0) return;
+			if (!SelectedObjects.Any()) return;
 			foreach (var o in SelectedObjects.ToList()) o.EndEdit();
 			PushUndo();
 			foreach (var o in SelectedObjects.ToList()) RemoveObject(o);
@@ -216,6 +218,7 @@ namespace LMHypKernelWrp9
 				o.groupName = names.TryGetValue(o.groupName, out var g) ? g : FindObject(o.groupName) != null ? o.groupName : "";
 				AssignPasted(o);
 			}
+			ActivateObjects(pasted);
 			SetModified();
 			ApplySelection(top);
 		}
@@ -386,16 +389,26 @@ namespace LMHypKernelWrp9
 		}
 
 		/// <summary>
-		/// Places the floating objects (floating left 1 / right 2) of every container one after the
-		/// other inside its padding, as the HTML layout will show them.
+		/// Docks the header (HeaderFooter 1) at the top of its container and the footer (2) at its
+		/// foot, both its whole width; then places the floating objects (floating left 1 / right 2) one
+		/// after the other inside the padding, below the header unless the header overlaps the content
+		/// (its OBJ's m_Overlap), as the HTML layout will show them.
 		/// </summary>
 		public void PlaceFloatingBoxs()
 		{
-			// TODO behaviour: rows, clear, margins, full width, auto height and docking as the export's CSS lays them out.
+			// TODO behaviour: clear, auto height as the export's CSS lays them out.
 			foreach (var parent in Objects.ToList())
 			{
-				int cx = parent.padding_left, cy = parent.padding_top, rowh = 0;
-				foreach (var o in ChildrenOf(parent.objectname).Where(c => c.floating != 0))
+				var children = ChildrenOf(parent.objectname);
+				int top = parent.padding_top;
+				foreach (var o in children.Where(c => c.HeaderFooter != 0))
+				{
+					o.x = 0; o.w = parent.w;
+					o.y = o.HeaderFooter == 1 ? 0 : parent.h - o.h;
+					if (o.HeaderFooter == 1 && !o.ManagedValue("m_Overlap", false)) top = Math.Max(top, o.h);
+				}
+				int cx = parent.padding_left, cy = top, rowh = 0;
+				foreach (var o in children.Where(c => c.floating != 0 && c.HeaderFooter == 0))
 				{
 					int ow = o.IsFullWidth != 0 ? parent.w - parent.padding_left - parent.padding_right - o.margin_left - o.margin_right : o.w;
 					if (o.IsFullWidth != 0) o.w = ow;
@@ -606,6 +619,7 @@ namespace LMHypKernelWrp9
 			var before = m_selection.ToList();
 			Objects.Clear();
 			foreach (var st in step.Objects) Objects.Add(st.Restore());
+			ActivateObjects(Objects);
 			LMScript = step.Script;
 			bool paletteChanged = step.Palette.Count != m_palette.Count || step.Palette.Where((c, i) =>
 				c.R != m_palette[i].R || c.G != m_palette[i].G || c.B != m_palette[i].B || c.T != m_palette[i].T || c.Name != m_palette[i].Name).Any();

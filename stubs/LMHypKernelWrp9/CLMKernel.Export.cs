@@ -28,14 +28,40 @@ namespace LMHypKernelWrp9
 				"var is = { ns: false };",
 				"function FindTagFromId(id) { return document.getElementById(id); }",
 				"var LMEvents = { OnClick: 'click', OnDblClick: 'dblclick', OnMouseEnter: 'mouseover', OnMouseOver: 'mouseover', OnMouseLeave: 'mouseout', OnMouseOut: 'mouseout' };",
-				"function LMDiv(page, id, x, y, w, h, visible) {",
+				"function LMDiv(page, id, x, y, w, h, visible, effect, align, delay) {",
 				"  var o = document.getElementById(id);",
 				"  if (!o) return null;",
 				"  if (!visible) o.style.visibility = 'hidden';",
+				"  else if (effect || delay) LMAppear(o, effect, delay);",
 				"  for (var e in LMEvents) if (typeof window[id + '_' + e] == 'function') o.addEventListener(LMEvents[e], window[id + '_' + e], false);",
 				"  return o;",
 				"}",
 				"var LMImage = LMDiv, LMObjWeb = LMDiv, LMGoogleMap = LMDiv, LMVideoSound = LMDiv;",
+				"function LMAppear(o, effect, delay) {",
+				"  var s = o.style, from = { 16: ['0', 'none'], 17: ['1', 'translateX(-100vw)'], 18: ['1', 'translateY(-100vh)'], 19: ['1', 'scale(0)'] }[effect] || ['1', 'none'];",
+				"  s.visibility = 'hidden'; s.opacity = from[0]; s.transform = from[1];",
+				"  setTimeout(function () { s.transition = 'opacity 1s, transform 1s'; s.visibility = 'visible'; s.opacity = '1'; s.transform = 'none'; }, (delay || 0) * 1000 + 20);",
+				"}",
+				"function ToggleElementVisibleState(e) { this.style.visibility = this.style.visibility == 'hidden' ? 'visible' : 'hidden'; }",
+				"function InitGoogleMap(divid, cLat, cLng, mLat, mLng, zoom, address) {",
+				"  if (typeof google == 'undefined' || !google.maps) return null;",
+				"  var map = new google.maps.Map(document.getElementById(divid), { zoom: zoom, center: new google.maps.LatLng(cLat, cLng), mapTypeId: google.maps.MapTypeId.ROADMAP });",
+				"  new google.maps.Marker({ map: map, position: new google.maps.LatLng(mLat, mLng), title: address });",
+				"  return map;",
+				"}",
+				"function LMGadget(id) {",
+				"  switch (id) {",
+				"    case 1: history.back(); break;",
+				"    case 2: history.forward(); break;",
+				"    case 3: window.print(); break;",
+				"    case 4: window.close(); break;",
+				"    case 5: location.reload(); break;",
+				"    case 6: window.scrollTo(0, 0); break;",
+				"    case 7: location.href = 'mailto:?subject=' + encodeURIComponent(document.title) + '&body=' + encodeURIComponent(location.href); break;",
+				"    case 8: if (document.documentElement.requestFullscreen) document.documentElement.requestFullscreen(); break;",
+				"    case 9: window.scrollTo(0, document.body.scrollHeight); break;",
+				"  }",
+				"}",
 				"function LMSetVisible(id, v) { var o = document.getElementById(id); if (o) o.style.visibility = v ? 'visible' : 'hidden'; }",
 				"function LMAction(a) {",
 				"  var p = a.split(':'), o = document.getElementById(p[0]);",
@@ -60,9 +86,11 @@ namespace LMHypKernelWrp9
 		private IEnumerable<CLMObject> ExportedChildren(CLMObject parent)
 		{
 			bool root = ReferenceEquals(parent, PageObject);
+			// The header's container comes before the page's content, the footer's after it.
 			return Objects.Skip(1).Where(o => !o.isGroup && o.PublishOnInternet &&
 				(root ? FindObject(o.ParentName) == null || ReferenceEquals(FindObject(o.ParentName), PageObject)
-					  : string.Equals(o.ParentName, parent.objectname, StringComparison.OrdinalIgnoreCase)));
+					  : string.Equals(o.ParentName, parent.objectname, StringComparison.OrdinalIgnoreCase)))
+				.OrderBy(o => o.HeaderFooter == 1 ? 0 : o.HeaderFooter == 2 ? 2 : 1);
 		}
 
 		private IEnumerable<CLMObject> ExportedObjects(CLMObject parent)
@@ -76,6 +104,9 @@ namespace LMHypKernelWrp9
 
 		private static string Px(int v) => v.ToString(CultureInfo.InvariantCulture) + "px";
 
+		/// <summary>The width of an object's rule: the whole width of its parent for a full-width object.</summary>
+		private static string W(CLMObject o) => o.IsFullWidth != 0 ? "100%" : Px(o.w);
+
 		/// <summary>The engine's rule of an object: its box (absolute, or in the flow for the mobile layout), z-index and visibility.</summary>
 		private string CssRule(CLMObject o, int z)
 		{
@@ -86,11 +117,11 @@ namespace LMHypKernelWrp9
 				if (o.floating == 1) r += "float:left;";
 				else if (o.floating == 2) r += "float:right;";
 				if (o.clear != 0) r += "clear:both;";
-				r += "width:" + Px(o.w) + ";" + (o.autoheight ? "min-height:" + Px(o.min_height) + ";" : "height:" + Px(o.h) + ";");
+				r += "width:" + W(o) + ";" + (o.autoheight ? "min-height:" + Px(o.min_height) + ";" : "height:" + Px(o.h) + ";");
 				r += "margin-top:" + Px(o.margin_top) + ";margin-right:" + Px(o.margin_right) + ";margin-bottom:" + Px(o.margin_bottom) + ";margin-left:" + Px(o.margin_left) + ";";
 			}
 			else
-				r += "position:absolute;left:" + Px(o.x) + ";top:" + Px(o.y) + ";width:" + Px(o.w) + ";height:" + Px(o.h) + ";";
+				r += "position:absolute;left:" + Px(o.x) + ";top:" + Px(o.y) + ";width:" + W(o) + ";height:" + Px(o.h) + ";";
 			r += "z-index:" + z.ToString(CultureInfo.InvariantCulture) + ";";
 			if (!o.IsInitialyVisible) r += "visibility:hidden;";
 			return r + "}";
@@ -106,18 +137,31 @@ namespace LMHypKernelWrp9
 			return "rgba(" + r + "," + g + "," + b + "," + a.ToString("0.##", CultureInfo.InvariantCulture) + ")";
 		}
 
-		/// <summary>Where the object's first link leads, as the page refers to it ("" for none): a page of the project becomes its web file.</summary>
+		/// <summary>Where the object's first link leads, as the page refers to it ("" for none).</summary>
 		private string LinkHref(CLMObject o)
 		{
 			if (o.NBranch == 0) return "";
 			CLMBranch b = null;
 			o.GetBranch(0, ref b);
-			if (!b.IsBranchingSomewhere()) return "";
+			return b.IsBranchingSomewhere() ? LinkHref(b) : "";
+		}
+
+		/// <summary>
+		/// Where a link leads, as the current page refers to it: a page of the project becomes its web
+		/// file, a file of the web folder its relative path, a gadget ("GADGET : id") its call in lmpres.js.
+		/// </summary>
+		internal string LinkHref(CLMBranch b)
+		{
+			if (b.LinkTo.StartsWith("GADGET", StringComparison.OrdinalIgnoreCase) && b.GadgetID > 0)
+				return "javascript:LMGadget(" + b.GadgetID.ToString(CultureInfo.InvariantCulture) + ")";
 			string target = FileToAbsolutePath(b.LinkTo);
 			if (target.EndsWith(".pag", StringComparison.OrdinalIgnoreCase))
-				target = FileToRelatifPathWeb(WebNameOfPage(target, GetWebExtensionFromPageFile(target)));
-			return target + b.Parameter;
+				target = WebNameOfPage(target, GetWebExtensionFromPageFile(target));
+			return FileToRelatifPathWeb(target) + b.Parameter;
 		}
+
+		/// <summary>The kernel writing its page now: it resolves the links the plug-ins made without a kernel.</summary>
+		[ThreadStatic] internal static CLMKernel Exporting;
 
 		private static string Js(string s) => (s ?? "").Replace("\\", "\\\\").Replace("'", "\\'");
 
@@ -172,6 +216,14 @@ namespace LMHypKernelWrp9
 		/// </summary>
 		internal void ExportPage()
 		{
+			var before = Exporting;
+			Exporting = this;
+			try { WritePage(); }
+			finally { Exporting = before; }
+		}
+
+		private void WritePage()
+		{
 			string html = "";
 			GetCurrentHTMLName(ref html);
 			if (html == "" || WebPath == "") return;
@@ -214,9 +266,12 @@ namespace LMHypKernelWrp9
 				j.WriteString("var LMObjects = new Array();");
 				j.WriteString("var objindex = 0;");
 
+				bool php = Path.GetExtension(html).Equals(".php", StringComparison.OrdinalIgnoreCase);
+				if (php) foreach (var line in PasswordLines(page, html, true)) h.WriteString(line);
 				h.WriteString("<!DOCTYPE html>");
 				h.WriteString("<html>");
 				h.WriteString("<head>");
+				if (!php) foreach (var line in PasswordLines(page, html, false)) h.WriteString(line);
 				foreach (var line in HeadLines(page)) h.WriteString(line);
 				if (m_mobile) foreach (var line in MobileIncludes()) h.WriteString(line);
 				h.WriteString("<link rel='stylesheet' href='" + NameOf(baseName) + ".css'>");
@@ -258,6 +313,46 @@ namespace LMHypKernelWrp9
 			}
 			ExportStartPage(html);
 			ExportAdminPage();
+		}
+
+		/// <summary>
+		/// The protection of a page with a password (the page's IsPassword, Login, Password, TimeSession
+		/// in seconds, PageError): a PHP page asks for the login in a form and keeps it in the PHP
+		/// session, another page asks in the browser and keeps it for the browser's session. The login
+		/// lasts TimeSession seconds after the last visit; a wrong one leads to the error page (if any).
+		/// </summary>
+		private IEnumerable<string> PasswordLines(CLMObject page, string html, bool php)
+		{
+			if (!page.B("IsPassword")) yield break;
+			string error = page.S("PageError");
+			if (error != "") error = LinkHref(new CLMBranch { m_kernel = this, LinkTo = error });
+			string key = "lmpass_" + Path.GetFileNameWithoutExtension(html), time = page.I("TimeSession", 600).ToString(CultureInfo.InvariantCulture);
+			string login = Js(page.S("Login")), password = Js(page.S("Password"));
+			if (!php)
+			{
+				yield return "<script>(function () {";
+				yield return "  var k = '" + key + "', t = sessionStorage.getItem(k), now = Date.now();";
+				yield return "  if (!t || now - t > " + time + " * 1000) {";
+				yield return "    if (prompt('Login', '') !== '" + login + "' || prompt('Password', '') !== '" + password + "') { sessionStorage.removeItem(k); location.replace('" + (error == "" ? "about:blank" : Js(error)) + "'); return; }";
+				yield return "  }";
+				yield return "  sessionStorage.setItem(k, now);";
+				yield return "})();</script>";
+				yield break;
+			}
+			yield return "<?php";
+			yield return "session_start();";
+			yield return "$lmkey = '" + key + "';";
+			yield return "if (isset($_POST['lmlogin'])) {";
+			yield return "  if ($_POST['lmlogin'] === '" + login + "' && $_POST['lmpassword'] === '" + password + "') $_SESSION[$lmkey] = time();";
+			yield return error == "" ? "  else unset($_SESSION[$lmkey]);" : "  else { header('Location: " + Js(error) + "'); exit; }";
+			yield return "}";
+			yield return "if (!isset($_SESSION[$lmkey]) || time() - $_SESSION[$lmkey] > " + time + ") {";
+			yield return "  unset($_SESSION[$lmkey]);";
+			yield return "?><!DOCTYPE html><html><head><meta charset='utf-8'><title>" + WebUtility.HtmlEncode(page.S("CaptionTitle")) + "</title></head><body><form method='post'>";
+			yield return "<p><label>Login <input name='lmlogin'></label></p><p><label>Password <input type='password' name='lmpassword'></label></p><p><input type='submit' value='OK'></p></form></body></html>";
+			yield return "<?php exit; }";
+			yield return "$_SESSION[$lmkey] = time();";
+			yield return "?>";
 		}
 
 		/// <summary>The markup of the children of parent: each object's opening part, its children, its closing part.</summary>

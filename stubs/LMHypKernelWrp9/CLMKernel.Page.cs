@@ -13,7 +13,7 @@ namespace LMHypKernelWrp9
 {
 	public partial class CLMKernel
 	{
-		/// <summary>Version written in new pages; GetCurPageVersion gives the loaded page's.</summary>
+		/// <summary>Version written in the pages (VERSION line of the PAGE block); GetCurPageVersion gives the page's being read.</summary>
 		internal const string EngineVersion = "9.0.0.30";
 
 		#region folders and paths
@@ -168,13 +168,22 @@ namespace LMHypKernelWrp9
 			if (string.IsNullOrEmpty(m_scnPath) && m_pageFilename != "")
 				ScnPath = m_pageFilename.Substring(0, m_pageFilename.Length - NameOf(m_pageFilename).Length);
 			if (File.Exists(m_pageFilename)) ReadPageFile(m_pageFilename);
+			// Read, the objects hold the page as this engine keeps it (what their Save writes and undo reads back).
+			m_pageVersion = VersionStringToDouble(EngineVersion);
 			PageObject.SetProp("Filename", m_pageFilename);
 			m_modified = false;
 			m_paletteModified = false;
 			PlaceFloatingBoxs();
+			ActivateObjects(Objects);
 			InvalidateWindow();
 			RaiseEventSelectionChanged();
 			RaiseEventPageChanged();
+		}
+
+		/// <summary>The page shows these plug-in objects: each OBJ's OnActivated (its preview, its editor's browser...).</summary>
+		internal static void ActivateObjects(IEnumerable<CLMObject> objects)
+		{
+			foreach (var o in objects.Where(o => o.ManagedObject != null).ToList()) Plugin(o, "OnActivated");
 		}
 
 		public void ReLoadPage() { LoadFile(m_pageFilename); }
@@ -229,7 +238,10 @@ namespace LMHypKernelWrp9
 
 		#region page file
 		// The page file: blocks opened by "NAME {" and closed by "}", one value a line, UTF-8, CRLF.
-		//   PAGE {        TT:<title>, WEBEXT:<web extension>, then the page's fields "Name:value"
+		//   PAGE {        TT:<title>, WEBEXT:<web extension>, VERSION:<engine version that wrote it>
+		//                 (a page without one was written by this engine before it wrote the line:
+		//                 its objects saved everything, as in the engine's version), then the page's
+		//                 fields "Name:value"
 		//   MASKCOLOR {   the palette file (".\x.LMPAL" or NULL), then "name opacity r g b" per colour
 		//   SCRIPT {      the page's script on one line
 		//   OBJECT {      an object's fields "Name:value" (a list: "Name[]:n" and n lines), its links
@@ -378,6 +390,7 @@ namespace LMHypKernelWrp9
 				string title = page.S("CaptionTitle");
 				fio.WriteString("TT:" + (title == "" ? "NULL" : Esc(title)));
 				fio.WriteString("WEBEXT:" + page.S("WebExtension", ".html"));
+				fio.WriteString("VERSION:" + EngineVersion);
 				WriteFields(fio, page);
 				fio.WriteString("}");
 				WritePaletteBlock(fio);
@@ -435,6 +448,7 @@ namespace LMHypKernelWrp9
 			{
 				if (page && line.StartsWith("TT:")) o.SetProp("CaptionTitle", line == "TT:NULL" ? "" : Unesc(line.Substring(3)));
 				else if (page && line.StartsWith("WEBEXT:")) o.SetProp("WebExtension", line.Substring(7));
+				else if (page && line.StartsWith("VERSION:")) m_pageVersion = VersionStringToDouble(line.Substring(8));
 				else if (line == "BRANCH {") o.m_branches.Add(ReadBranch(fio, o));
 				else if (IsTag(line)) SkipBlock(fio);
 				else ReadField(fio, line, o);
@@ -569,25 +583,35 @@ namespace LMHypKernelWrp9
 		#endregion
 
 		#region lists of the engine
-		/// <summary>The gadgets a link can call (ids and names).</summary>
+		/// <summary>
+		/// The gadgets a link can call ("GADGET : id", run by LMGadget in lmpres.js): ids and names.
+		/// The link dialogs show the first nine by their place in the list (the fourth, closing the
+		/// window, is not offered).
+		/// </summary>
 		public void GetListGadget(ref int[] ids, ref string[] names)
 		{
-			// TODO behaviour: the engine's gadget list (FormGadget expects its fixed order).
-			ids = new int[0]; names = new string[0];
+			names = new[] { "Previous page", "Next page", "Print the page", "Close the window", "Reload the page",
+				"Top of the page", "Send the page by e-mail", "Full screen", "Bottom of the page" };
+			ids = Enumerable.Range(1, names.Length).ToArray();
 		}
 
-		/// <summary>The border frames an object can have: file names, shown names, folders, extensions.</summary>
+		/// <summary>
+		/// The border frames an object can have: file names, shown names, folders, extensions. No frame
+		/// library ships, so there is only the first entry, "no frame" (the object's BorderFrame "").
+		/// </summary>
 		public void GetListBorderFrames(ref string[] physNames, ref string[] logicNames, ref string[] paths, ref string[] extensions)
 		{
-			// TODO behaviour: the frames of the library folder beside the program.
-			physNames = new string[0]; logicNames = new string[0]; paths = new string[0]; extensions = new string[0];
+			physNames = new[] { "" }; logicNames = new[] { "None" }; paths = new[] { "" }; extensions = new[] { "" };
 		}
 
-		/// <summary>The appearance effects (ids and names).</summary>
+		/// <summary>
+		/// The appearance effects (ids and names), played by LMDiv in lmpres.js after the object's
+		/// appearance delay. The first, 0, is none.
+		/// </summary>
 		public void GetListEffectApp(ref int[] ids, ref string[] names)
 		{
-			// TODO behaviour: the engine's effect list.
-			ids = new int[0]; names = new string[0];
+			ids = new[] { 0, 16, 17, 18, 19 };
+			names = new[] { "None", "Fade in", "Slide in from the left", "Slide in from the top", "Zoom in" };
 		}
 		#endregion
 

@@ -61,6 +61,7 @@ namespace LMHypKernelWrp9
 		{
 			if (m_view == null) return;
 			foreach (var o in Objects) o.EndEdit();
+			DropObjectWindows();
 			m_view.Paint -= OnViewPaint;
 			m_view.MouseDown -= OnViewMouseDown;
 			m_view.MouseMove -= OnViewMouseMove;
@@ -76,6 +77,64 @@ namespace LMHypKernelWrp9
 		private Point ViewOffset => m_view is ScrollableControl sc && sc.AutoScroll ? sc.AutoScrollPosition : Point.Empty;
 		private Point ViewToPage(Point p) { var o = ViewOffset; return new Point(p.X - o.X, p.Y - o.Y); }
 		internal Rectangle PageToView(Rectangle r) { var o = ViewOffset; r.Offset(o.X, o.Y); return r; }
+		#endregion
+
+		#region object windows
+		/// <summary>
+		/// The objects' own windows: children of the view at the objects' boxes, made when a plug-in
+		/// asks for its object's window (CLMObject.hwnd) to put a control of its own in it (024's
+		/// browser). A window shows only while it holds controls; the mouse on them acts on the page.
+		/// </summary>
+		private readonly Dictionary<CLMObject, Control> m_objectWindows = new Dictionary<CLMObject, Control>();
+
+		/// <summary>Handle of the object's window; the host's when the kernel has no view (or for the page).</summary>
+		internal int ObjectWindowHandle(CLMObject o)
+		{
+			if (m_view == null || o.IsRoot) return HostHandle;
+			if (!m_objectWindows.TryGetValue(o, out var win))
+			{
+				win = new Control { Visible = false };
+				win.ControlAdded += (s, e) => { ForwardMouse(e.Control); PlaceObjectWindows(); };
+				win.ControlRemoved += (s, e) => PlaceObjectWindows();
+				m_view.Controls.Add(win);
+				m_objectWindows[o] = win;
+				PlaceObjectWindows();
+			}
+			return win.Handle.ToInt32();
+		}
+
+		/// <summary>Puts each object's window on the object's box in the view (hidden while empty, or when the object is not shown).</summary>
+		internal void PlaceObjectWindows()
+		{
+			foreach (var kv in m_objectWindows)
+			{
+				var r = PageToView(BoxOf(kv.Key));
+				if (kv.Value.Bounds != r) kv.Value.Bounds = r;
+				bool show = kv.Value.Controls.Count > 0 && Objects.Contains(kv.Key) && IsShown(kv.Key);
+				if (kv.Value.Visible != show) kv.Value.Visible = show;
+			}
+		}
+
+		/// <summary>The page's objects are gone (another page, the view let go): so are their windows.</summary>
+		internal void DropObjectWindows()
+		{
+			foreach (var win in m_objectWindows.Values.ToList()) win.Dispose();
+			m_objectWindows.Clear();
+		}
+
+		/// <summary>The mouse on a control in an object's window acts on the page as it would on the view.</summary>
+		private void ForwardMouse(Control c)
+		{
+			MouseEventArgs InView(MouseEventArgs e)
+			{
+				var p = m_view.PointToClient(c.PointToScreen(e.Location));
+				return new MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta);
+			}
+			c.MouseDown += (s, e) => { if (m_view != null) OnViewMouseDown(m_view, InView(e)); };
+			c.MouseMove += (s, e) => { if (m_view != null) OnViewMouseMove(m_view, InView(e)); };
+			c.MouseUp += (s, e) => { if (m_view != null) OnViewMouseUp(m_view, InView(e)); };
+			c.MouseDoubleClick += (s, e) => { if (m_view != null) OnViewMouseDoubleClick(m_view, InView(e)); };
+		}
 		#endregion
 
 		#region painting
@@ -134,6 +193,7 @@ namespace LMHypKernelWrp9
 		{
 			try
 			{
+				PlaceObjectWindows();
 				var o = ViewOffset;
 				e.Graphics.TranslateTransform(o.X, o.Y);
 				PaintPage(e.Graphics, true);
@@ -328,14 +388,17 @@ namespace LMHypKernelWrp9
 				.Select(m => m.objectname).ToList();
 		}
 
-		/// <summary>Selects the objects named (the page is never selected), telling the OBJs and the program.</summary>
+		/// <summary>
+		/// Selects the objects named, telling the OBJs and the program. The page can be selected (the
+		/// program shows its properties so); the editing commands leave it out (SelectedObjects).
+		/// </summary>
 		internal void ApplySelection(IEnumerable<string> names)
 		{
 			var now = new List<string>();
 			foreach (var n in names ?? new string[0])
 			{
 				var o = FindObject(n);
-				if (o != null && !o.IsRoot && !now.Contains(o.objectname, StringComparer.OrdinalIgnoreCase)) now.Add(o.objectname);
+				if (o != null && !now.Contains(o.objectname, StringComparer.OrdinalIgnoreCase)) now.Add(o.objectname);
 			}
 			var before = m_selection.ToList();
 			foreach (var n in before)
@@ -599,7 +662,7 @@ namespace LMHypKernelWrp9
 				case Keys.Up: return MoveSelectionBy(0, -sy);
 				case Keys.Down: return MoveSelectionBy(0, sy);
 				case Keys.Delete:
-					if (m_selection.Count == 0) return false;
+					if (!SelectedObjects.Any()) return false;
 					DeleteSelectObjets();
 					RaiseEventObjectMoved(true);
 					return true;

@@ -324,6 +324,7 @@ namespace LMHypKernelWrp9
 		internal void NewPage()
 		{
 			CancelEditing();
+			DropObjectWindows();
 			foreach (var o in Objects) (o.ManagedObject as IDisposable)?.Dispose();
 			Objects.Clear();
 			m_selection.Clear();
@@ -425,7 +426,8 @@ namespace LMHypKernelWrp9
 			SetListNameSelect(Objects.Where(o => !o.IsRoot && o.IsEditVisible && !o.IsLock).Select(o => o.objectname).ToArray());
 		}
 
-		internal IEnumerable<CLMObject> SelectedObjects => m_selection.Select(FindObject).Where(o => o != null).ToList();
+		/// <summary>The selected objects the editing commands act on (the page, when selected, is not one).</summary>
+		internal IEnumerable<CLMObject> SelectedObjects => m_selection.Select(FindObject).Where(o => o != null && !o.IsRoot).ToList();
 
 		/// <summary>Box around the selected objects (page coordinates).</summary>
 		public void GetExtentSelection(ref int left, ref int top, ref int right, ref int bottom)

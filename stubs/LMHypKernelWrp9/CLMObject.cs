@@ -116,7 +116,8 @@ namespace LMHypKernelWrp9
 		public bool isGroup => string.Equals(dllname, "LMGRP.DLL", StringComparison.OrdinalIgnoreCase);
 		public bool IsRoot => m_kernel != null && ReferenceEquals(m_kernel.PageObject, this);
 		public string Info { get => S("Info"); internal set => SetProp("Info", value); }
-		public int hwnd => m_kernel?.HostHandle ?? 0;
+		/// <summary>The object's own window on the page view (see CLMKernel.ObjectWindowHandle).</summary>
+		public int hwnd => m_kernel?.ObjectWindowHandle(this) ?? 0;
 
 		public CLMObject GetParentObject() => m_kernel?.FindObject(ParentName);
 		public int ChildCount() => m_kernel?.ChildrenOf(objectname).Count ?? 0;

@@ -37,7 +37,8 @@ namespace LMUtilCOM9
 			if (GetFileLocation(file) != GFL_RELATIVE || string.IsNullOrEmpty(basePath)) return file;
 			string f = file.StartsWith(".\\") || file.StartsWith("./") ? file.Substring(2) : file;
 			string b = basePath.EndsWith("\\") || basePath.EndsWith("/") ? basePath : basePath + Path.DirectorySeparatorChar;
-			return b + f;
+			// The system's separators: Image.FromFile (GDI+) takes the path as it is.
+			return (b + f).Replace('\\', Path.DirectorySeparatorChar);
 		}
 
 		/// <summary>

@@ -58,13 +58,7 @@ Public Class ImageTests
         Dim kernel As CLMKernel = Nothing
         Dim img As OBJImg = AddImage(0, kernel)
         ' The default size of a new image (the engine asks it of an element with no size yet).
-        Dim w, h As Integer
-        img.m_objectwrp.w = 0
-        img.m_objectwrp.h = 0
-        img.GetDefaultWH(w, h)
-        Assert.AreEqual({240, 180}, {w, h})
-        img.m_objectwrp.w = w
-        img.m_objectwrp.h = h
+        Assert.AreEqual({240, 180}, {img.m_objectwrp.w, img.m_objectwrp.h})
 
         kernel.PushUndoModifyObject(img.m_objectwrp, False)
         img.Filename = Picture("pic.png", 400, 200)

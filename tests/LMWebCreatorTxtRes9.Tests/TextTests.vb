@@ -50,23 +50,30 @@ Public Class TextTests
         Dim k As CLMKernel = Open()
         Dim name As String = k.AddObjectNoDlgDim0("LMTXT")
         Text(k, name).Text = "Visit our shop"
-        Dim asked As Boolean = False, shown As Boolean = False
+        Dim asked As Boolean = False, typed As Boolean = False, shown As Boolean = False, ticks As Integer = 0
         Dim driver As New Timer With {.Interval = 100}
         AddHandler driver.Tick,
             Sub()
                 Dim dlg As FormTxtBranch = Application.OpenForms.OfType(Of FormTxtBranch)().FirstOrDefault()
                 Dim input As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot dlg AndAlso f.AcceptButton IsNot Nothing AndAlso f.Controls.OfType(Of TextBox)().Any())
-                If input IsNot Nothing Then
+                ticks += 1
+                If ticks > 100 Then
+                    ' A dialog that does not go as expected is closed so the test ends.
+                    driver.Stop()
+                    If input IsNot Nothing Then input.Close()
+                    If dlg IsNot Nothing Then dlg.Close()
+                ElseIf input IsNot Nothing Then
                     input.Controls.OfType(Of TextBox)().First().Text = "www.example.org/shop"
                     input.AcceptButton.PerformClick()
+                    typed = True
                 ElseIf dlg IsNot Nothing AndAlso Not asked Then
                     asked = True
                     ' Under Xvfb with no window manager Mono raises no Activated; the dialog gets the
                     ' activation a window manager gives it, which fills its tabs.
                     GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {EventArgs.Empty})
                     shown = dlg.Controls.Find("txtLink", True).Length = 1
-                    Click(dlg, "butURL")
-                ElseIf dlg IsNot Nothing Then
+                    dlg.BeginInvoke(New Action(Sub() Click(dlg, "butURL")))
+                ElseIf dlg IsNot Nothing AndAlso typed Then
                     driver.Stop()
                     Click(dlg, "ButOk")
                 End If

@@ -40,7 +40,6 @@ Public Class ButtonTests
         Dim k As CLMKernel = NewKernel()
         Dim b As OBJjQButton = Button(k, k.AddObjectNoDlgDim0("LMjQButton"))
         Dim id As String = b.ObjectName
-        b.OnActivated()
         Using page As New TabPage()
             b.ShowTabElement(page)
             Dim tab As Control = page.Controls(0)
