@@ -432,7 +432,11 @@ Public Class UCExplorerBrowser
         Dim hImgSmall As IntPtr     'the handle to the SystemImageList
         Dim shfi As New SHFILEINFO()
         Dim pidlDesktop As Integer
+        Dim largeIcon As Icon = Nothing
 
+        ' The native calls sit in the Try: where kernel32/shell32/user32/ole32 are missing (Mono),
+        ' the x.ico fallback below is taken.
+        Try
         ' Set the LastError to 0 before and after the call.
         ' See the SDK documentation for more information
         SetLastError(0)
@@ -447,18 +451,9 @@ Public Class UCExplorerBrowser
         hImgSmall = SHGetFileInfo(pidlDesktop, 0, shfi, CType(System.Runtime.InteropServices.Marshal.SizeOf(shfi), Integer), SHGFI_PIDL Or SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_DISPLAYNAME)
 
         displayName = shfi.szDisplayName
-        Dim largeIcon As Icon = Nothing
 
-        Try
             largeIcon = Icon.FromHandle(shfi.hIcon)
             imgSmallIcons.Images.Add(largeIcon)
-        Catch
-            Dim dli As System.IO.FileInfo = New System.IO.FileInfo(System.Windows.Forms.Application.ExecutablePath)
-            largeIcon = New Icon(dli.DirectoryName & "\x.ico")
-            displayName = "???"
-
-            imgSmallIcons.Images.Add(largeIcon)
-        End Try
 
         'destroy the handle created
         DestroyIcon(shfi.hIcon)
@@ -466,6 +461,13 @@ Public Class UCExplorerBrowser
         ' The pidl returned by SHGetSpecialFolderLocation is released here once the icon and name
         ' have been read.
         CoTaskMemFree(pidlDesktop)
+        Catch
+            Dim dli As System.IO.FileInfo = New System.IO.FileInfo(System.Windows.Forms.Application.ExecutablePath)
+            largeIcon = New Icon(dli.DirectoryName & "\x.ico")
+            displayName = "???"
+
+            imgSmallIcons.Images.Add(largeIcon)
+        End Try
         Return imgSmallIcons.Images.Count - 1
     End Function
 
@@ -481,8 +483,6 @@ Public Class UCExplorerBrowser
 
         Try
             hImgSmall = SHGetFileInfo(item, 0, shfi, Marshal.SizeOf(shfi), SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_DISPLAYNAME)
-        Catch
-        End Try
 
         displayName = shfi.szDisplayName
         Dim largeIcon As Icon = Icon.FromHandle(shfi.hIcon)
@@ -490,6 +490,12 @@ Public Class UCExplorerBrowser
 
         'destroy the handle created
         DestroyIcon(shfi.hIcon)
+        Catch
+            ' No shell32/user32 (Mono): the item's own name and x.ico, as GetBitmapFromCLSID does.
+            displayName = IO.Path.GetFileName(item)
+            If displayName = "" Then displayName = item
+            imgSmallIcons.Images.Add(New Icon(IO.Path.GetDirectoryName(Application.ExecutablePath) & "\x.ico"))
+        End Try
 
         Return imgSmallIcons.Images.Count - 1
     End Function
@@ -589,10 +595,11 @@ Public Class UCExplorerBrowser
             regKey1 = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", False)
             filePath = CStr(regKey1.GetValue("Common Desktop") + "\")
         Catch
-            MsgBox("TODO")
+            ' No common desktop (no such key, e.g. under Mono): no folders to add.
+            filePath = ""
         End Try
 
-        fname = FileSystem.Dir(filePath & "*.*", FileAttribute.Directory)
+        If (filePath <> "") Then fname = FileSystem.Dir(filePath & "*.*", FileAttribute.Directory) Else fname = ""
 
         While (fname <> "")
             Try

@@ -9,6 +9,7 @@ Public Class FormActivation2
     Private m_start As Integer = 0
     Private m_demoReg As Boolean = False
 
+    Private Declare Function GetTickCount Lib "Kernel32" () As Integer
 
     Public Sub New(ByVal lic As LMHypAppWRP9.CLMLicence, ByRef kern As LMHypKernelWrp9.CLMKernel)
         MyBase.New()

@@ -118,6 +118,7 @@ Partial Class UCObjectTree
         Me.PictureBoxTree.BackColor = System.Drawing.Color.White
         Me.PictureBoxTree.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.PictureBoxTree.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawVariable
+        Me.PictureBoxTree.IntegralHeight = False ' Windows ignores it for OwnerDrawVariable; Mono does not
         Me.PictureBoxTree.FormattingEnabled = True
         resources.ApplyResources(Me.PictureBoxTree, "PictureBoxTree")
         Me.PictureBoxTree.Name = "PictureBoxTree"

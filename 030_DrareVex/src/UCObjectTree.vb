@@ -328,10 +328,12 @@ Public Class UCObjectTree
                     RecalcWH(subnode)
                 Next
                 ' The list box is sized to at least the panel width so rows fill the visible area.
+                ' It stays at least 1 high: under Mono, a scrolling panel whose content is 0 high
+                ' throws on every layout once it has been laid out very small.
                 If Me.Panel2.Width < Me.m_w Then
-                    Me.PictureBoxTree.Size = New Size(m_w, m_h)
+                    Me.PictureBoxTree.Size = New Size(m_w, Math.Max(m_h, 1))
                 Else
-                    Me.PictureBoxTree.Size = New Size(Me.Panel2.Width, m_h)
+                    Me.PictureBoxTree.Size = New Size(Me.Panel2.Width, Math.Max(m_h, 1))
 
                 End If
                 Me.PictureBoxTree.Invalidate()

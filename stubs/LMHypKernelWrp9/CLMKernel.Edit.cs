@@ -29,7 +29,8 @@ namespace LMHypKernelWrp9
 		/// Creates an object of the type (no dialog, default size) on the page: the engine's own types
 		/// (LMTXT, LMGRP...) or a plug-in type, whose OBJ class is created and initialised with the
 		/// object, gives its default size (GetDefaultWH, from 0 x 0; a full-width object without a
-		/// width takes its parent's) and is activated. Places, selects it and returns its name.
+		/// width takes its parent's) and is activated. Places it (a header or footer docked), selects
+		/// it and returns its name.
 		/// </summary>
 		public string AddObjectNoDlgDim0(string typeName)
 		{
@@ -56,7 +57,7 @@ namespace LMHypKernelWrp9
 			if (w <= 0 && obj.IsFullWidth != 0) w = parent.w - parent.padding_left - parent.padding_right - obj.margin_left - obj.margin_right;
 			GetDefaultPosition(ref x, ref y, ref w, ref h);
 			obj.x = x; obj.y = y; obj.w = w; obj.h = h;
-			if (obj.floating != 0 || obj.HeaderFooter != 0) PlaceFloatingBoxs();
+			if (obj.HeaderFooter != 0) PlaceFloatingBoxs();
 			SetModified();
 			ApplySelection(new[] { obj.objectname });
 			ActivateObjects(new[] { obj });

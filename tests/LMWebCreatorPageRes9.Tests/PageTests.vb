@@ -148,6 +148,9 @@ Public Class PageTests
     End Sub
 
     ' Runs answer on the dialog of type T once it shows (the dialog's modal loop runs the timer).
+    ' FormPassword loads the page when activated; the window manager's focus may come after the
+    ' timer (or never, with no window manager), so the shown dialog is activated here first (a
+    ' later Activated does nothing).
     Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
         Dim tm As New Timer()
         tm.Interval = 50
@@ -155,6 +158,7 @@ Public Class PageTests
                                 For Each f As Form In Application.OpenForms
                                     If TypeOf f Is T AndAlso f.Visible Then
                                         tm.Stop()
+                                        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                                         answer(DirectCast(f, T))
                                         Exit For
                                     End If

@@ -1,0 +1,142 @@
+Imports System.Reflection
+Imports LMHypAppWRP9
+
+''' <summary>
+''' The program's start: a user's start stops at the licence gate; behind it (licensed by the
+''' test's own call) the main window opens a project in the page editor.
+''' </summary>
+<TestFixture>
+Public Class StartTests
+    Private ReadOnly m_bin As String = Path.GetDirectoryName(GetType(StartTests).Assembly.Location)
+
+    Private Shared Function NewFolder(ByVal name As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), name & "-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    ' The user's start, as the README runs it, with a home of its own (no preferences): splash,
+    ' then the activation dialog (the licence stand-in refuses); closing that dialog ends it.
+    <Test>
+    Public Sub UsersStartEndsAtTheActivationDialog()
+        Dim home As String = NewFolder("drarevex-home")
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(m_bin, "DrareVex.exe") & """")
+        psi.UseShellExecute = False
+        psi.EnvironmentVariables("HOME") = home
+        psi.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using p As Process = Process.Start(psi)
+            Try
+                Dim dialog As IntPtr = X11.WaitForWindow("Activation", 90)
+                Assert.AreNotEqual(IntPtr.Zero, dialog, "no activation dialog")
+                StringAssert.Contains("Splash shown", File.ReadAllText(Path.Combine(home, ".config", "DALSATIX", "DrareVex.exe", "WC6INIT.LOG")))
+                Assert.AreEqual(IntPtr.Zero, X11.WaitForWindow("Unhandled exception", 0))
+                X11.Close(dialog)
+                Assert.IsTrue(p.WaitForExit(30000), "the program did not end")
+                Assert.AreEqual(0, p.ExitCode)
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        End Using
+    End Sub
+
+    ' Behind the gate: the main window opens with its ribbon and the docked object tree and
+    ' element panel; a project made by the test opens in the page editor; a page is added, a
+    ' header is added from the ribbon, and the ribbon's Save writes it into the page's HTML.
+    <Test>
+    Public Sub BehindTheGateAProjectOpensAndAPageWithAnObjectIsSaved()
+        Dim work As String = NewFolder("drarevex-app")
+        Dim oldConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Dim errors As New List(Of String)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, ev) errors.Add(ev.Exception.ToString())
+        ' The program's own preferences go to the test's folder.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(work, "config"))
+        AddHandler Application.ThreadException, onError
+        CLMLicence.SetLicensedForTest(True)
+        Try
+            ' As after an earlier session: the tutorials window (it has no close button) turned
+            ' off, and the window's size kept.
+            Dim regBase As String = New Resources.ResourceManager("DrareVex.mobilecreator", GetType(DrareVex.FormApp).Assembly).GetString("RES_APPREGBASEKEY")
+            Dim pref As New CLMPreference()
+            pref.Load(regBase)
+            pref.SaveSetting("DontShowMCTutorialsOnStartup", "True")
+            pref.SetApplicationBound(0, 0, 0, 1200, 900, 1.0)
+            ' The project: a copy of the program's new-project template, named the way the
+            ' program names the projects it makes (folder\name).
+            Dim site As String = Path.Combine(work, "site")
+            Directory.CreateDirectory(site)
+            For Each f As String In Directory.GetFiles(Path.Combine(m_bin, "Lib", "Materials", "Projects"))
+                File.Copy(f, Path.Combine(site, Path.GetFileName(f)))
+            Next
+
+            Using app As DrareVex.FormApp = MainForm()
+                app.Show()
+                PumpUntil(Function() app.m_FormBarListElements IsNot Nothing AndAlso app.m_FormBarListElements.Visible, 60)
+                Assert.IsTrue(Find(Of Elegant.Ui.Ribbon)(app, "ribFormApp").Visible, "ribbon")
+                Assert.IsTrue(app.Contains(app.m_FormBarListElements), "docked panel")
+                Assert.IsTrue(Find(Of Control)(app.m_FormBarListElements, "UcObjectTree1").Visible, "object tree")
+                Assert.IsTrue(app.m_UcElement.Visible AndAlso app.m_FormBarListElements.Contains(app.m_UcElement), "element panel")
+
+                app.OpenDocument(site & "\Project.lmc", False)
+                Dim doc As DrareVex.FormDocument = TryCast(app.ActiveMdiChild, DrareVex.FormDocument)
+                Assert.IsNotNull(doc, "page editor")
+                PumpUntil(Function() False, 2) : Process.Start("import", "-window root /tmp/t11/s2.png").WaitForExit()
+
+                WhenShown(Of RalreRel.FormSelectPageMC)(Sub(f)
+                                                             ' The dialog fills its page styles once it is activated.
+                                                             PumpUntil(Function() Find(Of ListView)(f, "ListViewStyleV1").Items.Count > 0, 20)
+                                                             Find(Of TextBox)(f, "TextPageName").Text = "second"
+                                                             Find(Of Button)(f, "ButFinish").PerformClick()
+                                                         End Sub)
+                Find(Of Elegant.Ui.Button)(app, "ribObjPage").PerformClick()
+                Assert.IsTrue(File.Exists(Path.Combine(site, "second.pag")), "page file")
+
+                Find(Of Elegant.Ui.Button)(app, "ribObjHeader").PerformClick()
+                Find(Of Elegant.Ui.Button)(app, "ribFileSave2").PerformClick()
+                Dim html As String = Directory.GetFiles(site, "second.htm*", SearchOption.AllDirectories).FirstOrDefault()
+                Assert.IsNotNull(html, "page HTML")
+                StringAssert.Contains("data-role=""header""", File.ReadAllText(html))
+                Assert.IsEmpty(errors)
+            End Using
+        Finally
+            CLMLicence.SetLicensedForTest(False)
+            RemoveHandler Application.ThreadException, onError
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig)
+        End Try
+    End Sub
+
+    ''' <summary>The main window as the application framework makes it: My.Forms.FormApp.</summary>
+    Private Shared Function MainForm() As DrareVex.FormApp
+        Dim forms As Object = GetType(DrareVex.FormApp).Assembly.GetType("DrareVex.My.MyProject") _
+            .GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return DirectCast(forms.GetType().GetProperty("FormApp").GetValue(forms), DrareVex.FormApp)
+    End Function
+
+    Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer)
+        Dim deadline As Date = Now.AddSeconds(seconds)
+        While Not done() AndAlso Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Runs answer on the dialog of type T once it shows (the code's modal loop runs the timer).</summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        Dim tm As New Timer()
+        tm.Interval = 50
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If TypeOf f Is T AndAlso f.Visible Then
+                                        tm.Stop()
+                                        answer(DirectCast(f, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return DirectCast(parent.Controls.Find(name, True)(0), T)
+    End Function
+End Class
