@@ -14,14 +14,23 @@ Public Class SoundTests
         Directory.Delete(m_dir, True)
     End Sub
 
-    ' A sound added to the page as the ribbon's Sound button does.
+    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
+    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
+        Dim k As New CLMKernel()
+        k.Initialise(Nothing, "ZalteNoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
+        k.ScnPath = m_dir
+        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
+        Return k
+    End Function
+
+    ' A sound added to the page as the ribbon's Sound button and 030's file drop do.
     Private Function AddSound(ByRef k As CLMKernel, Optional ByVal mobile As Boolean = False) As OBJSnd
-        If k Is Nothing Then
-            k = New CLMKernel()
-            k.Initialise(Nothing, "ZalteNoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-            k.ScnPath = m_dir
-        End If
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("ZALTENO")), OBJSnd)
+        If k Is Nothing Then k = NewKernel(mobile)
+        Return Sound(k, k.AddObjectNoDlgDim0("ZALTENO"))
+    End Function
+
+    Private Function Sound(ByVal k As CLMKernel, ByVal name As String) As OBJSnd
+        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJSnd)
     End Function
 
     ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
@@ -40,43 +49,44 @@ Public Class SoundTests
         If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = value Else CType(c, CheckBox).Checked = value
     End Sub
 
+    ' A clip set to HTML5 audio, loop on, no autostart in its tab: drawn, the page saved and loaded
+    ' back into a new kernel, and the page's HTML and script hold the audio player with those settings.
     <Test>
     Public Sub SoundSetInItsTabIsSavedReloadedDrawnAndExported()
         Dim k As CLMKernel = Nothing
         Dim snd As OBJSnd = AddSound(k)
+        Dim id As String = snd.ObjectName
         Dim clip As String = Path.Combine(m_dir, "clip.mp3")
         IO.File.WriteAllText(clip, "x")
         snd.m_filename = clip
-        Dim page As New TabPage()
-        snd.ShowTabElement(page)
-        Dim tab As Control = page.Controls(0)
-        Check(tab, "RadioHTML5Video", True)
-        Check(tab, "chkLoop", True)
-        Check(tab, "chkAutoStart", False)
+        Using page As New TabPage()
+            snd.ShowTabElement(page)
+            Dim tab As Control = page.Controls(0)
+            Check(tab, "RadioHTML5Video", True)
+            Check(tab, "chkLoop", True)
+            Check(tab, "chkAutoStart", False)
+        End Using
         Assert.AreEqual(OBJSnd.TechoHTML5Audio, snd.m_technologieflag)
+        Using bmp As New Bitmap(300, 32), g As Graphics = Graphics.FromImage(bmp)
+            snd.Draw(g, 0, 0, 300, 32)
+            Assert.AreEqual(255, bmp.GetPixel(150, 16).A)
+        End Using
+        k.SaveClick()
 
-        OnFile("page.txt", True, Sub(f) snd.Save(f))
-        Dim again As OBJSnd = AddSound(k)
-        OnFile("page.txt", False, Sub(f) Assert.IsTrue(again.Load(f)))
+        Dim k2 As CLMKernel = NewKernel(False)
+        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
+        Dim again As OBJSnd = Sound(k2, id)
         Assert.AreEqual(clip, again.m_filename)
         Assert.AreEqual({True, False, True, True}, {again.m_loop, again.m_autostart, again.m_controlbar, again.m_contextmenu})
         Assert.AreEqual(OBJSnd.TechoHTML5Audio, again.m_technologieflag)
 
-        Using bmp As New Bitmap(300, 32), g As Graphics = Graphics.FromImage(bmp)
-            again.Draw(g, 0, 0, 300, 32)
-            Assert.AreEqual(255, bmp.GetPixel(150, 16).A)
-        End Using
-
-        Dim tabi As Integer
-        Dim id As String = again.ObjectName
-        Dim html As String() = OnFile("page.html", True, Sub(f) again.ExportHTMLLayoutObjectPre(f, "", "", "", id, tabi))
-        Assert.AreEqual("<div id='" & id & "'>", html(0))
-        Assert.AreEqual("  <audio ID='" & id & "Inner' width='300' height='32' loop='true' controls='true' >", html(1))
-        Assert.That(html(2), Does.Match("^    <source src='[^'\\]*clip.mp3' type='audio/mpeg' />$"))
-        Assert.AreEqual({"  </audio>", "</div>"}, html.Skip(3).ToArray())
-        Dim js As String() = OnFile("page.js", True, Sub(f) again.ExportToDHTML(f, id, "'" & id & "'"))
-        Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound('" & id & "',false,'HTML5Video');",
-                         "$(""#" & id & "Inner"").bind('ended', function(){this.play();});"}, js)
+        Dim html As String() = IO.File.ReadAllLines(Path.Combine(m_dir, "index.html"))
+        Dim i As Integer = Array.IndexOf(html, "<div id='" & id & "'>")
+        Assert.AreEqual({"  <audio ID='" & id & "Inner' width='300' height='32' loop='true' controls='true' >",
+                         "    <source src='clip.mp3' type='audio/mpeg' />", "  </audio>", "</div>"}, html.Skip(i + 1).Take(4).ToArray())
+        Dim js As String() = IO.File.ReadAllLines(Path.Combine(m_dir, "index.js"))
+        Assert.That(js, Has.Some.Match("^LMObjects\[objindex\+\+\] = LMVideoSound\(document, '" & id & "', .*,false,'HTML5Video'\);$"))
+        Assert.That(js, Has.Member("$(""#" & id & "Inner"").bind('ended', function(){this.play();});"))
     End Sub
 
     ' Flash player (the default): without a control bar it is written 0 x 0, its options ride in
