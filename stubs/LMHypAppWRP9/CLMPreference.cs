@@ -52,12 +52,24 @@ namespace LMHypAppWRP9
 				System.Drawing.Color.FromArgb(GridColorR & 255, GridColorG & 255, GridColorB & 255));
 		}
 
-		/// <summary>The main window's state, position, size and zoom as last kept (0 when never kept).</summary>
+		/// <summary>
+		/// The main window's state, position, size and rate (the split of the side panel) as last
+		/// kept; never kept: not maximised, 1024 x 768 (at most the screen's working area) centred on
+		/// it, rate 0.5.
+		/// </summary>
 		public void GetApplicationBound(ref long state, ref long left, ref long top, ref long width, ref long height, ref double rate)
 		{
-			state = GetInt("WindowState", 0); left = GetInt("WindowLeft", 0); top = GetInt("WindowTop", 0);
+			var area = System.Windows.Forms.Screen.PrimaryScreen?.WorkingArea ?? new System.Drawing.Rectangle(0, 0, 1024, 768);
+			int dw = Math.Min(1024, area.Width), dh = Math.Min(768, area.Height);
+			state = GetInt("WindowState", 0);
 			width = GetInt("WindowWidth", 0); height = GetInt("WindowHeight", 0);
-			rate = double.TryParse(Get("WindowRate", ""), NumberStyles.Float, CultureInfo.InvariantCulture, out double r) ? r : 1.0;
+			if (width <= 0 || height <= 0)
+			{
+				width = dw; height = dh;
+				left = area.Left + (area.Width - dw) / 2; top = area.Top + (area.Height - dh) / 2;
+			}
+			else { left = GetInt("WindowLeft", 0); top = GetInt("WindowTop", 0); }
+			rate = double.TryParse(Get("WindowRate", ""), NumberStyles.Float, CultureInfo.InvariantCulture, out double r) ? r : 0.5;
 		}
 
 		public void SetApplicationBound(long state, int left, int top, int width, int height, double rate)
@@ -107,6 +119,13 @@ namespace LMHypAppWRP9
 
 		/// <summary>Number of external browsers the pages can be previewed in.</summary>
 		public int GetBrowserCount => GetInt("Browsers\\Count", 0);
+
+		/// <summary>Name and program of the external browser at index (0 .. GetBrowserCount - 1); "" when there is none.</summary>
+		public void GetBrowser(int index, ref string name, ref string path)
+		{
+			string key = "Browsers\\" + index.ToString(CultureInfo.InvariantCulture) + "\\";
+			name = Get(key + "Name", ""); path = Get(key + "Path", "");
+		}
 	}
 
 	public class CLMPreferenceClass : CLMPreference { }

@@ -370,23 +370,40 @@ namespace LMHypKernelWrp9
 		#endregion
 
 		#region layout and refresh
-		/// <summary>An object's fields changed: redraw it, and tell the program.</summary>
+		/// <summary>An object's fields changed: it regenerates its content (ReGenerate) and is redrawn; the program is told.</summary>
 		public void ReflectPropertyChange(string name)
 		{
-			FindObject(name)?.RefreshThumnail();
+			Regenerate(FindObject(name));
 			SetModified();
 			InvalidateWindow();
 			RaiseEventObjectModified();
 		}
 
-		/// <summary>An object's size changed: place the objects again and redraw.</summary>
+		/// <summary>An object's size changed: place the objects again, it regenerates its content at its size, redraw.</summary>
 		public void ReflectSizeChange(string name)
 		{
-			FindObject(name)?.RefreshThumnail();
 			PlaceFloatingBoxs();
+			Regenerate(FindObject(name));
 			SetModified();
 			InvalidateWindow();
 			RaiseEventObjectModified();
+		}
+
+		/// <summary>The objects regenerating now: a plug-in that reports a change from its ReGenerate is not regenerated again.</summary>
+		private readonly HashSet<CLMObject> m_regenerating = new HashSet<CLMObject>();
+
+		/// <summary>An object's ReGenerate (the page's own content only: its objects are not regenerated with it).</summary>
+		private void Regenerate(CLMObject o)
+		{
+			if (o == null) return;
+			if (!m_regenerating.Add(o)) { o.RefreshThumnail(); return; }
+			try
+			{
+				if (o.IsRoot) RegeneratePageBackground(false);
+				else o.ReGenerate();
+			}
+			catch (System.Reflection.TargetInvocationException) { }
+			finally { m_regenerating.Remove(o); o.RefreshThumnail(); }
 		}
 
 		/// <summary>
@@ -424,8 +441,9 @@ namespace LMHypKernelWrp9
 		/// <summary>Lets every plug-in object regenerate its content.</summary>
 		public void RegenerateObjects()
 		{
-			// The page's own ReGenerate regenerates the page, so it is left out here.
-			foreach (var o in Objects.ToList()) if (!o.IsRoot) o.ReGenerate();
+			// The page's own background (its masks) first; the page's ReGenerate comes back here, so it is not called.
+			RegeneratePageBackground(false);
+			foreach (var o in Objects.ToList()) if (!o.IsRoot) Regenerate(o);
 			InvalidateWindow();
 		}
 

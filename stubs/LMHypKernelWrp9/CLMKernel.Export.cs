@@ -3,8 +3,8 @@
 // is a plain HTML5 page; <page>.css holds the page's and the objects' rules, <page>.js the page's
 // script, the objects' script and their start-up (LMPageInit, run when the page has loaded), and
 // lmpres.js (BuildLMPresJS) the few functions those scripts call. Each object writes its own part
-// through its plug-in OBJ's export methods, in z-order; the engine's own objects (text...) get a
-// plain box. With the project's admin area on, the admin page is written too.
+// through its plug-in OBJ's export methods, in z-order; the engine's own objects get a plain box,
+// a text its formatted lines and links. With the project's admin area on, the admin page is written too.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -33,7 +33,11 @@ namespace LMHypKernelWrp9
 				"  if (!o) return null;",
 				"  if (!visible) o.style.visibility = 'hidden';",
 				"  else if (effect || delay) LMAppear(o, effect, delay);",
-				"  for (var e in LMEvents) if (typeof window[id + '_' + e] == 'function') o.addEventListener(LMEvents[e], window[id + '_' + e], false);",
+				"  return LMHook(id);",
+				"}",
+				"function LMHook(id) {",
+				"  var o = document.getElementById(id);",
+				"  if (o) for (var e in LMEvents) if (typeof window[id + '_' + e] == 'function') o.addEventListener(LMEvents[e], window[id + '_' + e], false);",
 				"  return o;",
 				"}",
 				"var LMImage = LMDiv, LMObjWeb = LMDiv, LMGoogleMap = LMDiv, LMVideoSound = LMDiv;",
@@ -166,7 +170,7 @@ namespace LMHypKernelWrp9
 		private static string Js(string s) => (s ?? "").Replace("\\", "\\\\").Replace("'", "\\'");
 
 		/// <summary>
-		/// The head of the page (title, meta tags, Google Analytics) as the page and the project set them.
+		/// The head of the page (title, meta tags, Google Analytics, the page's own head code) as the page and the project set them.
 		/// </summary>
 		private IEnumerable<string> HeadLines(CLMObject page)
 		{
@@ -184,6 +188,7 @@ namespace LMHypKernelWrp9
 				yield return "<script async src='https://www.googletagmanager.com/gtag/js?id=" + ga.Trim() + "'></script>";
 				yield return "<script>window.dataLayer = window.dataLayer || []; function gtag(){dataLayer.push(arguments);} gtag('js', new Date()); gtag('config', '" + Js(ga.Trim()) + "');</script>";
 			}
+			if (page.S("HeadCode") != "") yield return page.S("HeadCode");
 		}
 
 		/// <summary>The CSS and script files of the mobile layout (jquerymobile\include.txt beside the program), copied into the web folder.</summary>
@@ -244,6 +249,11 @@ namespace LMHypKernelWrp9
 				// CSS: the page, then each object's rule (z = its place in the z-order).
 				string bg = CssColor(page.S("BGColor"));
 				string body = "body{margin:0px;padding:0px;" + (bg != "" ? "background-color:" + bg + ";" : "");
+				string bg2 = CssColor(page.S("BGColor2"));
+				int gradient = page.I("GradientStyle");
+				// The page's gradient from BGColor to BGColor2: 1 left to right, 2 top to bottom.
+				if ((gradient == 1 || gradient == 2) && bg != "" && bg2 != "")
+					body += "min-height:100vh;background-image:linear-gradient(" + (gradient == 1 ? "to right" : "to bottom") + "," + bg + "," + bg2 + ");";
 				string bgFile = page.S("BackgroundFile"), bgDest = "";
 				int copy = GetExportName(bgFile, ref bgDest);
 				if (copy == 2) FCopyCheckDate(bgFile, bgDest);
@@ -259,18 +269,23 @@ namespace LMHypKernelWrp9
 						Plugin(o, "ExportCSSObject", c, rule, "", o.objectname, z, o.IsInitialyVisible, o.x, o.y, o.w, o.h);
 					else
 						c.WriteString(rule);
+					if (o.NeedTextToolbar) foreach (var line in TextCss(o)) c.WriteString(line);
 				}
 
 				// Script: the page's script and the objects' globals first.
 				foreach (var line in (LMScript ?? "").Split(new[] { "\r\n", "\n" }, StringSplitOptions.RemoveEmptyEntries)) j.WriteString(line);
+				if (page.B("BlockRightClick")) j.WriteString("document.addEventListener('contextmenu', function (e) { e.preventDefault(); }, false);");
 				j.WriteString("var LMObjects = new Array();");
 				j.WriteString("var objindex = 0;");
 
 				bool php = Path.GetExtension(html).Equals(".php", StringComparison.OrdinalIgnoreCase);
 				if (php) foreach (var line in PasswordLines(page, html, true)) h.WriteString(line);
 				h.WriteString("<!DOCTYPE html>");
-				h.WriteString("<html>");
+				string lang = page.S("WebResLang");
+				if (lang == "") lang = Language.Split('-')[0].ToLowerInvariant();
+				h.WriteString("<html lang='" + WebUtility.HtmlEncode(lang) + "'>");
 				h.WriteString("<head>");
+				foreach (var line in MediumLines(page)) h.WriteString(line);
 				if (!php) foreach (var line in PasswordLines(page, html, false)) h.WriteString(line);
 				foreach (var line in HeadLines(page)) h.WriteString(line);
 				if (m_mobile) foreach (var line in MobileIncludes()) h.WriteString(line);
@@ -289,6 +304,12 @@ namespace LMHypKernelWrp9
 						(o.IsInitialyVisible ? 1 : 0) + ", " + o.EffectAppId + ", 'top', " + o.DelayApp.ToString(CultureInfo.InvariantCulture) + ", null, null, null";
 					if (o.ManagedObject != null) Plugin(o, "ExportToDHTML", j, o.objectname, param);
 					else if (!m_mobile) j.WriteString("LMObjects[objindex++] = LMDiv(" + param + ");");
+					if (o.NeedTextToolbar)
+					{
+						// A text's links are its spans (<a id='<object>_<branch>'>): their event functions are hooked.
+						foreach (var b in o.m_branches) j.WriteString("LMHook('" + Js(o.objectname + "_" + b.BranchName) + "');");
+						continue;
+					}
 					string href = LinkHref(o);
 					if (href != "")
 					{
@@ -308,11 +329,28 @@ namespace LMHypKernelWrp9
 				int tab = 1;
 				ExportLayout(h, page, ref tab);
 				h.WriteString(m_mobile ? "</div></div>" : "</div>");
+				if (page.S("BodyCode") != "") h.WriteString(page.S("BodyCode"));
 				h.WriteString("</body>");
 				h.WriteString("</html>");
 			}
 			ExportStartPage(html);
 			ExportAdminPage();
+		}
+
+		/// <summary>
+		/// The device detection of the page (CLMPage.SetMediumDetection: MediumActive, MediumDesignFor
+		/// 0 smartphone, 1 desktop, 2 tablet, and the pages for the desktop, the smartphone and the
+		/// tablet): a browser on another device than the page's goes to that device's page, if any.
+		/// </summary>
+		private IEnumerable<string> MediumLines(CLMObject page)
+		{
+			if (!page.B("MediumActive")) yield break;
+			string Target(string key) => page.S(key) == "" ? "" : Js(LinkHref(new CLMBranch { m_kernel = this, LinkTo = page.S(key) }));
+			yield return "<script>(function () {";
+			yield return "  var ua = navigator.userAgent, tablet = /iPad|Tablet|Android(?!.*Mobile)/i.test(ua), phone = !tablet && /Mobi|iPhone|iPod|Android/i.test(ua);";
+			yield return "  var device = tablet ? 2 : phone ? 0 : 1, pages = ['" + Target("MediumMobile") + "', '" + Target("MediumDesktop") + "', '" + Target("MediumTablet") + "'];";
+			yield return "  if (device != " + page.I("MediumDesignFor", 1).ToString(CultureInfo.InvariantCulture) + " && pages[device] != '') location.replace(pages[device]);";
+			yield return "})();</script>";
 		}
 
 		/// <summary>
@@ -374,14 +412,91 @@ namespace LMHypKernelWrp9
 				h.WriteString("<div id='" + o.objectname + "'" + (o.TextToolTip != "" ? " title='" + WebUtility.HtmlEncode(o.TextToolTip) + "'" : "") + ">");
 				if (o.NeedTextToolbar)
 				{
-					// A text object: its HTML as kept, or its plain text with line breaks.
-					string text = o.S("Html");
-					if (text == "") text = string.Join("<br>", o.S("Text").Split(new[] { "\r\n", "\n" }, StringSplitOptions.None).Select(WebUtility.HtmlEncode));
+					string text = TextHtml(o);
 					if (text != "") h.WriteString(text);
 				}
 				ExportLayout(h, o, ref tab);
 				h.WriteString("</div>");
 			}
+		}
+
+		/// <summary>
+		/// The look of a text (LMHypTxtWRP9.CLMTxt's fields): the text toolbar's format of the whole
+		/// text and its background, then the style of its links (hyperbold, hyperitalic,
+		/// hyperunderline, HyperColor).
+		/// </summary>
+		private IEnumerable<string> TextCss(CLMObject o)
+		{
+			string[] aligns = { "left", "center", "right", "justify" };
+			string r = "#" + o.objectname + "{font-family:'" + o.S("TextFont", "Arial").Replace("'", "") + "';font-size:" +
+				o.D("TextSize", 10).ToString(CultureInfo.InvariantCulture) + "pt;";
+			if (o.B("TextBold")) r += "font-weight:bold;";
+			if (o.B("TextItalic")) r += "font-style:italic;";
+			if (o.B("TextUnderline")) r += "text-decoration:underline;";
+			var rgb = o.S("TextColor", "0,0,0").Split(',').Select(v => int.TryParse(v, out int n) ? n & 255 : 0).ToArray();
+			if (rgb.Length == 3) r += "color:rgb(" + rgb[0] + "," + rgb[1] + "," + rgb[2] + ");";
+			r += "text-align:" + aligns[Math.Max(0, Math.Min(3, o.I("TextAlign")))] + ";";
+			if (o.I("TextIndent") > 0) r += "padding-left:" + Px(20 * o.I("TextIndent")) + ";";
+			string bg = CssColor(o.S("BgColorStr"));
+			if (bg != "") r += "background-color:" + bg + ";";
+			yield return r + "}";
+			int c = o.I("HyperColor", 0x0000FF);
+			yield return "#" + o.objectname + " a{color:rgb(" + ((c >> 16) & 255) + "," + ((c >> 8) & 255) + "," + (c & 255) + ");font-weight:" +
+				(o.B("hyperbold") ? "bold" : "inherit") + ";font-style:" + (o.B("hyperitalic") ? "italic" : "inherit") + ";text-decoration:" +
+				(o.B("hyperunderline", true) ? "underline" : "none") + ";}";
+		}
+
+		/// <summary>
+		/// A text's markup: its lines (as list items with bullets or numbers, else with line breaks),
+		/// each link span ("TextLinks", branch i for span i) an &lt;a id='&lt;object&gt;_&lt;branch&gt;'&gt;
+		/// to where the link leads; a marquee text scrolls.
+		/// </summary>
+		private string TextHtml(CLMObject o)
+		{
+			string text = o.S("Text");
+			var linkAt = new int[text.Length];
+			for (int i = 0; i < linkAt.Length; i++) linkAt[i] = -1;
+			var spans = o.S("TextLinks").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries);
+			for (int k = 0; k < spans.Length && k < o.m_branches.Count; k++)
+			{
+				var p = spans[k].Split(':');
+				if (p.Length != 2 || !int.TryParse(p[0], out int st) || !int.TryParse(p[1], out int len)) continue;
+				for (int i = Math.Max(st, 0); i < Math.Min(st + len, text.Length); i++) if (linkAt[i] < 0) linkAt[i] = k;
+			}
+			var named = new HashSet<int>();
+			string Anchor(int k)
+			{
+				var b = o.m_branches[k];
+				string a = "<a" + (named.Add(k) ? " id='" + o.objectname + "_" + b.BranchName + "'" : "");
+				string href = b.IsBranchingSomewhere() ? LinkHref(b) : "";
+				if (href != "") a += " href='" + WebUtility.HtmlEncode(href) + "'";
+				string target = b.BrowserOpenInNewWindow ? "_blank" : b.BrowserWindowName;
+				if (href != "" && target != "") a += " target='" + WebUtility.HtmlEncode(target) + "'";
+				if (b.Title != "") a += " title='" + WebUtility.HtmlEncode(b.Title) + "'";
+				return a + ">";
+			}
+			var lines = new List<string>();
+			for (int from = 0; from <= text.Length;)
+			{
+				int end = text.IndexOf('\n', from);
+				if (end < 0) end = text.Length;
+				var sb = new System.Text.StringBuilder();
+				for (int i = from; i < end;)
+				{
+					int k = linkAt[i], j = i;
+					while (j < end && linkAt[j] == k) j++;
+					string part = WebUtility.HtmlEncode(text.Substring(i, j - i));
+					sb.Append(k < 0 ? part : Anchor(k) + part + "</a>");
+					i = j;
+				}
+				lines.Add(sb.ToString());
+				from = end + 1;
+			}
+			string html = o.B("TextBullet") || o.B("TextNumbered")
+				? (o.B("TextBullet") ? "<ul>" : "<ol>") + string.Concat(lines.Select(l => "<li>" + l + "</li>")) + (o.B("TextBullet") ? "</ul>" : "</ol>")
+				: string.Join("<br>", lines);
+			if (text == "") return "";
+			return o.B("marquee") ? "<marquee>" + html + "</marquee>" : html;
 		}
 
 		/// <summary>

@@ -491,6 +491,57 @@ namespace LMHypKernelWrp9
 		}
 		#endregion
 
+		#region the page's masked background
+		/// <summary>The picture the page's masks make: IMAGES\&lt;page&gt;_masks.png in the project folder.</summary>
+		private string MaskBackgroundFile()
+		{
+			string page = m_pageFilename == "" ? "page" : Path.GetFileNameWithoutExtension(NameOf(m_pageFilename));
+			string dir = m_scnPath != "" ? m_scnPath + "IMAGES" : Path.Combine(Path.GetTempPath(), "LMHypMasks");
+			return Path.Combine(dir, page + "_masks.png");
+		}
+
+		/// <summary>
+		/// A page with masks (MaskSource and its mask files and colours, as LMImg colours its masked
+		/// images) gets the picture they make as its background file, the size of the source. The
+		/// page's ReGenerate (force) makes it its background; otherwise it is made again only while it
+		/// is the background (a background file chosen since is kept).
+		/// </summary>
+		internal void RegeneratePageBackground(bool force)
+		{
+			var page = PageObject;
+			if (page == null) return;
+			string[] files = page.Strings("MaskFiles"), colors = page.Strings("MaskColors");
+			string src = FileToAbsolutePath(page.S("MaskSource")), target = MaskBackgroundFile();
+			if (files.Length == 0 || src == "") return;
+			if (!force && !string.Equals(Norm(FileToAbsolutePath(page.S("BackgroundFile"))), Norm(target), StringComparison.OrdinalIgnoreCase)) return;
+			var masks = new global::LMUtilRes9.CMask[files.Length];
+			for (int i = 0; i < files.Length; i++)
+			{
+				var m = masks[i] = new global::LMUtilRes9.CMask { filename = FileToAbsolutePath(files[i]) };
+				double a = -1; int r = 0, g = 0, b = 0, lum = 0;
+				FindColorInPalette(i < colors.Length ? colors[i] : "", ref a, ref r, ref g, ref b, ref lum, -1);
+				m.maskcolor.name = i < colors.Length ? colors[i] : "";
+				m.maskcolor.transparence = a < 0 ? 0 : a;
+				m.maskcolor.r = r; m.maskcolor.g = g; m.maskcolor.b = b;
+			}
+			var size = new global::LMUtilRes9.CBmp(src);
+			if (!size.Active()) size = new global::LMUtilRes9.CBmp(masks[0].filename);
+			int w = size.Active() ? size.Width : Math.Max(page.w, 1), h = size.Active() ? size.Height : Math.Max(page.h, 1);
+			size.Clear();
+			var bmp = new global::LMUtilRes9.CBmp();
+			try
+			{
+				bmp.ApplyMaskColor(w, h, masks, src);
+				Directory.CreateDirectory(Path.GetDirectoryName(target));
+				if (m_images.TryGetValue(target, out var old)) { old?.Dispose(); m_images.Remove(target); }
+				bmp.Export(target, System.Drawing.Imaging.ImageFormat.Png);
+				page.SetProp("BackgroundFile", target);
+			}
+			catch (Exception) { }
+			finally { bmp.Clear(); }
+		}
+		#endregion
+
 		#region files of the project
 		/// <summary>
 		/// Where a file used by the page goes in the web folder (dest). 0: no file; 1: nothing to copy

@@ -213,7 +213,7 @@ namespace LMHypKernelWrp9
 			var bg = ResolveColor(page.S("BGColor"), System.Drawing.Color.White);
 			var bg2 = ResolveColor(page.S("BGColor2"), System.Drawing.Color.Empty);
 			if (page.I("GradientStyle") != 0 && !bg2.IsEmpty)
-				using (var br = new LinearGradientBrush(pr, bg, bg2, page.I("GradientStyle") == 2 ? LinearGradientMode.Horizontal : LinearGradientMode.Vertical))
+				using (var br = new LinearGradientBrush(pr, bg, bg2, page.I("GradientStyle") == 1 ? LinearGradientMode.Horizontal : LinearGradientMode.Vertical))
 					g.FillRectangle(br, pr);
 			else using (var br = new SolidBrush(bg)) g.FillRectangle(br, pr);
 			var bgImage = CachedImage(page.S("BackgroundFile"));

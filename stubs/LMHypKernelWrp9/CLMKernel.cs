@@ -204,10 +204,14 @@ namespace LMHypKernelWrp9
 		public void SetApplicationData(string key, string value) { m_appData[key ?? ""] = value ?? ""; }
 		public void GetApplicationData(string key, ref string value) { value = m_appData.TryGetValue(key ?? "", out var v) ? v : ""; }
 
-		/// <summary>1 when the option is on in the application data or the settings, else 0.</summary>
+		/// <summary>
+		/// 1 when the option is on in the application data or the settings, else 0; not set there,
+		/// the edition's default: the page password (SHOW_PAGEPASSWORD) is on in the desktop edition.
+		/// </summary>
 		public int IsApplicationOptionSet(string option)
 		{
 			string v = m_appData.TryGetValue(option ?? "", out var d) ? d : Settings.Get(m_regBaseKey, "Options\\" + option, "");
+			if (v == "" && string.Equals(option, "SHOW_PAGEPASSWORD", StringComparison.OrdinalIgnoreCase)) return m_mobile ? 0 : 1;
 			return v == "1" || v.Equals("true", StringComparison.OrdinalIgnoreCase) ? 1 : 0;
 		}
 
@@ -220,12 +224,15 @@ namespace LMHypKernelWrp9
 
 		public void SetOpenFileInitialDirectory(string key, string directory) { Settings.Set(m_regBaseKey, "InitialDirectory\\" + key, directory ?? ""); }
 
-		/// <summary>The last directory used for key: 1 when one is known, else 0.</summary>
+		/// <summary>
+		/// The directory for key: the last one kept (0); none kept yet, the user's documents folder
+		/// and 1 (the program then keeps its own folder under it, "...\Projects\").
+		/// </summary>
 		public int GetOpenFileInitialDirectory(string key, ref string directory)
 		{
 			string v = Settings.Get(m_regBaseKey, "InitialDirectory\\" + key, "");
-			if (v == "") return 0;
-			directory = v;
+			if (v != "") { directory = v; return 0; }
+			directory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments);
 			return 1;
 		}
 
@@ -369,7 +376,8 @@ namespace LMHypKernelWrp9
 		/// <summary>True (-1) when an object of the page has that name.</summary>
 		public bool IsObjectNameExist(string name) => FindObject(name) != null;
 
-		public void GetListObjectName(ref string[] names) { names = Objects.Select(o => o.objectname).ToArray(); }
+		/// <summary>Names of the objects, page first; Nothing when there are none (the engine's empty list).</summary>
+		public void GetListObjectName(ref string[] names) { names = Objects.Count == 0 ? null : Objects.Select(o => o.objectname).ToArray(); }
 
 		/// <summary>Names, edit visibility, lock state, thumbnails (HBITMAP) of the objects, for the object tree.</summary>
 		public void GetListObjectNameTree(ref string[] names, ref int[] checksedit, ref int[] checkslock, ref int[] hbitmaps, int w, int h,
@@ -415,7 +423,8 @@ namespace LMHypKernelWrp9
 
 		#region selection
 		public int GetNSelect() => m_selection.Count;
-		public void GetListNameSelect(ref string[] names) { names = m_selection.ToArray(); }
+		/// <summary>Names of the selected objects; Nothing when nothing is selected (the callers test Is Nothing).</summary>
+		public void GetListNameSelect(ref string[] names) { names = m_selection.Count == 0 ? null : m_selection.ToArray(); }
 
 		public void SetListNameSelect(string[] names) { ApplySelection(names); }
 

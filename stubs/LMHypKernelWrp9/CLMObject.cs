@@ -188,9 +188,10 @@ namespace LMHypKernelWrp9
 			w = Convert.ToInt32(args[0]); h = Convert.ToInt32(args[1]);
 		}
 
-		/// <summary>Outer box (position, size) from the element's box: adds margins and padding.</summary>
+		/// <summary>Outer box (position, size) from the element's box: adds margins and padding. All zeros: from the object's own box.</summary>
 		public void CalculElementToFullSize(int xi, int yi, int wi, int hi, ref int xo, ref int yo, ref int wo, ref int ho)
 		{
+			if (xi == 0 && yi == 0 && wi == 0 && hi == 0) { xi = x; yi = y; wi = w; hi = h; }
 			xo = xi - margin_left; yo = yi - margin_top;
 			wo = wi + margin_left + margin_right + padding_left + padding_right;
 			ho = hi + margin_top + margin_bottom + padding_top + padding_bottom;

@@ -1,6 +1,7 @@
 // Stand-in for LMHypPageWRP9 (the engine's page wrapper, outside code not available here): CLMPage,
 // the page object of the current page (the object "Page" of the kernel): title, background,
-// masks, password protection, device detection, web extension, meta tags and Hn tags. Its fields
+// masks, password protection, device detection, web extension, meta tags, Hn tags and its own
+// head and body code. Its fields
 // live in the object's property bag, so the page file and undo keep them like any object's.
 using System;
 using System.Globalization;
@@ -37,6 +38,9 @@ namespace LMHypPageWRP9
 		public bool UseProjectMeta { get => B("UseProjectMeta", true); set => SetProp("UseProjectMeta", value); }
 		public string GoogleAnalytics { get => S("GoogleAnalytics"); set => SetProp("GoogleAnalytics", value); }
 		public bool UseProjectTagHn { get => B("UseProjectTagHn", true); set => SetProp("UseProjectTagHn", value); }
+		/// <summary>The page's own code: written into its head, and at the end of its body, on export.</summary>
+		public string HeadCode { get => S("HeadCode"); set => SetProp("HeadCode", value ?? ""); }
+		public string BodyCode { get => S("BodyCode"); set => SetProp("BodyCode", value ?? ""); }
 
 		public bool IsPassword { get => B("IsPassword"); set => SetProp("IsPassword", value); }
 		public string Login { get => S("Login"); set => SetProp("Login", value); }
@@ -73,7 +77,7 @@ namespace LMHypPageWRP9
 		#endregion
 
 		#region device detection
-		/// <summary>Which design the page is (0 desktop, 1 mobile, 2 tablet), its desktop/mobile/tablet pages and whether detection is on.</summary>
+		/// <summary>Which device the page is designed for (0 smartphone, 1 desktop, 2 tablet), its desktop/mobile/tablet pages and whether detection is on.</summary>
 		public void SetMediumDetection(int designFor, string desktopPage, string mobilePage, string tabletPage, bool active)
 		{
 			SetProp("MediumDesignFor", designFor); SetProp("MediumDesktop", desktopPage ?? "");
@@ -82,16 +86,17 @@ namespace LMHypPageWRP9
 
 		public void GetMediumDetection(ref int designFor, ref string desktopPage, ref string mobilePage, ref string tabletPage, ref bool active)
 		{
-			designFor = I("MediumDesignFor"); desktopPage = S("MediumDesktop"); mobilePage = S("MediumMobile");
+			designFor = I("MediumDesignFor", 1); desktopPage = S("MediumDesktop"); mobilePage = S("MediumMobile");
 			tabletPage = S("MediumTablet"); active = B("MediumActive");
 		}
 		#endregion
 
-		/// <summary>Regenerating the page regenerates its objects.</summary>
+		/// <summary>Regenerating the page makes the picture of its masks its background, then regenerates its objects.</summary>
 		public override void ReGenerate()
 		{
 			CLMKernel k = null;
 			GetKernel(ref k);
+			k?.RegeneratePageBackground(true);
 			k?.RegenerateObjects();
 		}
 	}

@@ -140,6 +140,10 @@ namespace LMHypTxtWRP9
 		#endregion
 
 		#region links in the text
+		/// <summary>The events a link of the text reacts to (the same as CLMTxtBranch's).</summary>
+		public void GetLinkEventsName(ref string[] names) { new CLMTxtBranch().GetEventsName(ref names); }
+		public void GetLinkEventsDescription(ref string[] descs) { new CLMTxtBranch().GetEventsDescription(ref descs); }
+
 		private List<int[]> Spans()
 		{
 			var list = new List<int[]>();

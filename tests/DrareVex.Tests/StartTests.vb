@@ -38,6 +38,7 @@ Public Class StartTests
                 If Not p.HasExited Then p.Kill()
             End Try
         End Using
+        Directory.Delete(home, True)
     End Sub
 
     ' Behind the gate: the main window opens with its ribbon and the docked object tree and
@@ -54,13 +55,11 @@ Public Class StartTests
         AddHandler Application.ThreadException, onError
         CLMLicence.SetLicensedForTest(True)
         Try
-            ' As after an earlier session: the tutorials window (it has no close button) turned
-            ' off, and the window's size kept.
+            ' The tutorials window (it has no close button) turned off, as its own tick box does.
             Dim regBase As String = New Resources.ResourceManager("DrareVex.mobilecreator", GetType(DrareVex.FormApp).Assembly).GetString("RES_APPREGBASEKEY")
             Dim pref As New CLMPreference()
             pref.Load(regBase)
-            pref.SaveSetting("DontShowMCTutorialsOnStartup", "True")
-            pref.SetApplicationBound(0, 0, 0, 1200, 900, 1.0)
+            pref.SaveSetting(DrareVex.FormMCTutorials.STRING_DONT_SHOW_MC_TUTORIAL_ON_STARTUP_REGISTRY, "True")
             ' The project: a copy of the program's new-project template, named the way the
             ' program names the projects it makes (folder\name).
             Dim site As String = Path.Combine(work, "site")
@@ -71,7 +70,8 @@ Public Class StartTests
 
             Using app As DrareVex.FormApp = MainForm()
                 app.Show()
-                PumpUntil(Function() app.m_FormBarListElements IsNot Nothing AndAlso app.m_FormBarListElements.Visible, 60)
+                ' The splash closes a moment after the main window shows.
+                Assert.IsTrue(PumpUntil(Function() Not Application.OpenForms.OfType(Of DrareVex.FormLoad)().Any(), 30), "splash")
                 Assert.IsTrue(Find(Of Elegant.Ui.Ribbon)(app, "ribFormApp").Visible, "ribbon")
                 Assert.IsTrue(app.Contains(app.m_FormBarListElements), "docked panel")
                 Assert.IsTrue(Find(Of Control)(app.m_FormBarListElements, "UcObjectTree1").Visible, "object tree")
@@ -80,7 +80,6 @@ Public Class StartTests
                 app.OpenDocument(site & "\Project.lmc", False)
                 Dim doc As DrareVex.FormDocument = TryCast(app.ActiveMdiChild, DrareVex.FormDocument)
                 Assert.IsNotNull(doc, "page editor")
-                PumpUntil(Function() False, 2) : Process.Start("import", "-window root /tmp/t11/s2.png").WaitForExit()
 
                 WhenShown(Of RalreRel.FormSelectPageMC)(Sub(f)
                                                              ' The dialog fills its page styles once it is activated.
@@ -91,11 +90,13 @@ Public Class StartTests
                 Find(Of Elegant.Ui.Button)(app, "ribObjPage").PerformClick()
                 Assert.IsTrue(File.Exists(Path.Combine(site, "second.pag")), "page file")
 
+                Dim before As String() = ObjectNames(doc)
                 Find(Of Elegant.Ui.Button)(app, "ribObjHeader").PerformClick()
+                Dim header As String = ObjectNames(doc).Except(before).Single()
                 Find(Of Elegant.Ui.Button)(app, "ribFileSave2").PerformClick()
                 Dim html As String = Directory.GetFiles(site, "second.htm*", SearchOption.AllDirectories).FirstOrDefault()
                 Assert.IsNotNull(html, "page HTML")
-                StringAssert.Contains("data-role=""header""", File.ReadAllText(html))
+                StringAssert.Contains("<div id='" & header & "' ", File.ReadAllText(html))
                 Assert.IsEmpty(errors)
             End Using
         Finally
@@ -103,7 +104,14 @@ Public Class StartTests
             RemoveHandler Application.ThreadException, onError
             Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", oldConfig)
         End Try
+        Directory.Delete(work, True)
     End Sub
+
+    Private Shared Function ObjectNames(ByVal doc As DrareVex.FormDocument) As String()
+        Dim names As String() = Nothing
+        doc.m_kernel.GetListObjectName(names)
+        Return If(names, New String() {})
+    End Function
 
     ''' <summary>The main window as the application framework makes it: My.Forms.FormApp.</summary>
     Private Shared Function MainForm() As DrareVex.FormApp
@@ -112,13 +120,14 @@ Public Class StartTests
         Return DirectCast(forms.GetType().GetProperty("FormApp").GetValue(forms), DrareVex.FormApp)
     End Function
 
-    Private Shared Sub PumpUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer)
+    Private Shared Function PumpUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim deadline As Date = Now.AddSeconds(seconds)
         While Not done() AndAlso Now < deadline
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
-    End Sub
+        Return done()
+    End Function
 
     ''' <summary>Runs answer on the dialog of type T once it shows (the code's modal loop runs the timer).</summary>
     Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))

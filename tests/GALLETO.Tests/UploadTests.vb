@@ -101,8 +101,8 @@ Public Class UploadTests
     Private Function Upload(Optional ByVal since As Date = Nothing) As FormMain2
         Dim dlg As New FormMain2(New DALSATIXHosting("", "", m_project), New CLMLicence())
         dlg.Show()
-        ' Under Xvfb with no window manager Mono raises no Activated: the dialog gets the
-        ' activation a window manager gives it, which loads the project's connections.
+        ' Mono raises Activated only where a window manager activates the window: the dialog
+        ' gets that activation (it runs once), which loads the project's connections.
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {EventArgs.Empty})
         If since <> Nothing Then
             Find(Of CheckBox)(dlg, "chkDatetimeFilter").Checked = True

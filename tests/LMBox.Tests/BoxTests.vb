@@ -75,14 +75,12 @@ Public Class BoxTests
         Assert.AreEqual({300, 250}, {b.m_objectwrp.w, b.m_objectwrp.h})
         Assert.AreEqual({Color.Black.ToArgb(), 128, 0}, {Pixel(b, 100, 100).ToArgb(), Pixel(b, 294, 244).A, Pixel(b, 299, 249).A})
 
+        b.m_BodyBGFilename = Picture("blue sky.png", Color.Blue)
         Using page As New TabPage()
             b.ShowTabElement(page)
             CType(page.Controls(0).Controls.Find("cbShape", True)(0), ComboBox).SelectedIndex = BoxShape.BoxShapeCircle
             CType(page.Controls(0).Controls.Find("chbHeader", True)(0), CheckBox).Checked = True
         End Using
-        b.m_BodyBGFilename = Picture("blue sky.png", Color.Blue)
-        ' As 030's Refresh objects command.
-        b.m_objectwrp.ReGenerate()
         ' A 238 px circle: the header band (the second colour, white) on top, the image below it.
         Assert.AreEqual({Color.White.ToArgb(), Color.Blue.ToArgb(), 0}, {Pixel(b, 119, 8).ToArgb(), Pixel(b, 119, 119).ToArgb(), Pixel(b, 5, 5).A})
         k.SaveClick()
