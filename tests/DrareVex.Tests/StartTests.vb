@@ -107,45 +107,4 @@ Public Class StartTests
         Directory.Delete(work, True)
     End Sub
 
-    Private Shared Function ObjectNames(ByVal doc As DrareVex.FormDocument) As String()
-        Dim names As String() = Nothing
-        doc.m_kernel.GetListObjectName(names)
-        Return If(names, New String() {})
-    End Function
-
-    ''' <summary>The main window as the application framework makes it: My.Forms.FormApp.</summary>
-    Private Shared Function MainForm() As DrareVex.FormApp
-        Dim forms As Object = GetType(DrareVex.FormApp).Assembly.GetType("DrareVex.My.MyProject") _
-            .GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return DirectCast(forms.GetType().GetProperty("FormApp").GetValue(forms), DrareVex.FormApp)
-    End Function
-
-    Private Shared Function PumpUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
-        Dim deadline As Date = Now.AddSeconds(seconds)
-        While Not done() AndAlso Now < deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return done()
-    End Function
-
-    ''' <summary>Runs answer on the dialog of type T once it shows (the code's modal loop runs the timer).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        answer(DirectCast(f, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
 End Class
