@@ -253,7 +253,7 @@ Public Class UCExplorerBrowser
     End Function
 
     ' This function makes sure there is a backslash on the end of the path that is passed in
-    ' unless the path is blank.
+    ' unless the path is blank or already ends with a separator (the Unix root "/").
     Public Shared Function FixDirBackSlash(ByVal directory As String) As String
 
         If (Mid(directory, 1, 1) = "<") Then
@@ -261,7 +261,7 @@ Public Class UCExplorerBrowser
         End If
 
         Try
-            If (Mid(directory, Len(directory), 1) <> "\") Then
+            If (Mid(directory, Len(directory), 1) <> "\") And (Mid(directory, Len(directory), 1) <> "/") Then
                 directory = directory & "\"
             End If
 

@@ -289,9 +289,10 @@ Partial Public Class FormApp
             If Not Me.ActiveMdiChild Is Nothing Then
                 Me.ribFormApp.BackstageViewVisible = False
             End If
-            ' The window is then shown and brought to the front so the opened file is visible.
-            ShowWindow(Me.Handle.ToInt32, 5)
-            SetForegroundWindow(Me.Handle.ToInt32)
+            ' The window is then shown and brought to the front so the opened file is visible
+            ' (managed calls: user32 is not there under Mono).
+            Me.Show()
+            Me.Activate()
         End If
         ' Every message that did not exit above, WM_COPYDATA included, still goes to the default
         ' procedure.

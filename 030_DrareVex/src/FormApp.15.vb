@@ -237,6 +237,7 @@ Partial Public Class FormApp
         p.Start("http://www.webcreator.example/secure/webelixir.asp")
     End Sub
     Private Sub C1CmdSiteRegen_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdSiteRegen.Click
+        RegenerateProject()
     End Sub
     Private Sub C1CmdFLV_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdFLV.Click
         If ActiveMdiChild Is Nothing Then
@@ -502,7 +503,7 @@ Partial Public Class FormApp
     ''' The print button handler returns at once when no page is open, so the dialog is never
     ''' shown.
     ''' </summary>
-    Private Sub printRbnBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub printRbnBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribFilePrint2.Click
         If ActiveMdiChild Is Nothing Then
             Return
         End If

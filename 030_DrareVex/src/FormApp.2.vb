@@ -237,6 +237,8 @@ Partial Public Class FormApp
         m_bidondocument = New LMHypAppWRP9.CLMDocumentClass
         m_bidondocument.Initialise(Me.Handle, m_ResManApp.GetString("RES_APPREGBASEKEY"), m_ResManString.GetString("RES_ENVIRONMENT"), m_ResManString.GetString("RES_CDROM"), Application.ExecutablePath, m_ResManApp.GetString("RES_APPNAME"), m_ResManApp.GetString("RES_COMNAME"), m_ResManApp.GetString("RES_WRPNAME"), m_ResManString.GetString("RES_HELPFILE"), 0, proVersion)
         m_bidondocument.GetKernel(m_bidonkernel)
+        ' The engine's clipboard format, which the paste buttons look for on the clipboard.
+        m_bidonkernel.GetApplicationData("CLIPBOARD_FORMAT_ID", m_clipboardFormatID)
         m_bidonkernel.LibraryURL = m_ResManApp.GetString("RES_LIBRARY_URL")
 
         RalreRel.VBHelpers.WriteInitLogMessage("Setting initial path for projects", False)

@@ -143,6 +143,8 @@ Partial Public Class FormDocument
 
         LocalizeMenu(C1ContextMenuDoc)
         LocalizeMenu(C1ContextMenuTexte)
+        ' The context menu's own entries; its popup adds the objects under the pointer after them.
+        m_mnucount = C1ContextMenuDoc.CommandLinks.Count
 
 
         ' The statistics command is shown only when the language is fr-FR.
@@ -240,9 +242,9 @@ Partial Public Class FormDocument
             Dim DatasDir As String
             Dim custompath As String
 
-            ' Keeps the text before the last backslash. Example: "C:\Sites\demo.lwc" gives
-            ' "C:\Sites". A name with no backslash throws here, and the Catch returns False.
-            ProjectDir = ProjetName.Remove(ProjetName.LastIndexOf("\"), ProjetName.Length - ProjetName.LastIndexOf("\"))
+            ' Keeps the text before the last separator (\ or /). Example: "C:\Sites\demo.lwc" gives
+            ' "C:\Sites". A name with no separator throws here, and the Catch returns False.
+            ProjectDir = ProjetName.Remove(ProjetName.LastIndexOfAny("\/".ToCharArray), ProjetName.Length - ProjetName.LastIndexOfAny("\/".ToCharArray))
 
             DatasDir = ProjectDir & "\" & m_ResMan.GetString("DIFFUSION_PATH")
             custompath = ProjectDir & "\" & m_ResMan.GetString("DIFFUSION_PATH")

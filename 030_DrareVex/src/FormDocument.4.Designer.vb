@@ -1335,6 +1335,8 @@ Partial Public Class FormDocument
         '
         'C1CommandLink3
         '
+        ' The group submenu's first entry is the new-group command (PopulateGroupMenu rebuilds it so).
+        Me.C1CommandLink3.Command = Me.C1CmdNewGroup
         resources.ApplyResources(Me.C1CommandLink3, "C1CommandLink3")
         '
         'C1CommandLink15

@@ -311,8 +311,8 @@ Partial Public Class FormDocument
         Dim path As String
 
         ' The pages list is loaded from the project file's folder, e.g. "C:\site\demo.lwc" gives
-        ' "C:\site". The project filename must contain a backslash, or Mid gets a negative length.
-        p = InStrRev(m_project.Filename, "\")
+        ' "C:\site". The project filename must contain a separator (\ or /), or Mid gets a negative length.
+        p = Math.Max(InStrRev(m_project.Filename, "\"), InStrRev(m_project.Filename, "/"))
         path = Mid(m_project.Filename, 1, p - 1)
         ' No need to use "Await" operator in order to use waiting cursor
         Me.Cursor = Cursors.WaitCursor

@@ -1,8 +1,15 @@
 // Stand-in for LMHypAppWRP9 (the engine's application wrapper, outside code not available here):
-// CLMAppUtil, the application helpers: page thumbnails, the single running instance, checks of the
-// system at start.
+// CLMAppUtil, the application helpers: page thumbnails, the single running instance (documents
+// handed to it over a local port), checks of the system at start.
 using System;
+using System.Diagnostics;
 using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Runtime.InteropServices;
+using System.Text;
+using System.Threading;
+using System.Windows.Forms;
 
 namespace LMHypAppWRP9
 {
@@ -23,15 +30,101 @@ namespace LMHypAppWRP9
 			return Path.Combine(dir, "~tn_" + Path.GetFileNameWithoutExtension(pagefile) + ".png");
 		}
 
+		// Window messages do not go from one process to another here. The first instance that asks
+		// for a main instance becomes it: it listens on a local port and writes its process id, the
+		// port and its window into "<application data>/<appName>.instance" (the user's settings
+		// folder); a later instance finds it there, and a document sent to it arrives at its window
+		// as WM_COPYDATA.
+		private static TcpListener s_listener;
+		private int m_mainPort;
+		private static int s_window;
+		private static SynchronizationContext s_ui;
+
+		[StructLayout(LayoutKind.Sequential)]
+		private struct CopyData { public IntPtr dwData; public int cbData; public IntPtr lpData; }
+
+		private static string InstanceFile(string appName) =>
+			Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), appName + ".instance");
+
+		/// <summary>The registered main instance: process id, port, window; null when there is none.</summary>
+		private static int[] ReadInstance(string appName)
+		{
+			try
+			{
+				var v = Array.ConvertAll(File.ReadAllText(InstanceFile(appName)).Split(' '), int.Parse);
+				using (var p = Process.GetProcessById(v[0])) if (!p.HasExited && v.Length == 3) return v;
+			}
+			catch (Exception) { }
+			return null;
+		}
+
 		/// <summary>The window handle of another running instance of the program, 0 when there is none.</summary>
 		public int FindMainInstance(string appName, string exePath, int hwnd)
 		{
-			// TODO behaviour: find another instance (each instance runs its own process here).
+			var main = ReadInstance(appName);
+			if (main != null && main[0] != Process.GetCurrentProcess().Id)
+			{
+				m_mainPort = main[1];
+				return main[2];
+			}
+			s_window = hwnd;
+			s_ui = SynchronizationContext.Current;
+			if (s_listener == null)
+			{
+				s_listener = new TcpListener(IPAddress.Loopback, 0);
+				s_listener.Start();
+				new Thread(Listen) { IsBackground = true }.Start();
+			}
+			Directory.CreateDirectory(Path.GetDirectoryName(InstanceFile(appName)));
+			File.WriteAllText(InstanceFile(appName), Process.GetCurrentProcess().Id + " " + ((IPEndPoint)s_listener.LocalEndpoint).Port + " " + hwnd);
 			return 0;
 		}
 
-		/// <summary>Hands a document to the other running instance.</summary>
-		public void SendDocumentToInstance(int fromHwnd, int toHwnd, string document) { }
+		/// <summary>Hands a document to the other running instance (the one FindMainInstance found).</summary>
+		public void SendDocumentToInstance(int fromHwnd, int toHwnd, string document)
+		{
+			if (m_mainPort == 0) return;
+			using (var client = new TcpClient("127.0.0.1", m_mainPort))
+			using (var w = new StreamWriter(client.GetStream(), new UTF8Encoding(false)))
+				w.Write(document);
+		}
+
+		private static void Listen()
+		{
+			while (true)
+			{
+				string document;
+				using (var client = s_listener.AcceptTcpClient())
+				using (var r = new StreamReader(client.GetStream(), Encoding.UTF8))
+					document = r.ReadToEnd();
+				s_ui.Post(_ => Deliver(s_window, document), null);
+			}
+		}
+
+		/// <summary>Sends WM_COPYDATA with the document (as the window's code reads it) to the window.</summary>
+		private static void Deliver(int hwnd, string document)
+		{
+			var data = new CopyData
+			{
+				lpData = Marshal.StringToHGlobalAuto(document),
+				cbData = Marshal.SystemDefaultCharSize == 2 ? document.Length * 2 : Encoding.UTF8.GetByteCount(document),
+			};
+			IntPtr cds = Marshal.AllocHGlobal(Marshal.SizeOf(data));
+			try
+			{
+				Marshal.StructureToPtr(data, cds, false);
+				// Mono's own SendMessage: the message goes to every window procedure of the handle.
+				object[] m = { Message.Create(new IntPtr(hwnd), 0x4A, IntPtr.Zero, cds) };
+				typeof(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("SendMessage",
+					System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static, null,
+					new[] { typeof(Message).MakeByRefType() }, null).Invoke(null, m);
+			}
+			finally
+			{
+				Marshal.FreeHGlobal(data.lpData);
+				Marshal.FreeHGlobal(cds);
+			}
+		}
 
 		public void Dispose() { }
 	}

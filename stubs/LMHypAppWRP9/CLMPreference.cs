@@ -126,6 +126,15 @@ namespace LMHypAppWRP9
 			string key = "Browsers\\" + index.ToString(CultureInfo.InvariantCulture) + "\\";
 			name = Get(key + "Name", ""); path = Get(key + "Path", "");
 		}
+
+		/// <summary>Adds an external browser at the end of the list.</summary>
+		public void AddBrowser(string name, string path)
+		{
+			int i = GetBrowserCount;
+			string key = "Browsers\\" + i.ToString(CultureInfo.InvariantCulture) + "\\";
+			Set(key + "Name", name ?? ""); Set(key + "Path", path ?? "");
+			SetInt("Browsers\\Count", i + 1);
+		}
 	}
 
 	public class CLMPreferenceClass : CLMPreference { }

@@ -249,29 +249,44 @@ namespace LMHypKernelWrp9
 			if (sel.Count > 0) { SetModified(); RaiseEventObjectMoved(true); }
 		}
 
-		/// <summary>Moves the object one step up in the z-order.</summary>
+		/// <summary>
+		/// Moves the object one place up among its parent's objects (before its previous sibling, as
+		/// the object tree lists them), with the objects inside it.
+		/// </summary>
 		public void ZorderUP(string name)
 		{
 			var o = FindObject(name);
-			int i = Objects.IndexOf(o);
-			if (o == null || o.IsRoot || i >= Objects.Count - 1) return;
-			Objects.RemoveAt(i); Objects.Insert(i + 1, o);
-			SetModified(); RaiseEventObjectMoved(true);
+			if (o == null || o.IsRoot) return;
+			var prev = Siblings(o).LastOrDefault(s => Objects.IndexOf(s) < Objects.IndexOf(o));
+			if (prev == null) return;
+			MoveBlock(o, Objects.IndexOf(prev));
 		}
 
-		/// <summary>Moves the object one step down in the z-order (never below the page).</summary>
+		/// <summary>Moves the object one place down among its parent's objects (after its next sibling), with the objects inside it.</summary>
 		public void ZorderDOWN(string name)
 		{
 			var o = FindObject(name);
-			int i = Objects.IndexOf(o);
-			if (o == null || o.IsRoot || i <= 1) return;
-			Objects.RemoveAt(i); Objects.Insert(i - 1, o);
+			if (o == null || o.IsRoot) return;
+			var next = Siblings(o).FirstOrDefault(s => Objects.IndexOf(s) > Objects.IndexOf(o));
+			if (next == null) return;
+			MoveBlock(next, Objects.IndexOf(o));
+		}
+
+		private IEnumerable<CLMObject> Siblings(CLMObject o) =>
+			Objects.Where(s => !s.IsRoot && s != o && string.Equals(s.ParentName, o.ParentName, StringComparison.OrdinalIgnoreCase));
+
+		/// <summary>Moves an object and the objects inside it to the place at index.</summary>
+		private void MoveBlock(CLMObject o, int index)
+		{
+			var block = Objects.Where(x => x == o || IsAncestor(o, x)).ToList();
+			foreach (var x in block) Objects.Remove(x);
+			Objects.InsertRange(Math.Min(index, Objects.Count), block);
 			SetModified(); RaiseEventObjectMoved(true);
 		}
 
 		private const int VK_LEFT = 0x25, VK_UP = 0x26, VK_RIGHT = 0x27, VK_DOWN = 0x28;
 
-		/// <summary>Aligns the selected objects on the first one's edge (VK_LEFT, VK_UP, VK_RIGHT, VK_DOWN).</summary>
+		/// <summary>Aligns the selected objects on the first one's edge (VK_LEFT, VK_UP, VK_RIGHT, VK_DOWN) or centre line (2 vertical line, 1 horizontal line).</summary>
 		public void AlignClick(int side)
 		{
 			var sel = SelectedObjects.ToList();
@@ -284,6 +299,8 @@ namespace LMHypKernelWrp9
 				else if (side == VK_RIGHT) o.x = r.x + r.w - o.w;
 				else if (side == VK_UP) o.y = r.y;
 				else if (side == VK_DOWN) o.y = r.y + r.h - o.h;
+				else if (side == 2) o.x = r.x + (r.w - o.w) / 2;
+				else if (side == 1) o.y = r.y + (r.h - o.h) / 2;
 			}
 			SetModified(); RaiseEventObjectMoved(false);
 		}
@@ -463,7 +480,7 @@ namespace LMHypKernelWrp9
 			InvalidateWindow();
 		}
 
-		/// <summary>Name of the topmost visible object under the point (page coordinates), "" for none.</summary>
+		/// <summary>Name of the topmost visible object under the point (page coordinates); the page itself where there is none.</summary>
 		public string LocateElement(ref int x, ref int y)
 		{
 			int px = x, py = y;
@@ -473,7 +490,7 @@ namespace LMHypKernelWrp9
 				int ox = o.XRelativeToPage, oy = o.YRelativeToPage;
 				if (o.IsEditVisible && px >= ox && py >= oy && px < ox + o.w && py < oy + o.h) return o.objectname;
 			}
-			return "";
+			return GetPageObjectName();
 		}
 
 		/// <summary>Link target of the object under the point (screen coordinates), "" when it has none.</summary>

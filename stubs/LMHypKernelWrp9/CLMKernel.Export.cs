@@ -259,7 +259,8 @@ namespace LMHypKernelWrp9
 				if (copy == 2) FCopyCheckDate(bgFile, bgDest);
 				if (copy != 0) body += "background-image:url('" + FileToRelatifPathWeb(bgDest) + "');";
 				c.WriteString(body + "}");
-				string align = m_alignment == enumAlignment.alignCENTER ? "margin:0px auto;" : m_alignment == enumAlignment.alignRIGHT ? "margin-left:auto;" : "";
+				// The project's alignment (the project tab writes alignTOPLEFT, alignCENTER, alignTOPRIGHT).
+				string align = m_alignment == enumAlignment.alignCENTER ? "margin:0px auto;" : m_alignment == enumAlignment.alignRIGHT || m_alignment == enumAlignment.alignTOPRIGHT ? "margin-left:auto;" : "";
 				c.WriteString("#" + page.objectname + "{position:relative;" + (m_mobile ? "" : "width:" + Px(page.w) + ";height:" + Px(page.h) + ";") + align + "}");
 				foreach (var o in list)
 				{

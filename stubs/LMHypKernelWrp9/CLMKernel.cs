@@ -408,10 +408,23 @@ namespace LMHypKernelWrp9
 		}
 
 		/// <summary>
-		/// The engine's own property object of an object: none here (Nothing), so the program uses the
-		/// plug-in's property class or the page/text property classes of 012/014 over the object.
+		/// The engine's own property object of an object. None (Nothing) for the page, a text, or a
+		/// plug-in object whose OBJ gives its property class: the program uses that class or the
+		/// page/text property classes of 012/014. For the other objects (the engine's own types, a
+		/// plug-in without a property class) the general property model of the library
+		/// (RalreRel.ClassBasePropertiesObject) over the object.
 		/// </summary>
-		public void GetObjectPropertiesFromName(string name, ref object properties) { properties = null; }
+		public void GetObjectPropertiesFromName(string name, ref object properties)
+		{
+			properties = null;
+			var o = FindObject(name);
+			if (o == null || o.IsRoot || o.dllname == "LMTXT.DLL") return;
+			if (o.ManagedObject != null && o.CallManaged("GetPropertyClass") != null) return;
+			var t = Type.GetType("RalreRel.ClassBasePropertiesObject, RalreRel", false);
+			if (t == null) return;
+			properties = Activator.CreateInstance(t);
+			t.GetMethod("SetObjectBase").Invoke(properties, new object[] { o });
+		}
 
 		/// <summary>Number of header and footer objects of the page (HeaderFooter 1 and 2).</summary>
 		public void GetHeaderFooterCount(ref int headers, ref int footers)

@@ -64,6 +64,7 @@ namespace LMHypKernelWrp9
 
 		/// <summary>The engine's BOOL fields: any non-zero value is stored as 1, so callers compare with 1 or 0.</summary>
 		protected internal int F(string key) => B(key) ? 1 : 0;
+		protected internal int F(string key, bool def) => B(key, def) ? 1 : 0;
 		protected internal void SetF(string key, int value) => SetProp(key, value != 0 ? 1 : 0);
 		#endregion
 
@@ -216,13 +217,15 @@ namespace LMHypKernelWrp9
 		public bool autoheight { get => B("autoheight"); set => SetProp("autoheight", value); }
 		public bool IsCanBeParent { get => B("IsCanBeParent", true); set => SetProp("IsCanBeParent", value); }
 		public int IsFullWidth { get => F("IsFullWidth"); set => SetF("IsFullWidth", value); }
-		public int HasFullWidth { get => F("HasFullWidth"); set => SetF("HasFullWidth", value); }
+		// Full width, margins and relative alignment are offered for every object unless its plug-in
+		// turns them off (the header does); the other toolbars only when the plug-in asks (the panel).
+		public int HasFullWidth { get => F("HasFullWidth", !IsRoot); set => SetF("HasFullWidth", value); }
 		public int HasAutoHeight { get => F("HasAutoHeight"); set => SetF("HasAutoHeight", value); }
 		public int IsDockInParentAllowed { get => F("IsDockInParentAllowed"); set => SetF("IsDockInParentAllowed", value); }
 		public int NeedContentAlignmentToolbar { get => F("NeedContentAlignmentToolbar"); set => SetF("NeedContentAlignmentToolbar", value); }
 		public int NeedPaddingToolbar { get => F("NeedPaddingToolbar"); set => SetF("NeedPaddingToolbar", value); }
-		public int NeedMarginToolbar { get => F("NeedMarginToolbar"); set => SetF("NeedMarginToolbar", value); }
-		public int NeedRelativeAlignmentToolbar { get => F("NeedRelativeAlignmentToolbar"); set => SetF("NeedRelativeAlignmentToolbar", value); }
+		public int NeedMarginToolbar { get => F("NeedMarginToolbar", !IsRoot); set => SetF("NeedMarginToolbar", value); }
+		public int NeedRelativeAlignmentToolbar { get => F("NeedRelativeAlignmentToolbar", !IsRoot); set => SetF("NeedRelativeAlignmentToolbar", value); }
 
 		public int margin { get => I("margin"); set { SetProp("margin", value); margin_left = margin_top = margin_right = margin_bottom = value; } }
 		public int margin_left { get => I("margin_left"); set => SetProp("margin_left", value); }

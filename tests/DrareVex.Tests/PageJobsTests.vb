@@ -1,0 +1,344 @@
+Imports LMHypKernelWrp9
+
+''' <summary>
+''' The page jobs and the page look jobs of the main window, behind the licence gate, on a copy of
+''' the new-project template with a second page added from the page library.
+''' </summary>
+<TestFixture>
+Public Class PageJobsTests
+    Private m_app As LicensedApp
+    Private m_second As String
+
+    Private ReadOnly Property App() As DrareVex.FormApp
+        Get
+            Return m_app.App
+        End Get
+    End Property
+
+    Private ReadOnly Property Kernel() As CLMKernel
+        Get
+            Return m_app.Doc.m_kernel
+        End Get
+    End Property
+
+    ''' <summary>A control of the main window by its field (also those of the ribbon pages the mobile edition removes).</summary>
+    Private Function Ribbon(Of T)(ByVal name As String) As T
+        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(App), T)
+    End Function
+
+    ''' <summary>Runs answer on the first shown form whose title is title (message and input boxes).</summary>
+    Private Shared Sub WhenTitled(ByVal title As String, ByVal answer As Action(Of Form))
+        Dim tm As New Timer()
+        tm.Interval = 50
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f.Visible AndAlso f.Text = title Then
+                                        tm.Stop()
+                                        answer(f)
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Clicks the button of a form whose caption (without its mnemonic) is text.</summary>
+    Private Shared Sub Click(ByVal f As Form, ByVal text As String)
+        For Each b As Button In AllControls(f).OfType(Of Button)()
+            If b.Text.Replace("&", "") = text Then
+                b.PerformClick()
+                Return
+            End If
+        Next
+        Assert.Fail("no button " & text & " on " & f.Text)
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Function CurrentPage() As String
+        Return Path.GetFileName(Kernel.GetCurrentPageFilename().Replace("\", "/"))
+    End Function
+
+    <OneTimeSetUp>
+    Public Sub OpenProjectWithTwoPages()
+        m_app = New LicensedApp()
+        WhenShown(Of DrareVex.FormUnhandledException)(Sub(f)
+                                                          IO.File.WriteAllText("/tmp/exit-trace.txt", Find(Of TextBox)(f, "TextBoxStack").Text)
+                                                      End Sub)
+        WhenShown(Of RalreRel.FormSelectPageMC)(Sub(f)
+                                                     PumpUntil(Function() Find(Of ListView)(f, "ListViewStyleV1").Items.Count > 0, 20)
+                                                     Find(Of TextBox)(f, "TextPageName").Text = "second"
+                                                     Find(Of Button)(f, "ButFinish").PerformClick()
+                                                 End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButtonNewPage").PerformClick()
+        m_second = Path.Combine(m_app.Site, "second.pag")
+        Assert.IsTrue(File.Exists(m_second), "second page")
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub CloseProject()
+        m_app.Dispose()
+    End Sub
+
+    <Test>
+    Public Sub TheGalleryOfPagesSwitchesPages()
+        Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GallerySelectPage")
+        Console.WriteLine(String.Join(",", gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Select(Function(i) i.TooltipText)))
+        For Each name As String In {"second.pag", "index.pag"}
+            Dim item As Elegant.Ui.GalleryItem = gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = name)
+            gallery.PerformItemClick(item)
+            Assert.AreEqual(name, CurrentPage())
+        Next
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    ''' <summary>Goes to page name through the page gallery.</summary>
+    Private Sub ShowPage(ByVal name As String)
+        Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GallerySelectPage")
+        gallery.PerformItemClick(gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = name))
+        Assert.AreEqual(name, CurrentPage())
+    End Sub
+
+    ''' <summary>Adds a text object from the navigation bar; its name.</summary>
+    Private Function AddText() As String
+        Dim before As String() = ObjectNames(m_app.Doc)
+        Ribbon(Of Elegant.Ui.NavigationBarItem)("ribObjText").PerformClick()
+        Return ObjectNames(m_app.Doc).Except(before).Single()
+    End Function
+
+    ''' <summary>
+    ''' Opens Manage pages, selects the page named page in its list, runs act on the dialog, then
+    ''' closes it if act left it open.
+    ''' </summary>
+    Private Sub ManagePages(ByVal page As String, ByVal act As Action(Of DrareVex.FormPages2))
+        WhenShown(Of DrareVex.FormPages2)(Sub(f)
+                                              Dim list As ListView = Find(Of ListView)(f, "ListViewPages")
+                                              PumpUntil(Function() list.Items.Count > 0, 10)
+                                              list.SelectedItems.Clear()
+                                              list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.StartsWith(page & vbNewLine)).Selected = True
+                                              act(f)
+                                              If f.Visible Then Find(Of Button)(f, "ButClose").PerformClick()
+                                          End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButtonManagePage").PerformClick()
+    End Sub
+
+    Private Shared ReadOnly Strings As New Resources.ResourceManager("DrareVex.strings", GetType(DrareVex.FormApp).Assembly)
+
+    ''' <summary>A page of the project made for a test: a copy of the second page.</summary>
+    Private Function CopyOfSecond(ByVal name As String) As String
+        Dim file As String = Path.Combine(m_app.Site, name)
+        IO.File.Copy(m_second, file, True)
+        ' The page lists as the program refreshes them after a page is saved.
+        m_app.Doc.UpdateListPages()
+        App.UpdateRibPages()
+        Return file
+    End Function
+
+    <Test>
+    Public Sub ManagePagesCopiesAPage()
+        ManagePages("second.pag", Sub(f)
+                                      WhenShown(Of RalreRel.FormPageName)(Sub(n)
+                                                                              Find(Of TextBox)(n, "txtPageName").Text = "copied"
+                                                                              Find(Of Button)(n, "ButOk").PerformClick()
+                                                                          End Sub)
+                                      Find(Of Button)(f, "butCopyPage").PerformClick()
+                                  End Sub)
+        Dim copy As String = Path.Combine(m_app.Site, "copied.pag")
+        Assert.IsTrue(File.Exists(copy))
+        Assert.AreEqual(File.ReadAllLines(m_second).Length, File.ReadAllLines(copy).Length)
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub ManagePagesRenamesAPage()
+        Dim old As String = CopyOfSecond("oldname.pag")
+        ManagePages("oldname.pag", Sub(f)
+                                       WhenTitled(Strings.GetString("RES_NEWPAGENAMETITLE"), Sub(box)
+                                                                                                  AllControls(box).OfType(Of TextBox)().Single().Text = "newname"
+                                                                                                  Click(box, "OK")
+                                                                                              End Sub)
+                                       Find(Of Button)(f, "butRenamePage").PerformClick()
+                                   End Sub)
+        Assert.IsFalse(File.Exists(old))
+        Assert.IsTrue(File.Exists(Path.Combine(m_app.Site, "newname.pag")))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub ManagePagesDeletesAPageAndItsWebFile()
+        Dim page As String = CopyOfSecond("gone.pag")
+        ShowPage("gone.pag")
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
+        Dim html As String = Directory.GetFiles(m_app.Site, "gone.htm*", SearchOption.AllDirectories).Single()
+        ShowPage("index.pag")
+        ManagePages("gone.pag", Sub(f)
+                                    WhenTitled(Strings.GetString("RES_WARNING"), Sub(box) Click(box, "Yes"))
+                                    Find(Of Button)(f, "butDeletePage").PerformClick()
+                                End Sub)
+        Assert.IsFalse(File.Exists(page))
+        Assert.IsFalse(File.Exists(html))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub ManagePagesGoesToAPage()
+        ShowPage("index.pag")
+        ManagePages("second.pag", Sub(f) Find(Of Button)(f, "butGotoPage").PerformClick())
+        Assert.AreEqual("second.pag", CurrentPage())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub FollowLinkGoesToThePageTheSelectedObjectLinksTo()
+        ShowPage("index.pag")
+        Dim name As String = AddText()
+        Dim obj As CLMObject = Nothing
+        Kernel.GetObjectFromName(name, obj)
+        Dim link As CLMBranch = Nothing
+        obj.GetBranch(0, link)
+        link.LinkTo = m_second
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
+        Kernel.SetListNameSelect({name})
+        Dim follow As Elegant.Ui.Button = Ribbon(Of Elegant.Ui.Button)("ribSelectFollowLink")
+        Assert.IsTrue(PumpUntil(Function() follow.Enabled, 5), "follow link enabled")
+        follow.PerformClick()
+        Assert.AreEqual("second.pag", CurrentPage())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub ReloadDropsTheChangesNotSaved()
+        ShowPage("second.pag")
+        Dim saved As String() = ObjectNames(m_app.Doc)
+        AddText()
+        Ribbon(Of Elegant.Ui.Button)("ribHomeReload").PerformClick()
+        CollectionAssert.AreEquivalent(saved, ObjectNames(m_app.Doc))
+        Assert.AreEqual("second.pag", CurrentPage())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub PagePropertiesShowThePageInTheElementPanel()
+        Kernel.UnSelectAll()
+        Ribbon(Of Elegant.Ui.Button)("ButPageProperties").PerformClick()
+        Dim sel As String() = Nothing
+        Kernel.GetListNameSelect(sel)
+        CollectionAssert.AreEqual({Kernel.GetPageObjectName()}, sel)
+        Dim tabs As TabControl = Find(Of TabControl)(App.m_UcElement, "TabControl1")
+        Console.WriteLine(String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text & ":" & If(t.Controls.Count > 0, t.Controls(0).GetType().FullName, ""))))
+        Assert.IsInstanceOf(Of LMWebCreatorPageRes9.TabPage)(tabs.TabPages(0).Controls(0))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub DeviceDetectionOfTheMobileEditionTellsOfTheFullVersion()
+        Dim shown As String = Nothing
+        WhenShown(Of GALLETO.FormMobileInfo)(Sub(f)
+                                                 shown = f.Text
+                                                 f.Close()
+                                             End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButDeviceDetection2").PerformClick()
+        Assert.IsNotNull(shown)
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    ''' <summary>The kernel's palette colour i as r,g,b.</summary>
+    Private Function MaskColor(ByVal i As Integer) As String
+        Dim r, g, b, t As Integer
+        Dim name As String = ""
+        Kernel.GetMaskColorAt(i, r, g, b, t, name)
+        Return r & "," & g & "," & b
+    End Function
+
+    <Test>
+    Public Sub APaletteOfTheGalleryColoursThePage()
+        Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GalleryPalette")
+        Console.WriteLine(String.Join(",", gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Select(Function(i) i.TooltipText)))
+        ' Ocean (Lib\Palettes.lml): its first colour is 0 51 102.
+        gallery.PerformItemClick(gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = "Ocean"))
+        Assert.IsTrue(PumpUntil(Function() MaskColor(0) = "0,51,102", 5), MaskColor(0))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub EditingThePaletteAddsAColour()
+        Dim count As Integer = Kernel.GetNMaskColor()
+        WhenShown(Of DrareVex.FormPalettes)(Sub(f)
+                                                Find(Of Button)(f, "butAddColor").PerformClick()
+                                                Find(Of Button)(f, "ButOK").PerformClick()
+                                            End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButModifyPaletteColors").PerformClick()
+        Assert.AreEqual(count + 1, Kernel.GetNMaskColor())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub APaletteFileOfTheProjectGivesItsColours()
+        Dim file As String = Path.Combine(m_app.Site, "Mine.LMPAL")
+        IO.File.WriteAllLines(file, {"MASKCOLOR {", "GlobalColor1 100 10 20 30", "GlobalColor2 100 40 50 60", "}"})
+        WhenShown(Of RalreRel.FormSelectPalette)(Sub(f)
+                                                     Dim list As ListBox = Find(Of ListBox)(f, "ListBoxPalettes")
+                                                     PumpUntil(Function() list.Items.Count > 0, 10)
+                                                     list.SelectedItem = list.Items.Cast(Of String)().Single(Function(s) s.EndsWith("Mine.LMPAL"))
+                                                     Find(Of Button)(f, "butOK").PerformClick()
+                                                 End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButManagePalette").PerformClick()
+        StringAssert.EndsWith("Mine.LMPAL", Kernel.PaletteFilename)
+        Assert.AreEqual("10,20,30", MaskColor(0))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub CustomCodeOfThePageReachesItsHtml()
+        ShowPage("second.pag")
+        WhenShown(Of DrareVex.FormEditCode)(Sub(f)
+                                                Dim boxes As TextBox() = AllControls(f).OfType(Of TextBox)().ToArray()
+                                                boxes(0).Text = "<meta name='made-by' content='test'>"
+                                                boxes(1).Text = "<script>var made = 1;</script>"
+                                                Click(f, "OK")
+                                            End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ribHomeCustomCode").PerformClick()
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
+        Dim html As String = File.ReadAllText(Directory.GetFiles(m_app.Site, "second.htm*", SearchOption.AllDirectories).Single())
+        StringAssert.Contains("<meta name='made-by' content='test'>", html.Substring(0, html.IndexOf("</head>")))
+        StringAssert.Contains("<script>var made = 1;</script>", html.Substring(html.IndexOf("<body")))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub RegenerateWritesTheHtmlOfEveryPage()
+        ShowPage("second.pag")
+        For Each f As String In Directory.GetFiles(m_app.Site, "*.htm*", SearchOption.AllDirectories)
+            File.Delete(f)
+        Next
+        Ribbon(Of Elegant.Ui.Button)("ribMCRegenerate").PerformClick()
+        For Each page As String In Directory.GetFiles(m_app.Site, "*.pag")
+            Dim name As String = Path.GetFileNameWithoutExtension(page)
+            Assert.AreEqual(1, Directory.GetFiles(m_app.Site, name & ".htm*", SearchOption.AllDirectories).Length, name)
+        Next
+        Assert.AreEqual("second.pag", CurrentPage())
+        Assert.IsFalse(Application.OpenForms.OfType(Of DrareVex.FormWaitGenerateProject)().Any())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    <Test>
+    Public Sub ThePagePasswordReachesThePage()
+        Kernel.SetApplicationData("SHOW_PAGEPASSWORD", "1")
+        WhenShown(Of LMWebCreatorPageRes9.FormPassword)(Sub(f)
+                                                            Find(Of CheckBox)(f, "CheckPassword").Checked = True
+                                                            Find(Of TextBox)(f, "TextLogin").Text = "member"
+                                                            Find(Of TextBox)(f, "TextPassword").Text = "secret"
+                                                            Find(Of Button)(f, "ButOk").PerformClick()
+                                                        End Sub)
+        Ribbon(Of Elegant.Ui.Button)("ButPassword").PerformClick()
+        Dim page As LMHypPageWRP9.CLMPage = Nothing
+        Kernel.GetObjectFromName(Kernel.GetPageObjectName(), page)
+        Assert.IsTrue(page.IsPassword)
+        Assert.AreEqual("member", page.Login)
+        Assert.AreEqual("secret", page.Password)
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+End Class
