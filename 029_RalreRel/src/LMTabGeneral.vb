@@ -291,7 +291,9 @@ Public Partial Class LMTabGeneral
     Private Sub txtApparitionDelay_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtApparitionDelay.Validating
         Dim result As Integer
         ' A text that cannot be stored as a delay jumps to mError. OK keeps the focus in the box;
-        ' Cancel reverts the text.
+        ' Cancel reverts the text. A tab not yet given an object (validated when Mono closes the
+        ' window) has nothing to store.
+        If m_objet Is Nothing Then Exit Sub
         On Error GoTo mError
 
         m_kernel.PushUndoModifyObject(m_objet, False)
@@ -309,6 +311,7 @@ mError:
 
     Private Sub txtDisparitionDelay_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDisparitionDelay.Validating
         Dim result As Integer
+        If m_objet Is Nothing Then Exit Sub
         On Error GoTo mError
 
         m_kernel.PushUndoModifyObject(m_objet, False)
@@ -339,7 +342,7 @@ mError:
     Private Sub txtName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtName.Validating
         Dim oldName As String
 
-        If m_kernel Is Nothing Then
+        If m_kernel Is Nothing Or m_objet Is Nothing Then
             Exit Sub
         End If
 

@@ -1345,8 +1345,8 @@ Public Class UCCreatePageMC
 
 
         ' Later paths are built by appending to ScnPath, so a trailing backslash is added here if
-        ' it is missing.
-        If m_kernel.ScnPath(m_kernel.ScnPath.Length - 1) <> "\" Then
+        ' it has no separator (\ or /) at its end.
+        If m_kernel.ScnPath(m_kernel.ScnPath.Length - 1) <> "\" And m_kernel.ScnPath(m_kernel.ScnPath.Length - 1) <> "/" Then
             m_kernel.ScnPath = m_kernel.ScnPath + "\"
         End If
 

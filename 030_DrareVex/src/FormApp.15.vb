@@ -503,7 +503,7 @@ Partial Public Class FormApp
     ''' The print button handler returns at once when no page is open, so the dialog is never
     ''' shown.
     ''' </summary>
-    Private Sub printRbnBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribFilePrint2.Click
+    Private Sub printRbnBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If ActiveMdiChild Is Nothing Then
             Return
         End If

@@ -435,9 +435,9 @@ Partial Public Class FormApp
         m_FormBarListElements.UcObjectTree1.ClearAll()
 
         fileLoadLog = ap.m_project.Filename
-        ' The project Filename must contain a backslash. Otherwise LastIndexOf returns -1 and
-        ' Remove throws. For example, C:\Sites\a.wcp gives C:\Sites\WC6LOAD.LOG.
-        pbi = fileLoadLog.LastIndexOf("\")
+        ' The project Filename must contain a separator (\ or /). Otherwise LastIndexOfAny returns
+        ' -1 and Remove throws. For example, C:\Sites\a.wcp gives C:\Sites\WC6LOAD.LOG.
+        pbi = fileLoadLog.LastIndexOfAny("\/".ToCharArray)
         fileLoadLog = fileLoadLog.Remove(pbi)
         'If the file already exitst we delete it before each loading
         'else it's complete
@@ -505,6 +505,7 @@ Partial Public Class FormApp
         AddHandler ApplicationCommands.Undo.Executed, AddressOf ribHomeUndo_Click
         AddHandler ApplicationCommands.Save.Executed, AddressOf ribFileSave_Click
         AddHandler ApplicationCommands.Print.Executed, AddressOf printRbnBtn_Click
+        AddHandler ApplicationCommands.SaveAs.Executed, AddressOf ribFileSaveAs_Click
         AddHandler ApplicationCommands.ExitApp.Executed, Sub(s, ev) ExitItem_Click(s, Nothing)
     End Sub
 

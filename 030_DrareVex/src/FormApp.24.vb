@@ -9,7 +9,7 @@ Partial Public Class FormApp
     ''' refused. The project's folder is copied there (BackupManager with its progress window),
     ''' the project file takes the new name and the copy opens in place of the original.
     ''' </summary>
-    Private Sub ribFileSaveAs2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribFileSaveAs2.Click
+    Private Sub ribFileSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If ActiveMdiChild Is Nothing Then Exit Sub
         Dim doc As FormDocument = CType(ActiveMdiChild, FormDocument)
         If doc.m_kernel.IsSave() = 0 Then Exit Sub
@@ -36,11 +36,6 @@ Partial Public Class FormApp
         If SaveProjectAs(doc.m_project.Filename, newproject) = False Then Exit Sub
         OpenDocument(newproject, False)
         If ActiveMdiChild IsNot Nothing Then ribFormApp.BackstageViewVisible = False
-    End Sub
-
-    ''' <summary>Ends the program as the menu's Exit does: the main window closes.</summary>
-    Private Sub ribFileExit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribFileExit2.Click
-        ExitItem_Click(sender, Nothing)
     End Sub
 
 End Class

@@ -390,7 +390,7 @@ Partial Public Class FormDocument
         Dim logpath As String = m_project.Filename
         ' The log sits in the project file's directory. It is deleted before the reload, so a log
         ' found afterwards belongs to this reload only.
-        logpath = logpath.Remove(logpath.LastIndexOf("\")) & "\WC6LOAD.LOG"
+        logpath = logpath.Remove(logpath.LastIndexOfAny("\/".ToCharArray)) & "\WC6LOAD.LOG"
         If System.IO.File.Exists(logpath) Then
             System.IO.File.Delete(logpath)
         End If

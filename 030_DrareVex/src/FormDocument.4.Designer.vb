@@ -1317,6 +1317,8 @@ Partial Public Class FormDocument
         '
         'C1CommandLink105
         '
+        ' The parent submenu's first entry is the new-panel command (PopulateParentMenu keeps it).
+        Me.C1CommandLink105.Command = Me.C1CmdAddCreatePanel
         resources.ApplyResources(Me.C1CommandLink105, "C1CommandLink105")
         '
         'C1CommandLink7

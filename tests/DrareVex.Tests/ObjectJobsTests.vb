@@ -62,6 +62,7 @@ Public Class ObjectJobsTests
         Assert.AreEqual("LMLABEL.DLL", Obj(name).dllname)
         Assert.IsNotNull(K.GetManagedObject(name), "plug-in OBJ")
         CollectionAssert.AreEqual({name}, Selection())
+        Assert.IsTrue(CType(TreeField("m_nodeList"), ArrayList).Cast(Of Object)().Any(Function(n) n.Text = name), "tree")
         Dim tabs As TabControl = Find(Of TabControl)(App.m_UcElement, "TabControl1")
         Assert.AreEqual("TabElement", tabs.SelectedTab.Name)
         Assert.AreEqual(1, App.m_UcElement.PropertyGrid.SelectedObjects.Length)
@@ -124,7 +125,7 @@ Public Class ObjectJobsTests
     ' An item of the image library gallery: after the gallery's delay an image object takes a
     ' copy of the library file in the project's Images folder.
     <Test>
-    Public Sub ALibraryGalleryImageIsCopiedIntoTheProjectAndPlaced()
+    Public Sub ALibraryGalleryImageIsCopiedIntoTheProjectAndAdded()
         Dim gallery As Elegant.Ui.Gallery = Ctl(Of Elegant.Ui.Gallery)("GalleryImages")
         Assert.IsNotEmpty(gallery.Items, "library items")
         Dim before As String() = ObjectNames(Doc)
@@ -156,7 +157,7 @@ Public Class ObjectJobsTests
 #Region "object tree and element panel"
 
     ' The object tree: a click on a row selects its object; the z-order arrows move the selected
-    ' object one place up or down among the page's objects; typing in the find box marks the
+    ' object one place up or down among its parent's objects; typing in the find box marks the
     ' first object whose name matches.
     <Test>
     Public Sub TheObjectTreeSelectsReordersAndFinds()
@@ -193,19 +194,25 @@ Public Class ObjectJobsTests
         Assert.AreEqual(123, Obj(name).h)
     End Sub
 
-    ' The mobile edition has no select and format tabs: the object tree's right-click menu (the
-    ' document's context menu) brings the object to the front there.
+    ' The mobile edition has no select and format tabs: there the object tree's right-click menu
+    ' (the document's context menu) brings an object to the front and puts the selection into a
+    ' new panel (Add to panel, first entry).
     <Test>
-    Public Sub TheObjectTreesContextMenuBringsAnObjectToTheFront()
+    Public Sub TheObjectTreesContextMenuOrdersAndPutsTheSelectionIntoANewPanel()
         Dim first As String = AddFromRibbon("ribObjBox")
         AddFromRibbon("ribObjIFrame")
-        ClickTreeRow(first, MouseButtons.Right)
-        Dim menu As ContextMenuStrip = CType(GetType(C1.Win.C1Command.C1ContextMenu).GetField("_shown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(DocField("C1ContextMenuDoc")), ContextMenuStrip)
-        Assert.IsTrue(menu.Visible, "context menu")
-        Dim toFront As String = CType(DocField("C1ContextMenuDoc"), C1.Win.C1Command.C1ContextMenu).CommandLinks.First(Function(l) l.Command Is DocField("C1CmdToFront")).Text
-        menu.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = toFront).PerformClick()
+        Dim menu As ContextMenuStrip = TreeContextMenu(first)
+        menu.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = MenuText("C1CmdToFront")).PerformClick()
         menu.Close()
         Assert.AreEqual(first, ObjectNames(Doc).Last())
+
+        menu = TreeContextMenu(first)
+        Dim addTo As ToolStripMenuItem = menu.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = MenuText("C1SubAddParent"))
+        addTo.ShowDropDown()
+        Dim panel As String = Added(Sub() CType(addTo.DropDownItems(0), ToolStripMenuItem).PerformClick()).Single()
+        menu.Close()
+        Assert.AreEqual("SYRENIX.DLL", Obj(panel).dllname)
+        Assert.AreEqual(panel, Obj(first).GetParentObject().objectname)
     End Sub
 
 #End Region
@@ -501,6 +508,19 @@ Public Class ObjectJobsTests
 #End Region
 
 #Region "helpers"
+    ''' <summary>Right-clicks an object's row in the tree; the context menu it shows.</summary>
+    Private Function TreeContextMenu(ByVal name As String) As ContextMenuStrip
+        ClickTreeRow(name, MouseButtons.Right)
+        Dim menu As ContextMenuStrip = CType(GetType(C1.Win.C1Command.C1ContextMenu).GetField("_shown", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(DocField("C1ContextMenuDoc")), ContextMenuStrip)
+        Assert.IsTrue(menu.Visible, "context menu")
+        Return menu
+    End Function
+
+    ''' <summary>The caption of the document context menu's entry for a command.</summary>
+    Private Function MenuText(ByVal command As String) As String
+        Return CType(DocField("C1ContextMenuDoc"), C1.Win.C1Command.C1ContextMenu).CommandLinks.First(Function(l) l.Command Is DocField(command)).Text
+    End Function
+
     Private Function DocField(ByVal name As String) As Object
         Return GetType(DrareVex.FormDocument).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Doc)
     End Function

@@ -64,9 +64,9 @@ Public Class PageJobsTests
     <OneTimeSetUp>
     Public Sub OpenProjectWithTwoPages()
         m_app = New LicensedApp()
-        WhenShown(Of DrareVex.FormUnhandledException)(Sub(f)
-                                                          IO.File.WriteAllText("/tmp/exit-trace.txt", Find(Of TextBox)(f, "TextBoxStack").Text)
-                                                      End Sub)
+        ' Opened again by a path of this system ("/" only), as the browse tree and the command line give it.
+        App.OpenDocument(Path.Combine(m_app.Site, "Project.lmc"), False)
+        StringAssert.DoesNotContain("\", m_app.Doc.m_project.Filename)
         WhenShown(Of RalreRel.FormSelectPageMC)(Sub(f)
                                                      PumpUntil(Function() Find(Of ListView)(f, "ListViewStyleV1").Items.Count > 0, 20)
                                                      Find(Of TextBox)(f, "TextPageName").Text = "second"
@@ -84,18 +84,14 @@ Public Class PageJobsTests
 
     <Test>
     Public Sub TheGalleryOfPagesSwitchesPages()
-        Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GallerySelectPage")
-        Console.WriteLine(String.Join(",", gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Select(Function(i) i.TooltipText)))
-        For Each name As String In {"second.pag", "index.pag"}
-            Dim item As Elegant.Ui.GalleryItem = gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = name)
-            gallery.PerformItemClick(item)
-            Assert.AreEqual(name, CurrentPage())
-        Next
+        ShowPage("second.pag")
+        ShowPage("index.pag")
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
-    ''' <summary>Goes to page name through the page gallery.</summary>
+    ''' <summary>Saves the page (so no prompt asks to), then goes to page name through the page gallery.</summary>
     Private Sub ShowPage(ByVal name As String)
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
         Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GallerySelectPage")
         gallery.PerformItemClick(gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = name))
         Assert.AreEqual(name, CurrentPage())
@@ -118,10 +114,20 @@ Public Class PageJobsTests
                                               PumpUntil(Function() list.Items.Count > 0, 10)
                                               list.SelectedItems.Clear()
                                               list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.StartsWith(page & vbNewLine)).Selected = True
+                                              Shot("/tmp/shot-pages.png")
                                               act(f)
                                               If f.Visible Then Find(Of Button)(f, "ButClose").PerformClick()
                                           End Sub)
         Ribbon(Of Elegant.Ui.Button)("ButtonManagePage").PerformClick()
+    End Sub
+
+    Private Shared Sub Shot(ByVal file As String)
+        Using b As New Bitmap(1280, 1024)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.CopyFromScreen(0, 0, 0, 0, b.Size)
+            End Using
+            b.Save(file)
+        End Using
     End Sub
 
     Private Shared ReadOnly Strings As New Resources.ResourceManager("DrareVex.strings", GetType(DrareVex.FormApp).Assembly)
@@ -219,6 +225,17 @@ Public Class PageJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' The project's first page cannot be deleted (its Delete button and key do nothing).
+    <Test>
+    Public Sub ManagePagesKeepsTheFirstPage()
+        ManagePages("index.pag", Sub(f)
+                                     Assert.IsFalse(Find(Of Button)(f, "butDeletePage").Enabled)
+                                     Raise(Find(Of ListView)(f, "ListViewPages"), "OnKeyDown", New KeyEventArgs(Keys.Delete))
+                                 End Sub)
+        Assert.IsTrue(File.Exists(Path.Combine(m_app.Site, "index.pag")))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
     <Test>
     Public Sub PagePropertiesShowThePageInTheElementPanel()
         Kernel.UnSelectAll()
@@ -227,7 +244,6 @@ Public Class PageJobsTests
         Kernel.GetListNameSelect(sel)
         CollectionAssert.AreEqual({Kernel.GetPageObjectName()}, sel)
         Dim tabs As TabControl = Find(Of TabControl)(App.m_UcElement, "TabControl1")
-        Console.WriteLine(String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text & ":" & If(t.Controls.Count > 0, t.Controls(0).GetType().FullName, ""))))
         Assert.IsInstanceOf(Of LMWebCreatorPageRes9.TabPage)(tabs.TabPages(0).Controls(0))
         Assert.IsEmpty(m_app.Errors)
     End Sub
@@ -255,7 +271,6 @@ Public Class PageJobsTests
     <Test>
     Public Sub APaletteOfTheGalleryColoursThePage()
         Dim gallery As Elegant.Ui.Gallery = Ribbon(Of Elegant.Ui.Gallery)("GalleryPalette")
-        Console.WriteLine(String.Join(",", gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Select(Function(i) i.TooltipText)))
         ' Ocean (Lib\Palettes.lml): its first colour is 0 51 102.
         gallery.PerformItemClick(gallery.Items.Cast(Of Elegant.Ui.GalleryItem)().Single(Function(i) i.TooltipText = "Ocean"))
         Assert.IsTrue(PumpUntil(Function() MaskColor(0) = "0,51,102", 5), MaskColor(0))
@@ -277,7 +292,8 @@ Public Class PageJobsTests
     <Test>
     Public Sub APaletteFileOfTheProjectGivesItsColours()
         Dim file As String = Path.Combine(m_app.Site, "Mine.LMPAL")
-        IO.File.WriteAllLines(file, {"MASKCOLOR {", "GlobalColor1 100 10 20 30", "GlobalColor2 100 40 50 60", "}"})
+        Dim names As String() = {"GlobalColor1", "GlobalColor2", "GlobalRollover", "GlobalSelect", "Color5", "Color6", "Color7", "Color8", "Color9", "Color10"}
+        IO.File.WriteAllLines(file, {"MASKCOLOR {"}.Concat(names.Select(Function(n, i) n & " 100 " & (10 + i) & " 20 30")).Concat({"}"}))
         WhenShown(Of RalreRel.FormSelectPalette)(Sub(f)
                                                      Dim list As ListBox = Find(Of ListBox)(f, "ListBoxPalettes")
                                                      PumpUntil(Function() list.Items.Count > 0, 10)
@@ -323,10 +339,94 @@ Public Class PageJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ''' <summary>Raises a protected On... event method of a control, as Windows Forms does for the user's input.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>The page as the editor shows it.</summary>
+    Private Function PagePicture() As Bitmap
+        Dim panel As Panel = Find(Of Panel)(m_app.Doc, "panelPlay")
+        Dim b As New Bitmap(panel.Width, panel.Height)
+        panel.DrawToBitmap(b, New Rectangle(0, 0, b.Width, b.Height))
+        Return b
+    End Function
+
+    <Test>
+    Public Sub TheGridShowsInItsColourAndSizeAndSnaps()
+        ShowPage("second.pag")
+        Ribbon(Of Elegant.Ui.ComboBox)("ribHomeGridColor").SelectedIndex = 2
+        For Each box As String In {"ribHomeGridWidth", "ribHomeGridHeight"}
+            Dim size As Control = Ribbon(Of Control)(box)
+            size.Text = "25"
+            Raise(size, "OnKeyUp", New KeyEventArgs(Keys.Return))
+        Next
+        Ribbon(Of Elegant.Ui.ToggleButton)("ribHomeGridVisible").Pressed = True
+        ' Red lines every 25 pixels of the page (seen where no object lies).
+        Dim red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
+        Using pic As Bitmap = PagePicture()
+            Assert.AreEqual(red, pic.GetPixel(500, 612).ToArgb())
+            Assert.AreEqual(red, pic.GetPixel(512, 600).ToArgb())
+            Assert.AreNotEqual(red, pic.GetPixel(501, 612).ToArgb())
+        End Using
+        ' Snapped: the corner of an object dragged with the mouse lands on the grid.
+        Ribbon(Of Elegant.Ui.ToggleButton)("ribHomeGridActive").Pressed = True
+        Dim obj As CLMObject = Nothing
+        Kernel.GetObjectFromName(AddText(), obj)
+        Kernel.SetListNameSelect({obj.objectname})
+        Dim panel As Panel = Find(Of Panel)(m_app.Doc, "panelPlay")
+        Dim corner As New Point(obj.x + obj.w - 1, obj.y + obj.h - 1)
+        Raise(panel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, corner.X, corner.Y, 0))
+        Raise(panel, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, corner.X + 9, corner.Y + 7, 0))
+        Raise(panel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, corner.X + 9, corner.Y + 7, 0))
+        Assert.AreEqual(0, (obj.x + obj.w) Mod 25)
+        Assert.AreEqual(0, (obj.y + obj.h) Mod 25)
+        Ribbon(Of Elegant.Ui.ToggleButton)("ribHomeGridActive").Pressed = False
+        Ribbon(Of Elegant.Ui.ToggleButton)("ribHomeGridVisible").Pressed = False
+        Using pic As Bitmap = PagePicture()
+            Assert.AreNotEqual(red, pic.GetPixel(500, 612).ToArgb())
+        End Using
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    Private Shared Function SamePicture(ByVal a As Bitmap, ByVal b As Bitmap) As Boolean
+        For x As Integer = 0 To a.Width - 1
+            For y As Integer = 0 To a.Height - 1
+                If a.GetPixel(x, y) <> b.GetPixel(x, y) Then Return False
+            Next
+        Next
+        Return True
+    End Function
+
+    ' A box keeps its picture until it is regenerated: a colour set on it shows once the page's
+    ' objects are regenerated (Refresh).
+    <Test>
+    Public Sub RefreshRegeneratesTheObjectsOfThePage()
+        ShowPage("second.pag")
+        Dim before As String() = ObjectNames(m_app.Doc)
+        Ribbon(Of Elegant.Ui.NavigationBarItem)("ribObjBox").PerformClick()
+        Dim name As String = ObjectNames(m_app.Doc).Except(before).Single()
+        Kernel.UnSelectAll()
+        Dim box As Object = m_app.Doc.m_kernelmanage.GetManageObjectFromName(Kernel, name)
+        Using old As Bitmap = PagePicture()
+            box.m_BodyGradientColor1 = "Color10"
+            Using stale As Bitmap = PagePicture()
+                Assert.IsTrue(SamePicture(old, stale))
+            End Using
+            Ribbon(Of Elegant.Ui.Button)("ribHomeRefresh").PerformClick()
+            Using now As Bitmap = PagePicture()
+                Assert.IsFalse(SamePicture(old, now))
+            End Using
+        End Using
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
     <Test>
     Public Sub ThePagePasswordReachesThePage()
         Kernel.SetApplicationData("SHOW_PAGEPASSWORD", "1")
         WhenShown(Of LMWebCreatorPageRes9.FormPassword)(Sub(f)
+                                                            ' The dialog shows the page's values once it is activated.
+                                                            PumpUntil(Function() Find(Of TextBox)(f, "TextSessionTime").Text <> "", 10)
                                                             Find(Of CheckBox)(f, "CheckPassword").Checked = True
                                                             Find(Of TextBox)(f, "TextLogin").Text = "member"
                                                             Find(Of TextBox)(f, "TextPassword").Text = "secret"

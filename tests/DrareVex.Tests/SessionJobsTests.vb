@@ -1,31 +1,14 @@
 Imports System.Reflection
 
-''' <summary>
-''' The session and project jobs of the main window, behind the licence gate: opening a project
-''' (recent list, browse tree, drop, command line), a new project from the wizard, save as,
-''' close with the unsaved-changes prompt, convert an old project, the project tab.
-''' </summary>
-<TestFixture>
-Public Class SessionJobsTests
-    Private m_app As LicensedApp
-
-    <OneTimeSetUp>
-    Public Sub Start()
-        m_app = New LicensedApp()
-    End Sub
-
-    <OneTimeTearDown>
-    Public Sub Finish()
-        m_app.Dispose()
-    End Sub
-
-    Private m_answering As Timer
+''' <summary>Answers to the program's message boxes and common dialogs (Mono's own windows).</summary>
+Public MustInherit Class SessionDialogs
+    Private Shared m_answering As Timer
 
     ''' <summary>
     ''' Message boxes shown from now on (until the next call): their text is noted and the button
     ''' of the given answer pressed (Mono's buttons are known by their text).
     ''' </summary>
-    Private Function AnswerMessages(ByVal answer As DialogResult) As List(Of String)
+    Protected Shared Function AnswerMessages(ByVal answer As DialogResult) As List(Of String)
         If m_answering IsNot Nothing Then m_answering.Dispose()
         Dim texts As New List(Of String)
         m_answering = New Timer() With {.Interval = 50}
@@ -42,29 +25,53 @@ Public Class SessionJobsTests
     End Function
 
     ''' <summary>Runs answer on the next common dialog (Mono's own window, its owner the dialog object) once it shows.</summary>
-    Private Shared Sub WhenCommonDialogShown(ByVal answer As Action(Of Form, CommonDialog))
+    Protected Shared Sub WhenCommonDialogShown(ByVal answer As Action(Of Form, CommonDialog))
         Dim tm As New Timer() With {.Interval = 50}
+        Dim dialog As Form = Nothing
+        ' The timer runs on until the dialog is gone: its ticks keep the dialog's loop going.
         AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                    If f.GetType().Name = "DialogForm" AndAlso f.Visible Then
-                                        tm.Dispose()
-                                        ' Answered from the dialog's own loop (a tick can come while it is still being shown).
-                                        Dim dlg As CommonDialog = DirectCast(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), CommonDialog)
-                                        f.BeginInvoke(Sub() answer(f, dlg))
-                                        Exit For
-                                    End If
-                                Next
+                                If dialog IsNot Nothing Then
+                                    If Not dialog.Visible Then tm.Dispose()
+                                    Exit Sub
+                                End If
+                                dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = "DialogForm" AndAlso o.Visible)
+                                If dialog Is Nothing Then Exit Sub
+                                ' Answered from the dialog's own loop (a tick can come while it is still being shown).
+                                Dim owner As CommonDialog = DirectCast(dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), CommonDialog)
+                                Dim f As Form = dialog
+                                f.BeginInvoke(Sub() answer(f, owner))
                             End Sub
         tm.Start()
     End Sub
 
     ''' <summary>Answers the next file dialog with the file name given.</summary>
-    Private Shared Sub AnswerFileDialog(ByVal filename As String)
+    Protected Shared Sub AnswerFileDialog(ByVal filename As String)
         WhenCommonDialogShown(Sub(f, dlg)
                                   Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
                                   DirectCast(field("fileNameComboBox"), ComboBox).Text = filename
                                   DirectCast(field("openSaveButton"), Button).PerformClick()
                               End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' The session and project jobs of the main window, behind the licence gate: opening a project
+''' (recent list, browse tree, drop, command line), a new project from the wizard, save as,
+''' close with the unsaved-changes prompt, convert an old project, the project tab.
+''' </summary>
+<TestFixture>
+Public Class SessionJobsTests
+    Inherits SessionDialogs
+    Private m_app As LicensedApp
+
+    <OneTimeSetUp>
+    Public Sub Start()
+        m_app = New LicensedApp()
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub Finish()
+        m_app.Dispose()
     End Sub
 
     Private Function Site(ByVal name As String) As String
@@ -79,6 +86,10 @@ Public Class SessionJobsTests
     ''' <summary>A control of the main window by its field (the mobile edition takes some tabs out of the ribbon).</summary>
     Private Function Ctl(Of T)(ByVal name As String) As T
         Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(m_app.App), T)
+    End Function
+
+    Private Shared Function Text(ByVal key As String) As String
+        Return New Resources.ResourceManager("DrareVex.strings", GetType(DrareVex.FormApp).Assembly).GetString(key)
     End Function
 
     Private Shared Function Unix(ByVal name As String) As String
@@ -102,14 +113,11 @@ Public Class SessionJobsTests
         app.OpenDocument(project, False)
         CloseProject()
         Dim recent As ListView = Find(Of ListView)(app, "ListViewRecent")
-        Console.WriteLine("recent: " & String.Join(",", recent.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag))))
         Dim item As ListViewItem = recent.Items.Cast(Of ListViewItem).First(Function(i) CStr(i.Tag) = project)
         Find(Of Elegant.Ui.TabControl)(app, "ribTabControlOpen").SelectedTabPage = Find(Of Elegant.Ui.TabPage)(app, "ribTabPageRecent")
         recent.SelectedItems.Clear()
         item.Selected = True
-        Dim ok = Find(Of Elegant.Ui.Button)(app, "ribButOpenOK")
-        Console.WriteLine("ok enabled " & ok.Enabled & " sel " & recent.SelectedItems.Count & " tab " & Find(Of Elegant.Ui.TabControl)(app, "ribTabControlOpen").SelectedTabPage.Name)
-        ok.PerformClick()
+        Find(Of Elegant.Ui.Button)(app, "ribButOpenOK").PerformClick()
         Assert.AreEqual(project, m_app.Doc.m_project.Filename)
         Assert.IsEmpty(m_app.Errors)
     End Sub
@@ -240,7 +248,7 @@ Public Class SessionJobsTests
         Dim texts As List(Of String) = AnswerMessages(DialogResult.OK)
         AnswerFileDialog(Path.Combine(m_app.Work, "projects", "copy.lmc"))
         Find(Of Elegant.Ui.Button)(app, "ribFileSaveAs2").PerformClick()
-        Assert.AreEqual(1, texts.Count)
+        Assert.AreEqual({Text("RES_PROJECT_CANT_HAVE_OTHER_PROJECTS_UNDER")}, texts)
         Assert.AreEqual(project, m_app.Doc.m_project.Filename)
 
         Dim folder As String = Path.Combine(m_app.Work, "copies")
@@ -285,7 +293,8 @@ Public Class SessionJobsTests
         File.WriteAllText(project, File.ReadAllText(project).Replace("VERSION:9.0.0.30", "VERSION:6.0.0.0"))
         Dim texts As List(Of String) = AnswerMessages(DialogResult.OK)
         app.OpenDocument(project, False)
-        Console.WriteLine(String.Join(" | ", texts))
+        ' The warning (OK: convert), then the end of the conversion.
+        Assert.AreEqual(2, texts.Count)
         Dim copy As String = Path.Combine(m_app.Work, "projects", "old_V6", "Project_V6.lmc")
         Assert.AreEqual(copy, Unix(m_app.Doc.m_project.Filename))
         Assert.IsTrue(File.Exists(Path.Combine(m_app.Work, "projects", "old_V6", "Web", "index.html")))
@@ -324,14 +333,39 @@ Public Class SessionJobsTests
         Dim shown As CommonDialog = Nothing
         WhenCommonDialogShown(Sub(f, dlg)
                                   shown = dlg
-                                  IO.File.AppendAllText("/tmp/ha/dbg.txt", "answer " & f.Visible & " " & f.Modal & " " & String.Join(",", f.Controls.OfType(Of Button)().Select(Function(b) b.Text & b.Enabled & b.Visible & b.DialogResult.ToString())) & vbLf)
                                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
-                                  IO.File.AppendAllText("/tmp/ha/dbg.txt", "clicked " & f.DialogResult.ToString() & vbLf)
                               End Sub)
         Find(Of Elegant.Ui.Button)(app, "ribFilePrint2").PerformClick()
-        IO.File.AppendAllText("/tmp/ha/dbg.txt", "returned" & vbLf)
         Assert.AreSame(Ctl(Of PrintDialog)("PrintDialog1"), shown)
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+End Class
+
+''' <summary>Exit from the backstage (it closes the main window, so it has its own main window).</summary>
+<TestFixture>
+Public Class SessionJobsExitTests
+    Inherits SessionDialogs
+
+    ' With unsaved changes the page asks first: Cancel keeps the program open; No ends it, and
+    ' the window's layout and bounds are saved for the next start.
+    <Test>
+    Public Sub ExitAsksForUnsavedChangesThenEnds()
+        Using licensed As New LicensedApp()
+            Dim app As DrareVex.FormApp = licensed.App
+            Find(Of Elegant.Ui.Button)(app, "ribObjHeader").PerformClick()
+            Dim texts As List(Of String) = AnswerMessages(DialogResult.Cancel)
+            Find(Of Elegant.Ui.Button)(app, "ribFileExit2").PerformClick()
+            Assert.AreEqual(1, texts.Count)
+            Assert.IsFalse(app.IsDisposed)
+            Assert.IsNotNull(licensed.Doc)
+            texts = AnswerMessages(DialogResult.No)
+            Find(Of Elegant.Ui.Button)(app, "ribFileExit2").PerformClick()
+            Assert.AreEqual(1, texts.Count)
+            Assert.IsTrue(app.IsDisposed)
+            Dim layout As String = Path.Combine(licensed.Work, "config", "DALSATIX", Path.GetFileName(Application.ExecutablePath), "MAGIC.XML")
+            Assert.IsTrue(File.Exists(layout), layout)
+            Assert.IsEmpty(licensed.Errors)
+        End Using
+    End Sub
 End Class
