@@ -114,20 +114,10 @@ Public Class PageJobsTests
                                               PumpUntil(Function() list.Items.Count > 0, 10)
                                               list.SelectedItems.Clear()
                                               list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.StartsWith(page & vbNewLine)).Selected = True
-                                              Shot("/tmp/shot-pages.png")
                                               act(f)
                                               If f.Visible Then Find(Of Button)(f, "ButClose").PerformClick()
                                           End Sub)
         Ribbon(Of Elegant.Ui.Button)("ButtonManagePage").PerformClick()
-    End Sub
-
-    Private Shared Sub Shot(ByVal file As String)
-        Using b As New Bitmap(1280, 1024)
-            Using g As Graphics = Graphics.FromImage(b)
-                g.CopyFromScreen(0, 0, 0, 0, b.Size)
-            End Using
-            b.Save(file)
-        End Using
     End Sub
 
     Private Shared ReadOnly Strings As New Resources.ResourceManager("DrareVex.strings", GetType(DrareVex.FormApp).Assembly)
