@@ -94,9 +94,13 @@ namespace LMHypAppWRP9
 			while (true)
 			{
 				string document;
-				using (var client = s_listener.AcceptTcpClient())
-				using (var r = new StreamReader(client.GetStream(), Encoding.UTF8))
-					document = r.ReadToEnd();
+				try
+				{
+					using (var client = s_listener.AcceptTcpClient())
+					using (var r = new StreamReader(client.GetStream(), Encoding.UTF8))
+						document = r.ReadToEnd();
+				}
+				catch (IOException) { continue; }
 				s_ui.Post(_ => Deliver(s_window, document), null);
 			}
 		}

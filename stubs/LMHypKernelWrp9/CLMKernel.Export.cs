@@ -290,11 +290,11 @@ namespace LMHypKernelWrp9
 				if (!php) foreach (var line in PasswordLines(page, html, false)) h.WriteString(line);
 				foreach (var line in HeadLines(page)) h.WriteString(line);
 				if (m_mobile) foreach (var line in MobileIncludes()) h.WriteString(line);
-				h.WriteString("<link rel='stylesheet' href='" + NameOf(baseName) + ".css'>");
+				h.WriteString("<link rel='stylesheet' href='" + FileToRelatifPathWeb(baseName + ".css") + "'>");
 				int count = 0;
 				foreach (var o in list) Plugin(o, "ExportDHTMLOtherScriptPre", h, count++, j);
 				h.WriteString("<script src='" + Rel(RuntimeScript) + "'></script>");
-				h.WriteString("<script src='" + NameOf(baseName) + ".js'></script>");
+				h.WriteString("<script src='" + FileToRelatifPathWeb(baseName + ".js") + "'></script>");
 
 				// Script: each object's start-up, run when the page has loaded.
 				j.WriteString("function LMPageInit()");
@@ -509,7 +509,8 @@ namespace LMHypKernelWrp9
 			if (m_startPage == "" || m_startPage == "NULL" || !string.Equals(Norm(m_firstPage), Norm(m_pageFilename), StringComparison.OrdinalIgnoreCase)) return;
 			string start = WebPath + NameForFTP(m_startPage);
 			if (string.Equals(Norm(start), Norm(html), StringComparison.OrdinalIgnoreCase)) return;
-			string target = FileToRelatifPathWeb(html).Replace("'", "%27");
+			// The start file is in the web folder, not in the page's: the page as the web folder sees it.
+			string target = ("./" + Norm(html).Substring(Norm(WebPath).Length)).Replace("'", "%27");
 			File.WriteAllText(start, "<!DOCTYPE html>\r\n<html><head><meta charset='utf-8'><meta http-equiv='refresh' content='0;url=" + target +
 				"'></head><body><a href='" + target + "'>" + WebUtility.HtmlEncode(target) + "</a></body></html>\r\n");
 		}

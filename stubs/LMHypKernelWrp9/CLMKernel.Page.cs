@@ -52,13 +52,22 @@ namespace LMHypKernelWrp9
 			return ".\\" + full.Substring(root.Length).Replace('/', '\\');
 		}
 
-		/// <summary>A file of the web folder as the current page's HTML refers to it ("images/a.png"), else unchanged.</summary>
+		/// <summary>
+		/// A file of the web folder as the current page's HTML refers to it: "./images/a.png" in or
+		/// below the page's folder, "../a.png" above it (the forms 030's ClassProcessWebFiles finds);
+		/// else unchanged.
+		/// </summary>
 		public string FileToRelatifPathWeb(string file)
 		{
 			if (string.IsNullOrEmpty(file)) return "";
-			string full = Norm(file), root = Norm(WebFolderOfPage());
-			if (root == "" || !full.StartsWith(root, StringComparison.OrdinalIgnoreCase)) return file;
-			return full.Substring(root.Length).Replace('\\', '/');
+			string full = Norm(file), root = Norm(WebFolderOfPage()), web = Norm(WebPath), up = "";
+			if (root == "" || !full.StartsWith(web, StringComparison.OrdinalIgnoreCase)) return file;
+			while (root != "" && !full.StartsWith(root, StringComparison.OrdinalIgnoreCase))
+			{
+				root = root.Substring(0, root.TrimEnd('/').LastIndexOf('/') + 1);
+				up += "../";
+			}
+			return (up == "" ? "./" : up) + full.Substring(root.Length);
 		}
 
 		/// <summary>The full path of a project path (".\sub\file" in the project folder), else unchanged.</summary>

@@ -30,15 +30,24 @@ namespace LMUtilCOM9
 			return f.StartsWith(b, StringComparison.OrdinalIgnoreCase) ? file.Substring(b.Length) : file;
 		}
 
-		/// <summary>The full path of a file given relative to the base folder (".\" allowed); a full path is unchanged.</summary>
+		/// <summary>
+		/// The full path of a file given relative to the base folder ("./" and "../" steps resolved, as
+		/// in "./lmplayer.swf?file=./media/a.mp3" or "../lmpres.js"); a full path is unchanged.
+		/// </summary>
 		public string FileToAbsolutePath(string basePath, string file)
 		{
 			if (string.IsNullOrEmpty(file)) return "";
 			if (GetFileLocation(file) != GFL_RELATIVE || string.IsNullOrEmpty(basePath)) return file;
-			string f = file.StartsWith(".\\") || file.StartsWith("./") ? file.Substring(2) : file;
 			string b = basePath.EndsWith("\\") || basePath.EndsWith("/") ? basePath : basePath + Path.DirectorySeparatorChar;
 			// The system's separators: Image.FromFile (GDI+) takes the path as it is.
-			return (b + f).Replace('\\', Path.DirectorySeparatorChar);
+			string path = (b + file).Replace('\\', Path.DirectorySeparatorChar).Replace('/', Path.DirectorySeparatorChar);
+			var parts = path.Split(Path.DirectorySeparatorChar).ToList();
+			for (int i = 1; i < parts.Count; i++)
+			{
+				if (parts[i] == ".") parts.RemoveAt(i--);
+				else if (parts[i] == ".." && i > 1 && parts[i - 1] != "..") { parts.RemoveRange(i - 1, 2); i -= 2; }
+			}
+			return string.Join(Path.DirectorySeparatorChar.ToString(), parts);
 		}
 
 		/// <summary>

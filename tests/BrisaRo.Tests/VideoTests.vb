@@ -111,7 +111,7 @@ Public Class VideoTests
         video.m_contextmenu = False
         Dim tabs As Integer
         Dim html As String() = Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs))
-        Assert.That(html, Has.Member("   <object ID='vInner' type='application/x-shockwave-flash' data='lmplayer.swf?file=http://example.org/v.flv&autostart=true&repeat=always'"))
+        Assert.That(html, Has.Member("   <object ID='vInner' type='application/x-shockwave-flash' data='./lmplayer.swf?file=http://example.org/v.flv&autostart=true&repeat=always'"))
         Assert.That(html, Has.Member("   <param name=""menu"" value=""false"">"))
         Assert.That(html, Has.Some.StartsWith("   <embed name='vInner' src='http://example.org/v.flv' scale='tofit' loop='true' autoplay='true' controller='true' EnableContextMenu='false' width='300' height='250'>"))
         Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound(p,true,'VideoFlash');"}, Written("page.js", Sub(f) video.ExportToDHTML(f, "v", "p")))

@@ -3,6 +3,17 @@ Imports System.Reflection
 ''' <summary>Answers to the program's message boxes and common dialogs (Mono's own windows).</summary>
 Public MustInherit Class SessionDialogs
     Private Shared m_answering As Timer
+    Private Shared ReadOnly m_timers As New List(Of Timer)
+
+    ''' <summary>No answer outlives its test.</summary>
+    <TearDown>
+    Public Sub StopAnswering()
+        For Each tm As Timer In m_timers
+            tm.Dispose()
+        Next
+        m_timers.Clear()
+        m_answering = Nothing
+    End Sub
 
     ''' <summary>
     ''' Message boxes shown from now on (until the next call): their text is noted and the button
@@ -12,6 +23,7 @@ Public MustInherit Class SessionDialogs
         If m_answering IsNot Nothing Then m_answering.Dispose()
         Dim texts As New List(Of String)
         m_answering = New Timer() With {.Interval = 50}
+        m_timers.Add(m_answering)
         AddHandler m_answering.Tick, Sub()
                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                              If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
@@ -27,6 +39,7 @@ Public MustInherit Class SessionDialogs
     ''' <summary>Runs answer on the next common dialog (Mono's own window, its owner the dialog object) once it shows.</summary>
     Protected Shared Sub WhenCommonDialogShown(ByVal answer As Action(Of Form, CommonDialog))
         Dim tm As New Timer() With {.Interval = 50}
+        m_timers.Add(tm)
         Dim dialog As Form = Nothing
         ' The timer runs on until the dialog is gone: its ticks keep the dialog's loop going.
         AddHandler tm.Tick, Sub()
@@ -56,8 +69,9 @@ End Class
 
 ''' <summary>
 ''' The session and project jobs of the main window, behind the licence gate: opening a project
-''' (recent list, browse tree, drop, command line), a new project from the wizard, save as,
-''' close with the unsaved-changes prompt, convert an old project, the project tab.
+''' (recent list, browse tree, drop, command line, a second instance), a new project from the
+''' wizard, save as, close with the unsaved-changes prompt, convert an old project, print, the
+''' project tab (home page, index file, alignment, admin area). Save: StartTests.
 ''' </summary>
 <TestFixture>
 Public Class SessionJobsTests
@@ -232,7 +246,7 @@ Public Class SessionJobsTests
         Assert.AreEqual("about.pag", Path.GetFileName(m_app.Doc.m_kernel.GetCurrentPageFilename()))
         Find(Of Elegant.Ui.Button)(app, "ribFileSave2").PerformClick()
         Dim web As String = Path.Combine(Path.GetDirectoryName(project), "Web")
-        StringAssert.Contains("url=about.html", File.ReadAllText(Path.Combine(web, "index.php")))
+        Assert.That(File.ReadAllText(Path.Combine(web, "index.php")), Does.Match("url=(\./)?about\.html"))
         StringAssert.Contains("margin-left:auto;", File.ReadAllText(Path.Combine(web, "about.css")))
         StringAssert.Contains("webmaster", File.ReadAllText(Path.Combine(web, "admin", "index.php")))
         Assert.IsEmpty(m_app.Errors)

@@ -253,6 +253,8 @@ Public Class WebToolsJobsTests
         Assert.IsFalse(Directory.Exists(Path.GetDirectoryName(orphan)))
         Assert.IsTrue(File.Exists(PageHtml()))
         Assert.IsTrue(File.Exists(Path.ChangeExtension(PageHtml(), ".css")))
+        Assert.IsTrue(File.Exists(Path.ChangeExtension(PageHtml(), ".js")))
+        Assert.IsTrue(File.Exists(Path.Combine(Kernel.WebPath, "lmpres.js")))
         Assert.IsEmpty(m_app.Errors)
     End Sub
 

@@ -92,7 +92,7 @@ Public Class BoxTests
         Assert.That(Web(".html"), Has.Member("<div id='" & id & "'></div>"))
         Assert.That(Web(".css"), Has.Member("#" & id & "{position:absolute;left:10px;top:10px;width:300px;height:250px;z-index:1;" &
                                             "padding-top:0px;padding-right:0px;padding-bottom:0px;padding-left:0px;" &
-                                            "background:url('images/index_" & id & ".png');background-repeat:no-repeat;}"))
+                                            "background:url('./images/index_" & id & ".png');background-repeat:no-repeat;}"))
         Assert.That(Web(".js"), Has.Member("LMObjects[objindex++] = LMDiv(document, '" & id & "', 10, 10, 300, 250, 1, 0, 'top', 0, null, null, null);"))
         Using png As New Bitmap(Path.Combine(m_dir, "images", "index_" & id & ".png"))
             Assert.AreEqual({300, 250, Color.White.ToArgb(), Color.Blue.ToArgb()}, {png.Width, png.Height, png.GetPixel(119, 8).ToArgb(), png.GetPixel(119, 119).ToArgb()})
@@ -140,7 +140,7 @@ Public Class BoxTests
         grid.Padding = 10
         Assert.AreEqual(10, b.m_objectwrp.padding_left)
         Dim pad As String = "padding-top:10px;padding-right:10px;padding-bottom:10px;padding-left:10px;"
-        Dim url As String = "background:url('images/index_" & id & ".png');background-repeat:no-repeat;}"
+        Dim url As String = "background:url('./images/index_" & id & ".png');background-repeat:no-repeat;}"
         Assert.AreEqual({"#" & id & "{width:280px;height:230px;" & pad & url},
                         Written("page.css", Sub(f) b.ExportCSSObject(f, "#" & id & "{width:300px;height:250px;}", "", id, 1, True, 0, 0, 300, 250)))
         Assert.AreEqual({"#" & id & "{width:280px;height:230px;}", "border:1px;", "#" & id & "Childs {" & pad & "width:280px;height:230px;" & url},

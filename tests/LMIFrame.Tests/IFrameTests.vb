@@ -83,7 +83,7 @@ Public Class IFrameTests
             Assert.AreEqual({"1", page}, {CStr(CType(tab.Controls(0).Controls.Find("ComboSrolling", True)(0), ComboBox).SelectedIndex),
                                           tab.Controls(0).Controls.Find("txtSrc", True)(0).Text})
         End Using
-        Assert.That(Web(".html"), Has.Member("   <iframe id='" & id & "Inner' name='" & id & "Inner' src='Other_page.html' scrolling='no' frameborder='0'></iframe>"))
+        Assert.That(Web(".html"), Has.Member("   <iframe id='" & id & "Inner' name='" & id & "Inner' src='./Other_page.html' scrolling='no' frameborder='0'></iframe>"))
         Assert.That(Web(".css"), Has.Member("#" & id & "Inner {width:100%;height:100%;border:0px;background-color: rgba(255, 0, 0, 0.502);}"))
         Assert.That(Web(".js"), Has.Member("LMObjects[objindex++] = LMDiv(document, '" & id & "', 10, 10, 400, 300, 1, 0, 'top', 0, null, null, null);"))
     End Sub

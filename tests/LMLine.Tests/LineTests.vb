@@ -69,7 +69,7 @@ Public Class LineTests
                         {CStr(again.m_DashStyle), CStr(again.m_LightAngle), CStr(again.m_Elevation), CStr(again.m_ShadowBlur), again.m_GradientColor1, again.m_GradientColor2})
         Assert.That(Web(".html"), Has.Member("<div id='" & id & "'></div>"))
         Assert.That(Web(".css"), Has.Member("#" & id & "{position:absolute;left:" & l.m_objectwrp.x & "px;top:" & l.m_objectwrp.y & "px;width:300px;height:20px;z-index:1;" &
-                                            "background:url('images/index_" & id & ".png');background-repeat:no-repeat;}"))
+                                            "background:url('./images/index_" & id & ".png');background-repeat:no-repeat;}"))
         Assert.That(Web(".js"), Has.Member("LMObjects[objindex++] = LMDiv(document, '" & id & "', " & l.m_objectwrp.x & ", " & l.m_objectwrp.y & ", 300, 20, 1, 0, 'top', 0, null, null, null);"))
         Using png As New Bitmap(Path.Combine(m_dir, "images", "index_" & id & ".png"))
             ' Shadow 2 px below the line (at y 9), fading out under it.
@@ -109,7 +109,7 @@ Public Class LineTests
         l2.m_GradientColor2 = "GlobalColor2"
         k.SaveClick()
         Dim css() As String = Web(".css")
-        Dim url As String = "background:url('images/index_" & l.ObjectName & ".png')"
+        Dim url As String = "background:url('./images/index_" & l.ObjectName & ".png')"
         Assert.IsTrue(css.Any(Function(c) c.StartsWith("#" & l.ObjectName & "{") AndAlso c.Contains(url)))
         Assert.IsTrue(css.Any(Function(c) c.StartsWith("#" & l2.ObjectName & "{") AndAlso c.Contains(url)))
         Assert.IsFalse(Web(".js").Any(Function(j) j.Contains("LMDiv")))

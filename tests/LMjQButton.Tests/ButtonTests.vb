@@ -87,7 +87,7 @@ Public Class ButtonTests
         b.m_objectwrp.GetBranch(0, br)
         br.LinkTo = Path.Combine(m_dir, "other.pag")
         br.jQEffect = "flip"
-        Dim tail As String = Margins & "href=""other.html"" data-transition=""flip"" >Next</a>"
+        Dim tail As String = Margins & "href=""./other.html"" data-transition=""flip"" >Next</a>"
         Assert.AreEqual("   <a id='" & id & "' data-role=""button"" data-theme=""b"" data-shadow=""false"" data-corners=""false"" " & tail, b.BuildHTMLString())
         p.m_data_icon = "arrow-r"
         p.m_data_iconpos = "right"

@@ -128,7 +128,7 @@ Public Class ListviewTests
         StringAssert.Contains("<ol id=""" & id & """ data-role=""listview"" data-theme=""" & id & """>", html)
         StringAssert.Contains(">Category1<span class=""ui-li-count"">2</span></li>", html)
         StringAssert.Contains(">More<span class=""ui-li-count"">1</span></li>", html)
-        StringAssert.Contains("<a href=''>Photo<img src=""images/index_photo.png"" class=""ui-li-icon""></a></li>" & vbCrLf & "</ol>", html)
+        StringAssert.Contains("<a href=''>Photo<img src=""./images/index_photo.png"" class=""ui-li-icon""></a></li>" & vbCrLf & "</ol>", html)
         Assert.IsTrue(File.Exists(m_dir & "Web/images/index_photo.png"))
 
         list.m_auto_categorie = True

@@ -83,7 +83,7 @@ Public Class SoundTests
         Dim html As String() = IO.File.ReadAllLines(Path.Combine(m_dir, "index.html"))
         Dim i As Integer = Array.IndexOf(html, "<div id='" & id & "'>")
         Assert.AreEqual({"  <audio ID='" & id & "Inner' width='300' height='32' loop='true' controls='true' >",
-                         "    <source src='clip.mp3' type='audio/mpeg' />", "  </audio>", "</div>"}, html.Skip(i + 1).Take(4).ToArray())
+                         "    <source src='./clip.mp3' type='audio/mpeg' />", "  </audio>", "</div>"}, html.Skip(i + 1).Take(4).ToArray())
         Dim js As String() = IO.File.ReadAllLines(Path.Combine(m_dir, "index.js"))
         Assert.That(js, Has.Some.Match("^LMObjects\[objindex\+\+\] = LMVideoSound\(document, '" & id & "', .*,false,'HTML5Video'\);$"))
         Assert.That(js, Has.Member("$(""#" & id & "Inner"").bind('ended', function(){this.play();});"))
@@ -100,7 +100,7 @@ Public Class SoundTests
         snd.m_loop = True
         Dim tabi As Integer
         Dim html As String() = OnFile("page.html", True, Sub(f) snd.ExportHTMLLayoutObjectPre(f, "", "", "", "s", tabi))
-        Assert.That(html, Has.Member("   <object ID='sInner' type='application/x-shockwave-flash' data='lmplayer.swf?file=http://example.org/a.mp3&autostart=true&controlbar=false&repeat=always'"))
+        Assert.That(html, Has.Member("   <object ID='sInner' type='application/x-shockwave-flash' data='./lmplayer.swf?file=http://example.org/a.mp3&autostart=true&controlbar=false&repeat=always'"))
         Assert.That(html, Has.Member("   width='0'"))
         Assert.That(html, Has.Some.StartsWith("   <embed name='sInner' src='http://example.org/a.mp3' scale='tofit' loop='true' autoplay='true' controller='false' EnableContextMenu='true' width='300' height='32'>"))
         Dim js As String() = OnFile("page.js", True, Sub(f) snd.ExportToDHTML(f, "s", "p"))
