@@ -6,62 +6,18 @@
 ''' </summary>
 <TestFixture>
 Public Class VideoTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJFlv)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "brisaro" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    Public Sub New()
+        MyBase.New("BrisaRoTests", "brisaro", True)
     End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "BrisaRoTests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A kernel alone, as a page editor of the web (mobile = False) or jQuery Mobile layout.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "BrisaRoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        Return k
-    End Function
 
     ' As the file drop: the video added by type name, then given the file.
     Private Function AddVideo(ByVal k As CLMKernel, ByVal file As String) As OBJFlv
-        Dim video As OBJFlv = CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("BRISARO")), OBJFlv)
+        Dim video As OBJFlv = Add(k, "BRISARO")
         video.m_filename = file
         Return video
     End Function
-
-    ' Runs use on a file writer over m_dir\name; returns the lines written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Using fs As New FileStream(m_dir & name, FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return File.ReadAllLines(m_dir & name)
-    End Function
-
-    Private Sub Check(ByVal tab As Control, ByVal name As String, ByVal value As Boolean)
-        Dim c As Control = tab.Controls.Find(name, True)(0)
-        If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = value Else CType(c, CheckBox).Checked = value
-    End Sub
 
     ' Dropped clip: its tab picks Windows Media Player (the preview then holds that player alone, in
     ' the preview's box), loop on, no autostart; the page draws it, saves it, loads it back and
@@ -91,7 +47,7 @@ Public Class VideoTests
         End Using
         k.SaveClick()
 
-        Dim again As OBJFlv = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJFlv)
+        Dim again As OBJFlv = Named(Open(), id)
         Assert.AreEqual({clip, "1", "True", "False", "True"}, {again.m_filename, CStr(again.m_technologieflag), CStr(again.m_loop), CStr(again.m_autostart), CStr(again.m_controlbar)})
         Dim html As String() = File.ReadAllLines(m_dir & "Web/index.html")
         Assert.That(html, Has.Member("   <object ID='" & id & "Inner' type='application/x-ms-wmp'"))

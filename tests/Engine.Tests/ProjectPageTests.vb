@@ -6,23 +6,14 @@
 ''' </summary>
 <TestFixture>
 Public Class ProjectPageTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of KernelManageObject.CLMManageObject)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "engine" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
-    End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
+    Public Sub New()
+        MyBase.New("EngineTests", "engine", True)
     End Sub
 
     ' As FormDocument's constructor and LoadFile: document, kernel, project, first page.
-    Private Function Open(ByRef k As CLMKernel, ByRef project As CLMProject) As CLMDocument
+    Private Overloads Function Open(ByRef k As CLMKernel, ByRef project As CLMProject) As CLMDocument
         Dim doc As New CLMDocumentClass()
         doc.Initialise(Nothing, "EngineTests", "", "", "", "", "", "", "", 0, 0)
         doc.GetKernel(k)

@@ -5,41 +5,17 @@
 ''' </summary>
 <TestFixture>
 Public Class BoxTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJBox)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmbox" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMBoxTests", "lmbox", False)
     End Sub
 
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir editing the page m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMBoxTests", "", "", "", "", "", "", "", 0, 0)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Box(ByVal k As CLMKernel, ByVal name As String) As OBJBox
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJBox)
-    End Function
-
-    Private Function Pixel(ByVal b As OBJBox, ByVal x As Integer, ByVal y As Integer) As Color
+    Private Shadows Function Pixel(ByVal b As OBJBox, ByVal x As Integer, ByVal y As Integer) As Color
         Using bmp As New Bitmap(b.m_objectwrp.w, b.m_objectwrp.h), g As Graphics = Graphics.FromImage(bmp)
             b.Draw(g, 0, 0, bmp.Width, bmp.Height)
             Return bmp.GetPixel(x, y)
         End Using
-    End Function
-
-    Private Function Web(ByVal ext As String) As String()
-        Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
     End Function
 
     ' A 20 x 20 picture of one colour, saved as m_dir\name.
@@ -52,17 +28,6 @@ Public Class BoxTests
         Return file
     End Function
 
-    ' Runs use on a file writer over m_dir\name; returns the lines written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Dim file As String = Path.Combine(m_dir, name)
-        Using fs As New FileStream(file, FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return IO.File.ReadAllLines(file)
-    End Function
-
     ' Ribbon (FormDocument MenuItemAddBox_Click): a 300 x 250 box, black with its shadow 9 px down
     ' and right; the tab's shape list and header box make it a circle with a header band; a
     ' background image whose name holds a space; the page saves it and loads it back; the export
@@ -70,7 +35,7 @@ Public Class BoxTests
     <Test>
     Public Sub BoxFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = NewKernel()
-        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Dim b As OBJBox = Add(k, "LMBOX")
         Dim id As String = b.ObjectName
         Assert.AreEqual({300, 250}, {b.m_objectwrp.w, b.m_objectwrp.h})
         Assert.AreEqual({Color.Black.ToArgb(), 128, 0}, {Pixel(b, 100, 100).ToArgb(), Pixel(b, 294, 244).A, Pixel(b, 299, 249).A})
@@ -85,9 +50,8 @@ Public Class BoxTests
         Assert.AreEqual({Color.White.ToArgb(), Color.Blue.ToArgb(), 0}, {Pixel(b, 119, 8).ToArgb(), Pixel(b, 119, 119).ToArgb(), Pixel(b, 5, 5).A})
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJBox = Box(k2, id)
+        Dim k2 As CLMKernel = Reload()
+        Dim again As OBJBox = Named(k2, id)
         Assert.AreEqual({"3", "True", Path.Combine(m_dir, "blue sky.png")}, {CStr(again.m_Shape), CStr(again.m_Header), again.m_BodyBGFilename})
         Assert.That(Web(".html"), Has.Member("<div id='" & id & "'></div>"))
         Assert.That(Web(".css"), Has.Member("#" & id & "{position:absolute;left:10px;top:10px;width:300px;height:250px;z-index:1;" &
@@ -104,7 +68,7 @@ Public Class BoxTests
     <Test>
     Public Sub AutoHeightBoxWithChildrenIsWrittenTopMiddleBottom()
         Dim k As CLMKernel = NewKernel()
-        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Dim b As OBJBox = Add(k, "LMBOX")
         Dim id As String = b.ObjectName
         Dim text As String = k.AddObjectNoDlgDim0("LMTXT")
         b.m_objectwrp.AddChild(text)
@@ -132,7 +96,7 @@ Public Class BoxTests
     <Test>
     Public Sub PaddingFromThePropertyGridShrinksTheBoxAndGoesInsideItsFrame()
         Dim k As CLMKernel = NewKernel()
-        Dim b As OBJBox = Box(k, k.AddObjectNoDlgDim0("LMBOX"))
+        Dim b As OBJBox = Add(k, "LMBOX")
         Dim id As String = b.ObjectName
         b.m_objectwrp.AddChild(k.AddObjectNoDlgDim0("LMTXT"))
         Dim grid As BoxPropertyClass = CType(b.GetPropertyClass(), BoxPropertyClass)

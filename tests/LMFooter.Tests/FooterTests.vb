@@ -5,48 +5,11 @@
 ''' </summary>
 <TestFixture>
 Public Class FooterTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJFooter)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmfooter" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    Public Sub New()
+        MyBase.New("LMFooterTests", "lmfooter", True)
     End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "LMFooterTests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A footer added as the ribbon does (the page selected, then the type name).
-    Private Function AddFooter(ByVal k As CLMKernel) As OBJFooter
-        k.SetListNameSelect({"Page"})
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("LMFooter")), OBJFooter)
-    End Function
-
-    ' Runs use on a file writer over m_dir\name; returns the lines written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Using fs As New FileStream(m_dir & name, FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return File.ReadAllLines(m_dir & name)
-    End Function
 
     ' Ribbon (FormApp ribObjFooter_Click): the kernel counts one footer (so a second is refused), no
     ' header; drawn in its colour; the tab's gradient list and overlap box set it; the page saves it
@@ -54,7 +17,7 @@ Public Class FooterTests
     <Test>
     Public Sub FooterFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = Open()
-        Dim footer As OBJFooter = AddFooter(k)
+        Dim footer As OBJFooter = Add(k, "LMFooter", onPage:=True)
         Dim id As String = footer.ObjectName
         Dim nbh, nbf As Integer
         k.GetHeaderFooterCount(nbh, nbf)
@@ -72,7 +35,7 @@ Public Class FooterTests
         k.SaveClick()
         StringAssert.Contains("Footer {", File.ReadAllText(m_dir & "index.pag"))
 
-        Dim again As OBJFooter = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJFooter)
+        Dim again As OBJFooter = Named(Open(), id)
         Assert.AreEqual({"GlobalColor2:BF", "GlobalColor1:BF", "1", "True", "2"}, {again.m_BackgroundColor1, again.m_BackgroundColor2, CStr(again.m_GradientStyle), CStr(again.m_Overlap), CStr(again.m_objectwrp.HeaderFooter)})
         StringAssert.Contains("<div class='object-is-container element-container' id='" & id & "_Container'>" & vbCrLf & "<div id='" & id & "' class='action-on-element-container'>" & vbCrLf & "</div>" & vbCrLf & "</div>",
                               File.ReadAllText(m_dir & "Web/index.html"))
@@ -86,10 +49,8 @@ Public Class FooterTests
     ' colour on the Alpha layer behind the children; with a frame style nothing is written.
     <Test>
     Public Sub MobileFooterWithChildrenCentresThemOverItsColourLayer()
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMFooterTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        Dim footer As OBJFooter = AddFooter(k)
+        Dim k As CLMKernel = NewKernel(True)
+        Dim footer As OBJFooter = Add(k, "LMFooter", onPage:=True)
         Dim id As String = footer.ObjectName
         footer.m_objectwrp.AddChild(k.AddObjectNoDlgDim0("LMTXT"))
         footer.m_BackgroundColor1 = "ARGB:FF336699"

@@ -7,39 +7,15 @@ Imports LitJson
 ''' </summary>
 <TestFixture>
 Public Class FormTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJFormW)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmformw" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMFormWTests", "lmformw", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A jQuery Mobile project's kernel in m_dir editing the page m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMFormWTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Form(ByVal k As CLMKernel, ByVal name As String) As OBJFormW
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJFormW)
-    End Function
 
     Private Function NewForm() As OBJFormW
-        Dim k As CLMKernel = NewKernel()
-        Return Form(k, k.AddObjectNoDlgDim0("LMFORMW"))
-    End Function
-
-    Private Function Web(ByVal ext As String) As String
-        Return IO.File.ReadAllText(Path.Combine(m_dir, "index" & ext))
+        Dim k As CLMKernel = NewKernel(True)
+        Return Add(k, "LMFORMW")
     End Function
 
     Private Function Names(ByVal f As OBJFormW) As String()
@@ -51,8 +27,8 @@ Public Class FormTests
     ' and exported with its dataform <form>, hidden fields, colours and script.
     <Test>
     Public Sub FormFromTheRibbonSavesLoadsAndExports()
-        Dim k As CLMKernel = NewKernel()
-        Dim f As OBJFormW = Form(k, k.AddObjectNoDlgDim0("LMFORMW"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim f As OBJFormW = Add(k, "LMFORMW")
         Dim id As String = f.ObjectName
         Assert.AreEqual({"Name", "Email", "Message", "Submit1"}, Names(f))
         Dim ev() As String = Nothing
@@ -64,17 +40,16 @@ Public Class FormTests
         f.m_content("elements")(2)("defaultValue") = "Product 2"
         f.m_content("elements")(0)("defaultValue") = "two" & vbLf & "lines"
         k.SaveClick()
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Assert.AreEqual(JsonMapper.ToJson(f.m_content), JsonMapper.ToJson(Form(k2, id).m_content))
+        Dim k2 As CLMKernel = Reload(True)
+        Assert.AreEqual(JsonMapper.ToJson(f.m_content), JsonMapper.ToJson(Named(k2, id).m_content))
 
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         Assert.That(html, Does.Contain("<form technology='dataform' method=post id='" & id & "' name='" & id & "' class='action-on-element-container' action='http://www.forms.example/services/form2email2.asp' >"))
         Assert.That(html, Does.Contain("<input type='hidden' name='lmfrom' value='DATAFORM@mailer.example'>"))
         Assert.That(html, Does.Contain("<option data-theme='" & id & "' value='Product 2' selected=""selected"">Product 2</option>"))
         Assert.That(html, Does.Contain("<input class='form-element submit-element' type='submit' data-theme='" & id & "' value='Send' /></form>"))
-        Assert.That(Web(".css"), Does.Contain("#" & id & " .form-text-label{color: rgb(51, 102, 204); font-weight: bold;}"))
-        Dim js As String = Web(".js")
+        Assert.That(WebText(".css"), Does.Contain("#" & id & " .form-text-label{color: rgb(51, 102, 204); font-weight: bold;}"))
+        Dim js As String = WebText(".js")
         Assert.That(js, Does.Contain("validatejQueryMobileForm('#" & id & "');"))
         Assert.That(js, Does.Contain("var " & id & "v3="""))
     End Sub

@@ -8,49 +8,11 @@ Imports System.Threading
 ''' </summary>
 <TestFixture>
 Public Class GoogleMapTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJGoogleMap)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmgooglemap" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    Public Sub New()
+        MyBase.New("LMGoogleMapTests", "lmgooglemap", True)
     End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "LMGoogleMapTests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A kernel alone, as a page editor of the jQuery Mobile layout.
-    Private Function NewMobileKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMGoogleMapTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        Return k
-    End Function
-
-    ' As the ribbon (FormApp.21 ribObjGoogleMap_Click): the type name, then the OBJ the engine made.
-    Private Function AddMap(ByVal k As CLMKernel) As OBJGoogleMap
-        Return MapNamed(k, k.AddObjectNoDlgDim0("LMGOOGLEMAP"))
-    End Function
-
-    Private Function MapNamed(ByVal k As CLMKernel, ByVal name As String) As OBJGoogleMap
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJGoogleMap)
-    End Function
 
     ' The element panel (UCElement) showing the map's tab, in an English-speaking culture.
     Private Function ShowTab(ByVal map As OBJGoogleMap, ByVal page As TabPage) As Control
@@ -64,23 +26,13 @@ Public Class GoogleMapTests
         Return page.Controls(0)
     End Function
 
-    ' Runs use on a file writer over m_dir\name; returns the lines written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Using fs As New FileStream(m_dir & name, FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return File.ReadAllLines(m_dir & name)
-    End Function
-
     ' Ribbon: a 486 x 396 map drawn as a grey placeholder; its tab puts the default place in it; the
     ' property grid shows its size but no link; the page saves it and loads it back; the export loads
     ' the Maps script, holds the map's div and starts the map on the marker with its zoom.
     <Test>
     Public Sub MapFromTheRibbonIsFilledByItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = Open()
-        Dim map As OBJGoogleMap = AddMap(k)
+        Dim map As OBJGoogleMap = Add(k, "LMGOOGLEMAP")
         Dim id As String = map.ObjectName
         Assert.AreEqual({486, 396}, {map.m_objectwrp.w, map.m_objectwrp.h})
         Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
@@ -97,7 +49,7 @@ Public Class GoogleMapTests
         Assert.AreEqual({True, False}, {shown.Find("Width", False) IsNot Nothing, shown.Find("Link", False) IsNot Nothing})
         k.SaveClick()
 
-        Dim again As OBJGoogleMap = MapNamed(Open(), id)
+        Dim again As OBJGoogleMap = Named(Open(), id)
         Assert.AreEqual({"Washington", "38.8903694152832,-77.0319595336914", "38.8903694152832,-77.0319595336914", "9", "False"},
                         {again.m_strAddress, again.m_strMarkerLatLng, again.m_strCenterLatLng, again.m_strZoom, CStr(again.m_directions)})
         Dim html() As String = File.ReadAllLines(m_dir & "Web/index.html")
@@ -114,9 +66,9 @@ Public Class GoogleMapTests
     ' setting is saved and loaded back, and the tab's box turns the link off.
     <Test>
     Public Sub MobileMapWritesItsDirectionsLinkInThePageLanguage()
-        Dim k As CLMKernel = NewMobileKernel()
+        Dim k As CLMKernel = NewKernel(True)
         k.SetCurrentPageFilename(m_dir & "index.pag")
-        Dim map As OBJGoogleMap = AddMap(k)
+        Dim map As OBJGoogleMap = Add(k, "LMGOOGLEMAP")
         Dim id As String = map.ObjectName
         Assert.AreEqual({True, True}, {map.m_directions, map.m_objectwrp.IsFullWidth <> 0})
         map.m_strAddress = "Rue de l'Eglise 5"
@@ -131,9 +83,8 @@ Public Class GoogleMapTests
                         Written("map.js", Sub(f) map.ExportToDHTML(f, id, "")).Take(3).ToArray())
 
         k.SaveClick()
-        Dim k2 As CLMKernel = NewMobileKernel()
-        k2.LoadFile(m_dir & "index.pag")
-        Dim again As OBJGoogleMap = MapNamed(k2, id)
+        Dim k2 As CLMKernel = Reload(True)
+        Dim again As OBJGoogleMap = Named(k2, id)
         Assert.AreEqual({"Rue de l'Eglise 5", "True"}, {again.m_strAddress, CStr(again.m_directions)})
         Using page As New TabPage()
             Dim box As CheckBox = CType(ShowTab(again, page).Controls.Find("directionsCheckbox", True)(0), CheckBox)
@@ -150,14 +101,14 @@ Public Class GoogleMapTests
     <Test>
     Public Sub MapsScriptOncePerExportEmptyValuesAndFrame()
         Dim k As CLMKernel = Open()
-        Dim map As OBJGoogleMap = AddMap(k)
-        Dim id2 As String = AddMap(k).ObjectName
+        Dim map As OBJGoogleMap = Add(k, "LMGOOGLEMAP")
+        Dim id2 As String = Add(k, "LMGOOGLEMAP").ObjectName
         Dim script As String = "<script type='text/javascript' src='http://maps.google.com/maps/api/js?sensor=false'></script>"
         For i As Integer = 1 To 2
             k.SaveClick()
             Assert.AreEqual(1, File.ReadAllLines(m_dir & "Web/index.html").Count(Function(l) l = script))
         Next
-        Dim again As OBJGoogleMap = MapNamed(Open(), id2)
+        Dim again As OBJGoogleMap = Named(Open(), id2)
         Assert.AreEqual({"", "", "", ""}, {again.m_strAddress, again.m_strMarkerLatLng, again.m_strCenterLatLng, again.m_strZoom})
 
         Dim id As String = map.ObjectName

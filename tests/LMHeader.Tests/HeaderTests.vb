@@ -5,63 +5,11 @@
 ''' </summary>
 <TestFixture>
 Public Class HeaderTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJHeader)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmheader" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    Public Sub New()
+        MyBase.New("LMHeaderTests", "lmheader", True)
     End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "LMHeaderTests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A header added as the ribbon does (the page selected, then the type name).
-    Private Function AddHeader(ByVal k As CLMKernel) As OBJHeader
-        k.SetListNameSelect({"Page"})
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("LMHeader")), OBJHeader)
-    End Function
-
-    ' A kernel alone, as a page editor of the web (mobile = False) or jQuery Mobile layout.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMHeaderTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        Return k
-    End Function
-
-    ' Runs use on a file writer over m_dir\name; returns the lines written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Using fs As New FileStream(m_dir & name, FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return File.ReadAllLines(m_dir & name)
-    End Function
-
-    Private Function Pixel(ByVal header As OBJHeader, ByVal x As Integer, ByVal y As Integer) As Color
-        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
-            header.Draw(g, 0, 0, 100, 100)
-            Return bmp.GetPixel(x, y)
-        End Using
-    End Function
 
     ' Ribbon (FormApp ribObjHeader_Click): one header across the page, 100 high, drawn in its
     ' colour; the tab's gradient list and overlap box set it; the page saves it and loads it back; the
@@ -69,7 +17,7 @@ Public Class HeaderTests
     <Test>
     Public Sub HeaderFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = Open()
-        Dim header As OBJHeader = AddHeader(k)
+        Dim header As OBJHeader = Add(k, "LMHeader", onPage:=True)
         Dim id As String = header.ObjectName
         Dim nbh, nbf As Integer
         k.GetHeaderFooterCount(nbh, nbf)
@@ -84,7 +32,7 @@ Public Class HeaderTests
         Assert.AreEqual({2, True}, {header.m_GradientStyle, header.m_Overlap})
         k.SaveClick()
 
-        Dim again As OBJHeader = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJHeader)
+        Dim again As OBJHeader = Named(Open(), id)
         Assert.AreEqual({"GlobalColor2:BF", "GlobalColor1:BF", "2", "True"}, {again.m_BackgroundColor1, again.m_BackgroundColor2, CStr(again.m_GradientStyle), CStr(again.m_Overlap)})
         StringAssert.Contains("<div class='object-is-container element-container' id='" & id & "_Container'>" & vbCrLf & "<div id='" & id & "' class='action-on-element-container'>" & vbCrLf & "</div>" & vbCrLf & "</div>",
                               File.ReadAllText(m_dir & "Web/index.html"))
@@ -99,7 +47,7 @@ Public Class HeaderTests
     <Test>
     Public Sub MobileHeaderWrapsItsLinkAndSizesItsContainer()
         Dim k As CLMKernel = NewKernel(True)
-        Dim header As OBJHeader = AddHeader(k)
+        Dim header As OBJHeader = Add(k, "LMHeader", onPage:=True)
         Dim id As String = header.ObjectName
         header.m_BackgroundColor1 = "ARGB:FF336699"
         Dim branch As CLMBranch = Nothing
@@ -121,7 +69,7 @@ Public Class HeaderTests
     <Test>
     Public Sub HeaderWithChildrenPutsItsColourBehindThemAndPaddingInPercent()
         Dim k As CLMKernel = NewKernel(False)
-        Dim header As OBJHeader = AddHeader(k)
+        Dim header As OBJHeader = Add(k, "LMHeader", onPage:=True)
         Dim id As String = header.ObjectName
         header.m_objectwrp.AddChild(k.AddObjectNoDlgDim0("LMTXT"))
         header.m_objectwrp.w = 400
@@ -144,7 +92,7 @@ Public Class HeaderTests
     <Test>
     Public Sub AutoHeightFromThePropertyGridIsUndone()
         Dim k As CLMKernel = NewKernel(False)
-        Dim header As OBJHeader = AddHeader(k)
+        Dim header As OBJHeader = Add(k, "LMHeader", onPage:=True)
         Dim grid As HeaderPropertyClass = CType(header.GetPropertyClass(), HeaderPropertyClass)
         grid.Init(k, New PropertyGrid())
         grid.AutoHeight = False

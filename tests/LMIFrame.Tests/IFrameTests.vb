@@ -5,53 +5,11 @@
 ''' </summary>
 <TestFixture>
 Public Class IFrameTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJIFrame)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmiframe" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMIFrameTests", "lmiframe", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMIFrameTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Frame(ByVal k As CLMKernel, ByVal name As String) As OBJIFrame
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJIFrame)
-    End Function
-
-    Private Function Web(ByVal ext As String) As String()
-        Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
-    End Function
-
-    Private Function Pixel(ByVal f As OBJIFrame, ByVal x As Integer, ByVal y As Integer) As Color
-        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
-            f.Draw(g, 0, 0, 100, 100)
-            Return bmp.GetPixel(x, y)
-        End Using
-    End Function
-
-    ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
-    Private Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Dim file As String = Path.Combine(m_dir, name)
-        Using fs As New FileStream(file, If(write, FileMode.Create, FileMode.Open), FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return IO.File.ReadAllLines(file)
-    End Function
 
     ' Ribbon (FormApp.21 ribObjIFrame_Click): a 400 x 300 frame drawn as a grey placeholder; the
     ' tab's scrolling list, page and colour set it; the page saves it and loads it back (the tab
@@ -59,7 +17,7 @@ Public Class IFrameTests
     <Test>
     Public Sub FrameFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = NewKernel(False)
-        Dim f As OBJIFrame = Frame(k, k.AddObjectNoDlgDim0("LMIFRAME"))
+        Dim f As OBJIFrame = Add(k, "LMIFRAME")
         Dim id As String = f.ObjectName
         Assert.AreEqual({400, 300, 70}, {f.m_objectwrp.w, f.m_objectwrp.h, CInt(Pixel(f, 50, 50).A)})
         Using tab As New TabPage()
@@ -74,9 +32,8 @@ Public Class IFrameTests
         Assert.AreEqual(Color.FromArgb(128, 255, 0, 0), Pixel(f, 50, 50))
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel(False)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJIFrame = Frame(k2, id)
+        Dim k2 As CLMKernel = Reload(False)
+        Dim again As OBJIFrame = Named(k2, id)
         Assert.AreEqual({page, "ARGB:80FF0000", "no"}, {again.m_src, again.m_backgroundColor, again.m_scrolling})
         Using tab As New TabPage()
             again.ShowTabElement(tab)
@@ -93,7 +50,7 @@ Public Class IFrameTests
     <Test>
     Public Sub MobileFrameOfAnAddressIsAFullWidthBlockTitledByItsAlternateText()
         Dim k As CLMKernel = NewKernel(True)
-        Dim f As OBJIFrame = Frame(k, k.AddObjectNoDlgDim0("LMIFRAME"))
+        Dim f As OBJIFrame = Add(k, "LMIFRAME")
         Dim id As String = f.ObjectName
         Assert.AreEqual({250, 200, 1, 1}, {f.m_objectwrp.w, f.m_objectwrp.h, f.m_objectwrp.floating, f.m_objectwrp.IsFullWidth})
         f.m_src = "http://example.org/it's"
@@ -107,7 +64,7 @@ Public Class IFrameTests
     <Test>
     Public Sub BorderFrameWrapsTheIFrameWhichTakesTheObjectSize()
         Dim k As CLMKernel = NewKernel(False)
-        Dim f As OBJIFrame = Frame(k, k.AddObjectNoDlgDim0("LMIFRAME"))
+        Dim f As OBJIFrame = Add(k, "LMIFRAME")
         Dim css() As String = OnFile("f.css", True, Sub(fio) f.ExportCSSObject(fio, "#F{width:400px;}", "#FFrame{}", "F", 1, True, 0, 0, 400, 300))
         Assert.AreEqual({"#F{width:400px;}", "#FFrame{}", "#FInner {width:400px;height:300px;border:0px;background-color: rgba(255, 255, 255, 0.000);}"}, css)
         Dim html() As String = OnFile("f.html", True, Sub(fio) f.ExportHTMLLayoutObjectPre(fio, "<div class='frame'>", "</div>", "", "F", 0))
@@ -118,7 +75,7 @@ Public Class IFrameTests
     <Test>
     Public Sub LoadTakesNullAsNoSourceAndFailsOnACutBlock()
         Dim k As CLMKernel = NewKernel(False)
-        Dim f As OBJIFrame = Frame(k, k.AddObjectNoDlgDim0("LMIFRAME"))
+        Dim f As OBJIFrame = Add(k, "LMIFRAME")
         f.m_src = "http://example.org/"
         IO.File.WriteAllLines(Path.Combine(m_dir, "null.txt"), {"NULL", "GlobalColor2", "yes"})
         OnFile("null.txt", False, Sub(fio) Assert.IsTrue(f.Load(fio)))

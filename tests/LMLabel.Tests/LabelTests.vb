@@ -7,60 +7,11 @@ Imports System.Reflection
 ''' </summary>
 <TestFixture>
 Public Class LabelTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJLabel)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmlabel" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
+    Public Sub New()
+        MyBase.New("LMLabelTests", "lmlabel", True)
     End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "LMLabelTests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A kernel alone, as a page editor of the jQuery Mobile layout.
-    Private Function MobileKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMLabelTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        Return k
-    End Function
-
-    ' A heading added as the ribbon does (the page selected, then the type name).
-    Private Function AddLabel(ByVal k As CLMKernel) As OBJLabel
-        k.SetListNameSelect({"Page"})
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("LMLABEL")), OBJLabel)
-    End Function
-
-    Private Function Find(Of T As Control)(ByVal tab As Control, ByVal name As String) As T
-        Return CType(tab.Controls.Find(name, True)(0), T)
-    End Function
-
-    ' Runs use on a file writer/reader over m_dir\name; returns the file's lines.
-    Private Function OnFile(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Using fs As New FileStream(m_dir & name, FileMode.OpenOrCreate, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return File.ReadAllLines(m_dir & name)
-    End Function
 
     ' Ribbon (FormApp ribObjLabel_Click): a 750x110 level-1 heading with its placeholder text; the
     ' tab's level list and text box set it; the page saves it and loads it back; the export writes
@@ -68,7 +19,7 @@ Public Class LabelTests
     <Test>
     Public Sub HeadingFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = Open()
-        Dim label As OBJLabel = AddLabel(k)
+        Dim label As OBJLabel = Add(k, "LMLABEL", onPage:=True)
         Dim id As String = label.ObjectName
         Assert.AreEqual({"1", "Insert your text here", "750", "110"}, {CStr(label.m_heading), label.m_text, CStr(label.m_objectwrp.w), CStr(label.m_objectwrp.h)})
 
@@ -81,7 +32,7 @@ Public Class LabelTests
         End Using
         k.SaveClick()
 
-        Dim again As OBJLabel = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJLabel)
+        Dim again As OBJLabel = Named(Open(), id)
         Assert.AreEqual({"2", "Our menu"}, {CStr(again.m_heading), again.m_text})
         StringAssert.Contains("<div id='" & id & "'>" & vbCrLf & "<h2>Our menu</h2>" & vbCrLf & "</div>", File.ReadAllText(m_dir & "Web/index.html"))
         StringAssert.Contains("white-space:normal;}", File.ReadAllText(m_dir & "Web/index.css"))
@@ -93,7 +44,7 @@ Public Class LabelTests
     <Test>
     Public Sub HeadingIsDrawnInTheFontTheProjectGivesItsLevel()
         Dim k As CLMKernel = Open()
-        Dim label As OBJLabel = AddLabel(k)
+        Dim label As OBJLabel = Add(k, "LMLABEL", onPage:=True)
         Dim red As New LMUtilRes9.CLogFont("Arial", -40, 700)
         red.col = Color.FromArgb(255, 255, 0, 0)
         k.SetGlobalHn(1, red.fontcolorStr)
@@ -124,37 +75,37 @@ Public Class LabelTests
     ' before its own floating counts; its script is the base parameters alone.
     <Test>
     Public Sub MobileHeadingTakesItsAlignmentFromItsParentFirst()
-        Dim k As CLMKernel = MobileKernel()
-        Dim label As OBJLabel = AddLabel(k)
+        Dim k As CLMKernel = NewKernel(True)
+        Dim label As OBJLabel = Add(k, "LMLABEL", onPage:=True)
         Dim id As String = label.ObjectName
         Dim w, h As Integer
         k.GetWH(w, h)
         Assert.AreEqual({True, 3, 3, w, 40}, {label.m_objectwrp.IsFullWidth <> 0, label.m_objectwrp.margin_top, label.m_objectwrp.margin_bottom, label.m_objectwrp.w, label.m_objectwrp.h})
         Dim rule As String = "#" & id & "{position:relative;width:100%;}"
         label.m_objectwrp.floating = 2
-        Assert.AreEqual({"#" & id & "{position:relative;width:100%;white-space:normal;text-align:right;}"}, OnFile("a.css", Sub(f) label.ExportCSSObject(f, rule, "", id, 1, True, 0, 0, w, 40)))
+        Assert.AreEqual({"#" & id & "{position:relative;width:100%;white-space:normal;text-align:right;}"}, Written("a.css", Sub(f) label.ExportCSSObject(f, rule, "", id, 1, True, 0, 0, w, 40)))
         Dim parent As CLMObject = Nothing
         k.GetObjectFromName(k.AddObjectNoDlgDim0("LMTXT"), parent)
         parent.AddChild(id)
         parent.IsChildsAlign = 2
-        Assert.AreEqual({"#" & id & "{position:relative;width:100%;white-space:normal;text-align:center;}"}, OnFile("b.css", Sub(f) label.ExportCSSObject(f, rule, "", id, 1, True, 0, 0, w, 40)))
-        Assert.AreEqual({"'" & id & "'"}, OnFile("a.js", Sub(f) label.ExportToDHTML(f, id, "'" & id & "'")))
+        Assert.AreEqual({"#" & id & "{position:relative;width:100%;white-space:normal;text-align:center;}"}, Written("b.css", Sub(f) label.ExportCSSObject(f, rule, "", id, 1, True, 0, 0, w, 40)))
+        Assert.AreEqual({"'" & id & "'"}, Written("a.js", Sub(f) label.ExportToDHTML(f, id, "'" & id & "'")))
     End Sub
 
     ' The page-file block: the strings between [TXT] and [/TXT] come back joined by spaces; a
     ' block without [TXT] or with a level that is not a number does not load.
     <Test>
     Public Sub PageFileBlockJoinsItsTextAndRefusesAMalformedOne()
-        Dim label As OBJLabel = AddLabel(MobileKernel())
+        Dim label As OBJLabel = Add(NewKernel(True), "LMLABEL", onPage:=True)
         Dim ok As Boolean
         File.WriteAllLines(m_dir & "a.txt", {"3", "[TXT]", "Hello", "world", "[/TXT]"})
-        OnFile("a.txt", Sub(f) ok = label.Load(f))
+        OnFile("a.txt", False, Sub(f) ok = label.Load(f))
         Assert.AreEqual({"True", "3", "Hello world"}, {CStr(ok), CStr(label.m_heading), label.m_text})
         File.WriteAllLines(m_dir & "b.txt", {"3", "Hello", "[/TXT]"})
         File.WriteAllLines(m_dir & "c.txt", {"three", "[TXT]", "Hello", "[/TXT]"})
         Dim okB, okC As Boolean
-        OnFile("b.txt", Sub(f) okB = label.Load(f))
-        OnFile("c.txt", Sub(f) okC = label.Load(f))
+        OnFile("b.txt", False, Sub(f) okB = label.Load(f))
+        OnFile("c.txt", False, Sub(f) okC = label.Load(f))
         Assert.AreEqual({False, False}, {okB, okC})
     End Sub
 End Class

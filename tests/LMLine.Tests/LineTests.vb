@@ -5,41 +5,17 @@
 ''' </summary>
 <TestFixture>
 Public Class LineTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJLine)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmline" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMLineTests", "lmline", False)
     End Sub
 
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMLineTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Line(ByVal k As CLMKernel, ByVal name As String) As OBJLine
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJLine)
-    End Function
-
-    Private Function Pixel(ByVal l As OBJLine, ByVal w As Integer, ByVal h As Integer, ByVal x As Integer, ByVal y As Integer) As Color
+    Private Overloads Function Pixel(ByVal l As OBJLine, ByVal w As Integer, ByVal h As Integer, ByVal x As Integer, ByVal y As Integer) As Color
         Using bmp As New Bitmap(w, h), g As Graphics = Graphics.FromImage(bmp)
             l.Draw(g, 0, 0, w, h)
             Return bmp.GetPixel(x, y)
         End Using
-    End Function
-
-    Private Function Web(ByVal ext As String) As String()
-        Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
     End Function
 
     ' MenuItemAddLine: a 300 x 20 line drawn across the middle; the tab's dash style list and
@@ -48,7 +24,7 @@ Public Class LineTests
     <Test>
     Public Sub LineFromTheMenuIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = NewKernel(False)
-        Dim l As OBJLine = Line(k, k.AddObjectNoDlgDim0("LMLINE"))
+        Dim l As OBJLine = Add(k, "LMLINE")
         Dim id As String = l.ObjectName
         Assert.AreEqual({300, 20}, {l.m_objectwrp.w, l.m_objectwrp.h})
         Assert.AreEqual({255, 0}, {Pixel(l, 300, 20, 150, 10).A, Pixel(l, 300, 20, 150, 13).A})
@@ -62,9 +38,8 @@ Public Class LineTests
         l.m_GradientColor2 = "ARGB:FFFF0000"
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel(False)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJLine = Line(k2, id)
+        Dim k2 As CLMKernel = Reload(False)
+        Dim again As OBJLine = Named(k2, id)
         Assert.AreEqual({"1", "135", "4", "3", "GlobalColor1", "ARGB:FFFF0000"},
                         {CStr(again.m_DashStyle), CStr(again.m_LightAngle), CStr(again.m_Elevation), CStr(again.m_ShadowBlur), again.m_GradientColor1, again.m_GradientColor2})
         Assert.That(Web(".html"), Has.Member("<div id='" & id & "'></div>"))
@@ -83,7 +58,7 @@ Public Class LineTests
     <Test>
     Public Sub TallLineIsDrawnTopToBottomWithRoomForItsArrow()
         Dim k As CLMKernel = NewKernel(False)
-        Dim l As OBJLine = Line(k, k.AddObjectNoDlgDim0("LMLINE"))
+        Dim l As OBJLine = Add(k, "LMLINE")
         l.m_Thickness = 4
         Assert.AreEqual({255, 0, 0}, {Pixel(l, 20, 300, 10, 150).A, Pixel(l, 20, 300, 2, 150).A, Pixel(l, 20, 300, 10, 1).A})
         l.m_EndCap = 8
@@ -95,8 +70,8 @@ Public Class LineTests
     <Test>
     Public Sub MobileLinesKeepOneColourAndShareTheirImage()
         Dim k As CLMKernel = NewKernel(True)
-        Dim l As OBJLine = Line(k, k.AddObjectNoDlgDim0("LMLINE"))
-        Dim l2 As OBJLine = Line(k, k.AddObjectNoDlgDim0("LMLINE"))
+        Dim l As OBJLine = Add(k, "LMLINE")
+        Dim l2 As OBJLine = Add(k, "LMLINE")
         Using page As New TabPage()
             l.ShowTabElement(page)
             Dim combo As RalreRel.UCLibColorCombo = CType(page.Controls(0).Controls.Find("UcLibGradientColor1", True)(0), RalreRel.UCLibColorCombo)

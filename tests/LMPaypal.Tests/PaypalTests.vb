@@ -7,47 +7,12 @@ Imports System.Reflection
 ''' </summary>
 <TestFixture>
 Public Class PaypalTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJPaypal)
     Private Const Alt As String = "alt='PayPal - The safer, easier way to pay online'>"
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmpaypal" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMPaypalTests", "lmpaypal", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMPaypalTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Paypal(ByVal k As CLMKernel, ByVal name As String) As OBJPaypal
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJPaypal)
-    End Function
-
-    Private Function Find(Of T As Control)(ByVal tab As Control, ByVal name As String) As T
-        Return CType(tab.Controls.Find(name, True)(0), T)
-    End Function
-
-    ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
-    Private Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Dim file As String = Path.Combine(m_dir, name)
-        Using fs As New FileStream(file, If(write, FileMode.Create, FileMode.Open), FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return IO.File.ReadAllLines(file)
-    End Function
 
     Private Function Html(ByVal p As OBJPaypal, ByVal name As String) As String()
         Dim tabs As Integer
@@ -60,7 +25,7 @@ Public Class PaypalTests
     <Test>
     Public Sub PaypalFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
         Dim k As CLMKernel = NewKernel(False)
-        Dim p As OBJPaypal = Paypal(k, k.AddObjectNoDlgDim0("LMPAYPAL"))
+        Dim p As OBJPaypal = Add(k, "LMPAYPAL")
         Dim id As String = p.ObjectName
         Assert.AreEqual({107, 26}, {p.m_objectwrp.w, p.m_objectwrp.h})
         Using page As New TabPage()
@@ -77,9 +42,8 @@ Public Class PaypalTests
         Assert.AreEqual({120, 26}, {p.m_objectwrp.w, p.m_objectwrp.h})
 
         k.SaveClick()
-        Dim k2 As CLMKernel = NewKernel(False)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJPaypal = Paypal(k2, id)
+        Dim k2 As CLMKernel = Reload(False)
+        Dim again As OBJPaypal = Named(k2, id)
         Assert.AreEqual({"1", "shop@example.org", "Jo's mug", "12.50", "USD"}, {CStr(again.m_buttype), again.m_email, again.m_productname, again.m_productprice, again.m_currencystr})
         Dim lines() As String = IO.File.ReadAllLines(Path.Combine(m_dir, "index.html"))
         Dim i As Integer = Array.IndexOf(lines, "<div id='" & id & "' >")
@@ -102,7 +66,7 @@ Public Class PaypalTests
     <Test>
     Public Sub PageLanguageChoosesTheFormAndOtherLanguagesTheDefault()
         Dim k As CLMKernel = NewKernel(False)
-        Dim p As OBJPaypal = Paypal(k, k.AddObjectNoDlgDim0("LMPAYPAL"))
+        Dim p As OBJPaypal = Add(k, "LMPAYPAL")
         p.m_morethanone = True
         Dim pg As CLMPage = Nothing
         k.GetObjectFromName(k.GetPageObjectName(), pg)
@@ -127,7 +91,7 @@ Public Class PaypalTests
     <Test>
     Public Sub MobileFullWidthButtonIsCentredAcrossThePage()
         Dim k As CLMKernel = NewKernel(True)
-        Dim p As OBJPaypal = Paypal(k, k.AddObjectNoDlgDim0("LMPAYPAL"))
+        Dim p As OBJPaypal = Add(k, "LMPAYPAL")
         Dim id As String = p.ObjectName
         p.m_objectwrp.IsFullWidth = 1
         Dim css() As String = OnFile("page.css", True, Sub(f) p.ExportCSSObject(f, "#" & id & "{position:relative;width:107px;height:26px;}", "", id, 1, True, 0, 0, 107, 26))
@@ -141,7 +105,7 @@ Public Class PaypalTests
     <Test>
     Public Sub OlderBlockTakesTheCurrencyIndexAndLeavesTheBrace()
         Dim k As CLMKernel = NewKernel(False)
-        Dim p As OBJPaypal = Paypal(k, k.AddObjectNoDlgDim0("LMPAYPAL"))
+        Dim p As OBJPaypal = Add(k, "LMPAYPAL")
         IO.File.WriteAllLines(Path.Combine(m_dir, "old.txt"), {"0 1 1", "shop@example.org", "}"})
         Dim rest As String = Nothing
         OnFile("old.txt", False, Sub(f)

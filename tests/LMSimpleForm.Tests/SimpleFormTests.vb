@@ -7,39 +7,15 @@ Imports LitJson
 ''' </summary>
 <TestFixture>
 Public Class SimpleFormTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJSimpleForm)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "lmsimpleform" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMSimpleFormTests", "lmsimpleform", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A (not jQuery Mobile) project's kernel in m_dir editing the page m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMSimpleFormTests", "", "", "", "", "", "", "", 0, 0)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Form(ByVal k As CLMKernel, ByVal name As String) As OBJSimpleForm
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJSimpleForm)
-    End Function
 
     Private Function NewForm() As OBJSimpleForm
         Dim k As CLMKernel = NewKernel()
-        Return Form(k, k.AddObjectNoDlgDim0("LMSimpleForm"))
-    End Function
-
-    Private Function Web(ByVal ext As String) As String
-        Return IO.File.ReadAllText(Path.Combine(m_dir, "index" & ext))
+        Return Add(k, "LMSimpleForm")
     End Function
 
     Private Function Names(ByVal f As OBJSimpleForm) As String()
@@ -52,17 +28,13 @@ Public Class SimpleFormTests
         Return w.ToString()
     End Function
 
-    Private Function Find(Of T As Control)(ByVal tab As Control, ByVal name As String) As T
-        Return CType(tab.Controls.Find(name, True)(0), T)
-    End Function
-
     ' A contact form with its submit event; in its tab made an order form with a default product
     ' and a separator line (each change after the undo step that saves it); saved, loaded back
     ' equal, and exported with its dataform <form>, rows, colours and validation script.
     <Test>
     Public Sub FormSetInItsTabSavesLoadsAndExports()
         Dim k As CLMKernel = NewKernel()
-        Dim f As OBJSimpleForm = Form(k, k.AddObjectNoDlgDim0("LMSimpleForm"))
+        Dim f As OBJSimpleForm = Add(k, "LMSimpleForm")
         Dim id As String = f.ObjectName
         Assert.AreEqual({"Name", "Email", "Message", "Submit1"}, Names(f))
         Dim ev() As String = Nothing
@@ -84,19 +56,18 @@ Public Class SimpleFormTests
         Assert.AreEqual({"customform", "Product 2"}, {f.m_content("config")("type").ToString(), f.m_content("elements")(2)("defaultValue").ToString()})
 
         k.SaveClick()
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Assert.AreEqual(Json(f), Json(Form(k2, id)))
+        Dim k2 As CLMKernel = Reload()
+        Assert.AreEqual(Json(f), Json(Named(k2, id)))
 
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         Assert.That(html, Does.Contain("<form technology='dataform' method=post id='" & id & "' name='" & id & "' class='action-on-element-container' action='http://www.mailrelay.example/services/form2email2.asp' >"))
         Assert.That(html, Does.Contain("<input type='hidden' name='lmfrom' value='DATAFORM@mailrelay.example'>"))
         Assert.That(html, Does.Contain("<option data-theme='" & id & "' value='Product 2' selected=""selected"">Product 2</option>"))
         Assert.That(html, Does.Contain("value='Send' /></td></tr><tr><td colspan='2'><hr /></td></tr></form>"))
-        Dim css As String = Web(".css")
+        Dim css As String = WebText(".css")
         Assert.That(css, Does.Contain("#" & id & " .form-text-label{color: rgb(0, 0, 0); font-weight: bold;}"))
         Assert.That(css, Does.Contain("#" & id & "{background-color: rgba(255, 255, 255,0.533);"))
-        Dim js As String = Web(".js")
+        Dim js As String = WebText(".js")
         Assert.That(js, Does.Contain("jQuery18(""#" & id & """).validationEngine({autoPositionUpdate:true,autoHidePrompt:true});"))
         Assert.That(js, Does.Contain("var " & id & "v3="""))
     End Sub

@@ -5,43 +5,20 @@
 ''' </summary>
 <TestFixture>
 Public Class PageTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of KernelManageObject.CLMManageObject)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "pageres" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
-    End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
+    Public Sub New()
+        MyBase.New("PageRes9Tests", "pageres", True)
     End Sub
 
     ' As FormDocument: document, kernel, project, first page; then the page object as UCElement
     ' and FormApp's ButPassword_Click take it (GetObjectFromName(GetPageObjectName())).
     Private Function OpenPage(ByRef k As CLMKernel) As CLMPage
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "PageRes9Tests", "", "", "", "", "", "", "", 0, 0)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
+        k = Open()
         Dim pg As CLMPage = Nothing
         k.GetObjectFromName(k.GetPageObjectName(), pg)
         Return pg
     End Function
-
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
-    ' A user's event on a control (focus leaving a box...).
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
 
     ' A colour picked in a colour combo: its SettingChanged event.
     Private Shared Sub Pick(ByVal combo As RalreRel.UCLibColorCombo, ByVal colour As String)

@@ -5,40 +5,20 @@
 ''' </summary>
 <TestFixture>
 Public Class ButtonTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJjQButton)
     Private Const Margins As String = " style='margin-top:5px;margin-left:5px;margin-right:5px;margin-bottom:5px' "
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "jqbutton" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMjQButtonTests", "jqbutton", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A jQuery Mobile project in m_dir editing m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMjQButtonTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Button(ByVal k As CLMKernel, ByVal name As String) As OBJjQButton
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJjQButton)
-    End Function
 
     ' Ribbon: a button is added and shown (OnActivated writes its preview page); in its tab the
     ' label is typed (Enter), "full width" unticked (inline), mini and disabled ticked and the star
     ' icon picked. Saved, loaded back equal, and exported with exactly those attributes.
     <Test>
     Public Sub ButtonFromTheRibbonIsSetInItsTabSavedReloadedAndPublished()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQButton = Button(k, k.AddObjectNoDlgDim0("LMjQButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQButton = Add(k, "LMjQButton")
         Dim id As String = b.ObjectName
         Using page As New TabPage()
             b.ShowTabElement(page)
@@ -58,9 +38,8 @@ Public Class ButtonTests
         StringAssert.Contains(">Contact us</a></div>", preview.Replace(vbCrLf, ""))
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJjQButton = Button(k2, id)
+        Dim k2 As CLMKernel = Reload(True)
+        Dim again As OBJjQButton = Named(k2, id)
         Dim q As RalreRel.CjQueryDrawParameter = again.m_jQueryDrawParameter
         Assert.AreEqual({"Contact us", "None", "star", "left", "True", "True", "True", "True", "True", "True"},
                         {q.m_label, q.m_data_theme, q.m_data_icon, q.m_data_iconpos, CStr(q.m_data_inline), CStr(q.m_data_mini),
@@ -74,8 +53,8 @@ Public Class ButtonTests
     ' nor its shadow is written.
     <Test>
     Public Sub MarkupWritesOnlyWhatDiffersFromTheDefaultsAndTheLink()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQButton = Button(k, k.AddObjectNoDlgDim0("LMjQButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQButton = Add(k, "LMjQButton")
         Dim id As String = b.ObjectName
         Dim p As RalreRel.CjQueryDrawParameter = b.m_jQueryDrawParameter
         p.m_label = "Next"
@@ -98,11 +77,11 @@ Public Class ButtonTests
     ' snapshots the button through its Save and Load).
     <Test>
     Public Sub EmptyLabelComesBackEmpty()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQButton = Button(k, k.AddObjectNoDlgDim0("LMjQButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQButton = Add(k, "LMjQButton")
         k.PushUndoModifyObject(b.m_objectwrp, False)
         b.m_jQueryDrawParameter.m_label = "Go"
         k.UndoClick()
-        Assert.AreEqual("", Button(k, b.ObjectName).m_jQueryDrawParameter.m_label)
+        Assert.AreEqual("", Named(k, b.ObjectName).m_jQueryDrawParameter.m_label)
     End Sub
 End Class

@@ -5,43 +5,15 @@
 ''' </summary>
 <TestFixture>
 Public Class IconButtonTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJjQIconButton)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "iconbutton" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMjQIconButtonTests", "iconbutton", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A jQuery Mobile project in m_dir editing m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMjQIconButtonTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Button(ByVal k As CLMKernel, ByVal name As String) As OBJjQIconButton
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJjQIconButton)
-    End Function
-
-    Private Function Web(ByVal ext As String) As String
-        Return File.ReadAllText(Path.Combine(m_dir, "index" & ext))
-    End Function
 
     ' Runs use on a file writer over m_dir\name; returns the text written.
-    Private Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String
-        Using fs As New FileStream(Path.Combine(m_dir, name), FileMode.Create, FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
+    Private Shadows Function Written(ByVal name As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String
+        OnFile(name, True, use)
         Return File.ReadAllText(Path.Combine(m_dir, name))
     End Function
 
@@ -52,8 +24,8 @@ Public Class IconButtonTests
     Public Sub IconButtonIsSetInItsTabSavedReloadedAndPublished()
         Assume.That(File.Exists(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "jquerymobile", "include.txt")),
                     "jquerymobile\include.txt must be beside the executable")
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
         Dim id As String = b.ObjectName
         Assert.AreEqual({86, 86}, {b.m_objectwrp.w, b.m_objectwrp.h})
 
@@ -78,28 +50,27 @@ Public Class IconButtonTests
         End Using
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJjQIconButton = Button(k2, id)
+        Dim k2 As CLMKernel = Reload(True)
+        Dim again As OBJjQIconButton = Named(k2, id)
         Assert.AreEqual({"Go home", "fa-home", "OUTSIDE_TOP", "ICON", "4", "5"},
                         {again.m_jQueryDrawParameter.m_label, again.m_iconClassName, again.m_textPos.ToString(), again.m_iconType.ToString(),
                          CStr(again.m_iconSize), CStr(again.m_buttonSize)})
 
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         StringAssert.Contains("<span id='" & id & "_Container' class=' element-container ui-btn-corner-all'> <span id='" & id & "_Container_table'>" &
                               "<div class='ui-btn-text icon-button-text'>Go home</div>" &
                               "<a id='" & id & "' class='action-on-element-container' data-role=""button"" data-theme=""" & id & """ ", html)
         StringAssert.Contains(" href=""http://example.org/"" data-transition=""slide"" ", html)
         StringAssert.Contains("><div><i class='fa fa-home fa-4x'></i></div></a></span></span>", html)
-        StringAssert.Contains("#" & id & "{width: 100% !important; height: 140px;}", Web(".css"))
+        StringAssert.Contains("#" & id & "{width: 100% !important; height: 140px;}", WebText(".css"))
     End Sub
     ' A disabled button keeps no link; text outside below the anchor; an image icon without a file
     ' leaves an empty box; no label gives the empty placeholder; a background wraps it in a "_pan"
     ' div (the editor preview only).
     <Test>
     Public Sub HtmlRulesOfLinkTextAndIcon()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
         Dim id As String = b.ObjectName
         Dim branch As CLMBranch = Nothing
         b.m_objectwrp.GetBranch(0, branch)
@@ -127,8 +98,8 @@ Public Class IconButtonTests
     ' frame's width.
     <Test>
     Public Sub CssRulesOfSizeAndColours()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
         Dim id As String = b.ObjectName
         Dim frame As String = "#" & id & "{position:relative;width:86px;height:86px;}"
         Dim css As String = Written("a.css", Sub(f) b.ExportCSSObject(f, frame, "", id, 1, True, 0, 0, 86, 86))
@@ -154,14 +125,14 @@ Public Class IconButtonTests
     ' by hand.
     <Test>
     Public Sub ButtonSizeFromThePropertyGrid()
-        Dim k As CLMKernel = NewKernel()
-        Dim b As OBJjQIconButton = Button(k, k.AddObjectNoDlgDim0("LMjQIconButton"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
         Dim grid As jQIconButtonPropertyClass = CType(b.GetPropertyClass(), jQIconButtonPropertyClass)
         grid.Init(k, New PropertyGrid())
         grid.ButtonSize = "Very small"
         Assert.AreEqual({44, 44, 1}, {b.m_objectwrp.w, b.m_objectwrp.h, b.m_iconSize})
         k.UndoClick()
-        Dim again As OBJjQIconButton = Button(k, b.ObjectName)
+        Dim again As OBJjQIconButton = Named(k, b.ObjectName)
         Assert.AreEqual({86, 3}, {again.m_objectwrp.w, again.m_iconSize})
 
         grid = CType(again.GetPropertyClass(), jQIconButtonPropertyClass)

@@ -5,43 +5,19 @@
 ''' </summary>
 <TestFixture>
 Public Class NavbarTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJjQNavbar)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "navbar" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("LMjQNavbarTests", "navbar", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A jQuery Mobile project in m_dir editing m_dir\index.pag.
-    Private Function NewKernel() As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "LMjQNavbarTests", "", "", "", "", "", "", "", 0, 1)
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function Navbar(ByVal k As CLMKernel, ByVal name As String) As OBJjQNavbar
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJjQNavbar)
-    End Function
-
-    Private Function Web(ByVal ext As String) As String
-        Return File.ReadAllText(Path.Combine(m_dir, "index" & ext))
-    End Function
 
     ' Ribbon: a bar of two items; the bar's icon position and each item's caption (with a space),
     ' icon, active state and link are set as the tab's handlers do, and the bar is fixed. Saved,
     ' loaded back equal, and exported with those settings.
     <Test>
     Public Sub NavbarFromTheRibbonSavesLoadsAndExports()
-        Dim k As CLMKernel = NewKernel()
-        Dim n As OBJjQNavbar = Navbar(k, k.AddObjectNoDlgDim0("LMjQNavbar"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim n As OBJjQNavbar = Add(k, "LMjQNavbar")
         Dim id As String = n.ObjectName
         Assert.AreEqual({"Item1", "Item2"}, n.m_items.Cast(Of jQNavItem).Select(Function(i) i.m_caption).ToArray())
 
@@ -56,20 +32,19 @@ Public Class NavbarTests
         item.m_branch.jQEffect = "slide"
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel()
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJjQNavbar = Navbar(k2, id)
+        Dim k2 As CLMKernel = Reload(True)
+        Dim again As OBJjQNavbar = Named(k2, id)
         Assert.AreEqual({"left", "True", "2"}, {again.m_iconpos, CStr(again.m_fixed), CStr(again.GetNavItemCount())})
         Dim b As jQNavItem = again.GetNavItem(1)
         Assert.AreEqual({"Contact us", "star", "True", "http://example.org/", "slide"},
                         {b.m_caption, b.m_data_icon, CStr(b.m_active), b.m_branch.LinkTo, b.m_branch.jQEffect})
         Assert.AreEqual({"Item1", ""}, {again.GetNavItem(0).m_caption, again.GetNavItem(0).m_branch.LinkTo})
 
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         StringAssert.Contains("<div id=""" & id & """ data-theme=""" & id & """ data-role=""navbar"" data-position=""fixed"" data-iconpos=""left"" >", html)
         StringAssert.Contains("<li><a href=""#"" data-theme=""" & id & """>Item1</a></li>", html)
         StringAssert.Contains("<li><a href=""http://example.org/"" data-transition=""slide"" data-icon=""star"" data-theme=""" & id & """ class=""ui-btn-active"">Contact us</a></li>", html)
-        StringAssert.Contains(".ui-btn-active.ui-btn-up-" & id & ", ", Web(".css"))
+        StringAssert.Contains(".ui-btn-active.ui-btn-up-" & id & ", ", WebText(".css"))
     End Sub
 
     ' The tab (030's element panel): its icon-position list changes the bar, which is drawn again
@@ -80,8 +55,8 @@ Public Class NavbarTests
     Public Sub TabIconPositionRedrawsAndUndoes()
         Assume.That(File.Exists(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "jquerymobile", "include.txt")),
                     "jquerymobile\include.txt must be beside the executable")
-        Dim k As CLMKernel = NewKernel()
-        Dim n As OBJjQNavbar = Navbar(k, k.AddObjectNoDlgDim0("LMjQNavbar"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim n As OBJjQNavbar = Add(k, "LMjQNavbar")
         Using page As New TabPage()
             n.ShowTabElement(page)
             CType(page.Controls(0).Controls.Find("ComboIconPos", True)(0), ComboBox).SelectedIndex = 4
@@ -98,8 +73,8 @@ Public Class NavbarTests
     ' exports nothing and keeps no item.
     <Test>
     Public Sub NoTextAndEmptyBarRules()
-        Dim k As CLMKernel = NewKernel()
-        Dim n As OBJjQNavbar = Navbar(k, k.AddObjectNoDlgDim0("LMjQNavbar"))
+        Dim k As CLMKernel = NewKernel(True)
+        Dim n As OBJjQNavbar = Add(k, "LMjQNavbar")
         n.m_iconpos = "notext"
         Dim html As String = n.BuildHTMLString("")
         Assert.That(html, Does.Not.Contain("data-iconpos"))
@@ -111,6 +86,6 @@ Public Class NavbarTests
         StringAssert.Contains(">???</a>", n.BuildHTMLString("background-color: rgb(255,0,0);"))
         Assert.AreEqual(0, n.GetNavItemCount())
         k.SaveClick()
-        Assert.That(Web(".html"), Does.Not.Contain("data-role=""navbar"""))
+        Assert.That(WebText(".html"), Does.Not.Contain("data-role=""navbar"""))
     End Sub
 End Class

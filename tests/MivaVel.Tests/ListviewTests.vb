@@ -7,58 +7,18 @@ Imports MivaVel.UCItemEditor
 ''' </summary>
 <TestFixture>
 Public Class ListviewTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJjQListview)
 
-    <SetUp>
-    Public Sub MakeProject()
-        m_dir = Path.Combine(Path.GetTempPath(), "mivavel" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
-        Directory.CreateDirectory(m_dir)
-        File.WriteAllLines(m_dir & "site.lwc", {"GENERAL {", ".\index.pag", "}", "EXPORTHTML {", "index.html", "}"})
-        File.WriteAllLines(m_dir & "index.pag", {"PAGE {", "TT:Home", "WEBEXT:.html", "}"})
-    End Sub
-
-    <TearDown>
-    Public Sub DropProject()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' As FormDocument in the jQuery Mobile layout: document, kernel, project, first page.
-    Private Function Open() As CLMKernel
-        Dim k As CLMKernel = Nothing
-        Dim doc As New CLMDocumentClass()
-        doc.Initialise(Nothing, "MivaVelTests", "", "", "", "", "", "", "", 0, 1)
-        doc.GetKernel(k)
-        Dim project As New CLMProject(k)
-        project.LoadFile(m_dir & "site.lwc")
-        doc.LoadFile(project.FirstPageFilename)
-        Return k
-    End Function
-
-    ' A list view added as the ribbon does (the page selected, then the type name).
-    Private Function AddList(ByVal k As CLMKernel) As OBJjQListview
-        k.SetListNameSelect({"Page"})
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, k.AddObjectNoDlgDim0("MivaVel")), OBJjQListview)
-    End Function
-
-    ' What a click on a control or leaving a text box raises (the handlers the tab and the editor wire).
-    Private Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+    Public Sub New()
+        MyBase.New("MivaVelTests", "mivavel", True)
     End Sub
 
     Private Sub ClickRow(ByVal row As Integer)
         Raise(CType(MIstruct.root.children(row), MIstruct).m_panel, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 20, 10, 0))
     End Sub
 
-    Private Function Find(Of T As Control)(ByVal tab As Control, ByVal name As String) As T
-        Return CType(tab.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Function Captions(ByVal list As OBJjQListview) As String()
         Return Enumerable.Range(0, list.GetListItemCount()).Select(Function(i) list.GetListItem(i).m_caption).ToArray()
-    End Function
-
-    Private Function Web(ByVal ext As String) As String
-        Return File.ReadAllText(m_dir & "Web/index" & ext)
     End Function
 
     ' Ribbon (ribObjListView_Click): a category and two items; the tab's options (search filter and its
@@ -66,8 +26,8 @@ Public Class ListviewTests
     ' and loads it back, and its HTML and CSS hold the list as set.
     <Test>
     Public Sub ListFromTheRibbonIsSavedReloadedAndPublished()
-        Dim k As CLMKernel = Open()
-        Dim list As OBJjQListview = AddList(k)
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
         Dim id As String = list.ObjectName
         Assert.AreEqual({"Category1", "Item1", "Item2"}, Captions(list))
         list.m_search = True
@@ -82,20 +42,20 @@ Public Class ListviewTests
         item.m_data_icon = "star"
         k.SaveClick()
 
-        Dim again As OBJjQListview = CType(New KernManage.CKernelManage().GetManageObjectFromName(Open(), id), OBJjQListview)
+        Dim again As OBJjQListview = Named(Open(True), id)
         Assert.AreEqual({"Category1", "Item1", "Item2"}, Captions(again))
         Assert.AreEqual({ITEM_TYPE.CATEGORY, ITEM_TYPE.ITEM}, {again.GetListItem(0).m_itemType, again.GetListItem(1).m_itemType})
         Assert.AreEqual({"True", "Find a page", "True", "http://example.org/more", "7", "star"},
                         {CStr(again.m_search), again.m_searchQ, CStr(again.m_splitbutton), again.GetListItem(1).m_branchRight.LinkTo,
                          CStr(again.GetListItem(1).m_bubbleCount), again.GetListItem(1).m_data_icon})
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         StringAssert.Contains("<ul id=""" & id & """ data-role=""listview"" data-theme=""" & id & """ data-inset=""true"" data-filter=""true"" data-filter-placeholder = ""Find a page"">" & vbCrLf &
                               "<li data-theme=""" & id & """ data-role=""list-divider"" class = """">Category1</li>" & vbCrLf &
                               "<li data-icon=""star"" class = """"><a href=""http://example.org/"" data-transition=""slide"">Item1<span class=""ui-li-count"">7</span></a><a href=""http://example.org/more"" data-transition=""""></a></li>" & vbCrLf &
                               "<li data-icon=""false"" class = """"><a href=''>Item2</a></li>" & vbCrLf & "</ul>", html)
         ' Items on the palette's GlobalRollover in white, a gradient 10 points lighter to 10 darker;
         ' the height is left to the list.
-        Dim css As String = Web(".css")
+        Dim css As String = WebText(".css")
         StringAssert.Contains("#" & id & " .ui-li, #" & id & " .ui-li .ui-btn-text a { color: rgb(255, 255, 255);", css)
         StringAssert.Contains("#" & id & " .ui-li{ background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=#FF5C85D6,endColorstr=#FF2952A3, gradientType=0);", css)
         Assert.That(css, Does.Not.Contain("height:"))
@@ -106,8 +66,8 @@ Public Class ListviewTests
     ' automatic dividers drop the category counts; an empty list writes nothing and stays empty.
     <Test>
     Public Sub ExportCountsCategoriesNumbersImagesAndSkipsEmptyLists()
-        Dim k As CLMKernel = Open()
-        Dim list As OBJjQListview = AddList(k)
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
         Dim id As String = list.ObjectName
         list.m_numberedItems = True
         list.m_roundedcorners = False
@@ -124,7 +84,7 @@ Public Class ListviewTests
             bmp.Save(item.m_imgSrc, Imaging.ImageFormat.Png)
         End Using
         k.SaveClick()
-        Dim html As String = Web(".html")
+        Dim html As String = WebText(".html")
         StringAssert.Contains("<ol id=""" & id & """ data-role=""listview"" data-theme=""" & id & """>", html)
         StringAssert.Contains(">Category1<span class=""ui-li-count"">2</span></li>", html)
         StringAssert.Contains(">More<span class=""ui-li-count"">1</span></li>", html)
@@ -133,7 +93,7 @@ Public Class ListviewTests
 
         list.m_auto_categorie = True
         k.SaveClick()
-        html = Web(".html")
+        html = WebText(".html")
         StringAssert.Contains(" data-autodividers=""true"">", html)
         Assert.That(html, Does.Not.Contain("ui-li-count"))
 
@@ -141,7 +101,7 @@ Public Class ListviewTests
             list.RemoveListItem(0)
         Next
         k.SaveClick()
-        Assert.That(Web(".html"), Does.Not.Contain("listview"))
+        Assert.That(WebText(".html"), Does.Not.Contain("listview"))
         Assert.AreEqual(0, list.GetListItemCount())
     End Sub
 
@@ -153,8 +113,8 @@ Public Class ListviewTests
     Public Sub TabAndItemEditorEditTheListAndUndo()
         Assume.That(File.Exists(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "jquerymobile", "include.txt")),
                     "jquerymobile\include.txt must be beside the executable")
-        Dim k As CLMKernel = Open()
-        Dim list As OBJjQListview = AddList(k)
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
         Using page As New TabPage()
             list.ShowTabElement(page)
             Find(Of CheckBox)(page, "CheckSearch").Checked = True
@@ -169,7 +129,7 @@ Public Class ListviewTests
             list.Draw(g, 0, 0, 400, 400)
         End Using
         k.UndoClick()
-        Dim o As OBJjQListview = CType(New KernManage.CKernelManage().GetManageObjectFromName(k, list.ObjectName), OBJjQListview)
+        Dim o As OBJjQListview = Named(k, list.ObjectName)
         Assert.AreEqual({"Contact", "False"}, {o.GetListItem(3).m_caption, CStr(o.GetListItem(3).m_bubbleVisible)})
     End Sub
 End Class

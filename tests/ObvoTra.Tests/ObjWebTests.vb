@@ -6,35 +6,11 @@
 ''' </summary>
 <TestFixture>
 Public Class ObjWebTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJOWeb)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "obvotra" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("ObvoTraTests", "obvotra", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "ObvoTraTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
-
-    Private Function WebObject(ByVal k As CLMKernel, ByVal name As String) As OBJOWeb
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJOWeb)
-    End Function
-
-    Private Function WebFile(ByVal ext As String) As String()
-        Return File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
-    End Function
 
     ' Types code into the tab's code box and leaves it, as the user does.
     Private Sub TypeCode(ByVal page As TabPage, ByVal code As String)
@@ -43,12 +19,8 @@ Public Class ObjWebTests
         Raise(box, "OnLostFocus", EventArgs.Empty)
     End Sub
 
-    Private Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
     ' Runs use on a file reader/writer over m_dir\name holding lines; returns the file's lines after.
-    Private Function OnFile(ByVal lines() As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
+    Private Overloads Function OnFile(ByVal lines() As String, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
         Dim file As String = Path.Combine(m_dir, "part.txt")
         IO.File.WriteAllLines(file, lines)
         Using fs As New FileStream(file, FileMode.Open, FileAccess.ReadWrite)
@@ -66,7 +38,7 @@ Public Class ObjWebTests
     <Test>
     Public Sub WebObjectFromTheRibbonTakesItsCodeSavesLoadsAndExports()
         Dim k As CLMKernel = NewKernel(False)
-        Dim web As OBJOWeb = WebObject(k, k.AddObjectNoDlgDim0("ObvoTra"))
+        Dim web As OBJOWeb = Add(k, "ObvoTra")
         Dim id As String = web.ObjectName
         Dim o As CLMObject = web.m_objectwrp
         Assert.AreEqual({250, 125}, {o.w, o.h})
@@ -81,14 +53,13 @@ Public Class ObjWebTests
         End Using
 
         k.SaveClick()
-        Dim k2 As CLMKernel = NewKernel(False)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Assert.AreEqual("<p>Hello</p>" & vbCrLf & "<b>world</b>", WebObject(k2, id).m_code)
-        Dim html() As String = WebFile(".html")
+        Dim k2 As CLMKernel = Reload(False)
+        Assert.AreEqual("<p>Hello</p>" & vbCrLf & "<b>world</b>", Named(k2, id).m_code)
+        Dim html() As String = Me.Web(".html")
         Dim i As Integer = Array.IndexOf(html, "<div id='" & id & "'>")
         Assert.AreEqual({"<p>Hello</p>", "<b>world</b>", "</div>"}, html.Skip(i + 1).Take(3).ToArray())
-        Assert.That(WebFile(".js"), Has.Member("LMObjects[objindex++] = LMObjWeb(document, '" & id & "', " & o.x & ", " & o.y & ", 250, 125, 1, 0, 'top', 0, null, null, null);"))
-        Assert.That(WebFile(".css"), Has.Some.StartsWith("#" & id & "{"))
+        Assert.That(Me.Web(".js"), Has.Member("LMObjects[objindex++] = LMObjWeb(document, '" & id & "', " & o.x & ", " & o.y & ", 250, 125, 1, 0, 'top', 0, null, null, null);"))
+        Assert.That(Me.Web(".css"), Has.Some.StartsWith("#" & id & "{"))
     End Sub
 
     ' jQuery Mobile: a full-width block 100 high with 3-pixel margins that holds no children; its tab
@@ -96,7 +67,7 @@ Public Class ObjWebTests
     <Test>
     Public Sub MobileWebObjectIsAFullWidthBlockWithoutScriptObject()
         Dim k As CLMKernel = NewKernel(True)
-        Dim web As OBJOWeb = WebObject(k, k.AddObjectNoDlgDim0("ObvoTra"))
+        Dim web As OBJOWeb = Add(k, "ObvoTra")
         Dim o As CLMObject = web.m_objectwrp
         Assert.AreEqual({250, 100, 3, 3, 1}, {o.w, o.h, o.margin_top, o.margin_bottom, o.IsFullWidth})
         Assert.AreEqual({CInt(LMFLOAT_TYPE.LMFLOAT_BLOCK), False}, {CInt(o.floating), o.IsCanBeParent})
@@ -106,8 +77,8 @@ Public Class ObjWebTests
             TypeCode(page, "<span>m</span>")
         End Using
         k.SaveClick()
-        Assert.That(WebFile(".html"), Has.Member("<span>m</span>"))
-        Assert.That(WebFile(".js"), Has.None.Contains("LMObjWeb"))
+        Assert.That(Me.Web(".html"), Has.Member("<span>m</span>"))
+        Assert.That(Me.Web(".js"), Has.None.Contains("LMObjWeb"))
     End Sub
 
     ' The tab's commits are undo steps: undoing a second edit gives the first code back (not both),
@@ -115,13 +86,13 @@ Public Class ObjWebTests
     <Test>
     Public Sub TabEditsAndClearAreUndone()
         Dim k As CLMKernel = NewKernel(False)
-        Dim web As OBJOWeb = WebObject(k, k.AddObjectNoDlgDim0("ObvoTra"))
+        Dim web As OBJOWeb = Add(k, "ObvoTra")
         Using page As New TabPage()
             web.ShowTabElement(page)
             TypeCode(page, "<i>first</i>")
             TypeCode(page, "<i>second</i>")
             k.UndoClick()
-            Assert.AreEqual("<i>first</i>", WebObject(k, web.ObjectName).m_code)
+            Assert.AreEqual("<i>first</i>", Named(k, web.ObjectName).m_code)
             Raise(page.Controls.Find("ButClear", True)(0), "OnClick", EventArgs.Empty)
             Assert.AreEqual("", web.m_code)
             k.UndoClick()
@@ -134,11 +105,11 @@ Public Class ObjWebTests
     <Test>
     Public Sub LoadTrimsTheEndAndExportWrapsTheFrame()
         Dim k As CLMKernel = NewKernel(False)
-        Dim web As OBJOWeb = WebObject(k, k.AddObjectNoDlgDim0("ObvoTra"))
+        Dim web As OBJOWeb = Add(k, "ObvoTra")
         Dim ok As Boolean
         OnFile({"[HTMLCODE]", "<i>a</i>", "", "<i>b</i>", "", "", "[/HTMLCODE]"}, Sub(f) ok = web.Load(f))
         Assert.AreEqual({"True", "<i>a</i>" & vbCrLf & vbCrLf & "<i>b</i>"}, {CStr(ok), web.m_code})
-        Dim other As OBJOWeb = WebObject(k, k.AddObjectNoDlgDim0("ObvoTra"))
+        Dim other As OBJOWeb = Add(k, "ObvoTra")
         OnFile({"[CODE]", "<i>a</i>", "[/HTMLCODE]"}, Sub(f) ok = other.Load(f))
         Assert.AreEqual({"False", ""}, {CStr(ok), other.m_code})
 

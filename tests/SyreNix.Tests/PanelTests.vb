@@ -5,66 +5,22 @@
 ''' </summary>
 <TestFixture>
 Public Class PanelTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJPanel)
 
-    <SetUp>
-    Public Sub MakeFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "syrenix" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("SyreNixTests", "syrenix", False)
     End Sub
-
-    <TearDown>
-    Public Sub DropFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "SyreNixTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
 
     ' A panel added to the page by the type name the program uses.
     Private Function AddPanel(ByRef k As CLMKernel, ByVal mobile As Boolean, ByVal typeName As String) As OBJPanel
         If k Is Nothing Then k = NewKernel(mobile)
-        Return Panel(k, k.AddObjectNoDlgDim0(typeName))
-    End Function
-
-    Private Function Panel(ByVal k As CLMKernel, ByVal name As String) As OBJPanel
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJPanel)
+        Return Add(k, typeName)
     End Function
 
     ' The page saved (page file and web files), then loaded into a new kernel.
     Private Function SaveAndReload(ByVal k As CLMKernel, ByVal mobile As Boolean) As CLMKernel
         k.SaveClick()
-        Dim k2 As CLMKernel = NewKernel(mobile)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Return k2
-    End Function
-
-    Private Function Web(ByVal ext As String) As String()
-        Return IO.File.ReadAllLines(Path.Combine(m_dir, "index" & ext))
-    End Function
-
-    ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
-    Private Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Dim file As String = Path.Combine(m_dir, name)
-        Using fs As New FileStream(file, If(write, FileMode.Create, FileMode.Open), FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return IO.File.ReadAllLines(file)
-    End Function
-
-    Private Function Pixel(ByVal p As OBJPanel, ByVal x As Integer, ByVal y As Integer) As Color
-        Using bmp As New Bitmap(100, 100), g As Graphics = Graphics.FromImage(bmp)
-            p.Draw(g, 0, 0, 100, 100)
-            Return bmp.GetPixel(x, y)
-        End Using
+        Return Reload(mobile)
     End Function
 
     ' Ribbon (FormApp.21 ribObjPanel_Click): a 480 x 480 panel, drawn as a dashed outline while it
@@ -83,7 +39,7 @@ Public Class PanelTests
         Assert.AreEqual(Color.FromArgb(128, 255, 0, 0), Pixel(p, 50, 50))
         p.m_objectwrp.padding = 10
 
-        Dim again As OBJPanel = Panel(SaveAndReload(k, False), id)
+        Dim again As OBJPanel = Named(SaveAndReload(k, False), id)
         Assert.AreEqual({"ARGB:80FF0000", "10"}, {again.m_BackgroundColor1, CStr(again.m_objectwrp.padding_left)})
         Assert.That(Web(".css"), Has.Member("#" & id & "{position:absolute;left:10px;top:10px;width:460px;height:460px;z-index:1;" &
                          "padding-top:10px;padding-right:10px;padding-bottom:10px;padding-left:10px;" &
@@ -116,7 +72,7 @@ Public Class PanelTests
         branch.LinkTo = "http://example.org/"
         branch.jQEffect = "slide"
 
-        Dim again As OBJPanel = Panel(SaveAndReload(k, True), id)
+        Dim again As OBJPanel = Named(SaveAndReload(k, True), id)
         Assert.AreEqual({"GlobalColor1", "ARGB:FF0000FF", "2"}, {again.m_BackgroundColor1, again.m_BackgroundColor2, CStr(again.m_GradientStyle)})
         Dim css As String = Web(".css").First(Function(l) l.StartsWith("#" & id & "{"))
         Assert.That(css, Does.StartWith("#" & id & "{position:relative;width:100%;min-height:100px;z-index:1;text-align:center;padding-top:0px;padding-right:0px;padding-bottom:0px;padding-left:0px; " &
@@ -135,7 +91,7 @@ Public Class PanelTests
         Dim text As String = k.AddObjectNoDlgDim0("LMTXT")
         Dim l, t, r, b As Integer
         k.GetExtentSelection(l, t, r, b)
-        Dim p As OBJPanel = Panel(k, k.AddObjectNoDlgDim0("SyreNix"))
+        Dim p As OBJPanel = Add(k, "SyreNix")
         Dim id As String = p.ObjectName
         p.m_objectwrp.autoheight = True
         p.m_objectwrp.x = l

@@ -1,53 +1,17 @@
 ''' <summary>The sound object (ZALTENO): added by the engine, set in its tab, saved, drawn and exported.</summary>
 <TestFixture>
 Public Class SoundTests
-    Private m_dir As String
+    Inherits PageEditorTest(Of OBJSnd)
 
-    <SetUp>
-    Public Sub MakeProjectFolder()
-        m_dir = Path.Combine(Path.GetTempPath(), "zalteno" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(m_dir)
+    Public Sub New()
+        MyBase.New("ZalteNoTests", "zalteno", False)
     End Sub
-
-    <TearDown>
-    Public Sub RemoveProjectFolder()
-        Directory.Delete(m_dir, True)
-    End Sub
-
-    ' A kernel of a project in m_dir (mobile: jQuery Mobile) editing the page m_dir\index.pag.
-    Private Function NewKernel(ByVal mobile As Boolean) As CLMKernel
-        Dim k As New CLMKernel()
-        k.Initialise(Nothing, "ZalteNoTests", "", "", "", "", "", "", "", 0, If(mobile, 1, 0))
-        k.ScnPath = m_dir
-        k.SetCurrentPageFilename(Path.Combine(m_dir, "index.pag"))
-        Return k
-    End Function
 
     ' A sound added to the page as the ribbon's Sound button and 030's file drop do.
     Private Function AddSound(ByRef k As CLMKernel, Optional ByVal mobile As Boolean = False) As OBJSnd
         If k Is Nothing Then k = NewKernel(mobile)
-        Return Sound(k, k.AddObjectNoDlgDim0("ZALTENO"))
+        Return Add(k, "ZALTENO")
     End Function
-
-    Private Function Sound(ByVal k As CLMKernel, ByVal name As String) As OBJSnd
-        Return CType(New KernManage.CKernelManage().GetManageObjectFromName(k, name), OBJSnd)
-    End Function
-
-    ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
-    Private Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
-        Dim file As String = Path.Combine(m_dir, name)
-        Using fs As New FileStream(file, If(write, FileMode.Create, FileMode.Open), FileAccess.ReadWrite)
-            Dim fio As New KernFileIO.KernFileIO()
-            fio.hfile = fs.SafeFileHandle.DangerousGetHandle().ToInt32()
-            use(fio)
-        End Using
-        Return IO.File.ReadAllLines(file)
-    End Function
-
-    Private Sub Check(ByVal tab As Control, ByVal name As String, ByVal value As Boolean)
-        Dim c As Control = tab.Controls.Find(name, True)(0)
-        If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = value Else CType(c, CheckBox).Checked = value
-    End Sub
 
     ' A clip set to HTML5 audio, loop on, no autostart in its tab: drawn, the page saved and loaded
     ' back into a new kernel, and the page's HTML and script hold the audio player with those settings.
@@ -73,9 +37,8 @@ Public Class SoundTests
         End Using
         k.SaveClick()
 
-        Dim k2 As CLMKernel = NewKernel(False)
-        k2.LoadFile(Path.Combine(m_dir, "index.pag"))
-        Dim again As OBJSnd = Sound(k2, id)
+        Dim k2 As CLMKernel = Reload(False)
+        Dim again As OBJSnd = Named(k2, id)
         Assert.AreEqual(clip, again.m_filename)
         Assert.AreEqual({True, False, True, True}, {again.m_loop, again.m_autostart, again.m_controlbar, again.m_contextmenu})
         Assert.AreEqual(OBJSnd.TechoHTML5Audio, again.m_technologieflag)
