@@ -23,9 +23,9 @@ Public Class FormSelectProjectMC
 
         'Check if there is some project in dest
         While (Not dir Is Nothing)
-            lwcs = dir.GetFiles("*.LWC")
+            lwcs = Array.FindAll(dir.GetFiles(), Function(f) f.Extension.ToUpper = ".LWC")
             If (lwcs Is Nothing) Then Exit Sub
-            lmcs = dir.GetFiles("*.LMC")
+            lmcs = Array.FindAll(dir.GetFiles(), Function(f) f.Extension.ToUpper = ".LMC")
             If (lmcs Is Nothing) Then Exit Sub
             If (lwcs.Length > 0 Or lmcs.Length > 0) Then
                 MsgBox(m_ResMan.GetString("RES_LWC_INPATH"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
@@ -257,8 +257,8 @@ nouveau:
         Dim dir As DirectoryInfo = New DirectoryInfo(TextBoxFolder.Text & "\" & TextProjectName.Text)
 
         If (dir.Exists) Then
-            lwcs = dir.GetFiles("*.LWC")
-            lmcs = dir.GetFiles("*.LMC")
+            lwcs = Array.FindAll(dir.GetFiles(), Function(f) f.Extension.ToUpper = ".LWC")
+            lmcs = Array.FindAll(dir.GetFiles(), Function(f) f.Extension.ToUpper = ".LMC")
             If (lwcs.Length > 0 Or lmcs.Length > 0) Then
                 MsgBox(m_ResMan.GetString("RES_PROJECT_ALREADY_EXIST"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
 

@@ -162,20 +162,20 @@ StartOpening:
             Dim dinfopage As DirectoryInfo = finfopage.Directory
             While dinfopage IsNot Nothing
                 If m_bidonkernel.isjQueryMobileVersion Then
-                    Dim fileinfos As FileInfo() = dinfopage.GetFiles("*.LMC")
+                    Dim fileinfos As FileInfo() = Array.FindAll(dinfopage.GetFiles(), Function(f) f.Extension.ToUpper = ".LMC")
                     If fileinfos.Length <> 0 Then
                         ProjetName = fileinfos(0).FullName
                         filepagefound = True
                         Exit While
                     End If
                 Else
-                    Dim filenames As FileInfo() = dinfopage.GetFiles("*.LWC")
+                    Dim filenames As FileInfo() = Array.FindAll(dinfopage.GetFiles(), Function(f) f.Extension.ToUpper = ".LWC")
                     If filenames.Length <> 0 Then
                         ProjetName = filenames(0).FullName
                         filepagefound = True
                         Exit While
                     End If
-                    filenames = dinfopage.GetFiles("*.XSC")
+                    filenames = Array.FindAll(dinfopage.GetFiles(), Function(f) f.Extension.ToUpper = ".XSC")
                     If filenames.Length <> 0 Then
                         ProjetName = filenames(0).FullName
                         filepagefound = True

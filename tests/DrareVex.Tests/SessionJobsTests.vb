@@ -211,6 +211,21 @@ Public Class SessionJobsTests
         Assert.AreEqual(Path.Combine(folder, "fresh", "fresh.lmc"), Unix(doc.m_project.Filename))
         Assert.AreEqual(Path.Combine(folder, "fresh", "index.pag"), Unix(doc.m_kernel.GetCurrentPageFilename()))
         Assert.AreEqual(CInt(LMHypAppWRP9.LM_ALIGNTYPE.LM_ALIGNLEFT), CInt(doc.m_project.projectAlignment))
+        ' A folder inside that project is refused; the wizard stays open and is cancelled.
+        Dim texts As List(Of String) = AnswerMessages(DialogResult.OK)
+        WhenShown(Of RalreRel.FormSelectProjectMC)(Sub(f)
+                                                       PumpUntil(Function() Find(Of ListView)(f, "ListViewStyleV1").Items.Count > 0, 20)
+                                                       Find(Of Control)(f, "TextBoxFolder").Text = Path.Combine(folder, "fresh")
+                                                       Find(Of TextBox)(f, "TextProjectName").Text = "inner"
+                                                       Find(Of ListView)(f, "ListViewStyleV1").Items(0).Selected = True
+                                                       Find(Of Button)(f, "ButNext").PerformClick()
+                                                       Find(Of Button)(f, "ButNext").PerformClick()
+                                                       Find(Of Button)(f, "ButFinish").PerformClick()
+                                                       Find(Of Button)(f, "ButCancel").PerformClick()
+                                                   End Sub)
+        Find(Of Elegant.Ui.Button)(app, "ribFileNewProject2").PerformClick()
+        Assert.AreEqual({New Resources.ResourceManager("RalreRel.strings", GetType(RalreRel.FormSelectProjectMC).Assembly).GetString("RES_LWC_INPATH")}, texts)
+        Assert.IsFalse(Directory.Exists(Path.Combine(folder, "fresh", "inner")))
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
@@ -317,13 +332,14 @@ Public Class SessionJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
-    ' A second start of the program with a project hands it to the running one, which opens it;
-    ' the second start ends there (before the licence gate).
+    ' A second start of the program with a project (here one of its pages, whose project is
+    ' found in the page's folder) hands it to the running one, which opens it; the second start
+    ' ends there (before the licence gate).
     <Test>
     Public Sub SecondInstanceHandsItsProjectToTheFirst()
         Dim project As String = Site("handed")
         Dim bin As String = Path.GetDirectoryName(Application.ExecutablePath)
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(bin, "DrareVex.exe") & """ """ & project & """")
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(bin, "DrareVex.exe") & """ """ & Path.Combine(Path.GetDirectoryName(project), "index.pag") & """")
         psi.UseShellExecute = False
         psi.EnvironmentVariables("HOME") = Path.Combine(m_app.Work, "second")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
