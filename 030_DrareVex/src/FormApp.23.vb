@@ -146,9 +146,9 @@ Partial Public Class FormApp
     End Sub
 
     ''' <summary>
-    ''' Previews the current page in a browser: the page is saved (which writes its HTML) and the
-    ''' browser is started on that HTML file. The browser is the sender's Tag, or N-1 for the
-    ''' command BrowserN.
+    ''' Previews the current page in a browser: the page is saved (which writes its HTML) when it
+    ''' has changes or its HTML is missing, and the browser is started on that HTML file. The
+    ''' browser is the sender's Tag, or N-1 for the command BrowserN.
     ''' </summary>
     Private Sub ribBrowser_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim doc As FormDocument = CType(ActiveMdiChild, FormDocument)
@@ -167,6 +167,7 @@ Partial Public Class FormApp
         Dim page As String = ""
         doc.m_kernel.GetCurrentHTMLName(page)
         If path = "" Or page = "" Then Exit Sub
+        If Not IO.File.Exists(page) Then doc.m_kernel.SaveClick()
         Process.Start(path, """" & page & """")
     End Sub
 

@@ -16,8 +16,8 @@ Partial Public Class FormApp
     ''' <summary>
     ''' Regenerates every page of the project: with the wait window shown, each .pag under the
     ''' project folder is loaded and saved (which writes its HTML) by the document's UpdateNewPages,
-    ''' with the web extension of the project's home page; then the page that was open is loaded
-    ''' again. A current page with unsaved changes is asked about first (Cancel stops).
+    ''' each with its own web extension; then the page that was open is loaded again. A current
+    ''' page with unsaved changes is asked about first (Cancel stops).
     ''' </summary>
     Public Sub RegenerateProject()
         Dim doc As FormDocument = TryCast(ActiveMdiChild, FormDocument)
@@ -25,7 +25,6 @@ Partial Public Class FormApp
         Dim kernel As CLMKernel = doc.m_kernel
         If kernel.IsSave() = 0 Then Exit Sub
         Dim current As String = kernel.GetCurrentPageFilename()
-        Dim ext As String = kernel.GetWebExtensionFromPageFile(doc.m_project.FirstPageFilename)
 
         Dim wait As New FormWaitGenerateProject
         wait.Show(Me)
@@ -35,7 +34,7 @@ Partial Public Class FormApp
             kernel.UnSelectAll()
             kernel.ClearLoadedFile()
             m_FormBarListElements.UcObjectTree1.ClearAll()
-            doc.UpdateNewPages(kernel.ScnPath, ext)
+            doc.UpdateNewPages(kernel.ScnPath, "")
         Finally
             wait.Close()
             Me.Cursor = Cursors.Default

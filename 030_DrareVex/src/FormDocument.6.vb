@@ -54,7 +54,7 @@ Partial Public Class FormDocument
 						Continue For
 					Else
 						Try
-							pag.SetWebExtension(ext)
+							If ext <> "" Then pag.SetWebExtension(ext)
 						Catch ex As Exception
 							MsgBox("SetWebExtension FAILED on " & filev.FullName, MsgBoxStyle.Critical, "Web Creator 5 - Error loading page")
 							MsgBox(ex.Message, MsgBoxStyle.Critical, "EXCEPTION TEXT")

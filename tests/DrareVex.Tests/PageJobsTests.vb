@@ -316,13 +316,20 @@ Public Class PageJobsTests
     <Test>
     Public Sub RegenerateWritesTheHtmlOfEveryPage()
         ShowPage("second.pag")
-        For Each f As String In Directory.GetFiles(m_app.Site, "*.htm*", SearchOption.AllDirectories)
+        ' Each page keeps its own web extension: a page saved as .php beside the home page's .html.
+        Dim contact As String = CopyOfSecond("contact.pag")
+        File.WriteAllText(contact, File.ReadAllText(contact).Replace("WEBEXT:.html", "WEBEXT:.php"))
+        Dim pages As String() = Directory.GetFiles(m_app.Site, "*.pag")
+        Dim webs As Func(Of String()) = Function() pages.Select(Function(p) Path.GetFileNameWithoutExtension(p) & Kernel.GetWebExtensionFromPageFile(p)).ToArray()
+        Dim before As String() = webs()
+        CollectionAssert.IsSubsetOf({"contact.php", "index.html"}, before)
+        For Each f As String In Directory.GetFiles(Kernel.WebPath, "*.*", SearchOption.AllDirectories).Where(Function(w) before.Contains(Path.GetFileName(w)))
             File.Delete(f)
         Next
         Ribbon(Of Elegant.Ui.Button)("ribMCRegenerate").PerformClick()
-        For Each page As String In Directory.GetFiles(m_app.Site, "*.pag")
-            Dim name As String = Path.GetFileNameWithoutExtension(page)
-            Assert.AreEqual(1, Directory.GetFiles(m_app.Site, name & ".htm*", SearchOption.AllDirectories).Length, name)
+        CollectionAssert.AreEqual(before, webs())
+        For Each web As String In before
+            Assert.IsTrue(File.Exists(Path.Combine(Kernel.WebPath, web)), web)
         Next
         Assert.AreEqual("second.pag", CurrentPage())
         Assert.IsFalse(Application.OpenForms.OfType(Of DrareVex.FormWaitGenerateProject)().Any())

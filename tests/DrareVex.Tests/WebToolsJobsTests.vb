@@ -129,6 +129,11 @@ Public Class WebToolsJobsTests
         Assert.AreEqual({browser & "|" & PageHtml()}, Lines(log, 1))
         Assert.AreEqual(1, m_messages.Count, "save the changes?")
         StringAssert.Contains("id='" & text & "'", File.ReadAllText(PageHtml()))
+        ' With no changes and no web file yet, the page's HTML is written for the browser.
+        File.Delete(PageHtml())
+        item.PerformClick()
+        Assert.AreEqual(2, Lines(log, 2).Length)
+        Assert.IsTrue(File.Exists(PageHtml()), "the page's web file")
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
