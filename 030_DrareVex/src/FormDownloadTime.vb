@@ -95,6 +95,9 @@ Public Class FormDownloadTime
 
         'réutilisation du code de la boite de dialogue de contrôle de doublons
         m_cpwf.MountListUseFilesFromFile(webpage)
+        ' The page's own stylesheet (<page>.css beside it), which the parser does not take from links.
+        Dim css As String = Path.ChangeExtension(webpage, ".css")
+        If File.Exists(css) Then m_cpwf.MountListUseFilesFromFile(css)
 
         Dim di As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(m_kernel.WebPath)
         m_cpwf.AddXMLFromBlogFile(di)

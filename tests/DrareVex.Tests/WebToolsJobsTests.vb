@@ -281,7 +281,7 @@ Public Class WebToolsJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
-    ' Page weight lists the page's web file among the files it sizes.
+    ' Page weight lists the page's web file and its stylesheet among the files it sizes.
     <Test>
     Public Sub PageWeightSizesThePage()
         Press("ribFileSave2")
@@ -294,6 +294,9 @@ Public Class WebToolsJobsTests
                                                 End Sub)
         Press("ribHomePageWeight")
         Assert.IsTrue(listed.Any(Function(t) t.EndsWith(Path.GetFileName(PageHtml()))), String.Join(",", listed))
+        Dim css As String = Path.ChangeExtension(PageHtml(), ".css")
+        CollectionAssert.Contains(listed, Path.GetFileName(css))
+        Assert.GreaterOrEqual(CInt(size.Split(" "c)(0)), (New FileInfo(PageHtml()).Length + New FileInfo(css).Length) \ 1024)
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
