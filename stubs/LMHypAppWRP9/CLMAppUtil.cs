@@ -17,7 +17,8 @@ namespace LMHypAppWRP9
 	{
 		private string m_regBaseKey = "";
 
-		public void Init(string regBaseKey) { m_regBaseKey = regBaseKey ?? ""; }
+		/// <summary>Every start passes here: the program is registered as the main instance unless another one runs.</summary>
+		public void Init(string regBaseKey) { m_regBaseKey = regBaseKey ?? ""; if (s_listener == null) FindMainInstance("", regBaseKey, 0); }
 
 		/// <summary>Checks the system the program runs on at start; nothing is needed here.</summary>
 		public void ValidQuicktimeAndOS() { }
@@ -31,10 +32,10 @@ namespace LMHypAppWRP9
 		}
 
 		// Window messages do not go from one process to another here. The first instance that asks
-		// for a main instance becomes it: it listens on a local port and writes its process id, the
-		// port and its window into "<application data>/<appName>.instance" (the user's settings
-		// folder); a later instance finds it there, and a document sent to it arrives at its window
-		// as WM_COPYDATA.
+		// for a main instance (or starts: Init) becomes it: it listens on a local port and writes its
+		// process id and the port into "<application data>/LMHypAppWRP9.instance" (the user's settings
+		// folder); a later instance finds it there, and a document sent to it arrives as WM_COPYDATA at
+		// the window FindMainInstance was given, or else at each open window (the main window reads it).
 		private static TcpListener s_listener;
 		private int m_mainPort;
 		private static int s_window;
@@ -43,29 +44,29 @@ namespace LMHypAppWRP9
 		[StructLayout(LayoutKind.Sequential)]
 		private struct CopyData { public IntPtr dwData; public int cbData; public IntPtr lpData; }
 
-		private static string InstanceFile(string appName) =>
-			Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), appName + ".instance");
+		private static string InstanceFile =>
+			Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "LMHypAppWRP9.instance");
 
-		/// <summary>The registered main instance: process id, port, window; null when there is none.</summary>
-		private static int[] ReadInstance(string appName)
+		/// <summary>The registered main instance: process id, port; null when there is none.</summary>
+		private static int[] ReadInstance()
 		{
 			try
 			{
-				var v = Array.ConvertAll(File.ReadAllText(InstanceFile(appName)).Split(' '), int.Parse);
-				using (var p = Process.GetProcessById(v[0])) if (!p.HasExited && v.Length == 3) return v;
+				var v = Array.ConvertAll(File.ReadAllText(InstanceFile).Split(' '), int.Parse);
+				using (var p = Process.GetProcessById(v[0])) if (!p.HasExited && v.Length == 2) return v;
 			}
 			catch (Exception) { }
 			return null;
 		}
 
-		/// <summary>The window handle of another running instance of the program, 0 when there is none.</summary>
+		/// <summary>Another running instance of the program (its process id: its window is out of reach here), 0 when there is none.</summary>
 		public int FindMainInstance(string appName, string exePath, int hwnd)
 		{
-			var main = ReadInstance(appName);
+			var main = ReadInstance();
 			if (main != null && main[0] != Process.GetCurrentProcess().Id)
 			{
 				m_mainPort = main[1];
-				return main[2];
+				return main[0];
 			}
 			s_window = hwnd;
 			s_ui = SynchronizationContext.Current;
@@ -75,8 +76,8 @@ namespace LMHypAppWRP9
 				s_listener.Start();
 				new Thread(Listen) { IsBackground = true }.Start();
 			}
-			Directory.CreateDirectory(Path.GetDirectoryName(InstanceFile(appName)));
-			File.WriteAllText(InstanceFile(appName), Process.GetCurrentProcess().Id + " " + ((IPEndPoint)s_listener.LocalEndpoint).Port + " " + hwnd);
+			Directory.CreateDirectory(Path.GetDirectoryName(InstanceFile));
+			File.WriteAllText(InstanceFile, Process.GetCurrentProcess().Id + " " + ((IPEndPoint)s_listener.LocalEndpoint).Port);
 			return 0;
 		}
 
@@ -101,8 +102,17 @@ namespace LMHypAppWRP9
 						document = r.ReadToEnd();
 				}
 				catch (IOException) { continue; }
-				s_ui.Post(_ => Deliver(s_window, document), null);
+				s_ui.Post(_ => { foreach (int w in Windows()) Deliver(w, document); }, null);
 			}
+		}
+
+		/// <summary>The window FindMainInstance was given, or else every open window of the program.</summary>
+		private static int[] Windows()
+		{
+			if (s_window != 0) return new[] { s_window };
+			var windows = new int[Application.OpenForms.Count];
+			for (int i = 0; i < windows.Length; i++) windows[i] = Application.OpenForms[i].Handle.ToInt32();
+			return windows;
 		}
 
 		/// <summary>Sends WM_COPYDATA with the document (as the window's code reads it) to the window.</summary>

@@ -17,25 +17,35 @@ Public Class StartTests
 
     ' The user's start, as the README runs it, with a home of its own (no preferences): splash,
     ' then the activation dialog (the licence stand-in refuses); closing that dialog ends it.
+    ' A second start with a project meanwhile hands it to this running one and ends (before its
+    ' own gate).
     <Test>
     Public Sub UsersStartEndsAtTheActivationDialog()
         Dim home As String = NewFolder("drarevex-home")
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(m_bin, "DrareVex.exe") & """")
-        psi.UseShellExecute = False
-        psi.EnvironmentVariables("HOME") = home
-        psi.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p As Process = Process.Start(psi)
+        Dim start = Function(args As String)
+                        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(m_bin, "DrareVex.exe") & """" & args)
+                        psi.UseShellExecute = False
+                        psi.EnvironmentVariables("HOME") = home
+                        psi.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
+                        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+                        Return Process.Start(psi)
+                    End Function
+        Dim second As Process = Nothing
+        Using p As Process = start("")
             Try
                 Dim dialog As IntPtr = X11.WaitForWindow("Activation", 90)
                 Assert.AreNotEqual(IntPtr.Zero, dialog, "no activation dialog")
                 StringAssert.Contains("Splash shown", File.ReadAllText(Path.Combine(home, ".config", "DALSATIX", "DrareVex.exe", "WC6INIT.LOG")))
+                second = start(" """ & Path.Combine(home, "other", "other.lmc") & """")
+                Assert.IsTrue(second.WaitForExit(90000), "the second start did not hand over")
+                Assert.AreEqual(0, second.ExitCode)
                 Assert.AreEqual(IntPtr.Zero, X11.WaitForWindow("Unhandled exception", 0))
                 X11.Close(dialog)
                 Assert.IsTrue(p.WaitForExit(30000), "the program did not end")
                 Assert.AreEqual(0, p.ExitCode)
             Finally
                 If Not p.HasExited Then p.Kill()
+                If second IsNot Nothing AndAlso Not second.HasExited Then second.Kill()
             End Try
         End Using
         Directory.Delete(home, True)
