@@ -220,6 +220,8 @@ StartOpening:
         adocument.Left = 200
         adocument.Top = 300
         adocument.MdiParent = CType(Me, Form)
+        ' The ribbon is the window's menu: the maximized document brings no menu bar of its own.
+        adocument.MainMenuStrip = New MenuStrip()
         adocument.WindowState = FormWindowState.Maximized
         adocument.Hide()
 

@@ -77,9 +77,12 @@ Public Class StartTests
                 Assert.IsTrue(Find(Of Control)(app.m_FormBarListElements, "UcObjectTree1").Visible, "object tree")
                 Assert.IsTrue(app.m_UcElement.Visible AndAlso app.m_FormBarListElements.Contains(app.m_UcElement), "element panel")
 
+                Dim client As Size = app.ClientSize
                 app.OpenDocument(site & "\Project.lmc", False)
                 Dim doc As DrareVex.FormDocument = TryCast(app.ActiveMdiChild, DrareVex.FormDocument)
                 Assert.IsNotNull(doc, "page editor")
+                ' The maximized page editor adds no menu bar over the ribbon.
+                Assert.AreEqual(client, app.ClientSize, "main window's client area")
 
                 WhenShown(Of RalreRel.FormSelectPageMC)(Sub(f)
                                                              ' The dialog fills its page styles once it is activated.
