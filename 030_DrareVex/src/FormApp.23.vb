@@ -123,8 +123,8 @@ Partial Public Class FormApp
 #Region "Browsers"
 
     ''' <summary>
-    ''' Lists the preview browsers of the preferences in the browser drop-down, one button each,
-    ''' its Tag the browser's index.
+    ''' Lists the preview browsers of the preferences in the browser drop-down, and in the edit and
+    ''' remove drop-downs, one button each, its Tag the browser's index.
     ''' </summary>
     Public Sub RefreshBrowserMenu()
         If ribWebBrowserList.Popup Is Nothing Then ribWebBrowserList.Popup = New Elegant.Ui.PopupMenu(components)
@@ -132,6 +132,9 @@ Partial Public Class FormApp
             RemoveHandler c.Click, AddressOf ribBrowser_Click
         Next
         ribWebBrowserList.Popup.Items.Clear()
+        If ribWebRemoveBrowser.Popup Is Nothing Then ribWebRemoveBrowser.Popup = New Elegant.Ui.PopupMenu(components)
+        ribWebEditBrowser.Popup.Items.Clear()
+        ribWebRemoveBrowser.Popup.Items.Clear()
         Dim i As Integer
         For i = 0 To CType(m_preference, ILMPreference).GetBrowserCount - 1
             Dim name As String = ""
@@ -142,6 +145,12 @@ Partial Public Class FormApp
             b.Tag = i
             AddHandler b.Click, AddressOf ribBrowser_Click
             ribWebBrowserList.Popup.Items.Add(b)
+            Dim edit As New Elegant.Ui.Button With {.Text = name, .Tag = i}
+            AddHandler edit.Click, AddressOf ribWebEditBrowser_ItemClick
+            ribWebEditBrowser.Popup.Items.Add(edit)
+            Dim remove As New Elegant.Ui.Button With {.Text = name, .Tag = i}
+            AddHandler remove.Click, AddressOf ribWebRemoveBrowser_ItemClick
+            ribWebRemoveBrowser.Popup.Items.Add(remove)
         Next
     End Sub
 

@@ -12,6 +12,28 @@ Partial Public Class FormApp
         RefreshBrowserMenu()
     End Sub
 
+    ''' <summary>Edit a browser of the list (its Tag the index): FormBrowser shows its name and program.</summary>
+    Private Sub ribWebEditBrowser_ItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim index As Integer = CInt(CType(sender, Control).Tag)
+        Dim name As String = ""
+        Dim path As String = ""
+        m_preference.GetBrowser(index, name, path)
+        Dim dlg As New FormBrowser(m_bidonkernel)
+        dlg.txtBrowserName.Text = name
+        dlg.txtFilename.Text = path
+        If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        m_preference.SetBrowser(index, dlg.txtBrowserName.Text, dlg.txtFilename.Text)
+        m_preference.Save()
+        RefreshBrowserMenu()
+    End Sub
+
+    ''' <summary>Remove a browser of the list (its Tag the index) from the preferences.</summary>
+    Private Sub ribWebRemoveBrowser_ItemClick(ByVal sender As Object, ByVal e As EventArgs)
+        m_preference.RemoveBrowser(CInt(CType(sender, Control).Tag))
+        m_preference.Save()
+        RefreshBrowserMenu()
+    End Sub
+
     ''' <summary>Meta tags of the project and of the page (FormMetatags).</summary>
     Private Sub ribWebMetatags_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ribWebMetatags.Click
         If Me.ActiveMdiChild Is Nothing Then Exit Sub

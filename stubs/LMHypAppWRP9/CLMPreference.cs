@@ -135,6 +135,28 @@ namespace LMHypAppWRP9
 			Set(key + "Name", name ?? ""); Set(key + "Path", path ?? "");
 			SetInt("Browsers\\Count", i + 1);
 		}
+
+		/// <summary>Changes the name and program of the external browser at index.</summary>
+		public void SetBrowser(int index, string name, string path)
+		{
+			string key = "Browsers\\" + index.ToString(CultureInfo.InvariantCulture) + "\\";
+			Set(key + "Name", name ?? ""); Set(key + "Path", path ?? "");
+		}
+
+		/// <summary>Removes the external browser at index; the ones after it move up.</summary>
+		public void RemoveBrowser(int index)
+		{
+			int count = GetBrowserCount;
+			if (index < 0 || index >= count) return;
+			for (int i = index; i < count - 1; i++)
+			{
+				string name = "", path = "";
+				GetBrowser(i + 1, ref name, ref path);
+				SetBrowser(i, name, path);
+			}
+			SetBrowser(count - 1, "", "");
+			SetInt("Browsers\\Count", count - 1);
+		}
 	}
 
 	public class CLMPreferenceClass : CLMPreference { }

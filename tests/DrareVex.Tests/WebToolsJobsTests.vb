@@ -124,13 +124,35 @@ Public Class WebToolsJobsTests
         Dim before As String() = ObjectNames(m_app.Doc)
         Ribbon(Of Elegant.Ui.NavigationBarItem)("ribObjText").PerformClick()
         Dim text As String = ObjectNames(m_app.Doc).Except(before).Single()
-        Dim item As Elegant.Ui.Button = Ribbon(Of Elegant.Ui.DropDown)("ribWebBrowserList").Popup.Items.OfType(Of Elegant.Ui.Button)().Single(Function(b) b.Text = "Recorder")
-        item.PerformClick()
+        BrowserItems("ribWebBrowserList").Single(Function(b) b.Text = "Recorder").PerformClick()
         Assert.AreEqual({browser & "|" & PageHtml()}, Lines(log, 1))
         Assert.AreEqual(1, m_messages.Count, "save the changes?")
         StringAssert.Contains("id='" & text & "'", File.ReadAllText(PageHtml()))
+        ' Edit shows the browser's name and program and keeps the change; Remove takes it out of
+        ' the preferences and of every list.
+        Dim shown As String() = Nothing
+        WhenShown(Of DrareVex.FormBrowser)(Sub(f)
+                                               shown = {Find(Of TextBox)(f, "txtBrowserName").Text, Find(Of TextBox)(f, "txtFilename").Text}
+                                               Find(Of TextBox)(f, "txtBrowserName").Text = "Renamed"
+                                               Find(Of TextBox)(f, "txtFilename").Text = browser & "2"
+                                               Find(Of Button)(f, "ButOK").PerformClick()
+                                           End Sub)
+        BrowserItems("ribWebEditBrowser").Single(Function(b) b.Text = "Recorder").PerformClick()
+        Assert.AreEqual({"Recorder", browser}, shown)
+        Dim pref As New LMHypAppWRP9.CLMPreference()
+        pref.Load(AppStrings.GetString("RES_APPREGBASEKEY"))
+        Dim name As String = "", program As String = ""
+        pref.GetBrowser(0, name, program)
+        Assert.AreEqual({"Renamed", browser & "2"}, {name, program})
+        BrowserItems("ribWebRemoveBrowser").Single(Function(b) b.Text = "Renamed").PerformClick()
+        Assert.AreEqual(0, pref.GetBrowserCount)
+        Assert.IsEmpty({"ribWebBrowserList", "ribWebEditBrowser", "ribWebRemoveBrowser"}.SelectMany(AddressOf BrowserItems))
         Assert.IsEmpty(m_app.Errors)
     End Sub
+
+    Private Function BrowserItems(ByVal list As String) As IEnumerable(Of Elegant.Ui.Button)
+        Return Ribbon(Of Elegant.Ui.DropDown)(list).Popup.Items.OfType(Of Elegant.Ui.Button)()
+    End Function
 
     <Test>
     Public Sub MetaTagsReachThePageHtml()
