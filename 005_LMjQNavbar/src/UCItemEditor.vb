@@ -368,7 +368,7 @@ Public Class UCItemEditor
             Dim pt As POINTAPI
             pt.x = m_panel.Width - 18
             pt.y = 0
-            ClientToScreen(m_panel.Handle.ToInt32, pt)
+            With m_panel.PointToScreen(New Point(pt.x, pt.y)) : pt.x = .X : pt.y = .Y : End With
 
             If MousePosition.X >= pt.x And MousePosition.X <= pt.x + 18 _
             And MousePosition.Y >= pt.y And MousePosition.Y <= pt.y + m_panel.Height Then

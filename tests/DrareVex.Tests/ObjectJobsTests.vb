@@ -194,6 +194,24 @@ Public Class ObjectJobsTests
         Assert.AreEqual(123, Obj(name).h)
     End Sub
 
+    ' The navigation bar's element tab: a click on a button's row selects it, and a caption typed
+    ' for it (Enter) reaches the page's HTML.
+    <Test>
+    Public Sub ANavbarButtonClickedInItsTabTakesATypedCaption()
+        AddFromRibbon("ribObjNavBar")
+        Dim editor As Control = AllControls(App.m_UcElement).First(Function(c) c.GetType().Name = "UCItemEditor")
+        Dim row As Control = editor.GetType().GetNestedType("MIstruct").GetField("root").GetValue(Nothing).children(1).m_panel
+        Cursor.Position = row.PointToScreen(New Point(5, 5))
+        Assert.IsTrue(PumpUntil(Function() CType(editor, Object).mis_over IsNot Nothing, 5), "pointer on the row")
+        Raise(row, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Raise(row, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Dim caption As TextBox = Find(Of TextBox)(App.m_UcElement, "txtCaption")
+        Assert.AreEqual("Item1", caption.Text, "selected")
+        caption.Text = "Contact us"
+        Raise(caption, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        StringAssert.Contains(">Contact us</a>", PageHtml())
+    End Sub
+
     ' The mobile edition has no select and format tabs: there the object tree's right-click menu
     ' (the document's context menu) brings an object to the front and puts the selection into a
     ' new panel (Add to panel, first entry).
