@@ -64,8 +64,13 @@ namespace LMHypKernelWrp9
 			return obj.objectname;
 		}
 
-		/// <summary>Creates an object of the type (the engine's dialog-less creation is used).</summary>
-		public void AddObject(string typeName) { AddObjectNoDlgDim0(typeName); }
+		/// <summary>Creates an object of the type (the engine's dialog-less creation is used); a group takes the objects selected before.</summary>
+		public void AddObject(string typeName)
+		{
+			var sel = SelectedObjects.Where(o => !o.isGroup).ToList();
+			var obj = FindObject(AddObjectNoDlgDim0(typeName));
+			if (obj.isGroup) foreach (var o in sel) obj.GroupAddObject(o.objectname);
+		}
 
 		/// <summary>
 		/// Default place of a new object of size w x h (100 x 100 when not given): near the top-left of

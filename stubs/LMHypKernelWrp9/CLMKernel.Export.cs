@@ -262,6 +262,16 @@ namespace LMHypKernelWrp9
 				// The project's alignment (the project tab writes alignTOPLEFT, alignCENTER, alignTOPRIGHT).
 				string align = m_alignment == enumAlignment.alignCENTER ? "margin:0px auto;" : m_alignment == enumAlignment.alignRIGHT || m_alignment == enumAlignment.alignTOPRIGHT ? "margin-left:auto;" : "";
 				c.WriteString("#" + page.objectname + "{position:relative;" + (m_mobile ? "" : "width:" + Px(page.w) + ";height:" + Px(page.h) + ";") + align + "}");
+				// The headings in the engine's styles (GetHn: the LOGFONT fields, R,G,B, face; none set, the browser's).
+				for (int n = 1; n <= 6; n++)
+				{
+					var t = GetHn(n).Split(',');
+					if (t.Length < 17) continue;
+					var v = t.Take(16).Select(x => int.TryParse(x, out int i) ? i : 0).ToArray();
+					string face = t[t.Length - 1].Replace("~", " ").Replace("'", "").Trim('"');
+					c.WriteString("h" + n + "{" + (face != "" ? "font-family:'" + face + "';" : "") + "font-size:" + Px(Math.Abs(v[0])) + ";font-weight:" + (v[4] >= 700 ? "bold" : "normal") +
+						";font-style:" + (v[5] != 0 ? "italic" : "normal") + ";" + (v[6] != 0 ? "text-decoration:underline;" : "") + "color:rgb(" + (v[13] & 255) + "," + (v[14] & 255) + "," + (v[15] & 255) + ");}");
+				}
 				foreach (var o in list)
 				{
 					int z = Objects.IndexOf(o);

@@ -600,12 +600,12 @@ namespace LMHypKernelWrp9
 			catch (Exception) { }
 		}
 
-		/// <summary>Checks that a file an object uses exists; a missing one is written to the page log (ScnPath\WC6LOAD.LOG).</summary>
+		/// <summary>Checks that a file an object uses exists; a missing one is written to the page log (ScnPath\WC6LOAD.LOG): "time --- page;object;file;message file".</summary>
 		public void CheckFile(ref string file, int a, int b, string pagefile, string objectName, string message)
 		{
 			string f = FileToAbsolutePath(file);
 			if (string.IsNullOrEmpty(f) || f.Contains("://") || File.Exists(f)) return;
-			try { File.AppendAllText(m_scnPath + "WC6LOAD.LOG", pagefile + " " + objectName + " " + message + " " + f + Environment.NewLine); }
+			try { File.AppendAllText(m_scnPath + "WC6LOAD.LOG", DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss --- ", CultureInfo.InvariantCulture) + pagefile + ";" + objectName + ";" + f + ";" + message + " " + f + Environment.NewLine); }
 			catch (Exception) { }
 		}
 		#endregion

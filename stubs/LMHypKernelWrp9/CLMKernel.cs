@@ -206,12 +206,12 @@ namespace LMHypKernelWrp9
 
 		/// <summary>
 		/// 1 when the option is on in the application data or the settings, else 0; not set there,
-		/// the edition's default: the page password (SHOW_PAGEPASSWORD) is on in the desktop edition.
+		/// the page password (SHOW_PAGEPASSWORD) is on.
 		/// </summary>
 		public int IsApplicationOptionSet(string option)
 		{
 			string v = m_appData.TryGetValue(option ?? "", out var d) ? d : Settings.Get(m_regBaseKey, "Options\\" + option, "");
-			if (v == "" && string.Equals(option, "SHOW_PAGEPASSWORD", StringComparison.OrdinalIgnoreCase)) return m_mobile ? 0 : 1;
+			if (v == "" && string.Equals(option, "SHOW_PAGEPASSWORD", StringComparison.OrdinalIgnoreCase)) return 1;
 			return v == "1" || v.Equals("true", StringComparison.OrdinalIgnoreCase) ? 1 : 0;
 		}
 

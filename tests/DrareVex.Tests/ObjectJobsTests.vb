@@ -335,18 +335,21 @@ Public Class ObjectJobsTests
 
 #Region "groups, panel, links, text"
 
-    ' A new group takes the selected objects; Remove from group takes one out again.
+    ' A new group (Add to group, Add to new group) takes the selected objects; Remove from group
+    ' takes one out again.
     <Test>
     Public Sub ANewGroupTakesTheSelectionAndRemoveTakesOneOut()
-        Dim ab As String() = TwoPlacedObjects()
-        Dim group As String = Added(Sub() Click("ribSelectAddToNewGroup")).Single()
-        Assert.IsTrue(Obj(group).isGroup)
-        Assert.AreEqual(group, Obj(ab(0)).groupName)
-        Assert.AreEqual(group, Obj(ab(1)).groupName)
-        SelectObjects(ab(1))
-        Click("ribSelectRemoveFromGroup")
-        Assert.AreEqual("", Obj(ab(1)).groupName)
-        Assert.AreEqual(group, Obj(ab(0)).groupName)
+        For Each button As String In {"ribSelectAddToGroup", "ribSelectAddToNewGroup"}
+            Dim ab As String() = TwoPlacedObjects()
+            Dim group As String = Added(Sub() Click(button)).Single()
+            Assert.IsTrue(Obj(group).isGroup, button)
+            Assert.AreEqual(group, Obj(ab(0)).groupName, button)
+            Assert.AreEqual(group, Obj(ab(1)).groupName, button)
+            SelectObjects(ab(1))
+            Click("ribSelectRemoveFromGroup")
+            Assert.AreEqual("", Obj(ab(1)).groupName)
+            Assert.AreEqual(group, Obj(ab(0)).groupName)
+        Next
     End Sub
 
     ' Put the selection into a new panel, from the ribbon: a panel is made and the selected

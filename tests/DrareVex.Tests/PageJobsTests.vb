@@ -411,23 +411,67 @@ Public Class PageJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
-    <Test>
-    Public Sub ThePagePasswordReachesThePage()
-        Kernel.SetApplicationData("SHOW_PAGEPASSWORD", "1")
+    ''' <summary>Opens the Page tab's Password dialog, runs edit on it once it shows the page's values, then OK.</summary>
+    Private Sub PagePassword(ByVal edit As Action(Of Form))
+        Dim filled As Boolean
         WhenShown(Of LMWebCreatorPageRes9.FormPassword)(Sub(f)
                                                             ' The dialog shows the page's values once it is activated.
-                                                            PumpUntil(Function() Find(Of TextBox)(f, "TextSessionTime").Text <> "", 10)
-                                                            Find(Of CheckBox)(f, "CheckPassword").Checked = True
-                                                            Find(Of TextBox)(f, "TextLogin").Text = "member"
-                                                            Find(Of TextBox)(f, "TextPassword").Text = "secret"
+                                                            filled = PumpUntil(Function() Find(Of TextBox)(f, "TextSessionTime").Text <> "", 10)
+                                                            ' (An empty session time would keep OK from closing it.)
+                                                            If Not filled Then Find(Of TextBox)(f, "TextSessionTime").Text = "10"
+                                                            edit(f)
                                                             Find(Of Button)(f, "ButOk").PerformClick()
                                                         End Sub)
         Ribbon(Of Elegant.Ui.Button)("ButPassword").PerformClick()
+        Assert.IsTrue(filled, "the dialog shows the page's password")
+    End Sub
+
+    <Test>
+    Public Sub ThePagePasswordReachesThePage()
+        ShowPage("second.pag")
+        PagePassword(Sub(f)
+                         Find(Of CheckBox)(f, "CheckPassword").Checked = True
+                         Find(Of TextBox)(f, "TextLogin").Text = "member"
+                         Find(Of TextBox)(f, "TextPassword").Text = "secret"
+                     End Sub)
         Dim page As LMHypPageWRP9.CLMPage = Nothing
         Kernel.GetObjectFromName(Kernel.GetPageObjectName(), page)
         Assert.IsTrue(page.IsPassword)
         Assert.AreEqual("member", page.Login)
         Assert.AreEqual("secret", page.Password)
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
+        Dim html As String = Directory.GetFiles(m_app.Site, "second.htm*", SearchOption.AllDirectories).Single()
+        StringAssert.Contains("'secret'", File.ReadAllText(html))
+        PagePassword(Sub(f) Find(Of CheckBox)(f, "CheckPassword").Checked = False)
+        Ribbon(Of Elegant.Ui.Button)("ribFileSave2").PerformClick()
+        StringAssert.DoesNotContain("'secret'", File.ReadAllText(html))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    ' An image whose file is gone when its page loads: the page load report lists it with its message.
+    <Test>
+    Public Sub ThePageLoadReportListsAMissingImage()
+        Dim pag As String = CopyOfSecond("lighthouse.pag")
+        ShowPage("lighthouse.pag")
+        Dim png As String = Path.Combine(m_app.Site, "lighthouse.png")
+        Using b As New Bitmap(8, 8)
+            b.Save(png)
+        End Using
+        Dim img As String = Kernel.AddObjectNoDlgDim0("LMIMG")
+        Kernel.GetManagedObject(img).Filename = png
+        ShowPage("index.pag")
+        File.Delete(png)
+        Dim rows As String() = Nothing
+        WhenShown(Of DrareVex.FormLoadLog)(Sub(f)
+                                               rows = Find(Of ListView)(f, "ListView1").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & ": " & i.Text).ToArray()
+                                               f.Close()
+                                           End Sub)
+        ShowPage("lighthouse.pag")
+        ShowPage("index.pag")
+        File.Delete(pag)
+        m_app.Doc.UpdateListPages()
+        App.UpdateRibPages()
+        CollectionAssert.AreEqual({img & ": IMAGE:Load - filename not found " & png}, rows)
         Assert.IsEmpty(m_app.Errors)
     End Sub
 

@@ -181,6 +181,8 @@ Public Class WebToolsJobsTests
         h1.fontcolorStr = Kernel.GetHn(1)
         Assert.AreNotEqual(0, h1.lfItalic)
         Assert.AreEqual(m_app.Doc.m_project.GetHn(1), Kernel.GetHn(1))
+        Press("ribFileSave2")
+        StringAssert.IsMatch("h1\{[^}]*font-style:italic", File.ReadAllText(Path.ChangeExtension(PageHtml(), ".css")))
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
