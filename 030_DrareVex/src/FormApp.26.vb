@@ -79,20 +79,16 @@ Partial Public Class FormApp
         UpdateParentAlignment(1)
     End Sub
 
-    Private Sub ribParentAlignmentCenter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ribParentAlignmentCenter.Click
+    ''' <summary>
+    ''' Centres the parent's content; the relative-alignment Center button too, which shows pressed
+    ''' when the parent's content is centred (UpdateToolbarRelativeAlignment).
+    ''' </summary>
+    Private Sub ribParentAlignmentCenter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ribParentAlignmentCenter.Click, ribRelativeAlignmentCenter.Click
         UpdateParentAlignment(2)
     End Sub
 
     Private Sub ribParentAlignmentRight_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ribParentAlignmentRight.Click
         UpdateParentAlignment(3)
-    End Sub
-
-    ''' <summary>
-    ''' Centres the selected objects in their parent: the button shows pressed when the parent's
-    ''' content is centred (UpdateToolbarRelativeAlignment), so it centres the parent's content.
-    ''' </summary>
-    Private Sub ribRelativeAlignmentCenter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ribRelativeAlignmentCenter.Click
-        UpdateParentAlignment(2)
     End Sub
 
     Private Sub ribWidth_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ribWidth.ValueChanged

@@ -131,8 +131,7 @@ namespace LMHypAppWRP9
 		public void AddBrowser(string name, string path)
 		{
 			int i = GetBrowserCount;
-			string key = "Browsers\\" + i.ToString(CultureInfo.InvariantCulture) + "\\";
-			Set(key + "Name", name ?? ""); Set(key + "Path", path ?? "");
+			SetBrowser(i, name, path);
 			SetInt("Browsers\\Count", i + 1);
 		}
 

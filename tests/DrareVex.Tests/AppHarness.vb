@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>What the tests of the main window share: the main window as the application framework
-''' makes it, pumping its messages, answering its dialogs, finding its controls.</summary>
+''' makes it, pumping its messages (FormKit answers its dialogs and finds its controls).</summary>
 Public Module AppHarness
     Public Function ObjectNames(ByVal doc As DrareVex.FormDocument) As String()
         Dim names As String() = Nothing
@@ -23,26 +23,6 @@ Public Module AppHarness
             Threading.Thread.Sleep(20)
         End While
         Return done()
-    End Function
-
-    ''' <summary>Runs answer on the dialog of type T once it shows (the code's modal loop runs the timer).</summary>
-    Public Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        answer(DirectCast(f, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
     End Function
 End Module
 

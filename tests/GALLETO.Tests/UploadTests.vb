@@ -126,10 +126,6 @@ Public Class UploadTests
         Return dlg
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Function Text(ByVal key As String) As String
         Return New Resources.ResourceManager("GALLETO.strings", GetType(FormMain2).Assembly).GetString(key)
     End Function

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-''' <summary>What the tests share: a kernel with one text object, the grid's context, a dialog answerer.</summary>
+''' <summary>What the tests share: a kernel with one text object, the grid's context (dialogs are answered by FormKit).</summary>
 Public Module TestKit
     Public Function KernelWithObject(ByRef obj As CLMObject, Optional ByVal mobile As Boolean = False) As CLMKernel
         Dim k As New CLMKernel()
@@ -19,29 +19,6 @@ Public Module TestKit
         lk.Objet = obj
         lk.branch = b
         Return lk
-    End Function
-
-    ''' <summary>
-    ''' Runs answer on the dialog of type T as soon as it is shown (the modal loop of the code under
-    ''' test keeps the timer going).
-    ''' </summary>
-    Public Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        answer(DirectCast(f, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
     End Function
 End Module
 
