@@ -7,7 +7,7 @@ namespace AxSolreLor
 	/// <summary>
 	/// The DXceedFtpEvents interface prototypes
 	/// </summary>	
-	[InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
+	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
 	[Guid("ff8da191-3574-11d4-8068-0060082ae372")]
 	 public interface DXceedFtpEvents
 	{
