@@ -879,11 +879,25 @@ namespace SolreLor
 		}
 
 		/// <summary>
-		/// Only suppresses finalization. Sinks still attached stay advised; they are detached
-		/// solely through the remove_ methods.
+		/// Detaches every sink still attached, releases the connection point, and suppresses
+		/// finalization.
 		/// </summary>
 		public void Dispose()
 		{
+			lock(this)
+			{
+				if(m_ConnectionPoint != null)
+				{
+					if(m_aEventSinkHelpers != null)
+					{
+						foreach(SolreLor.DXceedFtpEvents_SinkHelper sink in m_aEventSinkHelpers)
+							m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+						m_aEventSinkHelpers = null;
+					}
+					System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+					m_ConnectionPoint = null;
+				}
+			}
 			GC.SuppressFinalize(this);
 		}
 	}
