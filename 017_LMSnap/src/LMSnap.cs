@@ -232,14 +232,16 @@ namespace LMSnap
 			// Edits must be copied back before UnlockBits.
 			Marshal.Copy(raw, 0, bmpdata.Scan0, raw.Length);
 			bmp.UnlockBits(bmpdata);
-			lw = lo + lg + 1;
+			lw = lg - lo + 1;
 			if (lw > step)
 			{
 				lw = step;
 			}
-			Bitmap ice = new Bitmap(last + first + 1, lw);
+			Bitmap ice = new Bitmap(last - first + 1, lw);
 			System.Drawing.Graphics graphics = System.Drawing.Graphics.FromImage(ice);
-			graphics.DrawImage(bmp, new System.Drawing.Rectangle(0, 0, last + first + 1, lw), new System.Drawing.Rectangle(0, 0, last + first + 1, lw), GraphicsUnit.Pixel);
+			graphics.DrawImage(bmp, new System.Drawing.Rectangle(0, 0, last - first + 1, lw), new System.Drawing.Rectangle(first, lo, last - first + 1, lw), GraphicsUnit.Pixel);
+			graphics.Dispose();
+			bmp.Dispose();
 			return ice;
 		}
 	}
