@@ -22,7 +22,7 @@ Public Class FormTests
         Return Enumerable.Range(0, f.m_content("elements").Count).Select(Function(i) f.m_content("elements")(i)("variableName").ToString()).ToArray()
     End Function
 
-    ' Ribbon (FormApp.21, jQuery Mobile): a contact form with its submit event; made an order form
+    ' Ribbon (FormApp.TextInsertHomeTabs, jQuery Mobile): a contact form with its submit event; made an order form
     ' with a default product as the tab does; saved, loaded back equal (a two-line default too),
     ' and exported with its dataform <form>, hidden fields, colours and script.
     <Test>

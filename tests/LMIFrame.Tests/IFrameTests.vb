@@ -11,7 +11,7 @@ Public Class IFrameTests
         MyBase.New("LMIFrameTests", "lmiframe", False)
     End Sub
 
-    ' Ribbon (FormApp.21 ribObjIFrame_Click): a 400 x 300 frame drawn as a grey placeholder; the
+    ' Ribbon (FormApp.TextInsertHomeTabs ribObjIFrame_Click): a 400 x 300 frame drawn as a grey placeholder; the
     ' tab's scrolling list, page and colour set it; the page saves it and loads it back (the tab
     ' shows it again); the export points the iframe at the other page's web file.
     <Test>

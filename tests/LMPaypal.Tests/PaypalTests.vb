@@ -19,7 +19,7 @@ Public Class PaypalTests
         Return OnFile(name, True, Sub(f) p.ExportHTMLLayoutObjectPre(f, "", "", "", p.ObjectName, tabs))
     End Function
 
-    ' Ribbon (FormApp.21 ribObjPaypal_Click): a buy-now button the size of its image; the tab makes it
+    ' Ribbon (FormApp.TextInsertHomeTabs ribObjPaypal_Click): a buy-now button the size of its image; the tab makes it
     ' an add-to-cart button (the object takes that image's size) with account, item, price and
     ' currency; the page is saved and loaded back; the export posts the item to the cart.
     <Test>

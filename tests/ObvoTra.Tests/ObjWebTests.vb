@@ -32,7 +32,7 @@ Public Class ObjWebTests
         Return IO.File.ReadAllLines(file)
     End Function
 
-    ' Ribbon (FormApp.21 ribObjWeb_Click -> FormDocument.MenuItemAddWebObject_Click): a 250 x 125
+    ' Ribbon (FormApp.TextInsertHomeTabs ribObjWeb_Click -> FormDocument.MenuItemAddWebObject_Click): a 250 x 125
     ' translucent placeholder with a black outline; code typed in the tab is saved with the page and
     ' loaded back line for line; the export puts it verbatim in its div and starts an LMObjWeb.
     <Test>

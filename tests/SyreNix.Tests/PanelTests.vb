@@ -23,7 +23,7 @@ Public Class PanelTests
         Return Reload(mobile)
     End Function
 
-    ' Ribbon (FormApp.21 ribObjPanel_Click): a 480 x 480 panel, drawn as a dashed outline while it
+    ' Ribbon (FormApp.TextInsertHomeTabs ribObjPanel_Click): a 480 x 480 panel, drawn as a dashed outline while it
     ' has no colour; the tab's colour fills it; the page is saved and loaded back; the export takes
     ' the padding off the size and puts the colour in the panel's rule.
     <Test>
