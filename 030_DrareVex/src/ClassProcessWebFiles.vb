@@ -409,7 +409,7 @@ Public Class ClassProcessWebFiles
             ' is case-sensitive, so ".XML" is not matched.
             If Not file.EndsWith(".xml") And Not file.EndsWith(".blog") And Not file.EndsWith(".css") Then
                 Dim strbackslash = file.Replace("/", "\")
-                Dim filead = util.FileToAbsolutePath(m_kernel.WebPath, CType(strbackslash, String))
+                Dim filead = util.FileToAbsolutePath(m_kernel.WebPath, strbackslash)
                 Try
                     ' The count rises before Delete. A failed delete is still counted, and its
                     ' entry stays in the collection.

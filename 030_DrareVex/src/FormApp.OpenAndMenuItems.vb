@@ -219,7 +219,7 @@ StartOpening:
 
         adocument.Left = 200
         adocument.Top = 300
-        adocument.MdiParent = CType(Me, Form)
+        adocument.MdiParent = Me
         ' The ribbon is the window's menu: the maximized document brings no menu bar of its own.
         adocument.MainMenuStrip = New MenuStrip()
         adocument.WindowState = FormWindowState.Maximized
@@ -233,7 +233,7 @@ StartOpening:
         If adocument.m_project.Version = 0 Then
             Exit Sub
         End If
-        adocument.MdiParent = CType(Me, Form)
+        adocument.MdiParent = Me
         adocument.Show()
         Dim fillwidth As Double
         Dim fillheight As Double
@@ -562,8 +562,7 @@ StartOpening:
     End Function
     Private Function SaveProjectAs(ByVal curproject As String, ByVal newproject As String) As Boolean
         Dim backupman As New BackupManager(Me)
-        Dim bsaveas As Boolean = backupman.SaveAs(curproject, newproject)
-        Return bsaveas
+        Return backupman.SaveAs(curproject, newproject)
     End Function
 
     'File Menu-----------------------------------------------------------------------

@@ -87,7 +87,7 @@ Partial Public Class FormApp
         If Me.ribTextFontCombo.Text = "" Then
             Return
         End If
-        For i As Integer = 0 To CInt(Me.ribTextFontCombo.Items.Count - 1)
+        For i As Integer = 0 To Me.ribTextFontCombo.Items.Count - 1
             Dim str As String = Me.ribTextFontCombo.Items(i)
             If str.ToUpper = ribTextFontCombo.Text.ToUpper Then
                 ribTextFontCombo.SelectedIndex = i
@@ -104,7 +104,7 @@ Partial Public Class FormApp
         If ribTextFontSizeCombo.Text = "" Then
             Return
         End If
-        For i As Integer = 0 To CInt(Me.ribTextFontSizeCombo.Items.Count - 1)
+        For i As Integer = 0 To Me.ribTextFontSizeCombo.Items.Count - 1
             Dim str As String = Me.ribTextFontSizeCombo.Items(i)
             ' This match is case-sensitive, while the font name match is not. Only text that is
             ' not a list entry goes on to the free-size path.
@@ -174,7 +174,7 @@ Partial Public Class FormApp
             End If
 
             Dim Accept As Boolean = False
-            For i As Integer = 0 To CInt(Me.ribTextFontSizeCombo.Items.Count - 1)
+            For i As Integer = 0 To Me.ribTextFontSizeCombo.Items.Count - 1
 
                 If ribTextFontSizeCombo.Text.ToUpper = CStr(Me.ribTextFontSizeCombo.Items(i)).ToUpper Then
                     Me.m_InEventTextToolbar = True

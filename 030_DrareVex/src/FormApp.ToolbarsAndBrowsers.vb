@@ -136,7 +136,7 @@ Partial Public Class FormApp
         ribWebEditBrowser.Popup.Items.Clear()
         ribWebRemoveBrowser.Popup.Items.Clear()
         Dim i As Integer
-        For i = 0 To CType(m_preference, ILMPreference).GetBrowserCount - 1
+        For i = 0 To m_preference.GetBrowserCount - 1
             Dim name As String = ""
             Dim path As String = ""
             CObj(m_preference).GetBrowser(i, name, path)
@@ -168,7 +168,7 @@ Partial Public Class FormApp
         ElseIf TypeOf sender Is Elegant.Ui.Command Then
             index = CInt(Mid(CType(sender, Elegant.Ui.Command).Name, 8)) - 1
         End If
-        If index >= CType(m_preference, ILMPreference).GetBrowserCount Then Exit Sub
+        If index >= m_preference.GetBrowserCount Then Exit Sub
         Dim name As String = ""
         Dim path As String = ""
         CObj(m_preference).GetBrowser(index, name, path)

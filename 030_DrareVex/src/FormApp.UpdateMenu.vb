@@ -124,7 +124,7 @@ Partial Public Class FormApp
 
         ' Only as many browser buttons as the preference reports are touched, and the index stays
         ' below browserGrp.Controls.Count, so extra controls are left as they are.
-        For v = 0 To CType(m_preference, ILMPreference).GetBrowserCount - 1
+        For v = 0 To m_preference.GetBrowserCount - 1
             If v < browserGrp.Controls.Count Then
                 Dim Btn As Control = browserGrp.Controls(v)
                 Btn.Enabled = ChildActive
@@ -133,8 +133,8 @@ Partial Public Class FormApp
         ribWebAddBrowser.Enabled = True
         ' Edit and remove need at least one configured browser; adding a browser is always
         ' allowed.
-        ribWebEditBrowser.Enabled = CType(m_preference, ILMPreference).GetBrowserCount > 0
-        ribWebRemoveBrowser.Enabled = CType(m_preference, ILMPreference).GetBrowserCount > 0
+        ribWebEditBrowser.Enabled = m_preference.GetBrowserCount > 0
+        ribWebRemoveBrowser.Enabled = m_preference.GetBrowserCount > 0
         ribWebOptimize.Enabled = ChildActive
         ribWebRebuild.Enabled = ChildActive
         ribWebUpload.Enabled = ChildActive
@@ -528,13 +528,13 @@ Partial Public Class FormApp
             'menu
             C1CmdRefresh.Enabled = DiffCanSee
             C1CmdShowGrid.Enabled = DiffCanSee
-            If CType(m_preference, ILMPreference).GridVisible = 1 Then
+            If m_preference.GridVisible = 1 Then
                 C1CmdShowGrid.Checked = True
             Else
                 C1CmdShowGrid.Checked = False
             End If
             C1CmdActivateGrid.Enabled = DiffCanSee
-            If CType(m_preference, ILMPreference).GridActive = 1 Then
+            If m_preference.GridActive = 1 Then
                 C1CmdActivateGrid.Checked = True
             Else
                 C1CmdActivateGrid.Checked = False

@@ -91,7 +91,7 @@ Partial Public Class FormApp
             ' can restore both the size and the maximized flag.
             m_preference.SetApplicationBound(l_window_state, Me.RestoreBounds.Left, Me.RestoreBounds.Top, (Me.RestoreBounds.Right - Me.RestoreBounds.Left), (Me.RestoreBounds.Bottom - Me.RestoreBounds.Top), l_window_rate_tmp)
         Else
-            m_preference.SetApplicationBound(l_window_state, CInt(Me.Left), CInt(Me.Top), (CInt(Me.Right) - CInt(Me.Left)), (CInt(Me.Bottom) - CInt(Me.Top)), l_window_rate_tmp)
+            m_preference.SetApplicationBound(l_window_state, Me.Left, Me.Top, (Me.Right - Me.Left), (Me.Bottom - Me.Top), l_window_rate_tmp)
         End If
         'Sauvegarde Preference
         m_preference.Save()

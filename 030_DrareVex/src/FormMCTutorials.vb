@@ -17,7 +17,7 @@ Public Class FormMCTutorials
         Me.STRING_LANG_PAGE_TUTORIALS_URLS.Add(New KeyValuePair(Of String, String)("fr", "http://www.dalsatix.com/fr/mc-tutorials-popup"))             'Do not translate
 
         m_ResManApp = New Resources.ResourceManager("DrareVex.mobilecreator", Me.GetType().Assembly)
-        Dim key As String = CStr(m_ResManApp.GetString("RES_APPREGBASEKEY"))
+        Dim key As String = m_ResManApp.GetString("RES_APPREGBASEKEY")
         m_preference = DirectCast(New LMHypAppWRP9.CLMPreferenceClass(), LMHypAppWRP9.CLMPreference)
 
         ' Must be loaded before FormClosed reads and saves the setting under this resource key.

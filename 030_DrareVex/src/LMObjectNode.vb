@@ -197,25 +197,21 @@ Public Class LMObjectNode
 
     Public Function GetOeilRect(ByVal groupMode As Boolean) As Rectangle
         ' At GetLevel 0 in normal mode: X = 25 + 22 = 47, Y = 18 - 7.5 = 10.5, rounded to 10.
-        Dim rect As Rectangle = New Rectangle(((Me.GetLevel() + 1) * GetIndentation(groupMode)) + GetOeilIndent(groupMode), Me.GetHeight(groupMode) / 2 - 7.5, 15, 15)
-        Return rect
+        Return New Rectangle(((Me.GetLevel() + 1) * GetIndentation(groupMode)) + GetOeilIndent(groupMode), Me.GetHeight(groupMode) / 2 - 7.5, 15, 15)
     End Function
 
     Public Function GetCadenasRect(ByVal groupMode As Boolean) As Rectangle
-        Dim rect As Rectangle = New Rectangle(((Me.GetLevel() + 1) * GetIndentation(groupMode)) + GetCadenasIndent(groupMode), Me.GetHeight(groupMode) / 2 - 7.5, 15, 15)
-        Return rect
+        Return New Rectangle(((Me.GetLevel() + 1) * GetIndentation(groupMode)) + GetCadenasIndent(groupMode), Me.GetHeight(groupMode) / 2 - 7.5, 15, 15)
     End Function
 
     Public Function GetUpRect(ByVal groupMode As Boolean) As Rectangle
         ' In a 36-pixel row the 22-pixel box starts at 18 - 11 = 7. These rectangles are relative
         ' to the row top; callers add bounds.Y.
-        Dim rect As Rectangle = New Rectangle(GetUpIndent(), Me.GetHeight(groupMode) / 2 - 11, 22, 22)
-        Return rect
+        Return New Rectangle(GetUpIndent(), Me.GetHeight(groupMode) / 2 - 11, 22, 22)
     End Function
 
     Public Function GetDownRect(ByVal groupMode As Boolean) As Rectangle
-        Dim rect As Rectangle = New Rectangle(GetDownIndent(), Me.GetHeight(groupMode) / 2 - 11, 22, 22)
-        Return rect
+        Return New Rectangle(GetDownIndent(), Me.GetHeight(groupMode) / 2 - 11, 22, 22)
     End Function
 
     ''' <summary>
