@@ -122,10 +122,10 @@ Partial Public Class FormApp
 
         Try
 
-            ' WM_PAINT equals 15 here and serves as a pixel width. For a control 120 wide with
+            ' 15 is a pixel width here. For a control 120 wide with
             ' left padding 4, the swatch area starts at x 5 and is 101 wide, with a height two
             ' less than the control's.
-            rcSwatch = New Rectangle(1 + Me.ribHomeGridColor.Padding.Left, 1, Me.ribHomeGridColor.Width - WM_PAINT - Me.ribHomeGridColor.Padding.Left, Me.ribHomeGridColor.Height - 2)
+            rcSwatch = New Rectangle(1 + Me.ribHomeGridColor.Padding.Left, 1, Me.ribHomeGridColor.Width - 15 - Me.ribHomeGridColor.Padding.Left, Me.ribHomeGridColor.Height - 2)
             g = e.Graphics
 
             '  Paint the background, both for the normal state and for the disabled state.
@@ -153,7 +153,7 @@ Partial Public Class FormApp
             ' The fill covers x+4 through x+18 (15 pixels), and the 16-wide outline at x+3 draws
             ' on x+3 and x+19, framing it by one pixel on each side. The heights of h-8 and h-7
             ' frame it the same way vertically.
-            g.FillRectangle(br, rcSwatch.X + 4, rcSwatch.Y + 4, WM_PAINT, rcSwatch.Height - 8)
+            g.FillRectangle(br, rcSwatch.X + 4, rcSwatch.Y + 4, 15, rcSwatch.Height - 8)
             g.DrawRectangle(Pens.Black, rcSwatch.X + 3, rcSwatch.Y + 3, 16, rcSwatch.Height - 7)
 
         Catch ex As Exception

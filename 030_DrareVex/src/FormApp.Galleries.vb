@@ -79,10 +79,9 @@ Partial Public Class FormApp
 
     Private Sub GalleryElements_DrawItem(ByVal sender As Object, ByVal e As GalleryDrawItemEventArgs) _
         Handles GalleryElements.DrawItem
-        ' WM_SETCURSOR is &H20, so it serves here only as the number 32, the icon width and height
-        ' in pixels.
-        Dim leftImage As Object = WM_SETCURSOR
-        Dim topImage As Object = WM_SETCURSOR
+        ' 32 is the icon width and height in pixels.
+        Dim leftImage As Object = 32
+        Dim topImage As Object = 32
         Dim LeftText = 5
         Dim RightText = 5
         Dim topText = 3
@@ -113,8 +112,8 @@ Partial Public Class FormApp
 
     Private Sub Gallery32x32_DrawItem(ByVal sender As Object, ByVal e As GalleryDrawItemEventArgs) _
         Handles GalleryPalette.DrawItem
-        Dim leftImage As Object = WM_SETCURSOR
-        Dim topImage As Object = WM_SETCURSOR
+        Dim leftImage As Object = 32
+        Dim topImage As Object = 32
         Dim LeftText = 5
         Dim RightText = 5
         Dim topText = 3
@@ -239,7 +238,7 @@ Partial Public Class FormApp
 
 
         Dim rectangleText As New Rectangle(e.RelativeBounds.X + LeftText,
-                                           e.RelativeBounds.Y + heightImage + topText + BottomText - WM_PAINT,
+                                           e.RelativeBounds.Y + heightImage + topText + BottomText - 15,
                                            e.RelativeBounds.Width - (LeftText + RightText),
                                            e.RelativeBounds.Y + sender.ItemHeight - heightImage - topText - BottomText -
                                            heigthText)

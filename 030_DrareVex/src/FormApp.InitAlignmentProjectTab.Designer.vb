@@ -7,7 +7,7 @@ Partial Public Class FormApp
         ribWidth.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         Me.ribWidth.Name = "ribWidth"
         RibbonGroupDimensions.SetShortcutKeys(Me.ribWidth, System.Windows.Forms.Keys.None)
-        Me.ribWidth.TextEditorWidth = FormDocument.VK_RIGHT
+        Me.ribWidth.TextEditorWidth = 39
         Me.RibbonGroupParentAlignment.Controls.Add(Me.ribParentAlignmentLabel)
         Me.RibbonGroupParentAlignment.Controls.Add(Me.ribParentAlignmentNone)
         Me.RibbonGroupParentAlignment.Controls.Add(Me.ribParentAlignmentCenter)

@@ -264,7 +264,7 @@ Partial Public Class FormApp
         Me.ribHomeGridColor.Editable = False
         Me.ribHomeGridColor.FormattingEnabled = False
         Me.ribHomeGridColor.Id = "94dd6a0e-d10a-4503-b2ae-c93243399cb5"
-        Me.ribHomeGridColor.ItemHeight = WM_PAINT
+        Me.ribHomeGridColor.ItemHeight = 15
         resources.ApplyResources(Me.ribHomeGridColor, "ribHomeGridColor")
         Me.ribHomeGridColor.Name = "ribHomeGridColor"
         Me.ribGridPanel.SetShortcutKeys(Me.ribHomeGridColor, System.Windows.Forms.Keys.None)

@@ -230,15 +230,15 @@ Partial Public Class FormApp
         Dim oGraphics As System.Drawing.Graphics
         Dim brush As System.Drawing.SolidBrush
 
-        ' WM_SETCURSOR is &H20, which is 32, so this is a 32x32 bitmap. Colour 0 fills columns
+        ' This is a 32x32 bitmap. Colour 0 fills columns
         ' 0-20 over the full height. Colour 1 fills columns 22-31 over rows 0-20, and colours
         ' 2 and 3 stack below it in rows 22-26 and 27-31. Column 21 and row 21 are left
         ' unpainted and stay transparent.
-        oStyleImage = New System.Drawing.Bitmap(WM_SETCURSOR, WM_SETCURSOR, PixelFormat.Format32bppArgb)
+        oStyleImage = New System.Drawing.Bitmap(32, 32, PixelFormat.Format32bppArgb)
         oGraphics = System.Drawing.Graphics.FromImage(oStyleImage)
 
         brush = New SolidBrush(Color.FromArgb(CInt(ps.r(0)), CInt(ps.g(0)), CInt(ps.b(0))))
-        oGraphics.FillRectangle(brush, 0, 0, 21, WM_SETCURSOR)
+        oGraphics.FillRectangle(brush, 0, 0, 21, 32)
 
         brush = New SolidBrush(Color.FromArgb(CInt(ps.r(1)), CInt(ps.g(1)), CInt(ps.b(1))))
         oGraphics.FillRectangle(brush, 22, 0, 10, 21)
@@ -261,7 +261,7 @@ Partial Public Class FormApp
         Dim col As Drawing.Color
         Dim media As Integer
 
-        oStyleImage = New System.Drawing.Bitmap(WM_SETCURSOR, WM_SETCURSOR, PixelFormat.Format32bppArgb)
+        oStyleImage = New System.Drawing.Bitmap(32, 32, PixelFormat.Format32bppArgb)
         oGraphics = System.Drawing.Graphics.FromImage(oStyleImage)
 
         ' Grey level uses weights 0.3, 0.59 and 0.11, which sum to 1.0, so the result stays in
@@ -270,7 +270,7 @@ Partial Public Class FormApp
         media = CInt(ps.r(0) * 0.3 + ps.g(0) * 0.59 + ps.b(0) * 0.11)
         col = Color.FromArgb(media, media, media)
         brush = New SolidBrush(col)
-        oGraphics.FillRectangle(brush, 0, 0, 21, WM_SETCURSOR)
+        oGraphics.FillRectangle(brush, 0, 0, 21, 32)
 
         media = CInt(ps.r(1) * 0.3 + ps.g(1) * 0.59 + ps.b(1) * 0.11)
         col = Color.FromArgb(media, media, media)

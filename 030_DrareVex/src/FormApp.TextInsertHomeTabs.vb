@@ -25,7 +25,7 @@ Partial Public Class FormApp
             Dim displaytext As TextColor
 
             ' draw text and background rectangles
-            rect = New Rectangle(1, 1, ribTextColorCombo.Width - WM_PAINT, ribTextColorCombo.Height - 2)
+            rect = New Rectangle(1, 1, ribTextColorCombo.Width - 15, ribTextColorCombo.Height - 2)
             With e.Graphics
                 If ribTextColorCombo.Enabled Then
                     .FillRectangle(System.Drawing.Brushes.AliceBlue, rect)

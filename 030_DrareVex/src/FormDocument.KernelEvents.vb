@@ -356,11 +356,11 @@ Partial Public Class FormDocument
 
 				' The right edge is measured against Me.Width, but the bottom edge is measured
 				' against ClientRectangle.Height. Both use a 10-pixel margin.
-				If p.X > Me.Width - MakeSpacingEqualHorizontal Then
+				If p.X > Me.Width - 10 Then
 					currx = currx - possran
 				End If
 
-				If p.Y > Me.ClientRectangle.Height - MakeSpacingEqualHorizontal Then
+				If p.Y > Me.ClientRectangle.Height - 10 Then
 					curry = curry - possran
 				End If
 
