@@ -373,7 +373,7 @@ Partial Public Class FormApp
         page = ActiveMdiChild
         ' C1AlignCenter passes 2 and C1AlignMiddle passes 1. CenterClick and SpacingClick use
         ' the same pairing: 2 in the Horz handler and 1 in the Vert one.
-        page.m_kernel.AlignClick(2)
+        page.m_kernel.AlignClick(FormDocument.ALIGN_HORIZONTAL)
     End Sub
     Private Sub C1AlignMiddle_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1AlignMiddle.Click
         If ActiveMdiChild Is Nothing Then
@@ -381,7 +381,7 @@ Partial Public Class FormApp
         End If
         Dim page As FormDocument
         page = ActiveMdiChild
-        page.m_kernel.AlignClick(1)
+        page.m_kernel.AlignClick(FormDocument.ALIGN_VERTICAL)
     End Sub
     Private Sub C1CenterHorz_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CenterHorz.Click
         If ActiveMdiChild Is Nothing Then
@@ -424,7 +424,7 @@ Partial Public Class FormApp
         page = ActiveMdiChild
         ' The three same-size handlers pass 3, 4 and 5. Each handler's code must keep matching
         ' what MakeSameSizeClick expects.
-        page.m_kernel.MakeSameSizeClick(3)
+        page.m_kernel.MakeSameSizeClick(FormDocument.EXPAND_SAMEWIDTH)
     End Sub
     Private Sub C1SameSizeHeight_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1SameSizeHeight.Click
         If ActiveMdiChild Is Nothing Then
@@ -432,7 +432,7 @@ Partial Public Class FormApp
         End If
         Dim page As FormDocument
         page = ActiveMdiChild
-        page.m_kernel.MakeSameSizeClick(4)
+        page.m_kernel.MakeSameSizeClick(FormDocument.EXPAND_SAMEHEIGHT)
     End Sub
     Private Sub C1SameSizeBoth_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1SameSizeBoth.Click
         If ActiveMdiChild Is Nothing Then
@@ -440,7 +440,7 @@ Partial Public Class FormApp
         End If
         Dim page As FormDocument
         page = ActiveMdiChild
-        page.m_kernel.MakeSameSizeClick(5)
+        page.m_kernel.MakeSameSizeClick(FormDocument.EXPAND_SAMESIZE)
     End Sub
     Private Sub C1CmdPanel_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdPanel.Click
         Dim page As FormDocument
