@@ -115,7 +115,7 @@ Partial Public Class FormApp
 
     Dim toto As New System.Windows.Forms.Timer
 
-    Public statechanded As Boolean = False
+    Public stateRestored As Boolean = False
 
     Public myRequest As WebRequest = Nothing
     Public webResp As String = ""

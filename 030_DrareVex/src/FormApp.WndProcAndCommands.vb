@@ -257,8 +257,8 @@ Partial Public Class FormApp
                 oldstate = Me.WindowState
             End If
             If m.WParam = SC_RESTORE Then
-                If statechanded Then
-                    statechanded = False
+                If stateRestored Then
+                    stateRestored = False
                     ' Exit Sub skips CallDefWndProc, so this one restore never reaches default
                     ' handling.
                     Exit Sub
@@ -266,12 +266,12 @@ Partial Public Class FormApp
             End If
         End If
         ' Message &H1C with WParam 1 while minimised restores the saved state and sets
-        ' statechanded. The SC_RESTORE that follows is then dropped above instead of being acted
+        ' stateRestored. The SC_RESTORE that follows is then dropped above instead of being acted
         ' on a second time.
         If m.Msg = &H1C Then
             If m.WParam = 1 And Me.WindowState = FormWindowState.Minimized Then
                 Me.WindowState = oldstate
-                statechanded = True
+                stateRestored = True
                 Exit Sub
             End If
         End If

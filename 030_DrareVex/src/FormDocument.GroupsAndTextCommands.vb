@@ -78,17 +78,17 @@ Partial Public Class FormDocument
             If obj.isGroup Then
                 ' Each existing group gets its own command, and UserData carries the group object
                 ' that AddGroup_Click reads back.
-                Dim aaa As New C1Command.C1Command
-                aaa.Text = obj.objectname
-                aaa.UserData = obj
-                clcmd = New C1.Win.C1Command.C1CommandLink(aaa)
+                Dim groupCommand As New C1Command.C1Command
+                groupCommand.Text = obj.objectname
+                groupCommand.UserData = obj
+                clcmd = New C1.Win.C1Command.C1CommandLink(groupCommand)
                 subMenu.CommandLinks.Add(clcmd)
                 ' Locked groups are still listed but disabled and get no handler, so they cannot
                 ' receive objects.
                 If obj.IsLock = True Then
-                    aaa.Enabled = False
+                    groupCommand.Enabled = False
                 Else
-                    AddHandler aaa.Click, AddressOf AddGroup_Click
+                    AddHandler groupCommand.Click, AddressOf AddGroup_Click
                 End If
             End If
         Next
