@@ -29,7 +29,7 @@ namespace SolreLor
 			Guid IID_DXceedFtpEvents = new Guid (new byte[] {  0x83, 0xA1, 0x8D, 0xFF, 0x74, 0x35, 0xD4, 0x11, 0x80, 0x68, 0x00, 0x60, 0x08, 0x2A, 0xE3, 0x72});
 			
 			m_ConnectionPointContainer.FindConnectionPoint( ref IID_DXceedFtpEvents, out tmp );
-			m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+			m_ConnectionPoint = tmp;
 			// A fresh list each time, because the last remove sets the list to null together with
 			// the connection point.
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
