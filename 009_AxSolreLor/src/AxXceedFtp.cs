@@ -1001,8 +1001,7 @@ namespace AxSolreLor
 			}
 			// Maps a result code, such as the one in ProcessCompleted's eStatus, to text supplied
 			// by the component.
-			string ret = ocx.GetResultDescription(eResultCode);
-			return ret;
+			return ocx.GetResultDescription(eResultCode);
 			
 		}
 		///
@@ -1112,8 +1111,7 @@ namespace AxSolreLor
 			}
 			// The type of the returned object depends on eFormat and is decided by the component.
 			// This wrapper does not convert it.
-			object ret = ocx.GetFolderContents(sFolderMask, eFormat);
-			return ret;
+			return ocx.GetFolderContents(sFolderMask, eFormat);
 			
 		}
 		///
@@ -1198,8 +1196,7 @@ namespace AxSolreLor
 			{
 				throw new AxHost.InvalidActiveXStateException("SendCommand", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string ret = ocx.SendCommand(sCommand);
-			return ret;
+			return ocx.SendCommand(sCommand);
 			
 		}
 		///
