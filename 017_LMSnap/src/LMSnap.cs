@@ -22,15 +22,15 @@ namespace LMSnap
 			snap.LogLevel = TraceLevel.Off;
 			snap.UseCache = false;
 			snap.RegCode = @"YOUR_HTMLCAPTURE_REG_CODE";
-			Status version = 0;
+			Status status = 0;
 			try
 			{
-				// If every attempt throws, version keeps its initial value.
+				// If every attempt throws, status keeps its initial value.
 				System.GC.WaitForPendingFinalizers();
-				version = snap.SnapUrl(url);
+				status = snap.SnapUrl(url);
 			}
-			catch (System.Exception) { try { System.GC.WaitForPendingFinalizers(); version = snap.SnapUrl(url); } catch (System.Exception) { try { System.GC.WaitForPendingFinalizers(); version = snap.SnapUrl(url); } catch (System.Exception) { } } }
-			if (version == Status.Ok)
+			catch (System.Exception) { try { System.GC.WaitForPendingFinalizers(); status = snap.SnapUrl(url); } catch (System.Exception) { try { System.GC.WaitForPendingFinalizers(); status = snap.SnapUrl(url); } catch (System.Exception) { } } }
+			if (status == Status.Ok)
 			{
 				Bitmap bmp;
 				bmp = RemoveBackground(snap.Image, forceWidth, shortWebPage);
