@@ -1085,74 +1085,62 @@ internal partial class Module1
     /// </summary>
     internal static unsafe int CreateDirectory(ushort* lpPathName, _SECURITY_ATTRIBUTES* lpSecurityAttributes)
     {
-        int result = CreateDirectoryW(lpPathName, lpSecurityAttributes);
-        return result;
+        return CreateDirectoryW(lpPathName, lpSecurityAttributes);
     }
     
     internal static unsafe int DeleteFile(ushort* lpFileName)
     {
-        int result = DeleteFileW(lpFileName);
-        return result;
+        return DeleteFileW(lpFileName);
     }
     
     internal static unsafe ushort* wcschr(ushort* _Str, ushort _Ch)
     {
-        ushort* result = NativeWcschr(_Str, _Ch);
-        return result;
+        return NativeWcschr(_Str, _Ch);
     }
     
     internal static unsafe ushort* wcsstr(ushort* _Str, ushort* _SubStr)
     {
-        ushort* result = NativeWcsstr(_Str, _SubStr);
-        return result;
+        return NativeWcsstr(_Str, _SubStr);
     }
     
     internal static unsafe int MessageBox(HWND__* hWnd, ushort* lpText, ushort* lpCaption, uint uType)
     {
-        int result = MessageBoxW(hWnd, lpText, lpCaption, uType);
-        return result;
+        return MessageBoxW(hWnd, lpText, lpCaption, uType);
     }
     
     internal static unsafe ushort* wcsrchr(ushort* _Str, ushort _Ch)
     {
-        ushort* result = NativeWcsrchr(_Str, _Ch);
-        return result;
+        return NativeWcsrchr(_Str, _Ch);
     }
     
     internal static unsafe sbyte* strstr(sbyte* _Str, sbyte* _SubStr)
     {
-        sbyte* result = NativeStrstr(_Str, _SubStr);
-        return result;
+        return NativeStrstr(_Str, _SubStr);
     }
     
     internal static unsafe int DispatchMessage(tagMSG* lpMsg)
     {
-        int result = DispatchMessageW(lpMsg);
-        return result;
+        return DispatchMessageW(lpMsg);
     }
     
     internal static unsafe int SendMessage(HWND__* hWnd, uint Msg, uint wParam, int lParam)
     {
-        int result = SendMessageW(hWnd, Msg, wParam, lParam);
-        return result;
+        return SendMessageW(hWnd, Msg, wParam, lParam);
     }
     
     internal static unsafe int SetCurrentDirectory(ushort* lpPathName)
     {
-        int result = SetCurrentDirectoryW(lpPathName);
-        return result;
+        return SetCurrentDirectoryW(lpPathName);
     }
     
     internal static unsafe int CopyFile(ushort* lpExistingFileName, ushort* lpNewFileName, int bFailIfExists)
     {
-        int result = CopyFileW(lpExistingFileName, lpNewFileName, bFailIfExists);
-        return result;
+        return CopyFileW(lpExistingFileName, lpNewFileName, bFailIfExists);
     }
     
     internal static unsafe int GetTextMetrics(HDC__* hdc, tagTEXTMETRICW* lptm)
     {
-        int result = GetTextMetricsW(hdc, lptm);
-        return result;
+        return GetTextMetricsW(hdc, lptm);
     }
     
     /// <summary>
@@ -1161,14 +1149,12 @@ internal partial class Module1
     /// </summary>
     internal static unsafe tm* LocalTime64(long* _Time)
     {
-        tm* result = _localtime64(_Time);
-        return result;
+        return _localtime64(_Time);
     }
     
     internal static unsafe long Time64(long* _Time)
     {
-        long result = _time64(_Time);
-        return result;
+        return _time64(_Time);
     }
     
     /// <summary>
@@ -1183,8 +1169,7 @@ internal partial class Module1
         // same object and leaves it alone.
         ResetXmlDocument(((msclr.en*)(self)), ReleaseXmlDocument(((msclr.en*)(source))));
         ResetString(((msclr.eo*)(((nint)self + 4))), ReleaseString(((msclr.eo*)(((nint)source + 4)))));
-        LMXML* result = self;
-        return result;
+        return self;
     }
     
     /// <summary>
