@@ -18,7 +18,7 @@ Public Class FormTransferLog
         InitializeComponent()
         m_frmmain = frmmain
         Dim kernel As Object
-        CType(m_frmmain.m_hosting.m_proj, NordaTra.SyraRia).GetKernel(kernel)
+        m_frmmain.m_hosting.m_proj.GetKernel(kernel)
         If CBool(kernel.isjQueryMobileVersion) Then
             Dim f As New FileInfo(Application.ExecutablePath)
             ' The mobile icon file must sit beside the executable.
