@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports LMHypKernelWrp9
 
 ''' <summary>
-''' The page editor's object jobs (issue 14) and the layout/arrange buttons (issue 12), from the
+''' The page editor's object jobs and the layout/arrange buttons, from the
 ''' main window's ribbon, navigation bar, galleries, object tree and element panel, behind the
 ''' licence gate, through the engine stand-in and the plug-ins. One main window for the fixture;
 ''' each test starts on an empty page.
@@ -285,7 +285,7 @@ Public Class ObjectJobsTests
         Return {a, b}
     End Function
 
-    ' Align (issue 12): left, right, top, bottom, centre and middle line the second object up
+    ' Align: left, right, top, bottom, centre and middle line the second object up
     ' with the first.
     <Test>
     Public Sub AlignButtonsLineTheSelectionUpWithItsFirstObject()
@@ -305,7 +305,7 @@ Public Class ObjectJobsTests
         Assert.AreEqual(80, b.y + b.h \ 2, "middle")
     End Sub
 
-    ' Same width, same height, same size (issue 12): the second object takes the first one's.
+    ' Same width, same height, same size: the second object takes the first one's.
     <Test>
     Public Sub SameSizeButtonsGiveTheFirstObjectsSize()
         Dim ab As String() = TwoPlacedObjects()
@@ -319,7 +319,7 @@ Public Class ObjectJobsTests
         Assert.AreEqual(New Size(100, 60), New Size(b.w, b.h))
     End Sub
 
-    ' Centre horizontally (issue 12) and vertically in the page; enlarge by a pixel; space the
+    ' Centre horizontally and vertically in the page; enlarge by a pixel; space the
     ' objects 5 pixels apart; bring to front / send to back change their order.
     <Test>
     Public Sub CentreEnlargeSpaceAndOrderTheSelection()
@@ -467,8 +467,8 @@ Public Class ObjectJobsTests
         Assert.AreEqual(0, a.DockInParent, "undocked")
     End Sub
 
-    ' Parent alignment (issue 12): none, left, centre, right set the content alignment of the
-    ' selected object's parent; the relative Centre button (issue 12) centres it there too.
+    ' Parent alignment: none, left, centre, right set the content alignment of the
+    ' selected object's parent; the relative Centre button centres it there too.
     <Test>
     Public Sub ParentAlignmentButtonsAlignTheParentsContent()
         Dim panel As String = Nothing
@@ -484,7 +484,7 @@ Public Class ObjectJobsTests
         Assert.AreEqual(2, Obj(panel).IsChildsAlign, "relative centre")
     End Sub
 
-    ' Margins (bottom: issue 12) and padding (issue 12) typed on the ribbon reach the object and
+    ' Margins and padding typed on the ribbon reach the object and
     ' the page's CSS.
     <Test>
     Public Sub MarginAndPaddingTypedOnTheRibbonReachTheObjectAndItsCss()
@@ -505,7 +505,7 @@ Public Class ObjectJobsTests
         StringAssert.Contains("padding-top:13px;padding-right:12px;padding-bottom:14px;padding-left:11px;", css)
     End Sub
 
-    ' Dimensions (issue 12): width and height typed on the ribbon and full width reach the object
+    ' Dimensions: width and height typed on the ribbon and full width reach the object
     ' and the page's CSS; auto height (a panel's) turns off and on.
     <Test>
     Public Sub DimensionsSetOnTheRibbonReachTheObjectAndItsCss()
