@@ -339,9 +339,9 @@ Public Class FormMain2
 
         If confirm Then
 
-            Dim abortConf As Integer = MsgBox(Me.m_resman.GetString("AbortConfirm"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "")
+            Dim abortConf As MsgBoxResult = MsgBox(Me.m_resman.GetString("AbortConfirm"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "")
 
-            If abortConf <> CInt(MsgBoxResult.Yes) Then
+            If abortConf <> MsgBoxResult.Yes Then
                 AbortFtpOperation = False
                 Exit Function
             End If
@@ -728,9 +728,9 @@ Public Class FormMain2
                     MsgBox(Me.m_resman.GetString("SiteUploadNoFiles"), MsgBoxStyle.Exclamation, "")
                     GoTo InvokeExit
                 Else
-                    Dim siteUploadMsgBox As Integer = CInt(MsgBox(CStr(notNewerFiles) & " " & Me.m_resman.GetString("SiteUploadNbFiles"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, ""))
+                    Dim siteUploadMsgBox As MsgBoxResult = MsgBox(CStr(notNewerFiles) & " " & Me.m_resman.GetString("SiteUploadNbFiles"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "")
 
-                    If siteUploadMsgBox <> CInt(MsgBoxResult.Yes) Then
+                    If siteUploadMsgBox <> MsgBoxResult.Yes Then
                         GoTo InvokeExit
                     End If
 

@@ -33,7 +33,7 @@ Public Class StringArray
         If index = -1 Then Return "" 'if not found, return empty string
         ' Takes the text after the first colon, e.g. "size": "42", gives 42.
         Dim result As String = tag.Substring(index + 1)
-        result = result.Trim(CType(" ", Char), CType("""", Char), CType(",", Char))
+        result = result.Trim(" "c, """"c, ","c)
         Return result
     End Function 'ParseValue
 End Class 'StringArray
