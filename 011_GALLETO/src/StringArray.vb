@@ -3,7 +3,7 @@ Public Class StringArray
 
     Sub New(ByVal buff As String)
         ' Split on LF only; the Trim below also drops the CR left by CRLF line endings.
-        Dim lines() As String = buff.Split(CType(Chr(10), Char))
+        Dim lines() As String = buff.Split(ControlChars.Lf)
         For Each s As String In lines
             MyBase.Add(s.Trim())
         Next s
