@@ -869,8 +869,7 @@ RestartSetting:
                                 Else
                                     currentNbAttempts = currentNbAttempts + 1
 
-                                    Dim establishConnectionResult As Boolean = Me.EstablishConnection()
-                                    If establishConnectionResult Then
+                                    If Me.EstablishConnection() Then
                                         currentNbAttempts = 0
                                         Exit Try
                                     End If
@@ -892,8 +891,7 @@ RestartSetting:
                                 Else
                                     currentNbAttempts = currentNbAttempts + 1
 
-                                    Dim establishConnectionResult As Boolean = Me.EstablishConnection()
-                                    If establishConnectionResult Then
+                                    If Me.EstablishConnection() Then
                                         currentNbAttempts = 0
                                         Exit Try
                                     End If
@@ -934,8 +932,7 @@ RestartSetting:
                                 Else
                                     currentNbAttempts = currentNbAttempts + 1
 
-                                    Dim establishConnectionResult As Boolean = Me.EstablishConnection()
-                                    If establishConnectionResult Then
+                                    If Me.EstablishConnection() Then
                                         currentNbAttempts = 0
                                         Exit Try
                                     End If
@@ -986,8 +983,7 @@ RestartSetting:
                                 Else
                                     currentNbAttempts = currentNbAttempts + 1
 
-                                    Dim establishConnectionResult As Boolean = Me.EstablishConnection()
-                                    If establishConnectionResult Then
+                                    If Me.EstablishConnection() Then
                                         currentNbAttempts = 0
                                         Exit Try
                                     End If
@@ -1008,8 +1004,7 @@ RestartSetting:
                                 Else
                                     currentNbAttempts = currentNbAttempts + 1
 
-                                    Dim establishConnectionResult As Boolean = Me.EstablishConnection()
-                                    If establishConnectionResult Then
+                                    If Me.EstablishConnection() Then
                                         currentNbAttempts = 0
                                         Exit Try
                                     End If
