@@ -292,7 +292,7 @@ Public Class FormConnection
 
 	End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBuyNow.Click
+    Private Sub butBuyNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBuyNow.Click
         Dim url As String = m_resman.GetString("WEBSOLUTIONURL")
         Diagnostics.Process.Start(url)
     End Sub
@@ -312,7 +312,7 @@ Public Class FormConnection
         Diagnostics.Process.Start(url)
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butImport.Click
+    Private Sub butImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butImport.Click
         Dim kernel As LMHypKernelWrp9.CLMKernel = Nothing
         m_proj.GetKernel(kernel)
 
@@ -342,7 +342,7 @@ Public Class FormConnection
 
     End Sub
 
-    Private Sub butBuyWebSol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRequestCode.Click
+    Private Sub butRequestCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRequestCode.Click
         Dim form As FormSubDomain = New FormSubDomain(m_proj)
         Dim r As DialogResult = form.ShowDialog()
         If r = Windows.Forms.DialogResult.OK Then

@@ -434,14 +434,14 @@ Public Class FormMain2
             AxXceedFtp1.UserName = serverData.username
             AxXceedFtp1.Password = serverData.password
 
-            Dim adressToRemove As String
-            adressToRemove = serverData.host.ToLower()
+            Dim serverAddress As String
+            serverAddress = serverData.host.ToLower()
             ' Replace removes these prefixes anywhere in the lowercased host, not just at the
             ' start.
-            adressToRemove = Replace(adressToRemove, "ftp://", "")
-            adressToRemove = Replace(adressToRemove, "http://", "")
-            adressToRemove = Replace(adressToRemove, "https://", "")
-            AxXceedFtp1.ServerAddress = adressToRemove
+            serverAddress = Replace(serverAddress, "ftp://", "")
+            serverAddress = Replace(serverAddress, "http://", "")
+            serverAddress = Replace(serverAddress, "https://", "")
+            AxXceedFtp1.ServerAddress = serverAddress
 
             ' The port is the one stored with the server (21 unless the connection names another),
             ' with no firewall.
@@ -477,8 +477,8 @@ Public Class FormMain2
                 Catch ex As Exception
 
                     'If we connect the first time a mobile solution, the "mobile" folder is not yet created on the server, so we have to create it
-                    Dim modOK As Boolean
-                    modOK = True
+                    Dim folderMissing As Boolean
+                    folderMissing = True
 
                     Dim strArray() As String = serverData.folder.Split("\"c, "/"c)
 
@@ -510,13 +510,13 @@ Public Class FormMain2
                             AxXceedFtp1.ChangeCurrentFolder(parentDir)
                             AxXceedFtp1.CreateFolder("mobile")
                             AxXceedFtp1.ChangeCurrentFolder("mobile")
-                            modOK = False
+                            folderMissing = False
                         Catch
                         End Try
 
                     End If
 
-                    If modOK Then
+                    If folderMissing Then
                         MsgBox(Me.m_resman.GetString("RemoteDirMustExist"), MsgBoxStyle.Exclamation, "")
                         Disconnect()
                     End If
@@ -701,7 +701,7 @@ Public Class FormMain2
 
             If m_siteUploadDate <> "" Then
 
-                Dim notNewerFiles As Integer = 0
+                Dim newerFiles As Integer = 0
 
                 ' The loop walks backwards so that removing an item does not shift the indexes
                 ' still to be visited.
@@ -716,7 +716,7 @@ Public Class FormMain2
                         colRetry.Remove(fileIndex)
                     Else
                         If (currentDirEntry.dType = DirEntryType.DET_FILE) Then
-                            notNewerFiles = notNewerFiles + 1
+                            newerFiles = newerFiles + 1
                         End If
                     End If
 
@@ -724,11 +724,11 @@ Public Class FormMain2
 
                 ' When no file passes the filter, the jump to InvokeExit happens before any log is
                 ' created, so no log dialog appears.
-                If (notNewerFiles = 0) Then
+                If (newerFiles = 0) Then
                     MsgBox(Me.m_resman.GetString("SiteUploadNoFiles"), MsgBoxStyle.Exclamation, "")
                     GoTo InvokeExit
                 Else
-                    Dim siteUploadMsgBox As MsgBoxResult = MsgBox(CStr(notNewerFiles) & " " & Me.m_resman.GetString("SiteUploadNbFiles"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "")
+                    Dim siteUploadMsgBox As MsgBoxResult = MsgBox(CStr(newerFiles) & " " & Me.m_resman.GetString("SiteUploadNbFiles"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "")
 
                     If siteUploadMsgBox <> MsgBoxResult.Yes Then
                         GoTo InvokeExit
