@@ -3,7 +3,7 @@ Public Class StringArray
 
     Sub New(ByVal buff As String)
         ' Split on LF only; the Trim below also drops the CR left by CRLF line endings.
-        Dim lines() As String = buff.Split(CType(Chr(10), Char))
+        Dim lines() As String = buff.Split(ControlChars.Lf)
         For Each s As String In lines
             MyBase.Add(s.Trim())
         Next s
@@ -33,7 +33,7 @@ Public Class StringArray
         If index = -1 Then Return "" 'if not found, return empty string
         ' Takes the text after the first colon, e.g. "size": "42", gives 42.
         Dim result As String = tag.Substring(index + 1)
-        result = result.Trim(CType(" ", Char), CType("""", Char), CType(",", Char))
+        result = result.Trim(" "c, """"c, ","c)
         Return result
     End Function 'ParseValue
 End Class 'StringArray
