@@ -19,7 +19,7 @@ Public Class TabSound
     Public slang As String
 
     Private m_blnInitDone As Boolean = False
-    Private fi_ToRemove As IO.FileInfo = Nothing   'WVC-1225
+    Private fi_ToRemove As IO.FileInfo = Nothing
     Dim OpenFile As New RalreRel.ClassOpenFile
     Dim KernelUtil As New Util
 
@@ -38,7 +38,6 @@ Public Class TabSound
         m_objwrp.getKernel(m_kernel)
 
 
-        'Patch for WVC-2188
         Dim language As String
         m_kernel.getAppliactionLanguage(language)
 
@@ -47,7 +46,6 @@ Public Class TabSound
         Dim LangSplitted() As String = language.Split("-"c)
         lang = LangSplitted(0)
         slang = LangSplitted(1)
-        'End Patch for WVC-2188
 
 
         ' This call is required by the Windows Form Designer.
@@ -213,7 +211,6 @@ Public Class TabSound
     End Sub
 
     ''' <summary>
-    ''' WVC-2849
     ''' Let user provide URL
     ''' </summary>
     ''' <param name="sender"></param>
