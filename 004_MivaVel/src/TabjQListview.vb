@@ -425,52 +425,52 @@ Public Class TabjQListview
     Dim t As String
     Dim i As Integer
 
-    If CType(b, CLMBranch).LinkTo <> "" Then
-      If UCase(Mid(CType(b, CLMBranch).LinkTo, 1, 6)) = "MAILTO" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+    If b.LinkTo <> "" Then
+      If UCase(Mid(b.LinkTo, 1, 6)) = "MAILTO" Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Mid(CType(b, CLMBranch).LinkTo, 1, 4)) = "TEL:" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Mid(b.LinkTo, 1, 4)) = "TEL:" Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Mid(CType(b, CLMBranch).LinkTo, 1, 8)) = "#ANCHOR_" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Mid(b.LinkTo, 1, 8)) = "#ANCHOR_" Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Mid(CType(b, CLMBranch).LinkTo, 1, 11)) = "JAVASCRIPT:" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Mid(b.LinkTo, 1, 11)) = "JAVASCRIPT:" Then
+        tb.Text = b.LinkTo
       End If
-      If InStr(CType(b, CLMBranch).LinkTo, "://", CompareMethod.Text) <> 0 Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If InStr(b.LinkTo, "://", CompareMethod.Text) <> 0 Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Strings.Right(CType(b, CLMBranch).LinkTo, 3)) = "PAG" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Strings.Right(b.LinkTo, 3)) = "PAG" Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Strings.Right(CType(b, CLMBranch).LinkTo, 3)) = "EXE" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Strings.Right(b.LinkTo, 3)) = "EXE" Then
+        tb.Text = b.LinkTo
       End If
-      If UCase(Strings.Right(CType(b, CLMBranch).LinkTo, 3)) = "COM" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If UCase(Strings.Right(b.LinkTo, 3)) = "COM" Then
+        tb.Text = b.LinkTo
       End If
       ' The gadget name is looked up by id in the kernel's list; if no id matches, t stays Nothing
       ' and the box shows "GADGET : " alone.
-      If UCase(Mid(CType(b, CLMBranch).LinkTo, 1, 6)) = "GADGET" And CType(b, CLMBranch).GadgetID > 0 Then
+      If UCase(Mid(b.LinkTo, 1, 6)) = "GADGET" And b.GadgetID > 0 Then
         m_kernel.GetListGadget(gadid, gad)
         For i = 0 To UBound(gadid)
-          If gadid(i) = CType(b, CLMBranch).GadgetID Then
+          If gadid(i) = b.GadgetID Then
             t = gad(i)
           End If
         Next
         tb.Text = "GADGET : " + t
       End If
       Dim lp As String
-      lp = CType(b, CLMBranch).LinkTo
+      lp = b.LinkTo
       lp = lp.ToLower()
       ' An anchor parameter is appended only to .pag links: LinkTo "news.pag" with Parameter
       ' "#anchor_top" shows "news.pag#anchor_top".
-      If UCase(Mid(CType(b, CLMBranch).Parameter, 1, 8)) = "#ANCHOR_" And lp.EndsWith(".pag") Then
-        tb.Text = CType(b, CLMBranch).LinkTo & CType(b, CLMBranch).Parameter
+      If UCase(Mid(b.Parameter, 1, 8)) = "#ANCHOR_" And lp.EndsWith(".pag") Then
+        tb.Text = b.LinkTo & b.Parameter
       End If
-      If CType(tb, TextBox).Text = "" Then
-        tb.Text = CType(b, CLMBranch).LinkTo
+      If tb.Text = "" Then
+        tb.Text = b.LinkTo
       End If
     End If
   End Sub
@@ -516,7 +516,7 @@ Public Class TabjQListview
     m_kernel.PushUndoModifyObject(m_ObjWrp, False)
     ' Only LinkTo is cleared; the branch's other fields, such as Parameter and GadgetID, keep
     ' their values.
-    CType(UcItemEditor1.mis_edit.m_jQListItem.m_branchLeft, CLMBranch).LinkTo = ""
+    UcItemEditor1.mis_edit.m_jQListItem.m_branchLeft.LinkTo = ""
     UcItemEditor1.CommitItemsToListLisview()
     RefreshTextLinkInPanel(UcItemEditor1.mis_edit.m_jQListItem.m_branchLeft, txtLinkLeft)
   End Sub
@@ -553,10 +553,10 @@ Public Class TabjQListview
     End If
 
     m_kernel.PushUndoModifyObject(m_ObjWrp, False)
-    CType(UcItemEditor1.mis_edit.m_jQListItem.m_branchRight, CLMBranch).LinkTo = ""
+    UcItemEditor1.mis_edit.m_jQListItem.m_branchRight.LinkTo = ""
 
     With UcItemEditor1.mis_edit.m_jQListItem
-      CType(UcItemEditor1.mis_edit.m_jQListItem.m_branchRight, CLMBranch).CopyTo(.m_branchRight)
+      UcItemEditor1.mis_edit.m_jQListItem.m_branchRight.CopyTo(.m_branchRight)
     End With
 
     UcItemEditor1.CommitItemsToListLisview()

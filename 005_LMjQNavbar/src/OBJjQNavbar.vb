@@ -225,7 +225,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         strTmpDir = m_kernel.SetupjQTempDir()
 
         Dim parentobj As CLMObject = Nothing
-        parentobj = CType(m_objectwrp.GetParentObject(), CLMObject)
+        parentobj = m_objectwrp.GetParentObject()
 
         Dim strHTMLName As String = ""
         m_kernel.GetCurrentHTMLName(strHTMLName)
