@@ -172,9 +172,7 @@ Public Class OBJjQListview
         Return True
     End Function
     Public Overrides Function SetPageMarkerTag() As String
-        Dim preBuffer As String
-        preBuffer = "jQListview {"
-        Return preBuffer
+        Return "jQListview {"
     End Function
     ''' <summary>
     ''' Nothing and "" both become "NULL", so a value that really is "NULL" reads back as an empty

@@ -155,8 +155,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Function
 
     Public Overrides Function SetPageMarkerTag() As String
-        Dim strtag As String = "jQNavbar {"
-        Return strtag
+        Return "jQNavbar {"
     End Function
 
     ''' <summary>

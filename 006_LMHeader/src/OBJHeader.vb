@@ -95,12 +95,7 @@ Public Class OBJHeader
     ''' This function allow to set the pagemarker tag of the object
     ''' </summary>
     Public Overrides Function SetPageMarkerTag() As String
-        Dim strret As String
-
-        strret = "Header {"
-
-
-        Return (strret)
+        Return "Header {"
     End Function
     Public Overrides Function Save(ByVal fio As KernFileIO.KernFileIO) As Boolean
 

@@ -135,11 +135,7 @@ Public Class OBJFlv
     End Function
 
     Public Overrides Function SetPageMarkerTag() As String
-        Dim st As String
-
-        st = "VIDEO {"
-
-        Return st
+        Return "VIDEO {"
     End Function
 
     ''' <summary>

@@ -1029,11 +1029,7 @@ Public Class OBJFormW
     End Sub
 
     Private Function EscapeHtml(ByVal str As String) As String
-        Dim s As String
-
-        s = str.Replace(Chr(34), "&quot;").Replace(Chr(39), "&#39;")
-
-        Return s
+        Return str.Replace(Chr(34), "&quot;").Replace(Chr(39), "&#39;")
     End Function
 
     Public Overrides Sub OnActivated()

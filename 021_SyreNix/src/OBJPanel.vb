@@ -108,10 +108,7 @@ Public Class OBJPanel
         Return True
     End Function
     Public Overrides Function SetPageMarkerTag() As String
-        Dim str As String
-
-        str = "Panel {"
-        Return str
+        Return "Panel {"
     End Function
 
     ''' <summary>

@@ -170,8 +170,7 @@ Public Class OBJPaypal
     End Function
 
     Public Overrides Function SetPageMarkerTag() As String
-        Dim tagname As String = "Paypal {"
-        Return tagname
+        Return "Paypal {"
     End Function
 
     Public Overrides Function Save(ByVal fio As KernFileIO.KernFileIO) As Boolean

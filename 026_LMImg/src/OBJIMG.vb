@@ -361,8 +361,7 @@ Public Class OBJImg
 
     Public Overrides Function SetPageMarkerTag() As String
 
-        Dim st As String = "IMAGE {"
-        Return st
+        Return "IMAGE {"
 
     End Function
 

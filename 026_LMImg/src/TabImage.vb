@@ -186,8 +186,7 @@ Public Class TabImage
     Private Function GetTabPage() As TabPage
 
         Dim menage As Object = Application.OpenForms(0)
-        Dim page As TabPage = menage.m_UcElement.TabPosition
-        Return page
+        Return menage.m_UcElement.TabPosition
     End Function 'GetTabPage
 
     Public Sub butFNSelUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butFNSelUp.Click
