@@ -387,10 +387,9 @@ Public Class TabPage
     End Sub
 
     Private Sub TextTitle_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextTitle.KeyUp
-        ' 13 is Enter, which commits the title. 27 is Escape, which restores the saved title and
-        ' moves the caret to the end.
-        If e.KeyCode = 13 Then TextTitle_LostFocus(Nothing, Nothing)
-        If e.KeyCode = 27 Then
+        ' Enter commits the title. Escape restores the saved title and moves the caret to the end.
+        If e.KeyCode = Keys.Enter Then TextTitle_LostFocus(Nothing, Nothing)
+        If e.KeyCode = Keys.Escape Then
             TextTitle.Text = m_objwrp.CaptionTitle
             TextTitle.SelectionStart = TextTitle.Text.Length
         End If

@@ -314,33 +314,33 @@ Public Class FormSelectFlashVideo
                 lib_name = cat.Filename
                 filename = lib_name
                 LibFile = New System.IO.StreamWriter(filename, False, System.Text.Encoding.UTF8)
-                LibFile.Write("Description {" & Chr(13) & Chr(10))
-                LibFile.Write(cat.name & Chr(13) & Chr(10))
-                LibFile.Write(BrisaRo.FormSelectFlashVideo.Identifier & Chr(13) & Chr(10))
-                LibFile.Write("Read_Write" & Chr(13) & Chr(10))
-                LibFile.Write(cat.Thumbnail & Chr(13) & Chr(10))
-                LibFile.Write("}" & Chr(13) & Chr(10) & Chr(13) & Chr(10))
-                LibFile.Write("FlashVideos {" & Chr(13) & Chr(10))
+                LibFile.Write("Description {" & vbCrLf)
+                LibFile.Write(cat.name & vbCrLf)
+                LibFile.Write(BrisaRo.FormSelectFlashVideo.Identifier & vbCrLf)
+                LibFile.Write("Read_Write" & vbCrLf)
+                LibFile.Write(cat.Thumbnail & vbCrLf)
+                LibFile.Write("}" & vbCrLf & vbCrLf)
+                LibFile.Write("FlashVideos {" & vbCrLf)
 
                 max = cat.ListObjects.Count
                 For i = 1 To max
                     Pict = CType(cat.ListObjects.Item(i), LibFlashVideo)
                     If Pict.Description = "" Then
-                        LibFile.Write("NULL" & Chr(13) & Chr(10))
+                        LibFile.Write("NULL" & vbCrLf)
                     Else
-                        LibFile.Write(Pict.Description & Chr(13) & Chr(10))
+                        LibFile.Write(Pict.Description & vbCrLf)
                     End If
                     If Pict.Thumbnail = "" Then
-                        LibFile.Write("NULL" & Chr(13) & Chr(10))
+                        LibFile.Write("NULL" & vbCrLf)
                     Else
                         s = lmutil.FileToRelatifPath(Me.apppath, Pict.Thumbnail)
-                        LibFile.Write(s & Chr(13) & Chr(10))
+                        LibFile.Write(s & vbCrLf)
                     End If
                     s = lmutil.FileToRelatifPath(Me.apppath, Pict.Filename)
-                    LibFile.Write(s & Chr(13) & Chr(10))
-                    LibFile.Write(Chr(13) & Chr(10))
+                    LibFile.Write(s & vbCrLf)
+                    LibFile.Write(vbCrLf)
                 Next
-                LibFile.Write("}" & Chr(13) & Chr(10))
+                LibFile.Write("}" & vbCrLf)
                 LibFile.Close()
             End If
         Next

@@ -109,7 +109,7 @@ Public Class OBJLabel
 
         lFntPixelHeight = lf.lfHeight
         Dim g As Graphics
-        g = Graphics.FromHwnd(CType(0, IntPtr))
+        g = Graphics.FromHwnd(IntPtr.Zero)
 
         ' create a new graphics object representing the screen
         Dim s As SizeF
