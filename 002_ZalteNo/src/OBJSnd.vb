@@ -203,7 +203,7 @@ Public Class OBJSnd
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

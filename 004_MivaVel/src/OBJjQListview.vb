@@ -635,7 +635,7 @@ Public Class OBJjQListview
         h = 0
     End Sub
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
     Public Overrides Function WantDefaultMouseEvents() As Boolean
         Return False

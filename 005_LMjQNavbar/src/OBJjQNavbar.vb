@@ -608,7 +608,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

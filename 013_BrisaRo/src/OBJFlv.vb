@@ -351,7 +351,7 @@ Public Class OBJFlv
     Public Overrides Function WantLink() As Integer
         ' 0 - no link, 1 - define link - 2 - property
 
-        WantLink = 0
+        WantLink = LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

@@ -77,7 +77,7 @@ Public Class OBJGoogleMap
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

@@ -984,7 +984,7 @@ Public Class OBJFormW
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LMHypKernelWrp9.LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

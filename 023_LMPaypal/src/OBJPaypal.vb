@@ -430,7 +430,7 @@ Public Class OBJPaypal
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0    ' pas de wantlink 
+        Return LMHypKernelWrp9.LinkType.NoLink    ' pas de wantlink 
     End Function
 
     Public Overrides Sub ShowTabElement(ByVal tab As System.Windows.Forms.TabPage)

@@ -406,7 +406,7 @@ Public Class OBJjQButton
     End Sub
 
     Overrides Function WantLink() As Integer
-        WantLink = 1
+        WantLink = LinkType.OneLink
     End Function
 
     Overrides Function WantDefaultMouseEvents() As Boolean

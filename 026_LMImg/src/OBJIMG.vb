@@ -1587,7 +1587,7 @@ Public Class OBJImg
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 1
+        Return LinkType.OneLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

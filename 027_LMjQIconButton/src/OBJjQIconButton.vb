@@ -981,7 +981,7 @@ Public Class OBJjQIconButton
         h = wanted_h
     End Sub
     Public Overrides Function WantLink() As Integer
-        WantLink = 1
+        WantLink = LinkType.OneLink
     End Function
     Public Overrides Function WantDefaultMouseEvents() As Boolean
 

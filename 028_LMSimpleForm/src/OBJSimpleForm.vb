@@ -769,7 +769,7 @@ Public Class OBJSimpleForm
 
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean
