@@ -23,7 +23,7 @@ Public Class UCItemEditor
         Public WithEvents m_panel As Panel
         Public m_itemID As String
         ' An add row: clicking it adds a category or an item (the type of m_jQListItem).
-        Public bidon As Boolean
+        Public isAddRow As Boolean
         Public m_jQListItem As jQListItem
         ' The rows, in list order; only root has children.
         Public children As New Collection
@@ -39,8 +39,8 @@ Public Class UCItemEditor
             s_lastID += 1
             m_itemID = "MivaVelRow" & s_lastID
             m_jQListItem = New jQListItem(editor.m_kernel, t)
-            bidon = mi Is Nothing
-            If Not bidon Then m_jQListItem.CopyFrom(mi)
+            isAddRow = mi Is Nothing
+            If Not isAddRow Then m_jQListItem.CopyFrom(mi)
             If root Is Nothing Then Exit Sub
             m_panel = New Panel
             m_panel.AllowDrop = True
@@ -82,7 +82,7 @@ Public Class UCItemEditor
         ''' as text, which DragEnter and DragDrop check.
         ''' </summary>
         Private Sub m_panel_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles m_panel.MouseMove
-            If bidon Or mouseDown = Point.Empty Or e.Button <> MouseButtons.Left Then Exit Sub
+            If isAddRow Or mouseDown = Point.Empty Or e.Button <> MouseButtons.Left Then Exit Sub
             If Math.Abs(e.X - mouseDown.X) < SystemInformation.DragSize.Width And Math.Abs(e.Y - mouseDown.Y) < SystemInformation.DragSize.Height Then Exit Sub
             mouseDown = Point.Empty
             m_panel.DoDragDrop(New DataObject(DataFormats.Text, m_itemID), DragDropEffects.Move)
@@ -90,7 +90,7 @@ Public Class UCItemEditor
 
         Private Sub m_panel_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles m_panel.MouseUp
             mouseDown = Point.Empty
-            If bidon Then
+            If isAddRow Then
                 m_editor.AddRow(m_jQListItem.m_itemType)
             ElseIf DeleteButton.Contains(e.Location) Then
                 m_editor.DeleteRow(Me)
@@ -130,18 +130,18 @@ Public Class UCItemEditor
                 g.FillRectangle(br, 0, 0, w, RowHeight())
             End Using
             Dim text As Brush = Brushes.Black
-            If Not bidon And (m_editor.mis_edit Is Me Or m_editor.mis_over Is Me) Then
+            If Not isAddRow And (m_editor.mis_edit Is Me Or m_editor.mis_over Is Me) Then
                 g.FillRectangle(If(m_editor.mis_edit Is Me, SystemBrushes.Highlight, SystemBrushes.ControlDark), 1, 1, w - 2, RowHeight() - 2)
                 text = Brushes.White
             End If
             Using f As New Font(m_panel.Font, If(cat, FontStyle.Bold, FontStyle.Regular))
-                If bidon Then
+                If isAddRow Then
                     ControlPaint.DrawFocusRectangle(g, New Rectangle(3, 3, w - 6, RowHeight() - 6))
                     g.DrawString(m_editor.ResMan.GetString(If(cat, "RES_ADDCATEGORY", "RES_ADDITEM")), f, text, 8, 5)
                 Else
                     g.DrawString(m_jQListItem.m_caption, f, text, If(cat, 3, 15), 5)
                 End If
-                If Not bidon And m_editor.mis_over Is Me Then
+                If Not isAddRow And m_editor.mis_over Is Me Then
                     g.FillRectangle(SystemBrushes.Control, DeleteButton)
                     ControlPaint.DrawBorder(g, DeleteButton, SystemColors.ControlLightLight, ButtonBorderStyle.Outset)
                     g.DrawString("X", f, Brushes.Red, w - 17, 5)
@@ -210,7 +210,7 @@ Public Class UCItemEditor
 
     Public Function FindRow(ByVal id As String) As MIstruct
         For Each row As MIstruct In MIstruct.root.children
-            If Not row.bidon And row.m_itemID = id Then Return row
+            If Not row.isAddRow And row.m_itemID = id Then Return row
         Next
         Return Nothing
     End Function
@@ -230,7 +230,7 @@ Public Class UCItemEditor
     Public Sub AddRow(ByVal t As ITEM_TYPE)
         Dim prefix As String = ResMan.GetString(If(t = ITEM_TYPE.CATEGORY, "RES_CATNAME", "RES_ITEMNAME"))
         Dim n As Integer = 1
-        Do While MIstruct.root.children.Cast(Of MIstruct).Any(Function(r) Not r.bidon And r.m_jQListItem.m_caption = prefix & n)
+        Do While MIstruct.root.children.Cast(Of MIstruct).Any(Function(r) Not r.isAddRow And r.m_jQListItem.m_caption = prefix & n)
             n += 1
         Loop
         m_kernel.PushUndoModifyObject(m_jQListview.m_objectwrp, False)
@@ -262,7 +262,7 @@ Public Class UCItemEditor
         If row Is Nothing Or row Is target Then Exit Sub
         m_kernel.PushUndoModifyObject(m_jQListview.m_objectwrp, False)
         MIstruct.root.children.Remove(IndexOf(row) + 1)
-        If target.bidon Then target = MIstruct.root.children(MIstruct.root.children.Count - 1)
+        If target.isAddRow Then target = MIstruct.root.children(MIstruct.root.children.Count - 1)
         MIstruct.root.children.Add(row, , IndexOf(target) + 1)
         RefreshTree(MIstruct.root)
         RaiseNeedsRefreshEvent()
@@ -274,7 +274,7 @@ Public Class UCItemEditor
             m_jQListview.RemoveListItem(0)
         Next
         For Each row As MIstruct In MIstruct.root.children
-            If Not row.bidon Then
+            If Not row.isAddRow Then
                 Dim item As jQListItem = Nothing
                 m_jQListview.AppendListItem(item)
                 item.CopyFrom(row.m_jQListItem)

@@ -22,7 +22,7 @@ Public Class UCItemEditor
         Private lastMousePos As Integer = -1
         Public m_itemID As String
         Public m_Indentation As Integer
-        Public bidon As Boolean
+        Public isAddRow As Boolean
         Public m_jQNavItem As jQNavItem
         Public parent As MIstruct
         Public children As New Collection
@@ -31,12 +31,12 @@ Public Class UCItemEditor
         ''' Depth-first search that removes and returns the first node with that ID, or Nothing if
         ''' absent. It returns right after Remove, so the shifted indexes are never read.
         ''' </summary>
-        Private Function CutItem(ByRef rendu As MIstruct, ByVal idToCut As String) As MIstruct
+        Private Function CutItem(ByRef node As MIstruct, ByVal idToCut As String) As MIstruct
             Dim MIChild As MIstruct
-            For i As Integer = 1 To rendu.children.Count
-                MIChild = CType(rendu.children.Item(i), MIstruct)
+            For i As Integer = 1 To node.children.Count
+                MIChild = CType(node.children.Item(i), MIstruct)
                 If MIChild.m_itemID = idToCut Then
-                    rendu.children.Remove(i)
+                    node.children.Remove(i)
                     Return MIChild
                 End If
 
@@ -102,12 +102,12 @@ Public Class UCItemEditor
             m_jQNavItem = New jQNavItem(l_kernel)
             If mi Is Nothing Then
                 m_itemID = ""
-                bidon = True
+                isAddRow = True
                 m_jQNavItem.Init()
             Else
                 m_jQNavItem.CopyFrom(mi)
                 m_itemID = GenerateID()
-                bidon = False
+                isAddRow = False
             End If
 
             ' Root gets no panel. Only top-level rows start visible; deeper rows show on hover.
@@ -395,7 +395,7 @@ Public Class UCItemEditor
             ' The drag carries the ID as text, the format DragEnter and DragDrop check. The
             ' placeholder cannot be dragged.
             If mouseDown Then
-                If bidon Then Exit Sub
+                If isAddRow Then Exit Sub
                 Dim pObject As DataObject = New DataObject
                 pObject.SetData(DataFormats.Text, False, m_itemID)
                 m_panel.DoDragDrop(pObject, DragDropEffects.Move)
@@ -409,7 +409,7 @@ Public Class UCItemEditor
 
             ' The add placeholder has no delete button. InsideDeleteButton has already pushed the
             ' undo step. Removing the node drops its whole branch, and its rows are only hidden.
-            If Not bidon And InsideDeleteButton() Then
+            If Not isAddRow And InsideDeleteButton() Then
                 For i As Integer = 1 To parent.children.Count
                     MI = CType(parent.children.Item(i), MIstruct)
                     If MI Is Me Then
@@ -431,8 +431,8 @@ Public Class UCItemEditor
 
             ' Clicking the placeholder turns it into a real item with a fresh ID and adds a new
             ' placeholder to the same list.
-            If bidon Then
-                bidon = False
+            If isAddRow Then
+                isAddRow = False
                 m_itemID = GenerateID()
                 Invalidate()
 
@@ -520,18 +520,18 @@ Public Class UCItemEditor
                 bktext = Brushes.White
             End If
 
-            If bidon Then
+            If isAddRow Then
                 r = New Rectangle(5, 5, m_panel.Width - 10, m_panel.Height - 10)
             End If
 
             If (m_editor.mis_edit Is Me Or m_editor.mis_over Is Me) And Not dragOver Then
-                If bidon Then
+                If isAddRow Then
                     g.FillRectangle(bksel, New Rectangle(r.X, r.Y, r.Width - 2, r.Height))
                 Else
                     g.FillRectangle(bksel, r)
                 End If
             End If
-            If bidon Then
+            If isAddRow Then
                 Dim col As Brush = Brushes.Black
                 If m_editor.mis_over Is Me Then
                     col = Brushes.White
@@ -564,7 +564,7 @@ Public Class UCItemEditor
                 g.DrawLine(p, 1, 3, m_panel.Width - 2, 3)
             End If
 
-            If Not bidon And m_editor.mis_over Is Me And Not dragOver Then
+            If Not isAddRow And m_editor.mis_over Is Me And Not dragOver Then
                 ' The pressed look shifts the X one pixel down and to the right.
                 Dim rc As New Rectangle(m_panel.Width - 18, 8, 16, 16)
                 g.FillRectangle(SystemBrushes.Control, rc)
@@ -656,7 +656,7 @@ Public Class UCItemEditor
     End Sub
 
     Public Sub CommitBranch(ByVal mi As MIstruct, ByVal indent As Integer)
-        If Not indent = -1 And Not mi.bidon Then
+        If Not indent = -1 And Not mi.isAddRow Then
             Dim ni As jQNavItem
             m_jQNavbar.AppendNavItem(ni)
             mi.m_Indentation = indent

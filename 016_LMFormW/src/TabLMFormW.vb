@@ -32,16 +32,16 @@ Public Class TabLMFormW
 
         m_form = objmanage
         m_objwrp = obj
-        Dim joind() As String
-        Dim spinit As String
+        Dim langParts() As String
+        Dim appLanguage As String
 
-        ' The application language must look like "xx-YY". Without a hyphen, joind(1) is out of
+        ' The application language must look like "xx-YY". Without a hyphen, langParts(1) is out of
         ' range and construction fails.
         m_objwrp.GetKernel(m_kernel)
-        m_kernel.GetAppliactionLanguage(spinit)
-        joind = spinit.Split("-")
-        lang = joind(0)
-        slang = joind(1)
+        m_kernel.GetAppliactionLanguage(appLanguage)
+        langParts = appLanguage.Split("-")
+        lang = langParts(0)
+        slang = langParts(1)
 
         ' Must run before LMInitControls and the colour combo setup below, because it creates
         ' those controls.

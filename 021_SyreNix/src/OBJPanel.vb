@@ -88,16 +88,16 @@ Public Class OBJPanel
     ''' </summary>
     Public Overloads Overrides Function Load(ByVal fio As KernFileIO.KernFileIO) As Boolean
         Try
-            Dim toto As String
+            Dim gradientStyleText As String
             fio.LoadStringW(m_BackgroundColor1)
             If m_kernel.isjQueryMobileVersion() Then
                 fio.LoadStringW(m_BackgroundColor2)
-                fio.LoadStringW(toto)
+                fio.LoadStringW(gradientStyleText)
                 ' The gradient style is stored as text. "NULL" or a value that won't convert to
                 ' Integer leaves m_GradientStyle at its current value and does not fail the load.
-                If toto <> "NULL" Then
+                If gradientStyleText <> "NULL" Then
                     Try
-                        m_GradientStyle = CType(toto, Integer)
+                        m_GradientStyle = CType(gradientStyleText, Integer)
                     Catch ex As Exception
                     End Try
                 End If

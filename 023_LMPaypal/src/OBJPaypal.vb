@@ -292,7 +292,7 @@ Public Class OBJPaypal
         fio.WriteString("   <input type='hidden' name='charset' value='utf-8'>")
         ' Attribute values are written in single quotes, so apostrophes in the product name are
         ' encoded. For example, "Jo's" becomes "Jo&apos;s".
-        Dim pretest As String = m_productname.Replace("'", "&apos;")
+        Dim escapedProductName As String = m_productname.Replace("'", "&apos;")
 
         Select Case m_buttype
             Case ButType.BuyNow
@@ -300,7 +300,7 @@ Public Class OBJPaypal
                 ' the quantity and is only sent when m_morethanone is set.
                 fio.WriteString("   <input type='hidden' name='cmd' value='_xclick'>")
                 fio.WriteString("   <input type='hidden' name='display' value='1'>")
-                fio.WriteString("   <input type='hidden' name='item_name' value='" & pretest & "'>")
+                fio.WriteString("   <input type='hidden' name='item_name' value='" & escapedProductName & "'>")
                 fio.WriteString("   <input type='hidden' name='amount' value='" & m_productprice & "'>")
                 fio.WriteString("   <input type='hidden' name='currency_code' value='" & m_currencystr & "'>")
                 If m_morethanone Then fio.WriteString("   <input type='hidden' name='undefined_quantity' value='1'>")
@@ -324,7 +324,7 @@ Public Class OBJPaypal
                 ' and no item fields it only shows the cart.
                 fio.WriteString("   <input type='hidden' name='cmd' value='_cart'>")
                 fio.WriteString("   <input type='hidden' name='add' value='1'>")
-                fio.WriteString("   <input type='hidden' name='item_name' value='" & pretest & "'>")
+                fio.WriteString("   <input type='hidden' name='item_name' value='" & escapedProductName & "'>")
                 fio.WriteString("   <input type='hidden' name='amount' value='" & m_productprice & "'>")
                 fio.WriteString("   <input type='hidden' name='currency_code' value='" & m_currencystr & "'>")
 

@@ -185,8 +185,8 @@ Public Class TabImage
 
     Private Function GetTabPage() As TabPage
 
-        Dim menage As Object = Application.OpenForms(0)
-        Return menage.m_UcElement.TabPosition
+        Dim mainForm As Object = Application.OpenForms(0)
+        Return mainForm.m_UcElement.TabPosition
     End Function 'GetTabPage
 
     Public Sub butFNSelUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butFNSelUp.Click
