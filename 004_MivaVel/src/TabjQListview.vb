@@ -508,7 +508,7 @@ Public Class TabjQListview
     dlg = Nothing
   End Sub
 
-  Private Sub butLinkDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butLinkLeftDelete.Click
+  Private Sub butLinkLeftDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butLinkLeftDelete.Click
     If UcItemEditor1.mis_edit Is Nothing Then
       Exit Sub
     End If

@@ -259,7 +259,7 @@ Public Class TabjQNavbar
 
     End Sub
 
-    Private Sub butLinkt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butLink.Click
+    Private Sub butLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butLink.Click
         If (UcItemEditor1.mis_edit Is Nothing) Then Exit Sub
         Dim res As String
         m_kernel.GetAppliactionLanguage(res)
