@@ -155,8 +155,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Function
 
     Public Overrides Function SetPageMarkerTag() As String
-        Dim strtag As String = "jQNavbar {"
-        Return strtag
+        Return "jQNavbar {"
     End Function
 
     ''' <summary>
@@ -225,7 +224,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         strTmpDir = m_kernel.SetupjQTempDir()
 
         Dim parentobj As CLMObject = Nothing
-        parentobj = CType(m_objectwrp.GetParentObject(), CLMObject)
+        parentobj = m_objectwrp.GetParentObject()
 
         Dim strHTMLName As String = ""
         m_kernel.GetCurrentHTMLName(strHTMLName)
@@ -609,7 +608,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

@@ -109,7 +109,7 @@ Public Class OBJLabel
 
         lFntPixelHeight = lf.lfHeight
         Dim g As Graphics
-        g = Graphics.FromHwnd(CType(0, IntPtr))
+        g = Graphics.FromHwnd(IntPtr.Zero)
 
         ' create a new graphics object representing the screen
         Dim s As SizeF
@@ -392,7 +392,7 @@ Public Class OBJLabel
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 0
+        Return LMHypKernelWrp9.LinkType.NoLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean

@@ -361,8 +361,7 @@ Public Class OBJImg
 
     Public Overrides Function SetPageMarkerTag() As String
 
-        Dim st As String = "IMAGE {"
-        Return st
+        Return "IMAGE {"
 
     End Function
 
@@ -1588,7 +1587,7 @@ Public Class OBJImg
     End Sub
 
     Public Overrides Function WantLink() As Integer
-        Return 1
+        Return LinkType.OneLink
     End Function
 
     Public Overrides Function WantDefaultMouseEvents() As Boolean
