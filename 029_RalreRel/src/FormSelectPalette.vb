@@ -347,7 +347,7 @@ FIN:
             If newpalinfo.Exists Then
                 ' MsgBoxResult.Yes and DialogResult.Yes share the value 6, so the cast compares
                 ' correctly.
-                dummy = CType(MsgBox(m_ResMan.GetString("RES_REPLACE_PALETTE"), CType(MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, MsgBoxStyle), m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
+                dummy = CType(MsgBox(m_ResMan.GetString("RES_REPLACE_PALETTE"), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
 
                 If dummy <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
             End If

@@ -1471,7 +1471,7 @@ Public Class UCCreatePage
         If (m_kernel.isjQueryMobileVersion = True) Then
             ' jQuery Mobile builds have no theme lists, so a blank LibTheme is returned and all of
             ' its fields are Nothing.
-            Return CType(New LibTheme, LibTheme)
+            Return New LibTheme
         End If
         If (RadioThemeAbstract.Checked = False) Then
             Dim index As Integer = GetCurrentThemeColorFixIndex()
@@ -1595,7 +1595,7 @@ Public Class UCCreatePage
         If (File.Exists(filetname) = True) Then
             Dim rep As MsgBoxResult = MsgBox(m_ResMan.GetString("RES_PAGE_EXISTS"), MsgBoxStyle.YesNo, m_ResMan.GetString("RES_ERROR"))
             If (rep = MsgBoxResult.No) Then
-                Return CType(Nothing, String)
+                Return Nothing
             End If
         End If
         If (m_kernel.CreatePageFromTemplate(m_kernel, filetname, model.Filename, TextTitle.Text, 1) = True) Then

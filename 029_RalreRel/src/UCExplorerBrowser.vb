@@ -448,7 +448,7 @@ Public Class UCExplorerBrowser
 
         SetLastError(0)
         'get the System imagelist and pass the folder pidl
-        hImgSmall = SHGetFileInfo(pidlDesktop, 0, shfi, CType(System.Runtime.InteropServices.Marshal.SizeOf(shfi), Integer), SHGFI_PIDL Or SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_DISPLAYNAME)
+        hImgSmall = SHGetFileInfo(pidlDesktop, 0, shfi, System.Runtime.InteropServices.Marshal.SizeOf(shfi), SHGFI_PIDL Or SHGFI_ICON Or SHGFI_SMALLICON Or SHGFI_DISPLAYNAME)
 
         displayName = shfi.szDisplayName
 
