@@ -527,9 +527,7 @@ Public Class VBHelpers
             Using read As New StreamReader(filename & file.Name)
                 ' Each file's content is preceded by a header holding its name.
                 msg &= "#####" & file.Name & "#####" & vbCrLf & "--------------------------------------------------" & vbCrLf
-                Dim line As String = ""
-                line = read.ReadToEnd()
-                msg &= line
+                msg &= read.ReadToEnd()
             End Using
         Next
         Return msg
