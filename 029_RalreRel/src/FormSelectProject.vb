@@ -163,12 +163,12 @@ Public Class FormSelectProject
 
             fi = New System.IO.FileInfo(objlib.Filename)
             If fi.Name.StartsWith("Project") Then
-                Dim IVI As System.Windows.Forms.ListViewItem
+                Dim lvi As System.Windows.Forms.ListViewItem
 
-                IVI = ListView.Items.Add(objlib.Description)
-                IVI.Tag = objlib
+                lvi = ListView.Items.Add(objlib.Description)
+                lvi.Tag = objlib
                 ' Collection indexes start at 1 and image list indexes start at 0.
-                IVI.ImageIndex = i - 1
+                lvi.ImageIndex = i - 1
             End If
         Next
 
@@ -177,11 +177,11 @@ Public Class FormSelectProject
 
             fi = New System.IO.FileInfo(objlib.Filename)
             If fi.DirectoryName.Contains("V5Modele") Then
-                Dim IVI As System.Windows.Forms.ListViewItem
+                Dim lvi As System.Windows.Forms.ListViewItem
 
-                IVI = ListView.Items.Add(objlib.Description)
-                IVI.Tag = objlib
-                IVI.ImageIndex = i - 1
+                lvi = ListView.Items.Add(objlib.Description)
+                lvi.Tag = objlib
+                lvi.ImageIndex = i - 1
             End If
         Next
 
@@ -190,11 +190,11 @@ Public Class FormSelectProject
 
             fi = New System.IO.FileInfo(objlib.Filename)
             If fi.Name.StartsWith("Modele") And Not fi.DirectoryName.Contains("V5Modele") Then
-                Dim IVI As System.Windows.Forms.ListViewItem
+                Dim lvi As System.Windows.Forms.ListViewItem
 
-                IVI = ListView.Items.Add(objlib.Description)
-                IVI.Tag = objlib
-                IVI.ImageIndex = i - 1
+                lvi = ListView.Items.Add(objlib.Description)
+                lvi.Tag = objlib
+                lvi.ImageIndex = i - 1
             End If
         Next
 
@@ -203,11 +203,11 @@ Public Class FormSelectProject
 
             fi = New System.IO.FileInfo(objlib.Filename)
             If Not fi.Name.StartsWith("Modele") And Not fi.Name.StartsWith("Project") Then
-                Dim IVI As System.Windows.Forms.ListViewItem
+                Dim lvi As System.Windows.Forms.ListViewItem
 
-                IVI = ListView.Items.Add(objlib.Description)
-                IVI.Tag = objlib
-                IVI.ImageIndex = i - 1
+                lvi = ListView.Items.Add(objlib.Description)
+                lvi.Tag = objlib
+                lvi.ImageIndex = i - 1
             End If
         Next
 

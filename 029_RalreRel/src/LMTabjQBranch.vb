@@ -183,19 +183,19 @@ Public Class LMTabjQBranch
 
     Private Function getURLStrResp() As String
         Dim URLStr As String = ""
-        Dim IeuURL As String = ""
+        Dim enteredURL As String = ""
         ' The current text is offered only when the stored link is already a URL.
         If m_branch.LinkTo.Contains("://") Then URLStr = txtLink.Text
         Dim URLTitle = ResMan.GetString("RES_URLTITLE")
         Dim URLText = ResMan.GetString("RES_URLTEXT")
-        IeuURL = InputBox(URLText, URLTitle, URLStr)
+        enteredURL = InputBox(URLText, URLTitle, URLStr)
         ' Cancel or empty input leaves without a value. Nothing compares equal to "" in Visual
         ' Basic, so the callers' empty checks catch it.
-        If IeuURL = "" Then Exit Function
-        If IeuURL.ToUpper.StartsWith("WWW.") Then IeuURL = "http://" & IeuURL
+        If enteredURL = "" Then Exit Function
+        If enteredURL.ToUpper.StartsWith("WWW.") Then enteredURL = "http://" & enteredURL
         ' This only warns; the value is still returned and saved by the caller.
-        If Not IeuURL.Contains("://") And Not IeuURL.Contains("./") Then MsgBox(ResMan.GetString("RES_URL_BAD_FORMAT"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR")) 'Format Fehler
-        Return IeuURL
+        If Not enteredURL.Contains("://") And Not enteredURL.Contains("./") Then MsgBox(ResMan.GetString("RES_URL_BAD_FORMAT"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR")) 'Format Fehler
+        Return enteredURL
     End Function
 
     Private Sub butURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butURL.Click, lblUrl.Click
@@ -688,10 +688,10 @@ Public Class LMTabjQBranch
 
     Private Sub butDesktopVersion_Click(sender As System.Object, e As System.EventArgs) Handles butDesktopVersion.Click
         Dim URLStr As String = ""
-        Dim IeuURL As String = ""
-        IeuURL = getURLStrResp()
-        If IeuURL = "" Then Exit Sub
-        URLStr = IeuURL & "?skipmobiledetection=true"
+        Dim enteredURL As String = ""
+        enteredURL = getURLStrResp()
+        If enteredURL = "" Then Exit Sub
+        URLStr = enteredURL & "?skipmobiledetection=true"
         m_kernel.PushUndoLink(m_branch)
         ResetBranch()
         txtLink.Text = URLStr

@@ -25,7 +25,7 @@ Public Class StopWatch
         ' Any error is skipped, so logging never throws to the caller.
         On Error Resume Next
 
-        Dim strPorcoDue As String
+        Dim strElapsed As String
         Dim filenum As Integer
 
         Dim path As String = "F:\Work\time.log"
@@ -34,10 +34,10 @@ Public Class StopWatch
         If reset = True Then mode = OpenMode.Output
         filenum = FreeFile()
         FileOpen(filenum, path, mode, OpenAccess.Write, OpenShare.LockWrite)
-        strPorcoDue = Elapsed.ToString
+        strElapsed = Elapsed.ToString
         ' Right-aligns to five characters, so 42 becomes "   42"; longer values stay whole.
-        strPorcoDue = strPorcoDue.PadLeft(5)
-        Print(filenum, Format(Now, "yyyy-MM-dd HH:mm:ss") & " - " & strPorcoDue & " - " & msg & vbCrLf)
+        strElapsed = strElapsed.PadLeft(5)
+        Print(filenum, Format(Now, "yyyy-MM-dd HH:mm:ss") & " - " & strElapsed & " - " & msg & vbCrLf)
         FileClose(filenum)
     End Sub
 End Class
