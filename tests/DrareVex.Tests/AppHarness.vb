@@ -60,6 +60,11 @@ Public Class LicensedApp
         App.OpenDocument(Site & "\Project.lmc", False)
     End Sub
 
+    ''' <summary>A control of the main window by its field (also those of the ribbon pages the mobile edition removes).</summary>
+    Public Function Field(Of T)(ByVal name As String) As T
+        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(App), T)
+    End Function
+
     ''' <summary>The page editor of the open project.</summary>
     Public ReadOnly Property Doc() As DrareVex.FormDocument
         Get

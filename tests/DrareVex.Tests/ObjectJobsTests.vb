@@ -579,7 +579,7 @@ Public Class ObjectJobsTests
 
     ''' <summary>A control of the main window by its designer name (tabs the mobile edition removes included).</summary>
     Private Function Ctl(Of T)(ByVal name As String) As T
-        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(App), T)
+        Return m_app.Field(Of T)(name)
     End Function
 
     ''' <summary>Clicks a ribbon / navigation bar button as the user does (its state refreshed first, as the idle loop does).</summary>
@@ -619,22 +619,6 @@ Public Class ObjectJobsTests
     Private Function AddFromRibbon(ByVal button As String) As String
         Return Added(Sub() Click(button)).Single()
     End Function
-
-    ''' <summary>Runs answer on the first visible form that matches (message boxes, file and input dialogs of Mono included).</summary>
-    Private Shared Sub WhenFormShown(ByVal match As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.Visible AndAlso match(f) Then
-                                        tm.Stop()
-                                        answer(f)
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
 
     ''' <summary>Answers the next Open file dialog with a file: its name typed in, then Open.</summary>
     Private Shared Sub AnswerOpenFile(ByVal file As String)

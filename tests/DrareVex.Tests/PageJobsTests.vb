@@ -23,23 +23,12 @@ Public Class PageJobsTests
 
     ''' <summary>A control of the main window by its field (also those of the ribbon pages the mobile edition removes).</summary>
     Private Function Ribbon(Of T)(ByVal name As String) As T
-        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(App), T)
+        Return m_app.Field(Of T)(name)
     End Function
 
     ''' <summary>Runs answer on the first shown form whose title is title (message and input boxes).</summary>
     Private Shared Sub WhenTitled(ByVal title As String, ByVal answer As Action(Of Form))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.Visible AndAlso f.Text = title Then
-                                        tm.Stop()
-                                        answer(f)
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
+        WhenFormShown(Function(f) f.Text = title, answer)
     End Sub
 
     ''' <summary>Clicks the button of a form whose caption (without its mnemonic) is text.</summary>

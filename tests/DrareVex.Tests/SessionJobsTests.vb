@@ -99,7 +99,7 @@ Public Class SessionJobsTests
 
     ''' <summary>A control of the main window by its field (the mobile edition takes some tabs out of the ribbon).</summary>
     Private Function Ctl(Of T)(ByVal name As String) As T
-        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(m_app.App), T)
+        Return m_app.Field(Of T)(name)
     End Function
 
     Private Shared Function Text(ByVal key As String) As String

@@ -27,7 +27,7 @@ Public Class WebToolsJobsTests
 
     ''' <summary>A control of the main window by its field.</summary>
     Private Function Ribbon(Of T)(ByVal name As String) As T
-        Return DirectCast(GetType(DrareVex.FormApp).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(App), T)
+        Return m_app.Field(Of T)(name)
     End Function
 
     Private Sub Press(ByVal name As String)

@@ -129,18 +129,9 @@ Public Class PageTests
     ' timer (or never, with no window manager), so the shown dialog is activated here first (a
     ' later Activated does nothing).
     Private Shared Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tm As New Timer()
-        tm.Interval = 50
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-                                        answer(DirectCast(f, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
+        FormKit.WhenShown(Of T)(Sub(f)
+                                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                    answer(f)
+                                End Sub)
     End Sub
 End Class

@@ -2,13 +2,18 @@
 Public Module FormKit
     ''' <summary>Runs answer on the dialog of type T once it shows (the code's modal loop runs the timer).</summary>
     Public Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        WhenFormShown(Function(f) TypeOf f Is T, Sub(f) answer(DirectCast(f, T)))
+    End Sub
+
+    ''' <summary>Runs answer on the first visible form that matches (message boxes, file and input dialogs of Mono included).</summary>
+    Public Sub WhenFormShown(ByVal match As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
         Dim tm As New Timer()
         tm.Interval = 50
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
+                                    If f.Visible AndAlso match(f) Then
                                         tm.Stop()
-                                        answer(DirectCast(f, T))
+                                        answer(f)
                                         Exit For
                                     End If
                                 Next
