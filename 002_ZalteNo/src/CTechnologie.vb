@@ -169,6 +169,6 @@ Public Class CTechnologie
         strEmbed = strEmbed & " width='" & w & "'"
         strEmbed = strEmbed & " height='" & h & "'"
 
-        fio.WriteString("   <embed name='" & userid & "Inner' src='" & src & "'" & strEmbed & "></ebmed>")
+        fio.WriteString("   <embed name='" & userid & "Inner' src='" & src & "'" & strEmbed & "></embed>")
     End Sub
 End Class
