@@ -43,6 +43,7 @@ Public Class CTechnologieHTML5Audio
         y = Int((h - himg) / 2) - 3
 
         TextRenderer.DrawText(e.Graphics, strNoPrev, fontArial, New Point(x, y), Color.Silver)
+        fontArial.Dispose()
 
     End Sub
 
@@ -174,6 +175,7 @@ Public Class CTechnologieHTML5Audio
             fio.WriteString("document.getElementById('" & userid & "').Pause = function(){this.children.item().pause();};")
             fio.WriteString("document.getElementById('" & userid & "').Stop = function(){this.Pause(); this.children.item().currentTime=0};")
             fio.WriteString("document.getElementById('" & userid & "').TogglePlayState = function(){(this.children.item().paused)?this.Play():this.Stop();};")
+            Return True
 
         Else
             Dim strJS As String
