@@ -31,7 +31,7 @@ Public Class CTechnologieHTML5Video
         ' after the 3-pixel lift.
         strNoPrev = m_video.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
 
-        Dim fontArial As New Font("Arial", 12, FontStyle.Regular, GraphicsUnit.Pixel)
+        Using fontArial As New Font("Arial", 12, FontStyle.Regular, GraphicsUnit.Pixel)
 
         w = m_panPreview.Width
         h = m_panPreview.Height
@@ -42,6 +42,7 @@ Public Class CTechnologieHTML5Video
         y = Int((h - himg) / 2) - 3
 
         TextRenderer.DrawText(e.Graphics, strNoPrev, fontArial, New Point(x, y), Color.Silver)
+        End Using
 
     End Sub
 
