@@ -71,7 +71,7 @@ Public Class TabSound
     End Sub
 
     Private Sub btnSelFromLib_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelFromLib.Click
-        Dim fSndSelect As New FormSelectSound(m_kernel)
+        Using fSndSelect As New FormSelectSound(m_kernel)
         ' The first open form owns the dialog.
         Dim hostForm As Form = Application.OpenForms(0)
         Dim ret As DialogResult = fSndSelect.ShowDialog(hostForm)
@@ -86,6 +86,7 @@ Public Class TabSound
         m_video.m_filename = fSndSelect.SoundSelect.Filename
 
         ChangeFilenameInForm()
+        End Using
     End Sub
 
     '------------------------------------------------------------------------------------
@@ -218,7 +219,7 @@ Public Class TabSound
     ''' <remarks></remarks>
     Private Sub butUrl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butUrl.Click
 
-        Dim F As FormURL = New FormURL(m_kernel)
+        Using F As FormURL = New FormURL(m_kernel)
         ' The URL box is prefilled only when the current name is not a local path.
         If txtFilename.Text.IndexOf("\") = -1 Then
             F.txtURL.Text = txtFilename.Text
@@ -236,6 +237,7 @@ Public Class TabSound
             ChangeFilenameInForm()
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
+        End Using
 
     End Sub
 
