@@ -71,6 +71,7 @@ Public Class CTechnologieQT
             Catch ex As Exception
             End Try
             m_panPreview.Controls.Remove(playerQT)
+            playerQT.Dispose()
             playerQT = Nothing
         End If
         MyBase.PlayerDestroy()
@@ -237,6 +238,10 @@ Public Class CTechnologieVideoFlash
         ' control.
         p.Height = m_bmpCB1.Height + 4
         MyBase.PlayerCreate(p)
+        If playerFlashVideo IsNot Nothing Then
+            playerFlashVideo.Dispose()
+            playerFlashVideo = Nothing
+        End If
         m_panPreview.Controls.Clear()
 
         Try
@@ -283,13 +288,13 @@ Public Class CTechnologieVideoFlash
             ' File.Copy does not overwrite. If lmplayer.swf is already there, the exception is
             ' swallowed and the existing file is used.
             File.Copy(fn, fndest)
+            fi_ToRemove = New FileInfo(fndest)
         Catch
         End Try
         Try
             playerFlashVideo.LoadMovie(0, fndest & "?file=" + fileinfosource.Name & "&autostart=true")
         Catch ex As Exception
         End Try
-        fi_ToRemove = New FileInfo(fndest)
     End Sub
 
 #Region "Export WEB"
@@ -348,8 +353,9 @@ Public Class CTechnologieVideoFlash
             ' "lmplayer.swf?file=media/a.flv&autostart=true&controlbar=false&repeat=always".
             urlFlash += "?file=" + urlMovie
         Else
-            ' With no clip the file argument is the literal two quotes.
-            urlFlash += "?file=''"
+            ' With no clip the file argument is the literal two quotes, written as character
+            ' references so that they sit safely inside the quoted attributes.
+            urlFlash += "?file=&#39;&#39;"
         End If
         If m_video.m_autostart Then
             urlFlash += "&autostart=true"
@@ -451,6 +457,7 @@ Public Class CTechnologieWMP
             Catch ex As Exception
             End Try
             m_panPreview.Controls.Remove(playerWMP)
+            playerWMP.Dispose()
             playerWMP = Nothing
         End If
         MyBase.PlayerDestroy()
