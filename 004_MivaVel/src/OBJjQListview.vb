@@ -90,6 +90,7 @@ Public Class OBJjQListview
         End Try
     End Sub
     Public Overrides Sub Destroy()
+        ZapBitmap()
     End Sub
     Public Overrides ReadOnly Property ObjectName() As String
         Get
@@ -114,7 +115,7 @@ Public Class OBJjQListview
         item.m_bubbleCount = CInt(mots(3))
         item.m_bubbleVisible = CBool(mots(4))
         item.m_data_icon = mots(5)
-        item.m_branchLeft.LinkTo = GetStringFromLoad(m_kernel.FileToAbsolutePath(mots(6)))
+        item.m_branchLeft.LinkTo = m_kernel.FileToAbsolutePath(GetStringFromLoad(mots(6)))
         item.m_branchLeft.jQEffect = GetStringFromLoad(mots(7))
         Dim i As Integer = 8
         If (m_kernel.GetCurPageVersion >= m_kernel.VersionStringToDouble("9.0.0.21")) Then
@@ -129,7 +130,7 @@ Public Class OBJjQListview
         ' Load reads m_splitbutton before the item lines, so this flag decides whether the two
         ' extra tokens are there. Save writes them under the same flag.
         If (m_splitbutton) Then
-            item.m_branchRight.LinkTo = GetStringFromLoad(m_kernel.FileToAbsolutePath(mots(i)))
+            item.m_branchRight.LinkTo = m_kernel.FileToAbsolutePath(GetStringFromLoad(mots(i)))
             item.m_branchRight.jQEffect = GetStringFromLoad(mots(i + 1))
         End If
     End Sub
@@ -254,6 +255,7 @@ Public Class OBJjQListview
             Dim bmImg As Bitmap = m_ResMan.GetObject("ImageThumbnail")
             bmImg.MakeTransparent(Color.Magenta)
             graf.DrawImage(bmImg, 0, 0, wi, hi)
+            bmImg.Dispose()
         End If
     End Sub
     Public Overrides Function ExportCSSObject(ByVal fio As KernFileIO.KernFileIO, ByVal strCSSObj As String, ByVal strCSSFrame As String, ByVal userid As String, ByVal zindex As Integer, ByVal visible As Boolean, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As Boolean
@@ -261,6 +263,7 @@ Public Class OBJjQListview
         m_strCSSFrame_prev.Add("height", Nothing)
         strCSSObj = updateStrCSSObj(strCSSObj, m_strCSSFrame_prev)
         fio.WriteString(strCSSObj & BuildCSSString())
+        Return True
     End Function
     Public Function BuildCSSStringForObject(ByVal objectColor As String, ByVal Optional isCategory As Boolean = False) As String
         Dim R1, G1, B1, A1 As Integer
@@ -334,7 +337,9 @@ Public Class OBJjQListview
         ' The face name may hold "~" in place of spaces; it is turned back here before going into
         ' CSS.
         cssFontFamilyString = "font-family: """ & textFont.lfFaceName.Replace("~", " ") & """;"
-        cssSizeString = "font-size: " & textFont.CreateFont().Size & "px !important;"
+        Using sizeFont As Font = textFont.CreateFont()
+            cssSizeString = "font-size: " & sizeFont.Size & "px !important;"
+        End Using
         cssString = selecotr_listItemAndLink & " { " & cssColorString & vbNewLine & _
                 cssFontString & vbNewLine & _
                 cssFontFamilyString & vbNewLine & _
@@ -525,8 +530,8 @@ Public Class OBJjQListview
                 End If
                 If (item.m_bubbleVisible) Then
                     res &= "<span class=""ui-li-count"""
-                    If (m_themeBubbleCategorie <> "None") Then
-                        res &= " data-count-theme=""" & m_themeBubbleCategorie & """"
+                    If (m_themeBubbleItem <> "None") Then
+                        res &= " data-count-theme=""" & m_themeBubbleItem & """"
                     End If
                     res &= ">" & item.m_bubbleCount & "</span>"
                 End If
@@ -650,7 +655,7 @@ Public Class OBJjQListview
         tab.InitTP(m_objectwrp, False, False, True, False, False, False, False, False, False)
         tab.Visible = True
     End Sub
-    Public Sub GetKernel(ByVal kern As CLMKernel)
+    Public Sub GetKernel(ByRef kern As CLMKernel)
         m_objectwrp.GetKernel(kern)
     End Sub
     Public Function GetListItemCount() As Integer
