@@ -380,14 +380,22 @@ Public Class TabjQListview
     If UcItemEditor1.mis_edit Is Nothing Then
       Exit Sub
     End If
-    ' CInt throws on empty or non-numeric text such as "abc", and rounds halves to even: "12.5"
-    ' gives 12, "12.6" gives 13. An unchanged count returns before any undo entry.
-    If UcItemEditor1.mis_edit.m_jQListItem.m_bubbleCount = CInt(txtBubbleCount.Text) Then
+    ' CInt throws on empty or non-numeric text such as "abc"; the box then shows the stored count
+    ' again. It rounds halves to even: "12.5" gives 12, "12.6" gives 13. An unchanged count
+    ' returns before any undo entry.
+    Dim count As Integer
+    Try
+      count = CInt(txtBubbleCount.Text)
+    Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+      txtBubbleCount.Text = UcItemEditor1.mis_edit.m_jQListItem.m_bubbleCount.ToString
+      Exit Sub
+    End Try
+    If UcItemEditor1.mis_edit.m_jQListItem.m_bubbleCount = count Then
       Exit Sub
     End If
     m_kernel.PushUndoModifyObject(m_ObjWrp, False)
 
-    UcItemEditor1.mis_edit.m_jQListItem.m_bubbleCount = CInt(txtBubbleCount.Text)
+    UcItemEditor1.mis_edit.m_jQListItem.m_bubbleCount = count
     UcItemEditor1.CommitItemsToListLisview()
 
     UcItemEditor1.RefreshTree(UCItemEditor.MIstruct.root)
