@@ -223,9 +223,9 @@ Public Class TabjQNavbar
         If UCase(Mid(b.LinkTo, 1, 11)) = "JAVASCRIPT:" Then tb.Text = b.LinkTo
         If (InStr(b.LinkTo, "://", CompareMethod.Text) <> 0) Then tb.Text = b.LinkTo
 
-        If UCase(Mid(b.LinkTo, Len(b.LinkTo) - 3, 3)) = "PAG" Then tb.Text = b.LinkTo
-        If UCase(Mid(b.LinkTo, Len(b.LinkTo) - 3, 3)) = "EXE" Then tb.Text = b.LinkTo
-        If UCase(Mid(b.LinkTo, Len(b.LinkTo) - 3, 3)) = "COM" Then tb.Text = b.LinkTo
+        If UCase(Strings.Right(b.LinkTo, 3)) = "PAG" Then tb.Text = b.LinkTo
+        If UCase(Strings.Right(b.LinkTo, 3)) = "EXE" Then tb.Text = b.LinkTo
+        If UCase(Strings.Right(b.LinkTo, 3)) = "COM" Then tb.Text = b.LinkTo
 
 
         If UCase(Mid(b.LinkTo, 1, 6)) = "GADGET" And b.GadgetID > 0 Then
@@ -313,6 +313,7 @@ Public Class TabjQNavbar
 
         Dim temp As New FormChooseFont(Me.m_kernel)
         temp.ChooseFontStr(ttlogfont.fontcolorStr)
+        temp.Dispose()
         m_jQNavbar.m_textFontNormal = ttlogfont
 
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
@@ -321,13 +322,16 @@ Public Class TabjQNavbar
 
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        m_kernel.PushUndoModifyObject(m_objwrp, False)
         Dim ttlogfont As New CLogFont("", 0, 0)
         ttlogfont = m_jQNavbar.m_textFontActive
 
         Dim temp As New FormChooseFont(Me.m_kernel)
         temp.ChooseFontStr(ttlogfont.fontcolorStr)
+        temp.Dispose()
         m_jQNavbar.m_textFontActive = ttlogfont
 
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         m_jQNavbar.ReGenerate()
     End Sub
 End Class
