@@ -138,12 +138,14 @@ Public Class OBJHeader
             ' DrawRectangle covers width + 1 pixels, hence wi - 1; each inner outline moves in 1
             ' px per side and so shrinks by 2.
             graf.DrawRectangle(doutpen, xi, yi, wi - 1, hi - 1)
+            doutpen.Dispose()
 
             doutpen = New Pen(System.Drawing.Color.Black, 1)
 
             doutpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
 
             graf.DrawRectangle(doutpen, xi + 1, yi + 1, wi - 3, hi - 3)
+            doutpen.Dispose()
 
 
             doutpen = New Pen(System.Drawing.Color.White, 1)
@@ -151,15 +153,18 @@ Public Class OBJHeader
             doutpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
 
             graf.DrawRectangle(doutpen, xi + 2, yi + 2, wi - 5, hi - 5)
+            doutpen.Dispose()
 
             doutpen = New Pen(System.Drawing.Color.White, 1)
 
             doutpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
 
             graf.DrawRectangle(doutpen, xi + 3, yi + 3, wi - 7, hi - 7)
+            doutpen.Dispose()
         Else
             GradBrush = GetBrush(m_GradientStyle, ColorFrom, ColorTo, xi, yi, wi + 1, hi + 1)
             graf.FillRectangle(GradBrush, xi, yi, wi + 1, hi + 1)
+            GradBrush.Dispose()
         End If
 
     End Sub
@@ -213,6 +218,8 @@ Public Class OBJHeader
                 gradcss = "background-image: -ms-linear-gradient(top left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -moz-linear-gradient(top left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -o-linear-gradient(top left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -webkit-gradient(linear, left top, right bottom, color-stop(0, " + tmpFrom + "), color-stop(1, " + tmpTo + "));background-image: -webkit-linear-gradient(top left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: linear-gradient(to bottom right, " + tmpFrom + " 0%, " + tmpTo + " 100%);"
             Case 4
                 gradcss = "background-image: -ms-linear-gradient(bottom left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -moz-linear-gradient(bottom left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -o-linear-gradient(bottom left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -webkit-gradient(linear, left bottom, right top, color-stop(0, " + tmpFrom + "), color-stop(1, " + tmpTo + "));background-image: -webkit-linear-gradient(bottom left, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: linear-gradient(to top right, " + tmpFrom + " 0%, " + tmpTo + " 100%);"
+            Case 5
+                gradcss = "background-image: -ms-radial-gradient(center, circle farthest-corner, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -moz-radial-gradient(center, circle farthest-corner, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -o-radial-gradient(center, circle farthest-corner, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: -webkit-radial-gradient(center, circle farthest-corner, " + tmpFrom + " 0%, " + tmpTo + " 100%);background-image: radial-gradient(circle farthest-corner at center, " + tmpFrom + " 0%, " + tmpTo + " 100%);"
 
 
         End Select
