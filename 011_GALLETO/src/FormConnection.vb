@@ -316,7 +316,7 @@ Public Class FormConnection
         Dim kernel As LMHypKernelWrp9.CLMKernel = Nothing
         m_proj.GetKernel(kernel)
 
-        Dim form As FormImportedConnections = New FormImportedConnections(m_proj, kernel)
+        Using form As FormImportedConnections = New FormImportedConnections(m_proj, kernel)
         ' When there is nothing to import, the import dialog is never shown.
         If form.ListView1.Items.Count = 0 Then
             MsgBox(m_resman.GetString("RES_NOIMPORTS"))
@@ -328,6 +328,7 @@ Public Class FormConnection
             m_server = form.ListView1.SelectedItems(0).Tag
             FillControls()
         End If
+        End Using
     End Sub
 
     Private Sub butCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCheck.Click
