@@ -40,6 +40,8 @@ Public Class FormMain2
 
     Private m_abortBatch As Boolean = False
 
+    Private m_uploadComplete As Boolean = False
+
     ''' <summary>
     ''' This holds the GetTickCount value at the start of the transfer, and 0 means no transfer.
     ''' </summary>
@@ -62,6 +64,7 @@ Public Class FormMain2
     'progress bar area
     Private m_pbAllValue As Long = 0
     Private m_pbAllMaximum As Long = 0
+    Private m_pbAllScale As Long = 1
     Private m_pbCurrentValue As Long = 0
     Private m_pbCurrentMaximum As Long = 0
 
@@ -135,7 +138,7 @@ Public Class FormMain2
 
     Private Property TransferInProgress() As Boolean
         Get
-            If m_transferStart > 0 Then
+            If m_transferStart <> 0 Then
                 TransferInProgress = True
             Else
                 TransferInProgress = False
@@ -302,10 +305,12 @@ Public Class FormMain2
                 Me.RemoteUploadFiles(colFiles)
 
                 'We are back to original state, so we deselect or date and time.
-                Me.dtDate.Value = Now
-                ' Moving the pickers to now means the next filtered upload picks up only files
-                ' changed after this one.
-                Me.dtTime.Value = Now
+                If m_uploadComplete Then
+                    Me.dtDate.Value = Now
+                    ' Moving the pickers to now means the next filtered upload picks up only files
+                    ' changed after this one.
+                    Me.dtTime.Value = Now
+                End If
 
             Catch ex As Exception
 
@@ -360,7 +365,7 @@ Public Class FormMain2
 
     ''' <summary>
     ''' This splits on either separator and drops the last segment, ignoring a trailing separator.
-    ''' Empty segments become "/" and the others are appended as they stand. For example, "/mobile/"
+    ''' Empty segments become "/" and the others are appended followed by "/". For example, "/mobile/"
     ''' gives "/" and "mobile" gives "".
     ''' </summary>
     Private Function getParentDir(ByVal dir As String) As String
@@ -396,7 +401,7 @@ Public Class FormMain2
                 If startNode = "" Then
                     str += "/"
                 Else
-                    str += startNode
+                    str += startNode & "/"
                 End If
 
             Next i
@@ -657,6 +662,7 @@ Public Class FormMain2
 
     Private Sub RemoteUploadFiles(ByRef colde As Collection)
         m_abortBatch = False
+        m_uploadComplete = False
 
         If Not Me.CurrentlyConnected() Then Exit Sub
 
@@ -778,7 +784,8 @@ RestartSetting:
             Next
 
             Me.m_UCProgress.pbAll.Minimum = 0
-            Me.m_UCProgress.pbAll.Maximum = amountOfData
+            m_pbAllScale = amountOfData \ Integer.MaxValue + 1
+            Me.m_UCProgress.pbAll.Maximum = amountOfData \ m_pbAllScale
             m_pbAllMaximum = amountOfData
 
             Me.m_UCProgress.pbAll.Value = 0
@@ -842,10 +849,6 @@ RestartSetting:
                         Catch ex As System.Runtime.InteropServices.COMException When ex.ErrorCode = -2147213307
                             ' This COM error code gets its own handling: it never uses the
                             ' per-file retries, only the reconnect path.
-                            If Me.m_UCProgress.pbCurrent.Value < Me.m_UCProgress.pbCurrent.Maximum Then
-                                failedTransferLog.PushDirEntry(currentDirEntry, TranslateXceedMsg(ex.Message, ex.ErrorCode))
-                            End If
-
                             ' Disconnect is called only to reset the control's state before
                             ' reconnecting; any error from it is ignored.
                             If CurrentlyConnected() = False Then
@@ -878,6 +881,9 @@ RestartSetting:
 
                             End If
 
+                            If Me.m_UCProgress.pbCurrent.Value < Me.m_UCProgress.pbCurrent.Maximum Then
+                                failedTransferLog.PushDirEntry(currentDirEntry, TranslateXceedMsg(ex.Message, ex.ErrorCode))
+                            End If
                             Exit While
 
 
@@ -1020,6 +1026,8 @@ RestartSetting:
 
             Next
 
+            m_uploadComplete = fileIndex > colRetry.Count() AndAlso Not failedTransferLog.ShowRequired
+
 InvokeExit:
             Me.m_UCProgress.lblAllFiles.Text = CStr(nbCurrentFile) & " / " & CStr(nbFiles)
 
@@ -1107,10 +1115,10 @@ InvokeExit:
     ' Distribut a number of seconds into their hour/minute/second equivalent part.
     ' Used for the estimated time to complete a file or the entire batch
     Private Sub DistributeSeconds(ByVal nbSeconds As Integer, ByRef hours As Integer, ByRef minutes As Integer, ByRef seconds As Integer)
-        ' Subtracting 0.5 before CInt's rounding gives the whole part. For example, 3725 s gives 1
-        ' hour, then (125 / 60) - 0.5 rounds to 2 minutes, leaving 5 seconds.
-        hours = CInt((nbSeconds / 3600) - 0.5)
-        minutes = CInt(((nbSeconds - (hours * 3600)) / 60) - 0.5)
+        ' Integer division gives the whole part. For example, 3725 s gives 1
+        ' hour, then 125 \ 60 gives 2 minutes, leaving 5 seconds.
+        hours = nbSeconds \ 3600
+        minutes = (nbSeconds - (hours * 3600)) \ 60
         seconds = nbSeconds - (hours * 3600) - (minutes * 60)
 
         If hours < 0 Then hours = 0
@@ -1141,8 +1149,8 @@ InvokeExit:
         End If
 
 
-        Me.m_lblCurrentBytesText = FormatBigNum(e.lBytesTransferred) & " / " & FormatBigNum(m_currentFileSize) & "  (" & FormatBigNum(CInt(e.lBytesTransferred / m_currentFileSize * 100)) & "%)"
-        Me.m_lblAllBytesText = FormatBigNum(m_totalTransfered + e.lBytesTransferred) & " / " & FormatBigNum(m_pbAllMaximum) & "  (" & FormatBigNum(CInt((m_totalTransfered + e.lBytesTransferred) / m_pbAllMaximum * 100)) & "%)"
+        Me.m_lblCurrentBytesText = FormatBigNum(e.lBytesTransferred) & " / " & FormatBigNum(m_currentFileSize) & "  (" & FormatBigNum(CInt(IIf(m_currentFileSize = 0, 100, e.lBytesTransferred / m_currentFileSize * 100))) & "%)"
+        Me.m_lblAllBytesText = FormatBigNum(m_totalTransfered + e.lBytesTransferred) & " / " & FormatBigNum(m_pbAllMaximum) & "  (" & FormatBigNum(CInt(IIf(m_pbAllMaximum = 0, 100, (m_totalTransfered + e.lBytesTransferred) / m_pbAllMaximum * 100))) & "%)"
 
         ' Lines added to avoid flickering
         If Environment.TickCount - m_lastUpdate > 2000 Or (m_totalTransfered = 0 And m_pbCurrentValue = 0) Then
@@ -1264,7 +1272,7 @@ InvokeExit:
         On Error Resume Next
 
         Me.m_UCProgress.pbCurrent.Maximum = Me.m_pbCurrentMaximum
-        Me.m_UCProgress.pbAll.Value = Me.m_pbAllValue
+        Me.m_UCProgress.pbAll.Value = Me.m_pbAllValue \ Me.m_pbAllScale
         Me.m_UCProgress.pbCurrent.Value = Me.m_pbCurrentValue
 
         Me.m_UCProgress.lblCurrentBytes.Text = Me.m_lblCurrentBytesText
@@ -1428,7 +1436,7 @@ InvokeExit:
 
         If server Is Nothing Then Exit Sub
 
-        Dim result As DialogResult = MsgBox("Are you sure you want to remove " & ComboBox1.SelectedText & " from the server list?", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "Deleting Server Connection")
+        Dim result As DialogResult = MsgBox("Are you sure you want to remove " & server.displayName & " from the server list?", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "Deleting Server Connection")
 
         ' The MsgBoxResult is compared with DialogResult by number; Yes is 6 in both.
         If result <> DialogResult.Yes Then Exit Sub
