@@ -85,8 +85,9 @@ Public Class UCProgress
     Private Sub GroupBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GroupBox1.Paint
         'hide the label as we will write the text ourselves
         lblFilename.Visible = False
-        Dim theFormat As New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.NoWrap)
-        theFormat.Trimming = System.Drawing.StringTrimming.EllipsisPath
-        e.Graphics.DrawString(lblFilename.Text, lblFilename.Font, New System.Drawing.SolidBrush(lblFilename.ForeColor), New System.Drawing.RectangleF(lblFilename.Left, lblFilename.Top, lblFilename.Width, lblFilename.Height), theFormat)
+        Using theFormat As New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.NoWrap), theBrush As New System.Drawing.SolidBrush(lblFilename.ForeColor)
+            theFormat.Trimming = System.Drawing.StringTrimming.EllipsisPath
+            e.Graphics.DrawString(lblFilename.Text, lblFilename.Font, theBrush, New System.Drawing.RectangleF(lblFilename.Left, lblFilename.Top, lblFilename.Width, lblFilename.Height), theFormat)
+        End Using
     End Sub
 End Class
