@@ -124,6 +124,8 @@ Public Class FormPageBackground
         ' set file
         If RadioBkFilename.Checked Then
             m_page.BackgroundFile = LmBackgroundFile.Text
+            m_page.ClearMasks()
+            m_page.SetMaskSource("")
             m_kernel.RegenerateObjects()
         End If
 
@@ -173,6 +175,8 @@ Public Class FormPageBackground
                 LmBackgroundFile.Text = m_BackgroundFile
             Else
                 m_BackgroundFile = tile.Filename
+                m_masks.a.Clear()
+                m_masks.filename_src = ""
                 LmBackgroundFile.Text = m_BackgroundFile
             End If
         End If
@@ -263,6 +267,7 @@ Public Class FormPageBackground
             LmBackgroundFile.Text = m_BackgroundFile
             UpdateMaskColors()
         End If
+        LibMaskAdmin.Dispose()
     End Sub
 
 
