@@ -50,15 +50,14 @@ Partial Public Class FormPassword
     End Sub
 
     Private Sub ButOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOk.Click
-        ' The undo step is recorded before any page property is written, so undo restores the
-        ' values held before this dialog.
-        m_kernel.PushUndoModifyObject(m_page, False)
-
         ' Login and password are required only when protection is switched on.
         If ((CheckPassword.Checked = True) AndAlso ((TextLogin.Text = "") Or (TextPassword.Text = ""))) Then
             MsgBox(ResMan.GetString("RES_LOGINPASSWORD_EMPTY"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
             Exit Sub
         End If
+        ' The undo step is recorded before any page property is written, so undo restores the
+        ' values held before this dialog.
+        m_kernel.PushUndoModifyObject(m_page, False)
         If m_kernel.IsApplicationOptionSet("SHOW_PAGEPASSWORD") = 1 Then
             ' PanelPassword.Enabled always follows the checkbox through
             ' CheckPassword_CheckedChanged.
@@ -157,6 +156,10 @@ errHandler:
             'Send the OK, ENTER key, to the OK button
         ElseIf keyData = System.Windows.Forms.Keys.Enter Then
             ' Enter runs the same steps as the OK button. The handler does not use its arguments.
+            ' Enter leaves no box, so the session time box's check runs here, as leaving it would.
+            Dim ev As New System.ComponentModel.CancelEventArgs()
+            If Me.ActiveControl Is TextSessionTime Then TextSessionTime_Validating(TextSessionTime, ev)
+            If ev.Cancel Then Return True
             ButOk_Click(Nothing, Nothing)
             Return True
         Else
@@ -181,6 +184,7 @@ errHandler:
             strTemp = frm.PageName
             txtPageError.Text = strTemp
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
