@@ -25,6 +25,7 @@ Public Class NETComClass
 #End Region
     Public Function SetObject(ByRef obj As Object) As Boolean
         SetObjectBase(obj)
+        Return True
     End Function
     Public Overrides Sub Init(ByVal _kernel As Object, ByVal _propertygrid As System.Windows.Forms.PropertyGrid)
         MyBase.Init(_kernel, _propertygrid)
@@ -207,14 +208,16 @@ Public Class NETComClass
         End Get
         Set(ByVal Value As String)
             Dim objectname As String
+            Dim oldminheight = m_object.min_height
             objectname = m_object.ObjectName
-            ' The old min_height is recorded as the undo value before the new string is assigned.
-            ' A failed assignment is swallowed, the undo entry stays, and layout is not redone.
-            m_kernel.PushUndoPropertyLong(objectname, "min_height", m_object.min_height, True)
+            ' The old min_height is kept and recorded as the undo value once the new string has been
+            ' assigned. A failed assignment pushes no undo entry and is passed on to the caller.
             Try
                 m_object.min_height = Value
+                m_kernel.PushUndoPropertyLong(objectname, "min_height", oldminheight, True)
                 m_kernel.PlaceFloatingBoxs()
             Catch
+                Throw
             End Try
         End Set
     End Property
@@ -236,7 +239,6 @@ Public Class NETComClass
             Dim objectname As String
             Dim newheight, newwidth, newx, newy As Integer
             objectname = m_object.ObjectName
-            m_kernel.PushUndoModifyObject(m_object, True)
             Try
                 ' The first call starts from a zero box and yields full-size values in newx, newy,
                 ' newwidth and newheight. The second call converts the requested width back to
@@ -244,11 +246,13 @@ Public Class NETComClass
                 ' height are left as they are.
                 m_object.CalculElementToFullSize(0, 0, 0, 0, newx, newy, newwidth, newheight)
                 m_object.CalculFullSizeToElement(newx, newy, Value, newheight, newx, newy, newwidth, newheight)
+                m_kernel.PushUndoModifyObject(m_object, True)
                 m_object.w = newwidth
             Catch
+                Throw
             End Try
-            ' These calls sit outside the Try, so the size change is reflected and objects are
-            ' regenerated even when the conversion throws.
+            ' These calls run only when the conversion succeeded; a failure is passed on to the
+            ' caller.
             m_kernel.ReflectSizeChange(objectname)
             m_kernel.RegenerateObjects()
         End Set
@@ -261,16 +265,17 @@ Public Class NETComClass
             Dim objectname As String
             Dim newheight, newwidth, newx, newy As Integer
             objectname = m_object.ObjectName
-            m_kernel.PushUndoModifyObject(m_object, True)
             Try
                 ' This mirrors the Width setter. Only the converted newheight is stored, and x, y
                 ' and width stay unchanged.
                 m_object.CalculElementToFullSize(0, 0, 0, 0, newx, newy, newwidth, newheight)
                 m_object.CalculFullSizeToElement(newx, newy, newwidth, Value, newx, newy, newwidth, newheight)
+                m_kernel.PushUndoModifyObject(m_object, True)
                 m_object.h = newheight
             Catch
+                Throw
             End Try
-            ' These calls run after the Try whether or not the conversion succeeded.
+            ' These calls run after the Try only when the conversion succeeded.
             m_kernel.ReflectSizeChange(objectname)
             m_kernel.RegenerateObjects()
         End Set
