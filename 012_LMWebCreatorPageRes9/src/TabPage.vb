@@ -196,10 +196,11 @@ Public Class TabPage
     End Sub
 
     Private Sub butFNSelUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butFNSelUp.Click
-        LmBackgroundFile.Text = OpenFile.GetImageFile(Me, LmBackgroundFile.Text, True)
+        Dim sFile As String = OpenFile.GetImageFile(Me, LmBackgroundFile.Text, True)
         ' An empty result means no file was chosen. No undo step is recorded and the page is left
         ' unchanged.
-        If LmBackgroundFile.Text = "" Then Return
+        If sFile = "" Then Return
+        LmBackgroundFile.Text = sFile
 
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_objwrp.BackgroundFile = LmBackgroundFile.Text
@@ -280,6 +281,7 @@ Public Class TabPage
             UpdateMaskColors()
             m_kernel.RegenerateObjects()
         End If
+        frmAdmin.Dispose()
     End Sub
 
     Private Sub UpdateMaskColors()
