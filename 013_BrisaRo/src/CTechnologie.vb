@@ -55,6 +55,7 @@ Public Class CTechnologie
         wr = CInt(Int((w - sw) / 2))
         hr = CInt(Int((h - sh) / 2))
         TextRenderer.DrawText(e.Graphics, strTemp, myFont, New Point(wr, hr), Color.Silver)
+        myFont.Dispose()
     End Sub
     Public Overridable Sub Draw(ByVal graf As Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         graf.FillRectangle(Brushes.Black, xi, yi, wi, hi)
@@ -179,12 +180,15 @@ Public Class CTechnologieHTML5Video
         End With
         Dim filetemp, fileogv, filemp4, filewebm As String
         filetemp = "" : fileogv = "" : filemp4 = "" : filewebm = ""
-        ' The file name must contain a dot, or Substring gets -1 and throws. For example,
+        ' An empty name leaves all sources empty, and a name without a dot is used whole. For example,
         ' "C:\v\clip.flv" gives "C:\v\clip", which is then paired with .ogg, .mp4 and .webm.
-        filetemp = m_video.m_filename.Substring(0, m_video.m_filename.LastIndexOf("."))
-        fileogv = filetemp & ".ogg"
-        filemp4 = filetemp & ".mp4"
-        filewebm = filetemp & ".webm"
+        If m_video.m_filename <> "" Then
+            filetemp = m_video.m_filename
+            If filetemp.LastIndexOf(".") >= 0 Then filetemp = filetemp.Substring(0, filetemp.LastIndexOf("."))
+            fileogv = filetemp & ".ogg"
+            filemp4 = filetemp & ".mp4"
+            filewebm = filetemp & ".webm"
+        End If
         ' Online videos use the sibling names as they are, without export or copy.
         If m_video.m_filename.IndexOf("/") > 0 Then ' online
             ' fileogv et filemp4 ne sont pas en ligne
