@@ -159,7 +159,12 @@ Public Class FormSelectAnim
     ''' </summary>
     Private Sub LoadFile(ByVal libfilename As String)
         Dim thumb As String
-        Dim stream As New System.IO.StreamReader(libfilename, System.Text.Encoding.UTF8)
+        Dim stream As System.IO.StreamReader
+        Try
+            stream = New System.IO.StreamReader(libfilename, System.Text.Encoding.UTF8)
+        Catch exp As Exception
+            Exit Sub
+        End Try
 
         Try
             ' ReadLine returns Nothing at end of file, so Trim throws and the outer Catch ends
@@ -279,7 +284,7 @@ Public Class FormSelectAnim
         For Each cat In Me.Categories
             ' Only categories not read-only are rewritten, in the layout LoadFile reads; empty
             ' values become NULL and paths are stored relative to apppath.
-            If cat.read_only = False Then
+            If cat.read_only = False AndAlso System.IO.File.Exists(cat.Filename) Then
                 filename = cat.Filename
                 section = filename
                 Dim stream As New System.IO.StreamWriter(section, False, System.Text.Encoding.UTF8)
@@ -287,7 +292,11 @@ Public Class FormSelectAnim
                 stream.Write("Description {" & vbCrLf)
                 stream.Write(cat.name & vbCrLf)
                 stream.Write("Anims" & vbCrLf)
-                stream.Write("Read_Write" & vbCrLf)
+                If cat.removable Then
+                    stream.Write("Read_Write Removable" & vbCrLf)
+                Else
+                    stream.Write("Read_Write" & vbCrLf)
+                End If
                 stream.Write(cat.Thumbnail & vbCrLf)
                 stream.Write("}" & vbCrLf & vbCrLf)
                 stream.Write("Anims {" & vbCrLf)
@@ -330,7 +339,7 @@ Public Class FormSelectAnim
         Call SaveWindowState()
         Dim item As ListViewItem
         Dim anim As LibAnim
-        item = Me.ListView.FocusedItem
+        item = Me.ListView.SelectedItems(0)
 
         If Not (item Is Nothing) Then
             anim = CType(item.Tag, LibAnim)
@@ -452,6 +461,7 @@ Public Class FormSelectAnim
             usreg.SetValue("Y", Me.Location.Y)
         End If
         usreg.SetValue("SplitPosition", Me.Splitter1.SplitPosition)
+        usreg.Close()
 
     End Function
     Public Function LoadWindowState()
@@ -486,6 +496,7 @@ Public Class FormSelectAnim
         Me.Splitter1.SplitPosition = CType(usreg.GetValue("SplitPosition", Me.Splitter1.SplitPosition), Integer)
         ' Applied last so a maximized state does not alter the Normal bounds set above.
         Me.WindowState = CType(usreg.GetValue("WindowState", CType(FormWindowState.Normal, Integer)), FormWindowState)
+        usreg.Close()
 
         m_loadingReg = False
 
