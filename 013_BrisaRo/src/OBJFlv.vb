@@ -50,7 +50,7 @@ Public Class OBJFlv
             m_objectwrp.margin_top = 3
             m_objectwrp.margin_bottom = 3
             m_objectwrp.margin_left = 0
-            m_objectwrp.margin_left = 0
+            m_objectwrp.margin_right = 0
             m_objectwrp.IsFullWidth = True
             m_autostart = False
         End If
