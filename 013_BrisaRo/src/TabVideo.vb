@@ -64,7 +64,7 @@ Public Class TabVideo
         If RadioFlashVideo.Checked Then
             Dim sVideoSelect As String
             Dim dYesNo As Integer
-            Dim objformselectflash As New FormSelectFlashVideo(m_kernel)
+            Using objformselectflash As New FormSelectFlashVideo(m_kernel)
             ' The dialog is owned by the application's first open form rather than by this
             ' control.
             dYesNo = objformselectflash.ShowDialog(System.Windows.Forms.Application.OpenForms.Item(0))
@@ -80,8 +80,10 @@ Public Class TabVideo
             sVideoSelect = objformselectflash.FlashVideoSelect.Filename
             m_video.m_filename = sVideoSelect
             ChangeFilenameInForm()
+            m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+            End Using
         Else
-            Dim objformselectanim As New FormSelectAnim(m_kernel)
+            Using objformselectanim As New FormSelectAnim(m_kernel)
             Dim iYesNo As Integer
             Dim sAnimSelect As String
             Dim slpfname As String
@@ -120,6 +122,7 @@ Public Class TabVideo
             End If
             ChangeFilenameInForm()
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
+            End Using
         End If
     End Sub
 
@@ -290,7 +293,7 @@ Public Class TabVideo
     Private Sub butUrl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butUrl.Click
         'Set URL using a string
         Dim sURL As String
-        Dim FormURL As New RalreRel.FormURL(m_kernel)
+        Using FormURL As New RalreRel.FormURL(m_kernel)
         Dim iYesNo As Integer
         ' The URL dialog is prefilled only when the current value is not a local path, matching
         ' the backslash rule in ChangeFilenameInForm.
@@ -308,6 +311,7 @@ Public Class TabVideo
             ChangeFilenameInForm()
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
+        End Using
     End Sub
 
     Private Sub RadioFlashVideo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioFlashVideo.CheckedChanged
