@@ -21,6 +21,7 @@ Public Class NETComClass
 #Region "COMClass"
     Public Function SetObject(ByRef obj As Object) As Boolean
         Me.SetObjectBase(obj)
+        SetObject = True
     End Function
     Public Overrides Sub Init(ByVal _kernel As Object, ByVal _propertygrid As System.Windows.Forms.PropertyGrid)
         Dim i As Object
