@@ -28,11 +28,10 @@ Public Class FormTxtBranch
         System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(lang)
 
         InitializeComponent()
-        ' lang needs a hyphen: "zh-TW" gives m_lang "zh" and m_slang "TW"; without one, lang2(1)
-        ' throws.
+        ' "zh-TW" gives m_lang "zh" and m_slang "TW"; without a hyphen, m_slang is empty.
         Dim lang2() As String = lang.Split("-"c)
         m_lang = lang2(0)
-        m_slang = lang2(1)
+        If lang2.Length > 1 Then m_slang = lang2(1) Else m_slang = ""
 
         m_txt = txt
         m_txtbranch = txtbranch
