@@ -68,6 +68,7 @@ Public Class TabTxt
         ' value.
         m_kernel.PushUndoModifyObject(m_txt, False)
         m_txt.marquee = CheckMarquee.Checked
+        m_kernel.ReflectPropertyChange(m_txt.ObjectName)
     End Sub
 
     Private Sub CheckBold_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBold.CheckedChanged
