@@ -47,7 +47,7 @@ Public Class OBJGoogleMap
             Me.m_objectwrp.margin_top = 3
             Me.m_objectwrp.margin_bottom = 3
             Me.m_objectwrp.margin_left = 0
-            Me.m_objectwrp.margin_left = 0
+            Me.m_objectwrp.margin_right = 0
             Me.m_objectwrp.IsFullWidth = True
             m_directions = True
         End If
@@ -150,7 +150,9 @@ Public Class OBJGoogleMap
             ' offset.
             xx = (Me.m_objectwrp.w - Me.m_bmpThumbnail.Width) / 2 + 0.5
             yy = (Me.m_objectwrp.h - Me.m_bmpThumbnail.Height) / 2 + 0.5
-            graf.FillRectangle(New SolidBrush(Color.FromArgb(70, 0, 0, 0)), xi, yi, wi, hi)
+            Using br As New SolidBrush(Color.FromArgb(70, 0, 0, 0))
+                graf.FillRectangle(br, xi, yi, wi, hi)
+            End Using
             graf.DrawRectangle(Pens.Black, xi, yi, wi - 1, hi - 1)
             graf.DrawImage(m_bmpThumbnail, xi + xx, yi + yy)
         Else
@@ -324,8 +326,8 @@ Public Class OBJGoogleMap
         m_strMarkerLatLng = objgoogle.m_strMarkerLatLng
         m_strCenterLatLng = objgoogle.m_strCenterLatLng
         m_strZoom = objgoogle.m_strZoom
-        ' Both objects then refer to the same Bitmap instance.
-        m_bmpMap = objgoogle.m_bmpMap
+        ' Each object gets its own copy of the preview bitmap.
+        If objgoogle.m_bmpMap IsNot Nothing Then m_bmpMap = New Bitmap(objgoogle.m_bmpMap) Else m_bmpMap = Nothing
         m_directions = objgoogle.m_directions
     End Sub
 
@@ -372,7 +374,7 @@ Public Class OBJGoogleMap
         Dim xmlnode As Xml.XmlNode
         Dim strstat As String
 
-        address = address.Replace(" ", "+")
+        address = Uri.EscapeDataString(address)
 
         Try
             ' create an http request for the URL
@@ -382,13 +384,14 @@ Public Class OBJGoogleMap
             ' the stored positions unchanged.
             httpReq.Timeout = 10000
             ' get response from the server
-            Dim httpRes As System.Net.WebResponse = httpReq.GetResponse()
+            Using httpRes As System.Net.WebResponse = httpReq.GetResponse()
 
-            ' get the XML to parse
-            Dim respStream As IO.Stream = httpRes.GetResponseStream()
-            Dim srRead As New IO.StreamReader(respStream, System.Text.Encoding.ASCII)
-            xmlString = srRead.ReadToEnd()
-            httpRes.Close()
+                ' get the XML to parse
+                Dim respStream As IO.Stream = httpRes.GetResponseStream()
+                Dim srRead As New IO.StreamReader(respStream, System.Text.Encoding.ASCII)
+                xmlString = srRead.ReadToEnd()
+                httpRes.Close()
+            End Using
 
         Catch ex As Exception
             If showerror Then GoogleErrorImage()
@@ -461,7 +464,9 @@ Public Class OBJGoogleMap
         ' until collection.
         If m_bmpMap IsNot Nothing Then m_bmpMap.Dispose()
         GC.WaitForPendingFinalizers()
-        m_bmpMap = New Bitmap(m)
+        Using tmp As New Bitmap(m)
+            m_bmpMap = New Bitmap(tmp)
+        End Using
         m.Close()
         m.Dispose()
 
