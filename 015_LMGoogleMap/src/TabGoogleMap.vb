@@ -78,7 +78,7 @@ Public Class TabGoogleMap
                 m_googlemap.m_strMarkerLatLng = "52.373119354248,4.89318990707397"
                 m_googlemap.m_strCenterLatLng = m_googlemap.m_strMarkerLatLng
                 m_googlemap.m_strZoom = "9"
-            ElseIf System.Threading.Thread.CurrentThread.CurrentCulture.Name = "fr-CA" Then
+            ElseIf System.Threading.Thread.CurrentThread.CurrentCulture.Name = "fr-FR" Then
                 m_googlemap.m_strAddress = "Paris"
                 m_googlemap.m_strMarkerLatLng = "48.8566667,2.3509871"
                 m_googlemap.m_strCenterLatLng = m_googlemap.m_strMarkerLatLng
