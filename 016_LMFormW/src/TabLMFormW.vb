@@ -1305,6 +1305,7 @@ Public Class TabLMFormW
         ' The popup is modal and gets the same kernel, form and object as this tab.
         popup = New ConfigPopup(m_kernel, m_form, m_objwrp)
         popup.ShowDialog()
+        popup.Dispose()
     End Sub
 
     ''' <summary>
