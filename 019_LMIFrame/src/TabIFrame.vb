@@ -95,6 +95,7 @@ Public Class TabIFrame
             m_IFrame.m_src = txtSrc.Text
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
+        fForm.Dispose()
 
     End Sub
 
@@ -116,6 +117,7 @@ Public Class TabIFrame
             m_IFrame.m_src = txtSrc.Text
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
+        urlForm.Dispose()
     End Sub
 #End Region
 
