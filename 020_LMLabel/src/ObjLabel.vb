@@ -79,6 +79,8 @@ Public Class OBJLabel
             Dim pnlPlay As Panel = FindPanelPlay()
             If pnlPlay Is Nothing Then Exit Sub
             pnlPlay.Focus()
+            ' Handled: the Enter is not typed into the editor that HideEditLabel disposes.
+            e.Handled = True
             HideEditLabel()
             'if we don't focus the parent panel, we get a pling on return...
         End If
@@ -114,6 +116,8 @@ Public Class OBJLabel
         ' create a new graphics object representing the screen
         Dim s As SizeF
         s = g.MeasureString("A", fontText)
+        g.Dispose()
+        fontText.Dispose()
         ' Moves the left edge 3 px left and widens by 3, so the right edge stays put. With x=100
         ' and w=200 the box spans 97 to 300.
         Return New Rectangle(m_objectwrp.XRelativeToPage - 3, m_objectwrp.YRelativeToPage, m_objectwrp.w + 3, m_objectwrp.h)
@@ -164,6 +168,9 @@ Public Class OBJLabel
         If p Is Nothing Then Return
 
         p.Controls.Remove(m_edittextbox)
+        Dim fontEdit As Font = m_edittextbox.Font
+        m_edittextbox.Dispose()
+        fontEdit.Dispose()
         m_edittextbox = Nothing
     End Sub
 
@@ -232,6 +239,7 @@ Public Class OBJLabel
         End If
         rc = New Rectangle(xi, yi, wi, hi)
         TextRenderer.DrawText(graf, m_text, g, rc, lf.col, Color.Transparent, textopts)
+        g.Dispose()
     End Sub
 
 
