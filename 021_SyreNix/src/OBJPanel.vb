@@ -160,24 +160,29 @@ Public Class OBJPanel
             crayon = New Pen(Color.Black, 1)
             crayon.DashStyle = Drawing2D.DashStyle.Dash
             graf.DrawRectangle(crayon, xi, yi, wi - 1, hi - 1)
+            crayon.Dispose()
 
             crayon = New Pen(Color.Black, 1)
             crayon.DashStyle = Drawing2D.DashStyle.Dash
             graf.DrawRectangle(crayon, xi + 1, yi + 1, wi - 3, hi - 3)
+            crayon.Dispose()
 
             crayon = New Pen(Color.White, 1)
             crayon.DashStyle = Drawing2D.DashStyle.Dash
             graf.DrawRectangle(crayon, xi + 2, yi + 2, wi - 5, hi - 5)
+            crayon.Dispose()
 
             crayon = New Pen(Color.White, 1)
             crayon.DashStyle = Drawing2D.DashStyle.Dash
             graf.DrawRectangle(crayon, xi + 3, yi + 3, wi - 7, hi - 7)
+            crayon.Dispose()
         Else
             Dim brus As Brush
             ' The fill covers one extra pixel in each direction beyond wi and hi.
             brus = GetBrush(m_GradientStyle, col1, col2, xi, yi, wi + 1, hi + 1)
 
             graf.FillRectangle(brus, xi, yi, wi + 1, hi + 1)
+            brus.Dispose()
         End If
 
     End Sub
@@ -704,6 +709,7 @@ Public Class OBJPanel
 
                 path.AddEllipse(New Rectangle(frx, fry, CInt(Int(2 * path_d)), CInt(Int(2 * path_d))))
                 pgbrush = New System.Drawing.Drawing2D.PathGradientBrush(path)
+                path.Dispose()
                 pgbrush.CenterColor = col1
                 pgbrush.SurroundColors = New Color() {col2}
 
