@@ -34,7 +34,7 @@ Public Class OBJOWeb
             m_objectwrp.IsCanBeParent = False
             m_objectwrp.floating = LMFLOAT_TYPE.LMFLOAT_BLOCK
             m_objectwrp.margin_top = 3 : m_objectwrp.margin_bottom = 3
-            m_objectwrp.margin_left = 0 : m_objectwrp.margin_left = 0
+            m_objectwrp.margin_left = 0 : m_objectwrp.margin_right = 0
             m_objectwrp.IsFullWidth = TRUE_
         End If
 
