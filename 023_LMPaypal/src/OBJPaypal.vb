@@ -42,7 +42,7 @@ Public Class OBJPaypal
             m_objectwrp.margin_top = 3
             m_objectwrp.margin_bottom = 3
             m_objectwrp.margin_left = 0
-            m_objectwrp.margin_left = 0
+            m_objectwrp.margin_right = 0
         End If
     End Sub
 
@@ -153,6 +153,7 @@ Public Class OBJPaypal
             ' empty.
             If m_productname = "}" Then
                 fio.SeekFromSet(pos1)
+                If m_email = "NULL" Then m_email = ""
                 m_productname = ""
                 m_productprice = ""
                 Return True
