@@ -242,6 +242,10 @@ Public Class OBJBox
             'save
             bmpmini.Save(strhtmltmp)
         Catch ex
+            Return False
+        Finally
+            If grafs IsNot Nothing Then grafs.Dispose()
+            If bmpmini IsNot Nothing Then bmpmini.Dispose()
         End Try
         new_strCssBackground = m_vbh.OptimiseFileCompare(m_kernel, strhtml, strhtmltmp)
 
@@ -694,6 +698,15 @@ Public Class OBJBox
             DrawPath(grafbox, pathInner, pathInnerTrans, brushFooter)
         End If
 
+        grafbox.Dispose()
+        grafshadow.Dispose()
+        grafblur.Dispose()
+        bmpshape.Dispose()
+        bmpshadow.Dispose()
+        brTrans.Dispose()
+        brbl.Dispose()
+        matrixShadow.Dispose()
+        pathShadow.Dispose()
         BuildObjectPathAndShadow = bmpbox
     End Function
 
@@ -949,7 +962,9 @@ Public Class OBJBox
                 bmpx.Draw(grafbox, rbox.X, rbox.Y, rbox.Width, rbox.Height)
             End If
 
-            brushbody = New TextureBrush(bmpbox)
+            Dim brtex As New TextureBrush(bmpbox)
+            brtex.TranslateTransform(xbox, ybox)
+            brushbody = brtex
         End If
 
         brushtop = GetBrush(m_HeaderGradientStyle, coltop1, coltop2, x, y, wibox + 1, m_HeaderHeight + 1)
