@@ -784,9 +784,9 @@ Public Class TabjQIconButton
 
         m_kernel.PushUndoModifyObject(m_objwrp, False)
 
-        ' Only the stored flag changes here; this handler calls neither RedrawObject nor
-        ' RedrawPage.
+        ' Stores the flag, then reports the change and regenerates through RedrawObject.
         m_jQButton.m_disabled = CheckDisabled.Checked
+        RedrawObject()
 
     End Sub
 
@@ -891,7 +891,7 @@ Public Class TabjQIconButton
     Private Sub ComboBox1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
 
         e.DrawBackground()
-        Dim f As New Font("FontAwesome", 16, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        Using f As New Font("FontAwesome", 16, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
 
         ' Index -1 is raised for the edit area when nothing is selected, and only the background
         ' is drawn then.
@@ -899,6 +899,7 @@ Public Class TabjQIconButton
             ' The 2-pixel offset moves the text down inside the row.
             e.Graphics.DrawString(IconSelectionComboBox.Items(e.Index).ToString(), f, Brushes.Black, e.Bounds.X, e.Bounds.Y + 2)
         End If
+        End Using
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
