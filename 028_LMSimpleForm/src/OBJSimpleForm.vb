@@ -360,9 +360,9 @@ Public Class OBJSimpleForm
 			Case TechnologyDataform
                 str += "<form technology='dataform' method=post id='" + ObjectName + "' name='" + ObjectName + "' class='action-on-element-container' action='http://www.mailrelay.example/services/form2email2.asp' >" + vbLf
 			Case TechnologyEmail
-                str += "<form technology='email' method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='text/plain' action='" + m_content("config")("action").ToString + "' >" + vbLf
+                str += "<form technology='email' method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='text/plain' action='" + EscapeHtml(m_content("config")("action").ToString) + "' >" + vbLf
 			Case TechnologyUrl
-                str += "<form technology='url' method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='multipart/form-data' action='" + m_content("config")("action").ToString + "' >" + vbLf
+                str += "<form technology='url' method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='multipart/form-data' action='" + EscapeHtml(m_content("config")("action").ToString) + "' >" + vbLf
 			Case TechnologyJS
                 str += "<form jscode='" + EscapeHtml(m_content("config")("action").ToString) + "' technology='js' method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='multipart/form-data' action='" + EscapeHtml(m_content("config")("action").ToString) + "' >" + vbLf
         End Select
@@ -370,9 +370,9 @@ Public Class OBJSimpleForm
             str += "<input type='hidden' name='lmcheck' value='0'>" + vbLf
             str += "<input type='hidden' name='lmserialwc' value=''>" + vbLf
             str += "<input type='hidden' name='lmto' value=''>" + vbLf
-            str += "<input type='hidden' name='lmfrom' value='" + m_content("config")("from").ToString + "'>" + vbLf
-            str += "<input type='hidden' name='lmsubject' value='" + m_content("config")("subject").ToString + "'>" + vbLf
-            str += "<input type='hidden' name='lmadr' value='" + m_content("config")("redirectTo").ToString + "'>" + vbLf
+            str += "<input type='hidden' name='lmfrom' value='" + EscapeHtml(m_content("config")("from").ToString) + "'>" + vbLf
+            str += "<input type='hidden' name='lmsubject' value='" + EscapeHtml(m_content("config")("subject").ToString) + "'>" + vbLf
+            str += "<input type='hidden' name='lmadr' value='" + EscapeHtml(m_content("config")("redirectTo").ToString) + "'>" + vbLf
             str += "<input type='hidden' name='lmserial' value=''>" + vbLf
             str += "<input type='hidden' name='lmserialemail' value=''>" + vbLf
         End If
@@ -466,13 +466,13 @@ Public Class OBJSimpleForm
                 Case SwitchType
 					eleclass += " form-element switch-element"
                     If elem("defaultValue").ToString = "0" Then
-                        str += "<label for='" + EscapeHtml(elem("variableName").ToString) + "' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</label><select class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' name='" + EscapeHtml(elem("variableName").ToString) + "' id='" + EscapeHtml(elem("variableName").ToString) + "' data-role='slider'><option value='1' selected='selected'>" + EscapeHtml(elem("choice1Caption").ToString) + "</option><option value='2'>" + EscapeHtml(elem("choice2Caption").ToString) + "</option></select>"
+                        str += "<tr><td><label for='" + EscapeHtml(elem("variableName").ToString) + "' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</label></td><td><select class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' name='" + EscapeHtml(elem("variableName").ToString) + "' id='" + EscapeHtml(elem("variableName").ToString) + "' data-role='slider'><option value='1' selected='selected'>" + EscapeHtml(elem("choice1Caption").ToString) + "</option><option value='2'>" + EscapeHtml(elem("choice2Caption").ToString) + "</option></select></td></tr>"
                     Else
-                        str += "<label for='" + EscapeHtml(elem("variableName").ToString) + "' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</label><select class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' name='" + EscapeHtml(elem("variableName").ToString) + "' id='" + EscapeHtml(elem("variableName").ToString) + "' data-role='slider'><option value='1'>" + EscapeHtml(elem("choice1Caption").ToString) + "</option><option value='2' selected='selected'>" + EscapeHtml(elem("choice2Caption").ToString) + "</option></select>"
+                        str += "<tr><td><label for='" + EscapeHtml(elem("variableName").ToString) + "' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</label></td><td><select class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' name='" + EscapeHtml(elem("variableName").ToString) + "' id='" + EscapeHtml(elem("variableName").ToString) + "' data-role='slider'><option value='1'>" + EscapeHtml(elem("choice1Caption").ToString) + "</option><option value='2' selected='selected'>" + EscapeHtml(elem("choice2Caption").ToString) + "</option></select></td></tr>"
                     End If
 				Case SliderType
 					eleclass += " form-element slider-element"
-                    str += "<p style='margin-top: 0px; padding-top: 0px;' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</p><input class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' type='range' value='" + EscapeHtml(elem("defaultValue").ToString) + "' min='" + elem("min").ToString + "' max='" + elem("max").ToString + "' name='" + EscapeHtml(elem("variableName").ToString) + "' />"
+                    str += "<tr><td><p style='margin-top: 0px; padding-top: 0px;' class='form-text-label'>" + EscapeHtml(elem("caption").ToString) + "</p></td><td><input class='" + eleclass.Trim + "' data-theme='" + ObjectName + "' type='range' value='" + EscapeHtml(elem("defaultValue").ToString) + "' min='" + elem("min").ToString + "' max='" + elem("max").ToString + "' name='" + EscapeHtml(elem("variableName").ToString) + "' /></td></tr>"
 				Case SubmitType
 					eleclass += " form-element submit-element"
                     str += "<tr><td colspan=""2"" style=""text-align: center;""><input class='" + eleclass.Trim + "' type='submit' data-theme='" + ObjectName + "' value='" + EscapeHtml(elem("caption").ToString) + "' /></td></tr>"
@@ -691,6 +691,7 @@ Public Class OBJSimpleForm
         Dim strCSSCode = BuildCSSString()
 		fio.WriteString(strCSSObj + strCSSCode)
 
+		Return True
 	End Function
 
 	Public Overrides Function ExportHTMLLayoutObjectPre(fio As KernFileIO.KernFileIO, strFrameStart As String, strFrameEnd As String, alt As String, userid As String, ByRef tab As Integer) As Boolean
@@ -802,7 +803,7 @@ Public Class OBJSimpleForm
 	End Sub
 
 	Private Function EscapeHtml(ByVal str As String) As String
-		Return str.Replace("""", "&quot;").Replace("'", "&#39;")
+		Return str.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;").Replace("'", "&#39;")
 	End Function
 
     Overrides Sub OnActivated()
