@@ -118,6 +118,7 @@ Public Class CColorEditor
                 b = s(2)
                 theBrush = New SolidBrush(Color.FromArgb(r, g, b))
                 e.Graphics.FillRectangle(theBrush, e.Bounds)
+                CType(theBrush, SolidBrush).Dispose()
             End If
         End If
 
