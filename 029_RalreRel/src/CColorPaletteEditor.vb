@@ -142,6 +142,7 @@ Public Class CColorPaletteEditor
         ' top.
         Dim tBrush As Brush = New SolidBrush(System.Drawing.Color.FromArgb(varR, varG, varB))
         e.Graphics.FillRectangle(tBrush, e.Bounds)
+        tBrush.Dispose()
 
         If varAlpha <> 0 Then
             Dim tString As String = varAlpha.ToString
@@ -158,6 +159,8 @@ Public Class CColorPaletteEditor
             ' The text is centred in the cell and then shifted one pixel right.
             Dim strSize As SizeF = e.Graphics.MeasureString(tString, tFont, New SizeF(e.Bounds.Width, e.Bounds.Height), StringFormat.GenericDefault, Len(tString), 1)
             e.Graphics.DrawString(tString, tFont, tBrush, e.Bounds.X + (e.Bounds.Width - strSize.Width) / 2 + 1, e.Bounds.Y + (e.Bounds.Height - strSize.Height) / 2)
+            tBrush.Dispose()
+            tFont.Dispose()
         End If
     End Sub
 
