@@ -71,6 +71,7 @@ Public Class CEventActionEditor
             obj.m_kernel.UndoPropertyMarkEnd(True)
             obj.m_kernel.ForceEventObjectModified()
         End If
+        fct.Dispose()
 		
 		Return value
 	End Function
