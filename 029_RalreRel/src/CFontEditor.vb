@@ -136,9 +136,11 @@ Public Class CFontEditor
         tBrush = New SolidBrush(Color.Black)
         If Not e.Value Is Nothing Then
             If e.Value <> "" Then
+                CType(tBrush, IDisposable).Dispose()
                 tBrush = New SolidBrush(GetColor(objet))
             End If
         End If
         e.Graphics.FillRectangle(tBrush, e.Bounds)
+        CType(tBrush, IDisposable).Dispose()
     End Sub
 End Class
