@@ -141,10 +141,12 @@ Public Class CFontEditorNoColor
         tBrush = New SolidBrush(Color.Black)
         If Not e.Value Is Nothing Then
             If e.Value <> "" Then
+                CType(tBrush, SolidBrush).Dispose()
                 tBrush = New SolidBrush(GetColor(objet))
             End If
         End If
         e.Graphics.FillRectangle(tBrush, e.Bounds)
+        CType(tBrush, SolidBrush).Dispose()
     End Sub
 End Class
 
