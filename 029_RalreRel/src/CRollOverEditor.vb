@@ -85,6 +85,7 @@ Public Class CRollOverEditor
                 For i = 0 To jkeys.Length - 1
 					If TypeOf (jkeys(i)) Is ClassBasePropertiesObject Then
 						obj = jkeys(i)
+						Objet = ""
 					Else
 						itemLink = jkeys(i)
 						obj = itemLink.m_netobject
