@@ -522,9 +522,9 @@ Public Class ClassBasePropertiesObject
         Set(ByVal value As Integer)
             Dim strname As String = m_object.objectname
             m_kernel.PushUndoPropertyBSTR(strname, "padding_top", m_object.padding_top, True)
-            m_kernel.ReflectPropertyChange(m_object.objectname)
             Try
                 m_object.padding_top = value
+                m_kernel.ReflectPropertyChange(m_object.objectname)
                 If (m_object.ChildCount > 0) Then
                     m_kernel.PlaceFloatingBoxs()
                 End If
@@ -561,9 +561,9 @@ Public Class ClassBasePropertiesObject
         Set(ByVal value As Integer)
             Dim strname As String = m_object.objectname
             m_kernel.PushUndoPropertyBSTR(strname, "padding_bottom", m_object.padding_bottom, True)
-            m_kernel.ReflectPropertyChange(m_object.objectname)
             Try
                 m_object.padding_bottom = value
+                m_kernel.ReflectPropertyChange(m_object.objectname)
                 If (m_object.ChildCount > 0) Then
                     m_kernel.PlaceFloatingBoxs()
                 End If
@@ -828,8 +828,9 @@ Public Class ClassBasePropertiesObject
                     m_object.prev_w = m_object.w
                 Else
                     ' Turning it off restores prev_w, the width saved the last time full width was
-                    ' turned on. x and y are still their default 0 here, so the object is placed
-                    ' at 0,0.
+                    ' turned on. x is still its default 0 here, and y keeps the current vertical
+                    ' position.
+                    y = m_object.y
                     w = m_object.prev_w
                 End If
 
