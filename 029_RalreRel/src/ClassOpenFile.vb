@@ -108,7 +108,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetSoundFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Sounds", Files(0))
         Return Files(0)
@@ -152,7 +152,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetAnimFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Animations", Files(0))
         Return Files(0)
@@ -195,7 +195,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetFlashFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Flash", Files(0))
         Return Files(0)
@@ -242,7 +242,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetFlashVideoFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_FlashVideo", Files(0))
         Return Files(0)
@@ -285,7 +285,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetHTML5VideoFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_HTML5Video", Files(0))
         Return Files(0)
@@ -306,7 +306,7 @@ Public Class ClassOpenFile
         End Try
         Dim Files(0) As String
         Files(0) = OpenFile.GetLinkFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         Return Files(0)
     End Function
     ''' <summary>
@@ -326,7 +326,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetProjectFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Projects", Files(0))
         Return Files(0)
@@ -366,7 +366,7 @@ Public Class ClassOpenFile
         Catch
         End Try
         Files(0) = OpenFile.GetPageFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         Return Files(0)
     End Function
     ''' <summary>
@@ -386,7 +386,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetExeFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Exe", Files(0))
         Return Files(0)
@@ -408,7 +408,7 @@ Public Class ClassOpenFile
         End Try
         ReDim Files(0)
         Files(0) = OpenFile.GetPodcastFile(parent, "", Path)
-        If Files Is Nothing Then Return Filename
+        If Files(0) = "" Then Return ""
         'memorisation du répertoire        
         Call CType(m_kernel, ILMKernel).SetOpenFileInitialDirectory("Path_Podcast", Files(0))
         Return Files(0)
