@@ -118,8 +118,9 @@ Public Class FormAnchorChooser
                 ' The offset is used as a bitmap handle. Zero means the item has no picture.
                 Dim temphbitmap As IntPtr = New IntPtr(objHbitOffset(i))
                 GC.WaitForPendingFinalizers()
-                Dim bm As Bitmap = Bitmap.FromHbitmap(temphbitmap)
-                bm = CType(bm.Clone(), Bitmap)
+                Dim bmSrc As Bitmap = Bitmap.FromHbitmap(temphbitmap)
+                Dim bm As Bitmap = CType(bmSrc.Clone(), Bitmap)
+                bmSrc.Dispose()
                 ' Magenta pixels in the picture are drawn as transparent.
                 bm.MakeTransparent(Color.Magenta)
                 m_images.Add(bm)
@@ -165,6 +166,7 @@ Public Class FormAnchorChooser
         If selected Then
             drawBrush = New SolidBrush(SystemColors.Highlight)
             e.Graphics.FillRectangle(drawBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            drawBrush.Dispose()
             textColor = SystemColors.HighlightText
         Else
             e.DrawBackground()
@@ -207,6 +209,9 @@ Public Class FormAnchorChooser
         If CType((e.State And DrawItemState.Focus), Boolean) Then
             e.DrawFocusRectangle()
         End If
+        font1.Dispose()
+        font2.Dispose()
+        drawBrush.Dispose()
     End Sub
 
     Function SaveWindowState()
@@ -237,6 +242,7 @@ Public Class FormAnchorChooser
             oKey.SetValue("X", CInt(Me.Location.X))
             oKey.SetValue("Y", CInt(Me.Location.Y))
         End If
+        oKey.Close()
         Return Nothing
     End Function
 
@@ -268,6 +274,7 @@ Public Class FormAnchorChooser
         Me.Height = CInt(oKey.GetValue("Height", Me.Height))
         Me.Location = New Point(CInt(oKey.GetValue("X", Me.Location.X)), CInt(oKey.GetValue("Y", Me.Location.Y)))
         Me.WindowState = CType(CInt(oKey.GetValue("WindowState", FormWindowState.Normal)), FormWindowState)
+        oKey.Close()
         m_loadingReg = False
         Return Nothing
 
