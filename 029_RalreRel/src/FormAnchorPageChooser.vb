@@ -194,8 +194,9 @@ Public Class FormAnchorPageChooser
             Else
                 Dim hnd As New IntPtr(ImgPtr(i))
                 System.GC.WaitForPendingFinalizers()
-                img = Bitmap.FromHbitmap(hnd)
-                img = img.Clone()
+                Dim orig As Bitmap = Bitmap.FromHbitmap(hnd)
+                img = orig.Clone()
+                orig.Dispose()
 
                 ' Magenta pixels in the icon are treated as the transparent background.
                 img.MakeTransparent(Color.Magenta)
@@ -216,6 +217,7 @@ Public Class FormAnchorPageChooser
     Private Sub ClearElementsInList()
         lbObjects.Items.Clear()
         While m_images.Count <> 0
+            If Not m_images.Item(1) Is Nothing Then CType(m_images.Item(1), Bitmap).Dispose()
             m_images.Remove(1)
         End While
     End Sub
@@ -247,6 +249,7 @@ Public Class FormAnchorPageChooser
         If CType(iSelected, Boolean) Then
             brush = New SolidBrush(SystemColors.Highlight)
             e.Graphics.FillRectangle(brush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            brush.Dispose()
             col = SystemColors.HighlightText
         Else
             e.DrawBackground()
@@ -292,6 +295,10 @@ Public Class FormAnchorPageChooser
             e.DrawFocusRectangle()
         End If
 
+        fontnormal.Dispose()
+        fontsmall.Dispose()
+        brush.Dispose()
+
     End Sub
 
     Public Function SaveWindowState()
@@ -330,6 +337,7 @@ Public Class FormAnchorPageChooser
         End If
 
         RegKey.SetValue("SplitPosition", Me.Splitter1.SplitPosition)
+        RegKey.Close()
     End Function
 
 
@@ -369,6 +377,7 @@ Public Class FormAnchorPageChooser
 
         ' The window state is applied last, after the normal bounds have been set.
         Me.WindowState = RegKey.GetValue("WindowState", System.Windows.Forms.FormWindowState.Normal)
+        RegKey.Close()
 
         m_loadingReg = False
 
