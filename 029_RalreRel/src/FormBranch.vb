@@ -48,6 +48,7 @@ Public Class FormBranch
         If keyData = Keys.Escape Then
             'sends a cancel message
             DialogResult = DialogResult.Cancel
+            Return True
         ElseIf keyData = Keys.Enter Then
             'sends an OK message
             DialogResult = DialogResult.OK
