@@ -29,6 +29,7 @@ Public Class FormDYK_NewProject
       Dim Key As RegistryKey
       Key = Registry.CurrentUser.OpenSubKey(sKeyBase, False)
       iDontShow = Key.GetValue("NePasAfficherInfoNewProject")
+      Key.Close()
       If iDontShow = 0 Then
         DontShow = False
       Else
@@ -48,6 +49,7 @@ Public Class FormDYK_NewProject
       Else
         Key.SetValue("NePasAfficherInfoNewProject", 0)
       End If
+      Key.Close()
     End Set
   End Property
 
