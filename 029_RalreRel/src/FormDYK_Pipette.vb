@@ -29,6 +29,7 @@ Public Class FormDYK_Pipette
             Key = Registry.CurrentUser.OpenSubKey(sKeyBase, False)
             ' A missing key or value leaves iDontShow at 0, meaning the tip is shown.
             iDontShow = Key.GetValue("NePasAfficherSaviezVousPipette")
+            Key.Close()
             If iDontShow = 0 Then
                 DontShow = False
             Else
@@ -49,6 +50,7 @@ Public Class FormDYK_Pipette
             Else
                 Key.SetValue("NePasAfficherSaviezVousPipette", 0)
             End If
+            Key.Close()
         End Set
     End Property
 
