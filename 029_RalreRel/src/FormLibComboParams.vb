@@ -179,6 +179,7 @@ Public Class FormLibComboParams
         m_kernel.FindColorInPalette(BaseColor, AppliedTransparency, fCol_idx, bCol, bCol_idx, Luminosity, 0)
         currTransparency = 100 - CInt(AppliedTransparency * 100)
         brushColor = New SolidBrush(Drawing.Color.FromArgb(fCol_idx, bCol, bCol_idx))
+        brushColor.Dispose()
 
         CurrColor = Drawing.Color.FromArgb(fCol_idx, bCol, bCol_idx)
 
@@ -442,11 +443,16 @@ Public Class FormLibComboParams
 
     Private Sub FormLibComboParams_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         m_handle = 0
+        If m_timer IsNot Nothing Then
+            m_timer.Stop()
+            m_timer.Dispose()
+            m_timer = Nothing
+        End If
     End Sub
 
     Private Sub FormLibComboParams_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
-        ' The timer is created once, on the first Shown, and ShowColorPicker stops and restarts
-        ' it.
+        ' The timer is created on Shown when none exists, ShowColorPicker stops and restarts
+        ' it, and closing releases it.
         If m_timer Is Nothing Then
             m_handle = Me.Handle
             m_timer = New Timer
