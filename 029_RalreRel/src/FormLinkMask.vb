@@ -26,7 +26,7 @@ Public Class FormLinkMask
             Exit Sub
         End If
         ' Empty text must be tested separately because GreyValue reads it as 0, which is in range.
-        If radGreyValue.Checked AndAlso (GreyValue < 0 Or GreyValue > 255 Or txtGreyValue.Text = "") Then
+        If radGreyValue.Checked AndAlso (Not GreyValueConverts() Or GreyValue < 0 Or GreyValue > 255 Or txtGreyValue.Text = "") Then
             MsgBox(ResMan.GetString("RES_BAD_GREY_VALUE"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
             Exit Sub
         End If
@@ -60,6 +60,15 @@ Public Class FormLinkMask
     Private Sub radGreyValue_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radGreyValue.CheckedChanged
         panGreyValue.Enabled = radGreyValue.Checked
     End Sub
+
+    Private Function GreyValueConverts() As Boolean
+        Try
+            Dim re As Integer = CInt(txtGreyValue.Text)
+            Return True
+        Catch
+            Return False
+        End Try
+    End Function
 
     Public ReadOnly Property GreyValue() As Integer
         Get
