@@ -28,6 +28,15 @@ Public Class FormMaskAdmin
         End Get
     End Property
 
+    Private Function GreyValueConverts() As Boolean
+        Try
+            Dim n As Integer = CInt(txtGreyValue.Text)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     Public Property Source() As String
         Get
             If Me.radImage.Checked Then
@@ -60,7 +69,7 @@ Public Class FormMaskAdmin
         If Me.radGreyValue.Checked Then
             ' The empty check is needed because GreyValue reports 0 for empty text, and 0 passes
             ' the range test.
-            If (Me.GreyValue < 0 Or Me.GreyValue > 255) Or Me.txtGreyValue.Text = "" Then
+            If (Me.GreyValue < 0 Or Me.GreyValue > 255) Or Me.txtGreyValue.Text = "" Or Not GreyValueConverts() Then
                 MsgBox(ResMan.GetString("RES_BAD_GREY_VALUE"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
                 Exit Sub
             End If
