@@ -32,16 +32,20 @@ Public Class FormMetaGenerator
         blnOkPressed = True
         generatedtexte = ""
         ' Chr(34) is a double quote, so keywords a,b give <META NAME="KEYWORDS" CONTENT="a,b">.
-        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "KEYWORDS" & Chr(34) & " CONTENT=" & Chr(34) & TextKeyWords.Text & Chr(34) & ">" & vbCrLf
-        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "DESCRIPTION" & Chr(34) & " CONTENT=" & Chr(34) & TextDescription.Text & Chr(34) & ">" & vbCrLf
-        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "AUTHOR" & Chr(34) & " CONTENT=" & Chr(34) & TextAuthor.Text & Chr(34) & ">" & vbCrLf
-        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "CREATION_DATE" & Chr(34) & " CONTENT=" & Chr(34) & TextCreationDate.Text & Chr(34) & ">" & vbCrLf
+        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "KEYWORDS" & Chr(34) & " CONTENT=" & Chr(34) & AttrEncode(TextKeyWords.Text) & Chr(34) & ">" & vbCrLf
+        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "DESCRIPTION" & Chr(34) & " CONTENT=" & Chr(34) & AttrEncode(TextDescription.Text) & Chr(34) & ">" & vbCrLf
+        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "AUTHOR" & Chr(34) & " CONTENT=" & Chr(34) & AttrEncode(TextAuthor.Text) & Chr(34) & ">" & vbCrLf
+        generatedtexte = generatedtexte & "<META NAME=" & Chr(34) & "CREATION_DATE" & Chr(34) & " CONTENT=" & Chr(34) & AttrEncode(TextCreationDate.Text) & Chr(34) & ">" & vbCrLf
         ' The last tag has no trailing line break.
-        generatedtexte = generatedtexte & "<META HTTP-EQUIV=" & Chr(34) & "CONTENT-LANGUAGE" & Chr(34) & " CONTENT=" & Chr(34) & TextLanguage.Text & Chr(34) & ">"
+        generatedtexte = generatedtexte & "<META HTTP-EQUIV=" & Chr(34) & "CONTENT-LANGUAGE" & Chr(34) & " CONTENT=" & Chr(34) & AttrEncode(TextLanguage.Text) & Chr(34) & ">"
         Me.Close()
     End Sub
 
     Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
         Me.Close()
     End Sub
+
+    Private Function AttrEncode(ByVal s As String) As String
+        Return s.Replace(Chr(34), "&quot;")
+    End Function
 End Class
