@@ -109,9 +109,10 @@ Public Class FormObjectChooser
                 Dim ptrBitmap As IntPtr = New IntPtr(ids(index))
                 GC.WaitForPendingFinalizers()
 
-                bmp = System.Drawing.Bitmap.FromHbitmap(ptrBitmap)
+                Dim bmpSrc As Bitmap = System.Drawing.Bitmap.FromHbitmap(ptrBitmap)
 
-                bmp = bmp.Clone()
+                bmp = bmpSrc.Clone()
+                bmpSrc.Dispose()
                 ' Magenta pixels become transparent in the icon.
                 bmp.MakeTransparent(System.Drawing.Color.Magenta)
                 m_images.Add(bmp)
@@ -160,6 +161,7 @@ nextelem:
         If (e.State And DrawItemState.Selected) Then
             textbrush = New SolidBrush(SystemColors.Highlight)
             e.Graphics.FillRectangle(textbrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            textbrush.Dispose()
             textcolor = System.Drawing.SystemColors.HighlightText
         Else
             e.DrawBackground()
@@ -202,6 +204,9 @@ nextelem:
             y = CInt(e.Bounds.Y + ((e.Bounds.Height - Me.Font.Height) / 2))
             e.Graphics.DrawString(textname, fontname, textbrush, x, y)
         End If
+        fontname.Dispose()
+        fontdesc.Dispose()
+        textbrush.Dispose()
         If (e.State And DrawItemState.Focus) Then
             e.DrawFocusRectangle()
         End If
