@@ -121,6 +121,7 @@ Public Class FormPageChooser
             key.SetValue("X", Me.Location.X)
             key.SetValue("Y", Me.Location.Y)
         End If
+        key.Close()
 
     End Function
 
@@ -147,6 +148,7 @@ Public Class FormPageChooser
         Me.Location = New System.Drawing.Point(CInt(key.GetValue("X", Me.Location.X)), CInt(key.GetValue("Y", Me.Location.Y)))
         ' WindowState is applied last, after the normal bounds it returns to.
         Me.WindowState = CInt(key.GetValue("WindowState", FormWindowState.Normal))
+        key.Close()
         m_loadingReg = False
 
     End Function
