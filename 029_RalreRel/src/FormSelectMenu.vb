@@ -133,12 +133,16 @@ Public Class FormSelectMenu
         ' Also reached from the Delete key, so the button's enabled state guards it.
         If Not butDelete.Enabled Then Exit Sub
 
+        Dim selNames As New Collection
+        For Each idx As Integer In ListBoxMenus.SelectedIndices
+            selNames.Add(m_fullNames(idx + 1))
+        Next
         For i As Integer = ListBoxMenus.SelectedIndices.Count - 1 To 0 Step -1
             If MsgBox(m_ResMan.GetString("RES_DELETE_MENU"), MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, m_ResMan.GetString("RES_WARNING")) <> MsgBoxResult.Yes Then
                 Exit Sub
             End If
 
-            Dim fi As New FileInfo(m_fullNames(ListBoxMenus.SelectedIndex + 1))
+            Dim fi As New FileInfo(selNames(i + 1))
             If fi.Exists() Then
                 fi.Delete()
             Else
@@ -260,6 +264,7 @@ Public Class FormSelectMenu
 			key.SetValue("X", Location.X)
 			key.SetValue("Y", Location.Y)
 		End If
+		key.Close()
 	End Function
 
     Public Function LoadWindowState()
@@ -284,6 +289,7 @@ Public Class FormSelectMenu
         Height = key.GetValue("Height", Height)
         Location = New Point(key.GetValue("X", Location.X), key.GetValue("Y", Location.Y))
         WindowState = key.GetValue("WindowState", FormWindowState.Normal)
+        key.Close()
 
         m_loadingReg = False
     End Function
