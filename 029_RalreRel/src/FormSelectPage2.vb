@@ -110,6 +110,7 @@ Public Class FormSelectPage2
             subKey.SetValue("X", Me.Location.X)
             subKey.SetValue("Y", Me.Location.Y)
         End If
+        subKey.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -144,6 +145,7 @@ Public Class FormSelectPage2
         Dim wndState As FormWindowState = FormWindowState.Normal
         ' Applied last, after the bounds above are set.
         Me.WindowState = subKey.GetValue("WindowState", wndState)
+        subKey.Close()
         Me.m_loadingReg = False
     End Function
 
