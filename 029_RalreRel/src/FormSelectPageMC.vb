@@ -89,6 +89,7 @@ Public Class FormSelectPageMC
             subKey.SetValue("X", Me.Location.X)
             subKey.SetValue("Y", Me.Location.Y)
         End If
+        subKey.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -121,6 +122,7 @@ Public Class FormSelectPageMC
         Me.Location = New Point(subKey.GetValue("X", Me.Location.X), subKey.GetValue("Y", Me.Location.Y))
         Dim wndState As FormWindowState = FormWindowState.Normal
         Me.WindowState = subKey.GetValue("WindowState", wndState)
+        subKey.Close()
         Me.m_loadingReg = False
     End Function
 
