@@ -78,12 +78,13 @@ Public Class FormSelectPalette
         ' The Delete key calls this directly, so a disabled button means there is no selection.
         If Not Me.butDelete.Enabled Then Return
 
-        For i = Me.ListBoxPalettes.SelectedIndices.Count - 1 To 0 Step -1
+        Dim paths As New System.Collections.ArrayList(Me.ListBoxPalettes.SelectedItems)
+        For i = paths.Count - 1 To 0 Step -1
             ' Answering No stops all remaining deletions.
             If MsgBox(m_ResMan.GetString("RES_DELETE_PALETTE"), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, m_ResMan.GetString("RES_WARNING")) <> MsgBoxResult.Yes Then Return
 
-            ' Items hold full paths, so SelectedItem can be opened directly.
-            info = New System.IO.FileInfo(ListBoxPalettes.SelectedItem)
+            ' Items hold full paths, so each captured item can be opened directly.
+            info = New System.IO.FileInfo(paths(i))
             info.Delete()
             Me.UpdateListBox()
         Next
@@ -183,6 +184,7 @@ Public Class FormSelectPalette
             reg.SetValue("X", Me.Location.X)
             reg.SetValue("Y", Me.Location.Y)
         End If
+        reg.Close()
 
     End Function
 
@@ -213,6 +215,7 @@ Public Class FormSelectPalette
         Me.Height = reg.GetValue("Height", Me.Height)
         Me.Location = New System.Drawing.Point(reg.GetValue("X", Me.Location.X), reg.GetValue("Y", Me.Location.Y))
         Me.WindowState = reg.GetValue("WindowState", FormWindowState.Normal)
+        reg.Close()
         m_loadingReg = False
 
     End Function
@@ -238,17 +241,18 @@ Public Class FormSelectPalette
         fileinfo = New FileInfo(ListBoxPalettes.Items(e.Index))
         If fileinfo.Exists Then
             sr = New StreamReader(fileinfo.FullName, System.Text.Encoding.UTF8)
+            Try
 
             'Background color
             Dim tokens() As String
             ' Expected layout: a "MASKCOLOR {" line, then four lines of five space-separated
             ' tokens. The last three are R, G, B, so "a b 255 128 0" gives orange.
-            Dim key As String = sr.ReadLine().Trim()
+            Dim key As String = (sr.ReadLine() & "").Trim()
             ' On any mismatch the remaining swatches are skipped, but the file is still closed and
             ' the name still drawn.
             If key <> "MASKCOLOR {" Then GoTo FIN
 
-            key = sr.ReadLine().Trim()
+            key = (sr.ReadLine() & "").Trim()
             tokens = key.Split(CType(" ", Char))
             If tokens.Length <> 5 Then GoTo FIN
 
@@ -256,31 +260,37 @@ Public Class FormSelectPalette
 
             ' Swatches fill 1 to 49 px across; the name starts at 55.
             gr.FillRectangle(brush_palette, e.Bounds.X + 1, e.Bounds.Y + 1, 32, 48)
+            brush_palette.Dispose()
 
             ' Elements
-            key = sr.ReadLine().Trim()
+            key = (sr.ReadLine() & "").Trim()
             tokens = key.Split(CType(" ", Char))
             If tokens.Length <> 5 Then GoTo FIN
 
             brush_palette = New SolidBrush(Color.FromArgb(CInt(tokens(2)), CInt(tokens(3)), CInt(tokens(4))))
             gr.FillRectangle(brush_palette, e.Bounds.X + 1 + 33, e.Bounds.Y + 1, 15, 32)
+            brush_palette.Dispose()
 
             ' Relations
-            key = sr.ReadLine().Trim()
+            key = (sr.ReadLine() & "").Trim()
             tokens = key.Split(CType(" ", Char))
             If tokens.Length <> 5 Then GoTo FIN
 
             brush_palette = New SolidBrush(Color.FromArgb(CInt(tokens(2)), CInt(tokens(3)), CInt(tokens(4))))
             gr.FillRectangle(brush_palette, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 33, 15, 7)
+            brush_palette.Dispose()
 
             ' Links
-            key = sr.ReadLine().Trim()
+            key = (sr.ReadLine() & "").Trim()
             tokens = key.Split(CType(" ", Char))
             If tokens.Length <> 5 Then GoTo FIN
             brush_palette = New SolidBrush(Color.FromArgb(CInt(tokens(2)), CInt(tokens(3)), CInt(tokens(4))))
             gr.FillRectangle(brush_palette, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 41, 15, 7)
+            brush_palette.Dispose()
 FIN:
-            sr.Close()
+            Finally
+                sr.Close()
+            End Try
         End If
         If (e.State And DrawItemState.Selected) Then
             brush_palette = SystemBrushes.HighlightText
@@ -292,6 +302,7 @@ FIN:
             brush_palette = New SolidBrush(Color.FromArgb(255, 192, 192, 192))
         End If
         gr.DrawString(fileinfo.Name, ListBoxPalettes.Font, brush_palette, e.Bounds.X + 55, e.Bounds.Y + 18)
+        If Not Me.Enabled Then brush_palette.Dispose()
     End Sub
 
     ''' <summary>
