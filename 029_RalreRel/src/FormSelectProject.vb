@@ -202,7 +202,7 @@ Public Class FormSelectProject
             objlib = CType(cat.ListObjects.Item(i), LibProject)
 
             fi = New System.IO.FileInfo(objlib.Filename)
-            If Not fi.Name.StartsWith("Modele") And Not fi.Name.StartsWith("Project") Then
+            If Not fi.Name.StartsWith("Modele") And Not fi.Name.StartsWith("Project") And Not fi.DirectoryName.Contains("V5Modele") Then
                 Dim lvi As System.Windows.Forms.ListViewItem
 
                 lvi = ListView.Items.Add(objlib.Description)
@@ -426,7 +426,7 @@ Public Class FormSelectProject
         End If
 
         SaveWindowState()
-        itm = Me.ListView.FocusedItem
+        itm = Me.ListView.SelectedItems(0)
         If Not itm Is Nothing Then
             Dim objlib As LibProject
             Dim fi As System.IO.FileInfo
@@ -460,12 +460,6 @@ Public Class FormSelectProject
                 Exit Sub
             End If
 
-            System.IO.Directory.CreateDirectory(strpathdest)
-
-            If System.IO.Directory.Exists(strpathdest) = False Then
-                MsgBox(m_ResMan.GetString("RES_ERROR_CREATE_FOLDER"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
-                Exit Sub
-            End If
             If Not System.IO.File.Exists(objlib.Filename) Then
                 MsgBox(m_ResMan.GetString("RES_PROJECT_SRC_NOTFOUND"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
                 Exit Sub
@@ -478,6 +472,17 @@ Public Class FormSelectProject
             ' filelwc(0), so at least one .lwc is required.
             If filelwc.Length > 1 Or filelmc2.Length > 1 Then
                 MsgBox(m_ResMan.GetString("RES_TO_MUCH_PROJECT"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
+                Exit Sub
+            End If
+            If filelwc.Length = 0 Then
+                MsgBox(m_ResMan.GetString("RES_PROJECT_SRC_NOTFOUND"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
+                Exit Sub
+            End If
+
+            System.IO.Directory.CreateDirectory(strpathdest)
+
+            If System.IO.Directory.Exists(strpathdest) = False Then
+                MsgBox(m_ResMan.GetString("RES_ERROR_CREATE_FOLDER"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
                 Exit Sub
             End If
 
@@ -537,10 +542,10 @@ Public Class FormSelectProject
 
             If found = False Then
                 fi = New System.IO.FileInfo(objlib.LibFilename)
-                w.WriteLine("LIB_FROM {" & vbCrLf)
-                w.WriteLine(fi.Name & vbCrLf)
-                w.WriteLine(objlib.Description & vbCrLf)
-                w.WriteLine("}" & vbCrLf)
+                w.WriteLine("LIB_FROM {")
+                w.WriteLine(fi.Name)
+                w.WriteLine(objlib.Description)
+                w.WriteLine("}")
             End If
 
             ' The reader must be closed before Kill can delete the file that the .tmp file
@@ -615,6 +620,7 @@ Public Class FormSelectProject
             HKEY_KLM.SetValue("X", Me.Location.X)
             HKEY_KLM.SetValue("Y", Me.Location.Y)
         End If
+        HKEY_KLM.Close()
 
     End Function
 
@@ -650,6 +656,7 @@ Public Class FormSelectProject
         Me.Location = New Point(CType(HKEY_KLM.GetValue("X", Me.Location.X), Integer), CType(HKEY_KLM.GetValue("Y", Me.Location.Y), Integer))
 
         Me.WindowState = CType(HKEY_KLM.GetValue("WindowState", Windows.Forms.FormWindowState.Normal), Integer)
+        HKEY_KLM.Close()
 
         m_loadingReg = False
 
