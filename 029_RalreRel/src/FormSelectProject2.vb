@@ -93,6 +93,7 @@ Public Class FormSelectProject2
         ' The style folder must hold at most one .lwc file and at most one .lmc file, because its
         ' project file is the template copied below.
         If (tabFiles_l_src.Length > 1 Or tabFiles_l_dest.Length > 1) Then
+            System.IO.Directory.Delete(pathdestination)
             MsgBox(m_ResMan.GetString("RES_TO_MUCH_PROJECT"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
             Exit Sub
         End If
@@ -175,11 +176,11 @@ Public Class FormSelectProject2
         ' its style and theme.
         If paletteloaded = False Then
             info = New System.IO.FileInfo(sel_style.LibFilename)
-            deststream.WriteLine("LIB_FROM {" & vbCrLf)
-            deststream.WriteLine(info.Name & vbCrLf)
-            deststream.WriteLine(sel_style.Description & vbCrLf)
-            deststream.WriteLine(sel_theme.Theme & vbCrLf)
-            deststream.WriteLine("}" & vbCrLf)
+            deststream.Write("LIB_FROM {" & vbCrLf)
+            deststream.Write(info.Name & vbCrLf)
+            deststream.Write(sel_style.Description & vbCrLf)
+            deststream.Write(sel_theme.Theme & vbCrLf)
+            deststream.Write("}" & vbCrLf)
         End If
 
         srcreader.Close()
@@ -337,6 +338,7 @@ Restart:
             regk.SetValue("X", Me.Location.X)
             regk.SetValue("Y", Me.Location.Y)
         End If
+        regk.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -368,6 +370,7 @@ Restart:
         Me.Location = New Point(CInt(regk.GetValue("X", Me.Location.X)), CInt(regk.GetValue("Y", Me.Location.Y)))
 
         Me.WindowState = CInt(regk.GetValue("WindowState", FormWindowState.Normal))
+        regk.Close()
 
         m_loadingReg = False
     End Function
