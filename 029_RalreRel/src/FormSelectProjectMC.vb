@@ -57,12 +57,6 @@ Public Class FormSelectProjectMC
             Exit Sub
         End If
 
-        Directory.CreateDirectory(dest)
-        If (Directory.Exists(dest) = False) Then
-            MsgBox(m_ResMan.GetString("RES_ERROR_CREATE_FOLDER"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
-            Exit Sub
-        End If
-
         srcDirInfo = New DirectoryInfo(srcFolder)
         Dim lwc() As FileInfo = srcDirInfo.GetFiles("*.lwc")
         Dim lmc() As FileInfo = srcDirInfo.GetFiles("*.lmc")
@@ -70,6 +64,12 @@ Public Class FormSelectProjectMC
         ' The template folder may hold at most one .lwc and one .lmc file.
         If (lwc.Length > 1 Or lmc.Length > 1) Then
             MsgBox(m_ResMan.GetString("RES_TO_MUCH_PROJECT"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
+            Exit Sub
+        End If
+
+        Directory.CreateDirectory(dest)
+        If (Directory.Exists(dest) = False) Then
+            MsgBox(m_ResMan.GetString("RES_ERROR_CREATE_FOLDER"), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
             Exit Sub
         End If
 
@@ -96,7 +96,9 @@ Public Class FormSelectProjectMC
         End If
         ProjectFilename = dstlwc
         Dim reader As StreamReader = New StreamReader(srclwc, System.Text.Encoding.UTF8)
-        Dim writer As StreamWriter = New StreamWriter(dstlwc, False, System.Text.Encoding.UTF8)
+        Dim writer As StreamWriter = Nothing
+        Try
+            writer = New StreamWriter(dstlwc, False, System.Text.Encoding.UTF8)
         Dim LibPresent As Boolean = False
         While (Not reader.EndOfStream())
 
@@ -143,16 +145,18 @@ Public Class FormSelectProjectMC
         If (LibPresent = False) Then
 
             newInfo = New FileInfo(info.LibFilename)
-            writer.WriteLine("LIB_FROM {" & vbCrLf)
-            writer.WriteLine(newInfo.Name & vbCrLf)
-            writer.WriteLine(info.Description & vbCrLf)
-            writer.WriteLine("NULL" & vbCrLf)
-            writer.WriteLine("}" & vbCrLf)
+            writer.Write("LIB_FROM {" & vbCrLf)
+            writer.Write(newInfo.Name & vbCrLf)
+            writer.Write(info.Description & vbCrLf)
+            writer.Write("NULL" & vbCrLf)
+            writer.Write("}" & vbCrLf)
 
         End If
         'fin de la copie
-        reader.Close()
-        writer.Close()
+        Finally
+            reader.Close()
+            If (writer IsNot Nothing) Then writer.Close()
+        End Try
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -310,6 +314,7 @@ nouveau:
             key.SetValue("X", Me.Location.X)
             key.SetValue("Y", Me.Location.Y)
         End If
+        key.Close()
 
     End Function
 
@@ -343,6 +348,7 @@ nouveau:
         ' The window state is applied after the bounds, so a maximized window still restores to
         ' the saved size.
         Me.WindowState = key.GetValue("WindowState", FormWindowState.Normal)
+        key.Close()
 
 
         m_loadingReg = False
