@@ -116,7 +116,12 @@ Partial Public Class FormSelectSound
         Dim Filename As String
         Dim Ligne As String
 
-        Dim sr As New StreamReader(libfilename, Encoding.UTF8)
+        Dim sr As StreamReader
+        Try
+            sr = New StreamReader(libfilename, Encoding.UTF8)
+        Catch ex As Exception
+            Exit Sub
+        End Try
         Try
             Ligne = sr.ReadLine
             ' ReadLine gives Nothing on an empty file, so Trim throws and the outer Catch
@@ -268,7 +273,11 @@ Partial Public Class FormSelectSound
             sw.Write("Description {" + vbCrLf)
             sw.Write(Categ.name + vbCrLf)
             sw.Write("Sounds" + vbCrLf)
-            sw.Write("Read_Write" + vbCrLf)
+            If Categ.removable Then
+                sw.Write("Read_Write Removable" + vbCrLf)
+            Else
+                sw.Write("Read_Write" + vbCrLf)
+            End If
 
             sw.Write(Categ.Thumbnail + vbCrLf)
             sw.Write("}" + vbCrLf + vbCrLf)
@@ -456,6 +465,7 @@ Partial Public Class FormSelectSound
         End If
 
         Key.SetValue("SplitPosition", Me.Splitter1.SplitPosition)
+        Key.Close()
 
     End Function
 
@@ -494,6 +504,7 @@ Partial Public Class FormSelectSound
         ' Restored last, so the Width, Height and Location above apply to the normal bounds
         ' before the window is maximized or minimized.
         Me.WindowState = CInt(Key.GetValue("WindowState", FormWindowState.Normal))
+        Key.Close()
 
         m_loadingReg = False
     End Function
