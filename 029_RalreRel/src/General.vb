@@ -258,13 +258,13 @@ Public Class ClassLocalizeProject
             ' again when it is finalized and ends the program).
             If Not File.Exists(exedir.Directory.FullName + "\loc.mdb") Then Exit Sub
 
-            Dim connection As New OleDbConnection( _
+            Using connection As New OleDbConnection( _
              "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
              + exedir.Directory.FullName + "\loc.mdb;User Id=admin;Password=;")
             connection.Open()
 
             Dim command As New OleDbCommand("SELECT * FROM Table1", connection)
-            Dim reader As OleDbDataReader = command.ExecuteReader
+            Using reader As OleDbDataReader = command.ExecuteReader
 
             While reader.Read
                 Tab_EN.Add(New Paire(reader.GetString(1).Trim, UTF8Str(reader.GetString(2).Trim)))
@@ -275,7 +275,9 @@ Public Class ClassLocalizeProject
             End While
 
             reader.Close()
+            End Using
             connection.Close()
+            End Using
         Catch ex As Exception
 
         End Try
