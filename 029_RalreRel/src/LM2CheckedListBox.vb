@@ -74,7 +74,9 @@ Public Class LM2CheckedListBox
         lec = netcomclass.m_object
         If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
             If lec.GroupName <> "" Then
+                hdepend = Nothing
                 Call m_kernel.GetObjectFromName(lec.GroupName, hdepend)
+                If hdepend Is Nothing Then Exit Sub
                 If Not hdepend.IsGroupOpen Then Exit Sub
             End If
         End If
@@ -91,8 +93,9 @@ Public Class LM2CheckedListBox
             ' magenta pixels become transparent. The handle is neither kept nor released here.
             Dim bmph As IntPtr = New IntPtr(lbitmap)
             System.GC.WaitForPendingFinalizers()
-            Dim bm As System.Drawing.Bitmap = System.Drawing.Image.FromHbitmap(bmph)
-            bm = CType(bm.Clone(), System.Drawing.Bitmap)
+            Dim bmsrc As System.Drawing.Bitmap = System.Drawing.Image.FromHbitmap(bmph)
+            Dim bm As System.Drawing.Bitmap = CType(bmsrc.Clone(), System.Drawing.Bitmap)
+            bmsrc.Dispose()
             bm.MakeTransparent(Drawing.Color.Magenta)
             m_images.Add(bm)
         End If
@@ -148,8 +151,9 @@ Public Class LM2CheckedListBox
         Else
             Dim bmph As IntPtr = New IntPtr(lbitmap)
             System.GC.WaitForPendingFinalizers()
-            Dim bm As System.Drawing.Bitmap = System.Drawing.Image.FromHbitmap(bmph)
-            bm = CType(bm.Clone(), System.Drawing.Bitmap)
+            Dim bmsrc As System.Drawing.Bitmap = System.Drawing.Image.FromHbitmap(bmph)
+            Dim bm As System.Drawing.Bitmap = CType(bmsrc.Clone(), System.Drawing.Bitmap)
+            bmsrc.Dispose()
             bm.MakeTransparent(Drawing.Color.Magenta)
             m_images.Add(bm)
         End If
@@ -217,7 +221,7 @@ Public Class LM2CheckedListBox
         For i = 0 To UBound(m_checks1)
             If m_checks1(i) = 1 Then
                 If ncount = count Then
-                    Return m_names(Items(i) + 1)
+                    Return m_names(i + 1)
                 Else
                     ncount += 1
                 End If
@@ -235,7 +239,7 @@ Public Class LM2CheckedListBox
         For i = 0 To UBound(m_checks2)
             If m_checks2(i) = 1 Then
                 If ncount = count Then
-                    Return m_names(Items(i) + 1)
+                    Return m_names(i + 1)
                 Else
                     ncount += 1
                 End If
@@ -255,9 +259,9 @@ Public Class LM2CheckedListBox
             m_checks1(CInt(Me.Items(index))) = 1
         End If
 
-        ' CType(True, Integer) is -1 in VB, so handlers get -1 for checked here, whereas
-        ' InvertCheckState1 sends 1.
-        RaiseEvent CheckedItems1Changed(index, CType(check, Integer))
+        ' Handlers get the stored state, so 1 for checked, the same value
+        ' InvertCheckState1 sends.
+        RaiseEvent CheckedItems1Changed(index, m_checks1(CInt(Me.Items(index))))
 
         Refresh()
 
@@ -273,8 +277,8 @@ Public Class LM2CheckedListBox
             m_checks2(CInt(Me.Items(index))) = 1
         End If
 
-        ' As in SetItemChecked1, a checked state reaches handlers as -1.
-        RaiseEvent CheckedItems2Changed(index, CType(check, Integer))
+        ' As in SetItemChecked1, a checked state reaches handlers as 1.
+        RaiseEvent CheckedItems2Changed(index, m_checks2(CInt(Me.Items(index))))
 
         Refresh()
 
@@ -350,6 +354,7 @@ Public Class LM2CheckedListBox
                     e.Graphics.FillRectangle(b, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     color = System.Drawing.SystemColors.WindowText
                 End If
+                b.Dispose()
 
                 If lec.IsInitialyVisible = False Then
                     color = Drawing.Color.FromArgb(150, 150, 150) '' côté invisible
@@ -377,6 +382,8 @@ Public Class LM2CheckedListBox
                 Dim titfont As New Font(m_kernel.GetEditFont, 9, FontStyle.Bold)
                 b = New SolidBrush(color)
                 e.Graphics.DrawString(CStr(m_names(Me.Items(e.Index) + 1)), titfont, b, x, y)
+                titfont.Dispose()
+                b.Dispose()
 
             Else
                 If lec.GroupName <> "" Then
@@ -392,6 +399,7 @@ Public Class LM2CheckedListBox
                         e.Graphics.FillRectangle(b, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                         color = System.Drawing.SystemColors.WindowText
                     End If
+                    b.Dispose()
                 Else
                     indi = 0
 
@@ -399,6 +407,7 @@ Public Class LM2CheckedListBox
                     If selected Then
                         b = New SolidBrush(System.Drawing.SystemColors.Highlight)
                         e.Graphics.FillRectangle(b, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                        b.Dispose()
                         color = System.Drawing.SystemColors.HighlightText
                     Else
                         e.DrawBackground()
@@ -442,11 +451,15 @@ Public Class LM2CheckedListBox
                     y = e.Bounds.Y + 10
                     e.Graphics.DrawString(CStr(m_names(Me.Items(e.Index) + 1)), titfont, b, x, y)
                 End If
+                titfont.Dispose()
+                titfontinfo.Dispose()
+                b.Dispose()
             End If
 
             Dim p As Object
             p = New Pen(Drawing.Color.FromArgb(193, 193, 193), 1)
             e.Graphics.DrawLine(p, 0, e.Bounds.Y + e.Bounds.Height - 1, e.Bounds.Width, e.Bounds.Y + e.Bounds.Height - 1)
+            p.Dispose()
 
             ' Object rows repaint a strip from 38 pixels short of the right edge, e.g. from x 162
             ' in a 200-pixel row, in the row's background colour before the toggles go on top.
@@ -468,11 +481,12 @@ Public Class LM2CheckedListBox
                         e.Graphics.FillRectangle(b, e.Bounds.X + e.Bounds.Width - 1 - 32 - 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
                     End If
                 End If
+                b.Dispose()
             End If
 
             ' The last two rows get no toggle images. check1x and check2x are fields shared by
-            ' every row, so MouseDown tests against the value left by the most recent paint, which
-            ' is -1 after one of those two rows.
+            ' every row, so MouseDown sets them again for the clicked row and skips the toggles
+            ' of those two rows.
             If e.Index < Me.Items.Count - 2 Then
                 ' In a control 200 pixels wide the visible toggle starts at 145 and the lock
                 ' toggle at 162.
@@ -513,6 +527,7 @@ Public Class LM2CheckedListBox
             If selected Then
                 b = New SolidBrush(System.Drawing.SystemColors.Highlight)
                 e.Graphics.FillRectangle(b, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                b.Dispose()
                 color = System.Drawing.SystemColors.HighlightText
             Else
                 e.DrawBackground()
@@ -549,6 +564,9 @@ Public Class LM2CheckedListBox
                 y = e.Bounds.Y + 10
                 e.Graphics.DrawString(CStr(m_names(Me.Items(e.Index) + 1)), titfont, b, x, y)
             End If
+            titfont.Dispose()
+            titfontinfo.Dispose()
+            b.Dispose()
         End If
 
         ' selected now holds the focus flag rather than the selection flag.
@@ -624,6 +642,8 @@ Public Class LM2CheckedListBox
         imagetop = (drawrect.Height - checkwh) / 2
         mouseposy = ptclick.Y - drawrect.Y
         mouseposx = ptclick.X - drawrect.X
+        check1x = drawrect.X + Me.Width - 55
+        check2x = drawrect.X + Me.Width - 38
 
         lec = m_netcomclass(Me.Items(i) + 1).m_object
         If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
@@ -635,7 +655,7 @@ Public Class LM2CheckedListBox
                     lec.IsGroupOpen = Not lec.IsGroupOpen
                     RaiseEvent NeedRefresh()
                     Exit Sub
-                Else
+                ElseIf i < Me.Items.Count - 2 Then
                     ' The visible toggle is tested before the lock toggle.
                     If (mouseposx >= check1x) And (mouseposx < check1x + checkwh) And (mouseposy >= imagetop) And (mouseposy < imagetop + checkwh) Then '' visible
                         Call InvertCheckState1(i)
