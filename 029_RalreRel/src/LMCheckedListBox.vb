@@ -85,10 +85,11 @@ Public Class LMCheckedListBox
         Else
             Dim hbmp As New IntPtr(lbitmap)
             GC.WaitForPendingFinalizers()
-            bmp = Image.FromHbitmap(hbmp)
+            Dim orig As Bitmap = Image.FromHbitmap(hbmp)
             ' Magenta pixels become transparent. The handle passed in stays with the caller,
             ' because FromHbitmap copies its pixels.
-            bmp = CType(bmp.Clone, Bitmap)
+            bmp = CType(orig.Clone, Bitmap)
+            orig.Dispose()
             bmp.MakeTransparent(Color.Magenta)
             m_images.Add(bmp)
         End If
@@ -126,8 +127,9 @@ Public Class LMCheckedListBox
         Else
             Dim hbmp As New IntPtr(lbitmap)
             GC.WaitForPendingFinalizers()
-            bmp = Image.FromHbitmap(hbmp)
-            bmp = CType(bmp.Clone, Bitmap)
+            Dim orig As Bitmap = Image.FromHbitmap(hbmp)
+            bmp = CType(orig.Clone, Bitmap)
+            orig.Dispose()
             bmp.MakeTransparent(Color.Magenta)
             m_images.Add(bmp)
         End If
@@ -168,7 +170,7 @@ Public Class LMCheckedListBox
             If m_checks(i) Then
                 ' count is 0-based. If fewer items are ticked, the function returns Nothing.
                 If c = count Then
-                    Return (CStr(m_names.Items.Item(CInt(Items(i)))))
+                    Return (CStr(m_names.Items.Item(i)))
                 End If
                 c += 1
             End If
@@ -217,6 +219,7 @@ Public Class LMCheckedListBox
         If CBool(b) = True Then
             Dim brushbck As New SolidBrush(SystemColors.Highlight)
             e.Graphics.FillRectangle(brushbck, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            brushbck.Dispose()
             forecolor = SystemColors.HighlightText
         Else
             e.DrawBackground()
@@ -247,7 +250,10 @@ Public Class LMCheckedListBox
         ' This clears a 13-pixel square one pixel outside the box, which covers the 11-pixel
         ' outline.
         e.Graphics.FillRectangle(bkbrush, cx - 1, cy - 1, cwh + 3, cwh + 3)
-        e.Graphics.DrawRectangle(New Pen(Color.DarkGray), cx, cy, cwh, cwh)
+        bkbrush.Dispose()
+        Dim borderpen As New Pen(Color.DarkGray)
+        e.Graphics.DrawRectangle(borderpen, cx, cy, cwh, cwh)
+        borderpen.Dispose()
 
         If check = True Then
             Dim mypen As Object = New Pen(Color.Black, 1)
@@ -259,6 +265,7 @@ Public Class LMCheckedListBox
             e.Graphics.DrawLine(mypen, cx + 4, cy + 8, cx + 8, cy + 4)
             e.Graphics.DrawLine(mypen, cx + 2, cy + 7, cx + 4, cy + 9)
             e.Graphics.DrawLine(mypen, cx + 4, cy + 9, cx + 8, cy + 5)
+            mypen.Dispose()
         End If
 
         'Disegna immagine
@@ -300,6 +307,10 @@ Public Class LMCheckedListBox
             e.Graphics.DrawString(s, NameFont, brush, cx, cy)
         End If
 
+
+        NameFont.Dispose()
+        InfoFont.Dispose()
+        brush.Dispose()
 
         ' If the ListBox has focus, draw the focus rectangle
         b = (e.State And DrawItemState.Focus)
@@ -353,9 +364,10 @@ Public Class LMCheckedListBox
             If propCheckOnClick = True Then
                 InverteCheckState(Index)
             Else
-                ' The tick square bounds used here are those stored by the most recent DrawItem
-                ' call.
-                If LBtnPt.X >= cx And LBtnPt.X < cx + cwh And LBtnPt.Y >= cy And LBtnPt.Y < cy + cwh Then
+                ' The tick square X and size are those stored by the most recent DrawItem
+                ' call; its Y is computed for the clicked row.
+                Dim rowcy As Integer = CInt((Index - TopIndex) * ItemHeight + (ItemHeight - cwh) / 2)
+                If LBtnPt.X >= cx And LBtnPt.X < cx + cwh And LBtnPt.Y >= rowcy And LBtnPt.Y < rowcy + cwh Then
                     InverteCheckState(Index)
                 End If
             End If
