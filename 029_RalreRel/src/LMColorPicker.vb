@@ -14,7 +14,7 @@ Public Class LMColorPicker
     Private Declare Function SetWindowLong Lib "user32" Alias "SetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As Integer) As Integer
     Private Declare Function SetCapture Lib "user32" (ByVal hwnd As Object) As IntPtr
     Private Declare Function ReleaseCapture Lib "user32" () As Boolean
-    Public Declare Function GetLastError Lib "user32" Alias "GetLastErrorA" () As Integer
+    Public Declare Function GetLastError Lib "kernel32" () As Integer
 
     Const GWL_EXSTYLE = (-20)
     Const WS_EX_CONTEXTHELP = &H400&
@@ -62,8 +62,8 @@ Public Class LMColorPicker
 
     Protected Overrides Function HookProc(ByVal hWnd As System.IntPtr, ByVal msg As Integer, ByVal wparam As System.IntPtr, ByVal lparam As System.IntPtr) As System.IntPtr
 
-        ' Static locals in an instance method live per instance, so reusing one picker for a
-        ' second dialog keeps both flags already set.
+        ' Static locals in an instance method live per instance, so both flags are reset when
+        ' the dialog is destroyed, ready for the next showing.
         Static LoadedAlready As Boolean = False
 
         Static OneTime As Boolean = True
@@ -94,6 +94,10 @@ Public Class LMColorPicker
                 Else
                     OneTime = False
                 End If
+
+            Case WM_DESTROY
+                LoadedAlready = False
+                OneTime = True
         End Select
         Return MyBase.HookProc(hWnd, msg, wparam, lparam)
     End Function
@@ -110,6 +114,7 @@ Public Class LMColorPicker
         If CustomCol.DontShow = False Then
             CustomCol.ShowDialog()
         End If
+        CustomCol.Dispose()
 
         ' Other code reaches the open dialog through this module; it is cleared once the dialog
         ' closes.
@@ -140,6 +145,7 @@ Public Class LMColorPicker
 
         regmac.SetValue("ColorPickerX", mon_pos.Left)
         regmac.SetValue("ColorPickerY", mon_pos.Top)
+        regmac.Close()
 
     End Sub
 
@@ -162,6 +168,7 @@ Public Class LMColorPicker
         Dim y As Integer
         x = reg.GetValue("ColorPickerX")
         y = reg.GetValue("ColorPickerY")
+        reg.Close()
         ' Both coordinates must be nonzero; a missing value reads as 0, so a position with either
         ' coordinate at 0 is never restored.
         If Not (x = 0) And Not (y = 0) Then
