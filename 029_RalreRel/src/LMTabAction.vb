@@ -132,6 +132,7 @@ Public Class LMTabAction
             If m_LastObjectName <> m_object.objectname Then
                 RenameObjectNameInTab(m_object.objectname)
                 m_LastObjectName = m_object.objectname
+                m_ObjectName = m_object.objectname
                 lblTitreRollOVer.Text = m_textroolover + " " + m_object.objectname
             End If
         Else
@@ -204,6 +205,7 @@ Public Class LMTabAction
             If m_LastObjectName <> m_object.objectname Then
                 RenameObjectNameInTab(m_object.objectname)
                 m_LastObjectName = m_object.objectname
+                m_ObjectName = m_object.objectname
             End If
 
             m_blnInitDone = True
