@@ -274,7 +274,7 @@ Public Class LMTabActionOnly
             'Rename functioname with new objectname
             If listobjectaction IsNot Nothing Then
                 For cntaction = 0 To UBound(listobjectaction)
-                    zeventname = m_ObjectName & m_SubSet & "_" & listobjectaction(cntaction).EventName
+                    zeventname = m_object.objectname & m_SubSet & "_" & listobjectaction(cntaction).EventName
                     scriptparser.SetEventActionInFunction(m_kernel.LMScript, zeventname, listobjectaction(cntaction).ListObjectAction, m_kernel.LMScript)
                 Next
             End If
