@@ -247,9 +247,11 @@ Public Partial Class LMTabGeneral
             bm = New Bitmap(imgName)
             bm.MakeTransparent()
             e.Graphics.DrawImage(bm, rect)
+            bm.Dispose()
             bm = Nothing
         End If
         g.DrawString(cboFrameBorder.Items(e.Index).Text, cboFrameBorder.Font, br, rect.X + rect.Width + 5, rect.Y + 1)
+        If sender.Enabled = False Then br.Dispose()
     End Sub
 
     Private Sub cboFrameBorder_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFrameBorder.SelectedIndexChanged
@@ -301,7 +303,7 @@ Public Partial Class LMTabGeneral
 
         Exit Sub
 mError:
-        result = MsgBox(ResMan.GetString("RES_GENERAL_BAD_APP_DELAY"), MsgBoxStyle.OkCancel Xor MsgBoxStyle.Critical Xor MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
+        result = MsgBox(ResMan.GetString("RES_GENERAL_BAD_APP_DELAY"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, ResMan.GetString("RES_ERROR"))
         If result = MsgBoxResult.Cancel Then
             txtApparitionDelay.Undo()
         Else
@@ -319,7 +321,7 @@ mError:
 
         Exit Sub
 mError:
-        result = MsgBox(ResMan.GetString("RES_GENERAL_BAD_DISP_DELAY"), MsgBoxStyle.OkCancel Xor MsgBoxStyle.Critical Xor MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
+        result = MsgBox(ResMan.GetString("RES_GENERAL_BAD_DISP_DELAY"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, ResMan.GetString("RES_ERROR"))
         If result = MsgBoxResult.Cancel Then
             txtDisparitionDelay.Undo()
         Else
