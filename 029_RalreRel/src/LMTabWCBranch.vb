@@ -74,7 +74,7 @@ Public Class LMTabWCBranch
                 ' For example "Frame1Inner" is looked up as "Frame1". If no object of that name
                 ' exists, or it is not an LMIFRAME.DLL object, the name counts as a custom window
                 ' (index 4).
-                If strText.EndsWith("Inner") = True Then strText = strText.Replace("Inner", "")
+                If strText.EndsWith("Inner") = True Then strText = strText.Substring(0, strText.Length - 5)
                 m_kernel.GetObjectFromName(strText, objTarget)
                 If Not objTarget Is Nothing Then
                     If objTarget.dllname = "LMIFRAME.DLL" Then
@@ -254,6 +254,7 @@ Public Class LMTabWCBranch
             m_branch.LinkTo = Form1.PageName
             ManageControlStates()
         End If
+        Form1.Dispose()
     End Sub
 
     Private Sub butGadget_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblGadget.Click, butGadget.Click
@@ -303,6 +304,7 @@ Public Class LMTabWCBranch
             m_branch.LinkTo = "GADGET : " & m_branch.GadgetID
             ManageControlStates()
         End If
+        Form1.Dispose()
     End Sub
 
     Private Sub butAnchor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblAnchor.Click, butAnchor.Click
@@ -613,15 +615,17 @@ Public Class LMTabWCBranch
                 End If
             Case 5
                 If cboIFrameName.SelectedIndex = -1 And cboIFrameName.Items.Count > 0 Then
-                    cboIFrameName.SelectedIndex = 0
                     strLinkSource = m_branch.BrowserWindowName
-                    If strLinkSource.EndsWith("Inner") = True Then strLinkSource = strLinkSource.Replace("Inner", "")
+                    If strLinkSource.EndsWith("Inner") = True Then strLinkSource = strLinkSource.Substring(0, strLinkSource.Length - 5)
+                    m_blnInitDone = False
+                    cboIFrameName.SelectedIndex = 0
                     If cboIFrameName.Items.Contains(strLinkSource) = True Then cboIFrameName.Text = strLinkSource
+                    m_blnInitDone = True
                 End If
                 ' The "Inner" suffix marks an inline-frame target. FillControls and
                 ' OpensInNewWindow rely on it.
                 txtWindowName.Text = ""
-                m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
+                If cboIFrameName.Text <> "" Then m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
         End Select
         ManageControlStates()
     End Sub
@@ -660,6 +664,8 @@ Public Class LMTabWCBranch
 
     Private Sub cboIFrameName_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboIFrameName.SelectedIndexChanged
         If cboIFrameName.SelectedIndex = -1 Then Exit Sub
+        If m_blnInitDone = False Then Exit Sub
+        m_kernel.PushUndoLink(m_branch, False)
         m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
     End Sub
 
