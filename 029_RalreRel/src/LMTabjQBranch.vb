@@ -63,7 +63,7 @@ Public Class LMTabjQBranch
             Dim obj2 As LMHypKernelWrp9.CLMObject = Nothing
             Dim name3 As String = m_branch.BrowserWindowName
             ' Strips the suffix to find the frame object, e.g. "Frame1Inner" becomes "Frame1".
-            If name3.EndsWith("Inner") Then name3 = name3.Replace("Inner", "")
+            If name3.EndsWith("Inner") Then name3 = name3.Substring(0, name3.Length - "Inner".Length)
             m_kernel.GetObjectFromName(name3, obj2)
             If obj2 IsNot Nothing AndAlso obj2.dllname = "LMIFRAME.DLL" Then
                 cboTarget.SelectedIndex = 5
@@ -77,10 +77,8 @@ Public Class LMTabjQBranch
         ' values are shown.
         If OpensInNewWindow() Then
             chkDimension.Checked = m_branch.BrowserSetDefaultWH
-            If chkDimension.Checked Then
-                txtWidth.Text = CStr(m_branch.BrowserW)
-                txtHeight.Text = CStr(m_branch.BrowserH)
-            End If
+            txtWidth.Text = CStr(m_branch.BrowserW)
+            txtHeight.Text = CStr(m_branch.BrowserH)
             chkResizable.Checked = m_branch.BrowserResizeEnable
             chkMenuBar.Checked = m_branch.BrowserMenuBar
             chkToolBar.Checked = m_branch.BrowserToolBar
@@ -254,12 +252,16 @@ Public Class LMTabjQBranch
         Dim newForm As New FormPageChooser(m_kernel)
         newForm.PageName = txtLink.Text
         newForm.ShowDialog(System.Windows.Forms.Application.OpenForms.Item(0))
-        If Not newForm.DialogResult = DialogResult.OK Then Exit Sub
+        If Not newForm.DialogResult = DialogResult.OK Then
+            newForm.Dispose()
+            Exit Sub
+        End If
         m_kernel.PushUndoLink(m_branch)
         ResetBranch()
         txtLink.Text = newForm.PageName
         m_branch.LinkTo = newForm.PageName
         ManageControlStates()
+        newForm.Dispose()
     End Sub
 
     Private Sub butGadget_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGadget.Click, lblGadget.Click
@@ -304,6 +306,7 @@ Public Class LMTabjQBranch
             m_branch.LinkTo = "GADGET : " & CStr(m_branch.GadgetID)
             ManageControlStates()
         End If
+        newFormGadget.Dispose()
     End Sub
 
     Private Sub butAnchor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAnchor.Click, lblAnchor.Click
@@ -609,7 +612,7 @@ Public Class LMTabjQBranch
                 If cboIFrameName.SelectedIndex = -1 And cboIFrameName.Items.Count > 0 Then
                     cboIFrameName.SelectedIndex = 0
                     Dim name As String = m_branch.BrowserWindowName
-                    If name.EndsWith("Inner") Then name = name.Replace("Inner", "")
+                    If name.EndsWith("Inner") Then name = name.Substring(0, name.Length - "Inner".Length)
                     If cboIFrameName.Items.Contains(name) Then
                         cboIFrameName.Text = name
                     End If
