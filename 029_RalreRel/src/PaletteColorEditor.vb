@@ -50,7 +50,7 @@ Public Class CPaletteColorEditor
         lRed = 0
         lGreen = 0
         lBlue = 0
-        If Not ColorStr Is Nothing Then
+        If Not ColorStr Is Nothing AndAlso Not ColorStr = "" Then
             Dim arr() As String
             arr = Split(ColorStr, ",")
             ' The string needs at least three comma-separated integers. Splitting "12, 34, 56" on
@@ -123,6 +123,7 @@ Public Class CPaletteColorEditor
               b, _
               e.Bounds _
               )
+            b.Dispose()
             ' A nonzero percentage is drawn over the swatch in the inverted colour so it stays
             ' readable. For example, a swatch of 200,200,200 gets text in 55,55,55.
             If lPerc Then
@@ -143,6 +144,8 @@ Public Class CPaletteColorEditor
                 ' Centres the text in the box, nudged one pixel to the right.
                 e.Graphics.DrawString(sPerc, ft, b, e.Bounds.X + (e.Bounds.Width - sf.Width) / 2 + 1, _
                 e.Bounds.Y + (e.Bounds.Height - sf.Height) / 2)
+                b.Dispose()
+                ft.Dispose()
             End If
         End If
     End Sub
