@@ -45,7 +45,7 @@ Partial Public Class UCChooseColorInPalette
 
             Else
                 If .m_argbColor Then
-                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex + 1, b, g, r, p, .Name)
+                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex - 1, b, g, r, p, .Name)
                 Else
                     .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex, b, g, r, p, .Name)
                 End If
@@ -73,7 +73,7 @@ Partial Public Class UCChooseColorInPalette
 
             Else
                 If .m_argbColor Then
-                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex + 1, b, g, r, p, .Name)
+                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex - 1, b, g, r, p, .Name)
                 Else
                     .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex, b, g, r, p, .Name)
                 End If
@@ -99,7 +99,7 @@ Partial Public Class UCChooseColorInPalette
 
             Else
                 If .m_argbColor Then
-                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex + 1, b, g, r, p, .Name)
+                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex - 1, b, g, r, p, .Name)
                 Else
                     .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex, b, g, r, p, .Name)
                 End If
@@ -126,7 +126,7 @@ Partial Public Class UCChooseColorInPalette
 
             Else
                 If .m_argbColor Then
-                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex + 1, b, g, r, p, .Name)
+                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex - 1, b, g, r, p, .Name)
                 Else
                     .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex, b, g, r, p, .Name)
                 End If
@@ -153,7 +153,7 @@ Partial Public Class UCChooseColorInPalette
 
             Else
                 If .m_argbColor Then
-                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex + 1, b, g, r, p, .Name)
+                    .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex - 1, b, g, r, p, .Name)
                 Else
                     .m_kernel.GetMaskColorAt(.ListBoxPalette.SelectedIndex, b, g, r, p, .Name)
                 End If
