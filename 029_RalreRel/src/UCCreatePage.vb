@@ -154,6 +154,7 @@ Public Class UCCreatePage
         cboLanguage.Items.Add(New LangItem(Me, "French"))
         cboLanguage.Items.Add(New LangItem(Me, "German"))
         cboLanguage.Items.Add(New LangItem(Me, "Spanish"))
+        cboLanguage.Items.Add(New LangItem(Me, "Vietnamese"))
 
         m_kernel.GetApplicationData("LMLFilename", m_fromlib)
         ' Keeps the text before the first dot of the library name, so "v5_blue.lml" becomes
@@ -1058,8 +1059,12 @@ Public Class UCCreatePage
         ' for this one call. That way the preview page and its images land in the temp folder.
         Dim savepath As String = m_kernel.ScnPath
         m_kernel.ScnPath = m_pathpreview
-        Dim m_filepreview As String = CreatePage()
-        m_kernel.ScnPath = savepath
+        Dim m_filepreview As String
+        Try
+            m_filepreview = CreatePage()
+        Finally
+            m_kernel.ScnPath = savepath
+        End Try
         ' For a new page the project's palettes are copied into the preview folder, so the palette
         ' control sees the same palettes as the project.
         If (bNewProject = False) Then
@@ -1129,6 +1134,7 @@ Public Class UCCreatePage
         PanelPreview.Refresh()
         UcPalette1.Init(m_kernelPreview)
         form.Hide()
+        form.Dispose()
         Cursor = Cursors.Default
 
     End Sub
@@ -1371,6 +1377,7 @@ Public Class UCCreatePage
             Dim penColor As Color = Color.FromArgb(150, System.Drawing.SystemColors.Highlight.R, System.Drawing.SystemColors.Highlight.G, System.Drawing.SystemColors.Highlight.B)
             Dim drawBrush As SolidBrush = New SolidBrush(penColor)
             g.FillRectangle(drawBrush, e.Bounds)
+            drawBrush.Dispose()
         Else
             textbrush = System.Drawing.SystemBrushes.WindowText
         End If
