@@ -90,6 +90,7 @@ Public Class UCCreatePageMC
         cboLanguage.Items.Add(New LangItem(Me, "French"))
         cboLanguage.Items.Add(New LangItem(Me, "German"))
         cboLanguage.Items.Add(New LangItem(Me, "Spanish"))
+        cboLanguage.Items.Add(New LangItem(Me, "Vietnamese"))
 
         'load lib
         m_kernel.GetApplicationData("LMLFilename", m_fromlib)
@@ -716,13 +717,17 @@ Public Class UCCreatePageMC
 
             If IO.File.Exists(page.Thumbnail) Then
                 GC.WaitForPendingFinalizers()
-                imageListPage.Images.Add(page.Filename, System.Drawing.Bitmap.FromFile(page.Thumbnail))
+                Using bmp As Image = System.Drawing.Bitmap.FromFile(page.Thumbnail)
+                    imageListPage.Images.Add(page.Filename, New System.Drawing.Bitmap(bmp))
+                End Using
             Else
                 ' For a missing thumbnail, the path is reused with "~tn_Empty.gif" replaced by
                 ' "notfound.bmp".
                 Dim tn_notfound As String = page.Thumbnail.Replace("~tn_Empty.gif", "notfound.bmp")
                 GC.WaitForPendingFinalizers()
-                imageListPage.Images.Add(page.Filename, System.Drawing.Bitmap.FromFile(tn_notfound))
+                Using bmp As Image = System.Drawing.Bitmap.FromFile(tn_notfound)
+                    imageListPage.Images.Add(page.Filename, New System.Drawing.Bitmap(bmp))
+                End Using
             End If
 
         Next
@@ -897,8 +902,12 @@ Public Class UCCreatePageMC
         m_kernel.ScnPath = m_pathpreview
 
 
-        Dim pagename = CreatePage()
-        m_kernel.ScnPath = currentPath
+        Dim pagename As String
+        Try
+            pagename = CreatePage()
+        Finally
+            m_kernel.ScnPath = currentPath
+        End Try
         ' Only an existing project has palettes to copy. They must be copied after ScnPath is
         ' restored, because that is the source folder.
         If Not bNewProject Then
@@ -956,6 +965,7 @@ Public Class UCCreatePageMC
         UcPalette1.Init(m_kernelPreview)
 
         w.Hide()
+        w.Dispose()
         Me.Cursor = Cursors.Default
 
     End Sub
