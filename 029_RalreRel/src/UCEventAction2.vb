@@ -296,6 +296,7 @@ END_BOUCLE:
         Dim objectname$
         Dim i%
         Dim actname() As String
+        Dim actdesc() As String
         Dim obj As LMHypKernelWrp9.CLMObject
         Dim a As String
 
@@ -319,7 +320,8 @@ END_BOUCLE:
             ' Each entry has the form "Event : Object.Action", for example "Click : Btn.Show".
             ' SaveToObject splits it at the first colon, and ObjectRenamed also splits at the
             ' first dot after it, so the entry must keep this form.
-            a = m_ListEventsName(cbEAEvents.SelectedIndex) & " : " & obj.ObjectName & "." & actname(lbEAActions.SelectedIndex)
+            obj.GetActionsDescription(actdesc)
+            a = m_ListEventsName(cbEAEvents.SelectedIndex) & " : " & obj.ObjectName & "." & actname(Array.IndexOf(actdesc, CStr(lbEAActions.SelectedItem)))
 
             ' Pairs already in the list are not added twice.
             If Not CheckIsAlreadyInList(a) Then
