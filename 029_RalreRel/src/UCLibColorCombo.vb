@@ -230,7 +230,9 @@ Public Class UCLibColorCombo
 
         'Draw a disabled
         If Not Enabled Then
-            e.Graphics.FillRectangle(New SolidBrush(SystemColors.InactiveBorder), e.ClipRectangle)
+            Using inactiveBrush As New SolidBrush(SystemColors.InactiveBorder)
+                e.Graphics.FillRectangle(inactiveBrush, e.ClipRectangle)
+            End Using
             Exit Sub
         End If
 
@@ -244,6 +246,7 @@ Public Class UCLibColorCombo
         Transparency = 100 - CInt(T * 100)
         pinceau = New SolidBrush(System.Drawing.Color.FromArgb(cv, cr, cb))
         e.Graphics.FillRectangle(pinceau, e.ClipRectangle)
+        pinceau.Dispose()
         If Transparency <> 0 Then
             Dim trans As String = CStr(Transparency) & "%"
             ' Light colours get black text and dark ones white. For example 200 + 200 + 0 = 400 is
@@ -256,6 +259,8 @@ Public Class UCLibColorCombo
             Dim fonte As Font = New Font(Control.DefaultFont.FontFamily, 8, FontStyle.Regular, _
                   GraphicsUnit.Point)
             e.Graphics.DrawString(trans, fonte, pinceau, 0, 2)
+            fonte.Dispose()
+            pinceau.Dispose()
         End If
     End Sub
 
@@ -318,6 +323,7 @@ Public Class UCLibColorCombo
             RaiseEvent SettingChanged()
         End If
         oColorParams.Close()
+        oColorParams.Dispose()
         oColorParams = Nothing
     End Sub
 
