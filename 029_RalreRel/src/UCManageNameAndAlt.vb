@@ -52,6 +52,8 @@ Public Class UCManageNameAndAlt
                     Else
                         i = i + 1
                     End If
+                Else
+                    i = i + 1
                 End If
             End While
 
@@ -134,8 +136,9 @@ Public Class UCManageNameAndAlt
 
             ' The snapshot is taken before the rename so that undo restores the old name.
             Me.m_kernel.PushUndoModifyObject(Me.m_objet, False)
+            Dim oldName As String = Me.m_objet.objectname
             Me.m_objet.objectname = Me.txtName.Text
-            Me.m_kernel.NotifyObjectNameChanged(Me.m_objet.objectname, Me.txtName.Text)
+            Me.m_kernel.NotifyObjectNameChanged(oldName, Me.txtName.Text)
 
 
         End If
