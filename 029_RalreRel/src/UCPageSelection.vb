@@ -31,7 +31,7 @@ Public Class UCPageSelection
                 Try
                     ' A folder change rebuilds the items through SelectedIndexChanged, so it must
                     ' come before matching them.
-                    ComboBoxFolder.Text = di.Name
+                    ComboBoxFolder.Text = ".\" & Mid(lmutil.FileToRelatifPath(m_kernel.ScnPath, di.FullName), 3)
                     For i As Object = 0 To ListView.Items.Count - 1
                         Dim item As ListViewItem = ListView.Items(i)
                         ' Tags hold full paths from GetFiles, so Value must be the same path
@@ -179,7 +179,7 @@ Public Class UCPageSelection
     Private Sub ListView_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView.SelectedIndexChanged
         ' Deselection events are ignored, so PageName keeps the last selected page.
         If ListView.SelectedIndices.Count <> 1 Then Exit Sub
-        Dim lvi As ListViewItem = ListView.FocusedItem
+        Dim lvi As ListViewItem = ListView.SelectedItems(0)
         If lvi Is Nothing Then Exit Sub
         m_pagename = lvi.Tag
         RaiseEvent SelectionChanged()
