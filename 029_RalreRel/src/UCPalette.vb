@@ -255,12 +255,16 @@ Public Class UCPalette
                 ' The swatch is 48 pixels wide: one 32x48 block, then a 15 pixel column split into
                 ' 32, 7 and 7 pixel rows. The text at X+55 starts just to its right.
                 g.FillRectangle(br, e.Bounds.X + 1, e.Bounds.Y + 1, 32, 48)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(pal.r(1), pal.g(1), pal.b(1)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1, 15, 32)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(pal.r(2), pal.g(2), pal.b(2)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 33, 15, 7)
+                br.Dispose()
                 br = New SolidBrush(Color.FromArgb(pal.r(3), pal.g(3), pal.b(3)))
                 g.FillRectangle(br, e.Bounds.X + 1 + 33, e.Bounds.Y + 1 + 41, 15, 7)
+                br.Dispose()
             End If
         Catch
         End Try
@@ -273,6 +277,7 @@ Public Class UCPalette
             br = New SolidBrush(Color.FromArgb(255, 192, 192, 192))
         End If
         g.DrawString(cboStyles.Items.Item(e.Index), cboStyles.Font, br, e.Bounds.X + 55, e.Bounds.Y + 18)
+        If Not Me.Enabled Then br.Dispose()
     End Sub
 
     Private Sub butPalette_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPalette.Click
@@ -376,8 +381,10 @@ Public Class UCPalette
                 Try
                     If IO.File.Exists(l) Then
                         GC.WaitForPendingFinalizers()
-                        Dim bmp As Bitmap = Bitmap.FromFile(l)
-                        ImageListStyleThumbs.Images.Add(bmp)
+                        Using src As Image = Image.FromFile(l)
+                            Dim bmp As Bitmap = New Bitmap(src)
+                            ImageListStyleThumbs.Images.Add(bmp)
+                        End Using
                         astyle.tnIdx = ImageListStyleThumbs.Images.Count - 1
                     Else
                         l = ""
@@ -427,6 +434,7 @@ Public Class UCPalette
 
     Private Sub RefreshStyles()
         cboStyles.Items.Clear()
+        If paletteStyles Is Nothing Then Exit Sub
         Dim pstyle As PaletteStyle
         For Each pstyle In paletteStyles
             cboStyles.Items.Add(pstyle.styleName)
