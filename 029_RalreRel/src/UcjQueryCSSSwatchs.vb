@@ -17,9 +17,6 @@ Public Class UCjQueryCSSSwatchs
             Next
             m_blnInitDone = True
         End If
-        ' Falls back to the first palette when itemsel matches no value. The flag is already set,
-        ' so this raises SelectionChanged to the host.
-        ComboTheme.SelectedIndex = 0
         Dim ob As CManagejQuery.cItem
         For Each ob In ComboTheme.Items
             If ob.value = itemsel Then
@@ -27,6 +24,9 @@ Public Class UCjQueryCSSSwatchs
                 Return
             End If
         Next
+        ' Falls back to the first palette when itemsel matches no value. The flag is already set,
+        ' so this raises SelectionChanged to the host.
+        ComboTheme.SelectedIndex = 0
     End Sub
     Public Property Label() As String
         Get
