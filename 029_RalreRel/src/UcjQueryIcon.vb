@@ -129,6 +129,7 @@ Public Class UCjQueryIcon
         ' 13-pixel line in the row: (26 - 13) / 2 = 6.5.
         g.DrawString(item.text, ComboIcon.Font, mybrush, _
                       e.Bounds.X + 30, e.Bounds.Y + 7)
+        If Me.Enabled = False Then mybrush.Dispose()
 
 
         Try
