@@ -63,7 +63,7 @@ Public Class Util
         ' The mobile edition uses its own page dialog; both branches return the file name and the
         ' extension typed or chosen in the combo.
         If (kernel.isjQueryMobileVersion = True) Then
-            Dim frm As New FormSelectPageMC(kernel)
+            Using frm As New FormSelectPageMC(kernel)
             ' The dialog's owner is the first open form, not parent, so at least one form must be
             ' open.
             If frm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
@@ -74,8 +74,9 @@ Public Class Util
 
             ' The save event is raised only after the user confirms.
             kernel.SendEventSave(pagename)
+            End Using
         Else
-            Dim frm As New FormSelectPage2(kernel)
+            Using frm As New FormSelectPage2(kernel)
             If frm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
                 Return False
             End If
@@ -83,6 +84,7 @@ Public Class Util
             newPageWebExtension = frm.UCCreatePage.cboExtention.Text
 
             kernel.SendEventSave(pagename)
+            End Using
 
 
         End If
@@ -94,22 +96,24 @@ Public Class Util
 
         GetNewProjectFromLibrairie = True
         If (kernel.isjQueryMobileVersion = True) Then
-            Dim frm As New FormSelectProjectMC(kernel)
+            Using frm As New FormSelectProjectMC(kernel)
             If frm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
                 Return False
             End If
             projectname = frm.GetProjectFilename()
 
             ext = frm.UCCreatePageMC.cboExtention.Text
+            End Using
         Else
 
 
-            Dim frm As New FormSelectProject2(kernel)
+            Using frm As New FormSelectProject2(kernel)
             If frm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
                 Return False
             End If
             projectname = frm.GetProjectFilename()
             ext = frm.UCCreatePage.cboExtention.Text
+            End Using
 
 
         End If
@@ -121,7 +125,7 @@ Public Class Util
 
     Public Function GetSoundFromLibrairie(ByVal parent As System.Windows.Forms.Control, ByVal kernel As CLMKernel, ByRef soundname As String) As Boolean
 
-        Dim frm As New FormSelectSound(kernel)
+        Using frm As New FormSelectSound(kernel)
 
         If frm.ShowDialog(Application.OpenForms(0)) <> System.Windows.Forms.DialogResult.OK Then
             Return False
@@ -133,13 +137,14 @@ Public Class Util
         End If
 
         soundname = frm.SoundSelect.Filename
+        End Using
         Return True
 
     End Function
 
     Public Function GetImageTileFromLibrairie(ByVal parent As System.Windows.Forms.Control, ByVal kernel As CLMKernel, ByRef libimage As FormSelectImage.LibImage) As Boolean
 
-        Dim frm As New FormSelectImage(kernel)
+        Using frm As New FormSelectImage(kernel)
         ' This must be set before ShowDialog so the dialog opens in tile mode.
         frm.m_Tile = True
 
@@ -153,6 +158,7 @@ Public Class Util
 
 
         libimage = frm.m_ImageSelect
+        End Using
         Return True
 
 
