@@ -206,8 +206,8 @@ Public Class GlobalizedBaseObjectPropertyDescriptor
     Get
       ' Each rule below returns True as soon as it matches, so a property locked by an earlier
       ' rule is never unlocked by a later one.
-      If basePropertyDescriptor.Name = "X" Or basePropertyDescriptor.Name = "Y" Or _
-         basePropertyDescriptor.Name = "Width" Or basePropertyDescriptor.Name = "Height" _
+      If (basePropertyDescriptor.Name = "X" Or basePropertyDescriptor.Name = "Y" Or _
+         basePropertyDescriptor.Name = "Width" Or basePropertyDescriptor.Name = "Height") _
          AndAlso m_object.IsMaximize = True Then
         Return True
       End If
@@ -225,14 +225,14 @@ Public Class GlobalizedBaseObjectPropertyDescriptor
       End If
 
 
-      If m_kernel.isjQueryMobileVersion Then
+      If Not m_kernel Is Nothing AndAlso m_kernel.isjQueryMobileVersion Then
         ' In a jQuery Mobile project, a full-width element has its width locked.
         If basePropertyDescriptor.Name = "Width" AndAlso m_object.IsFullWidth Then
           Return True
         End If
 
-        If basePropertyDescriptor.Name = "IsFullWidth" Or basePropertyDescriptor.Name = "Margin" Or basePropertyDescriptor.Name = "Margin_Right" _
-          Or basePropertyDescriptor.Name = "Margin_Left" Or basePropertyDescriptor.Name = "Margin_Bottom" Or basePropertyDescriptor.Name = "Margin_Top" _
+        If (basePropertyDescriptor.Name = "IsFullWidth" Or basePropertyDescriptor.Name = "Margin" Or basePropertyDescriptor.Name = "Margin_Right" _
+          Or basePropertyDescriptor.Name = "Margin_Left" Or basePropertyDescriptor.Name = "Margin_Bottom" Or basePropertyDescriptor.Name = "Margin_Top") _
           AndAlso m_object.DockInParent Then
           Return True
         End If
@@ -267,7 +267,7 @@ Public Class GlobalizedBaseObjectPropertyDescriptor
 
           End If
 
-          If basePropertyDescriptor.GetType Is GetType(CColorEditor) Then
+          If TypeOf basePropertyDescriptor.GetEditor(GetType(UITypeEditor)) Is CColorEditor Then
             Return True
           End If
 
@@ -513,6 +513,7 @@ Public Class EditorBorderFrameList
       m_Bitmap.MakeTransparent()
 
       e.Graphics.DrawImage(m_Bitmap, e.Bounds)
+      m_Bitmap.Dispose()
       m_Bitmap = Nothing
 
     End If
