@@ -227,7 +227,9 @@ Public Class LMTabPosition
         If e.KeyCode = Keys.Enter Then txtPosWidth_LostFocus(Nothing, Nothing)
 
         If e.KeyCode = Keys.Escape Then
-            txtPosWidth.Text = m_object.w.ToString
+            Dim x, y, w, h As Integer
+            m_object.CalculElementToFullSize(0, 0, 0, 0, x, y, w, h)
+            txtPosWidth.Text = w.ToString
             txtPosWidth.SelectionStart = txtPosWidth.Text.Length
         End If
     End Sub
@@ -263,7 +265,9 @@ Public Class LMTabPosition
         End If
 
         If e.KeyCode = Keys.Escape Then
-            txtPosHeight.Text = m_object.h.ToString
+            Dim x, y, w, h As Integer
+            m_object.CalculElementToFullSize(0, 0, 0, 0, x, y, w, h)
+            txtPosHeight.Text = h.ToString
             txtPosHeight.SelectionStart = txtPosHeight.Text.Length
         End If
     End Sub
@@ -307,6 +311,8 @@ Public Class LMTabPosition
 
         radFloatLeft.Enabled = m_enableFloating
         radFloatRight.Enabled = m_enableFloating
+        txtPosLeft.Enabled = m_enableXY And m_object.floating = 0
+        txtPosTop.Enabled = m_enableXY And m_object.floating = 0
 
         radDisplayNone.Enabled = m_enableDisplay And gallerystate
         radDisplayInline.Enabled = m_enableDisplay And gallerystate
@@ -408,8 +414,8 @@ Public Class LMTabPosition
         If m_object.dllname.StartsWith("LMBOX") Then
             PanelParent.Visible = True
             PanelParent.BringToFront()
-            ' chkCanBeParent_CheckedChanged has no m_blnInitDone check, so this assignment writes
-            ' the same value straight back to the object, with no undo entry.
+            ' m_blnInitDone keeps chkCanBeParent_CheckedChanged from writing back or recording
+            ' undo during this assignment.
             chkCanBeParent.Checked = m_object.IsCanBeParent
         Else
             PanelParent.Visible = False
@@ -566,6 +572,8 @@ Public Class LMTabPosition
 #End Region
 
     Private Sub chkCanBeParent_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCanBeParent.CheckedChanged
+        If m_blnInitDone = False Then Exit Sub
+        m_kernel.PushUndoModifyObject(m_object, False)
         m_object.IsCanBeParent = Me.chkCanBeParent.Checked
     End Sub
 
@@ -581,9 +589,27 @@ Public Class LMTabPosition
         Dim WithEvents m_control As TextBox
 
         Private Sub ResetValue()
-            m_control.Text = CStr(CallByName(m_tabposition.m_object, m_propname, CallType.Get, Nothing))
+            m_control.Text = ShownValue()
             m_control.SelectionStart = m_control.Text.Length
         End Sub
+
+        Private Function ShownValue() As String
+            If m_propname <> "x" And m_propname <> "y" Then Return CStr(CallByName(m_tabposition.m_object, m_propname, CallType.Get, Nothing))
+            Dim x, y, w, h As Integer
+            m_tabposition.m_object.CalculElementToFullSize(0, 0, 0, 0, x, y, w, h)
+            If m_propname = "x" Then Return CStr(x)
+            Return CStr(y)
+        End Function
+
+        Private Function ToElementValue(ByVal propname As String, ByVal val As Integer) As Integer
+            If propname <> "x" And propname <> "y" Then Return val
+            Dim x, y, w, h As Integer
+            m_tabposition.m_object.CalculElementToFullSize(0, 0, 0, 0, x, y, w, h)
+            If propname = "x" Then x = val Else y = val
+            m_tabposition.m_object.CalculFullSizeToElement(x, y, w, h, x, y, w, h)
+            If propname = "x" Then Return x
+            Return y
+        End Function
 
         Private Sub ApplyChangeInt(ByVal tbox As TextBox, ByVal propname As String)
             Try
@@ -592,11 +618,12 @@ Public Class LMTabPosition
                 Dim curval As Integer = CInt(CallByName(m_tabposition.m_object, propname, CallType.Get))
                 ' Non-numeric text throws here. The catch skips the change and ResetValue restores
                 ' the stored value.
-                If curval = CInt(tbox.Text) Then Exit Sub
+                Dim newval As Integer = ToElementValue(propname, CInt(tbox.Text))
+                If curval = newval Then Exit Sub
 
                 m_tabposition.m_kernel.PushUndoModifyObject(m_tabposition.m_object, False)
 
-                CallByName(m_tabposition.m_object, propname, CallType.Let, CInt(tbox.Text))
+                CallByName(m_tabposition.m_object, propname, CallType.Let, newval)
 
                 If m_forPadding Then
                     If m_tabposition.m_object.ChildCount > 0 Then
