@@ -40,7 +40,7 @@ Public Class ClassProcessWebFiles
         Dim filename As String
 
         For Each filename In m_cfiles
-            If filename = filequest Then
+            If String.Equals(filename, filequest, StringComparison.OrdinalIgnoreCase) Then
                 Return True
             End If
         Next
@@ -143,7 +143,10 @@ Public Class ClassProcessWebFiles
             Dim ii As Integer
 
             While EOF(freef) = False
-                If m_mustexit = True Then Exit Sub
+                If m_mustexit = True Then
+                    FileClose(freef)
+                    Exit Sub
+                End If
                 s = InputString(freef, CInt(currentinfo.Length))
 
                 iis = 1
@@ -177,11 +180,12 @@ Public Class ClassProcessWebFiles
                             MsgBox("InStrRev et Mid " & ex.Message)
                         End Try
                     End If
-                    iis = iis + ii
+                    iis = ii + 1
                 End While
             End While
             FileClose(freef)
         Catch ex As Exception
+            FileClose(freef)
             MsgBox(ex.Message)
         End Try
 
@@ -199,7 +203,10 @@ Public Class ClassProcessWebFiles
             Dim iis As Integer
             Dim ii As Integer
             While EOF(freef) = False
-                If m_mustexit = True Then Exit Sub
+                If m_mustexit = True Then
+                    FileClose(freef)
+                    Exit Sub
+                End If
                 ' The length passed is the whole file length, so the file is read in one call and
                 ' the outer loop normally runs once.
                 s = InputString(freef, CInt(currentinfo.Length))
@@ -223,7 +230,7 @@ Public Class ClassProcessWebFiles
 
                     ' "./" also matches inside "../". When the character before it is a dot, the
                     ' start moves back one so the parent step is kept.
-                    v = Mid$(s, iis - 1, 1)
+                    v = If(iis > 1, Mid$(s, iis - 1, 1), " ")
                     If v = "." Then
                         iis = iis - 1
                     End If
@@ -310,6 +317,7 @@ Public Class ClassProcessWebFiles
             End While
             FileClose(freef)
         Catch ex As Exception
+            FileClose(freef)
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -411,11 +419,11 @@ Public Class ClassProcessWebFiles
                 Dim strbackslash = file.Replace("/", "\")
                 Dim filead = util.FileToAbsolutePath(m_kernel.WebPath, strbackslash)
                 Try
-                    ' The count rises before Delete. A failed delete is still counted, and its
+                    ' The count rises after Delete succeeds. A failed delete is not counted, and its
                     ' entry stays in the collection.
-                    m_countautodeletefiles = m_countautodeletefiles + 1
                     RaiseEvent DeleteFileEvent(strbackslash)
                     IO.File.Delete(filead)
+                    m_countautodeletefiles = m_countautodeletefiles + 1
                     cfilestodelete.Remove(file)
                 Catch ex As Exception
                 End Try
@@ -459,8 +467,8 @@ Public Class ClassProcessWebFiles
         ' is deleted if it is empty.
         If files.Length = 0 And dirs.Length = 0 Then
             Try
-                m_countautodeletefolders += 1
                 startdir.Delete()
+                m_countautodeletefolders += 1
             Catch ex As Exception
 
             End Try
