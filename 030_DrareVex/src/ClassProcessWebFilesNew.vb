@@ -79,6 +79,7 @@ Public Class ClassProcessWebFilesNew
     Private Sub CheckFilesInList(ByVal list_cfilesToParse As Collection, ByVal list_cfilesToFind As Collection)
         Dim origincount As Integer = list_cfilesToFind.Count
         For Each cfiletoparse As CFile In list_cfilesToParse
+            If m_mustexit Then Exit Sub
             Dim sr As System.IO.StreamReader
             Try
                 sr = New System.IO.StreamReader(cfiletoparse.filename, System.Text.Encoding.UTF8)
@@ -102,6 +103,10 @@ Public Class ClassProcessWebFilesNew
             For c2 = maxcount To 1 Step -1
                 RaiseEvent FileCompareEvent(cfiletoparse.filename)
                 System.Windows.Forms.Application.DoEvents()
+                If m_mustexit Then
+                    sr.Close()
+                    Exit Sub
+                End If
                 Dim cfiletofind As CFile = list_cfilesToFind.Item(c2)
                 If filedata.IndexOf(cfiletofind.name, 0, StringComparison.OrdinalIgnoreCase) >= 0 Then
                     maxcount -= 1
@@ -216,6 +221,7 @@ Public Class ClassProcessWebFilesNew
     Public Sub MountList()
         m_mustexit = False
         m_cfilesToParse.Clear()
+        m_cfilesToParseAndToFind.Clear()
         m_cfilesToFind.Clear()
         Dim startdir As New System.IO.DirectoryInfo(m_kernel.WebPath)
         TraverseFolders(startdir)
