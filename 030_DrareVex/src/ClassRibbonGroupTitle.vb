@@ -45,6 +45,7 @@ Public Class ClassRibbonGroupTitle
         Dim sf As New StringFormat
         sf.Trimming = StringTrimming.EllipsisWord
         e.Graphics.DrawString(m_text, m_label.Font, Brushes.Black, New Rectangle(3, 3, m_item.Width - 18, 15), sf)
+        sf.Dispose()
         If m_isContainer Then
             Dim sizx As Integer = e.Graphics.MeasureString(m_item.Tag, m_item.Font).Width
             If sizx > m_item.Width - 20 Then
