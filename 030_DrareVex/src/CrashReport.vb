@@ -22,6 +22,7 @@ Public Class CrashReport
     Public Sub New(ByVal errorDescription As String)
         initKernel()
         SendCrashReport(errorDescription)
+        Finanlize()
     End Sub
 
     Protected Overridable Sub Finanlize()
