@@ -152,8 +152,11 @@ Public Class FormActivation2
         ' Only the first 512 characters are read. Any non-empty body counts as the server being
         ' reachable.
         n = receiveStream.Read(buff, 0, 512)
-        If Not myRequest Is Nothing Then
-            myRequest.Abort()
+        receiveStream.Close()
+        myHttpWebResponse.Close()
+        Dim req As WebRequest = myRequest
+        If Not req Is Nothing Then
+            req.Abort()
             myRequest = Nothing
         End If
         For i As Integer = 0 To n - 1
@@ -271,6 +274,7 @@ Public Class FormActivation2
             Print(FileNumber, s)
             FileClose(FileNumber)
         Catch
+            FileClose(FileNumber)
             MsgBox(Replace(m_ResMan.GetString("RES_ACTIVATION11"), "XXFILENAMEXX", fileName.FileName), MsgBoxStyle.Critical, m_ResMan.GetString("RES_ERROR"))
             Exit Sub
         End Try
