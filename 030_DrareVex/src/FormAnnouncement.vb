@@ -43,8 +43,10 @@ Public Class FormAnnouncement
     Private m_kernel As CLMKernel
     Private m_preference As CLMPreference
     Private m_parentWindow As IWin32Window
+    Private m_uiContext As SynchronizationContext
     Public Sub New(ByRef kernel As CLMKernel, ByRef preference As CLMPreference, ByRef parentWindow As IWin32Window)
         InitializeComponent()
+        m_uiContext = SynchronizationContext.Current
         m_kernel = kernel
         m_preference = preference
         m_parentWindow = parentWindow
@@ -145,6 +147,10 @@ Public Class FormAnnouncement
         Return System.Uri.TryCreate(linkUrl, System.UriKind.Absolute, parsed) AndAlso _
             (parsed.Scheme = System.Uri.UriSchemeHttp OrElse parsed.Scheme = System.Uri.UriSchemeHttps)
     End Function
+    Private Sub ShowAnnouncement(ByVal linkUrl As Object)
+        WebBrowser1.Navigate(CStr(linkUrl))
+        Me.ShowDialog(m_parentWindow)
+    End Sub
     Public Function fromBooleanToString(ByRef bool As Boolean) As String
         Dim res As String = STRING_BOOLEAN_FALSE
         If bool Then
@@ -187,10 +193,10 @@ Public Class FormAnnouncement
         Try
             ' State of request is asynchronous
             Dim myHttpWebRequest As HttpWebRequest = asynchronousResult.AsyncState
-            Dim myHttpWebResponse As HttpWebResponse = myHttpWebRequest.EndGetResponse(asynchronousResult)
+            Using myHttpWebResponse As HttpWebResponse = myHttpWebRequest.EndGetResponse(asynchronousResult)
 
-            Dim streamResponse As Stream = myHttpWebResponse.GetResponseStream()
-            Dim streamRead As StreamReader = New StreamReader(streamResponse)
+            Using streamResponse As Stream = myHttpWebResponse.GetResponseStream()
+            Using streamRead As StreamReader = New StreamReader(streamResponse)
             Dim responseString As String
             responseString = streamRead.ReadToEnd()
             m_announcement = JsonMapper.ToObject(responseString)
@@ -203,8 +209,7 @@ Public Class FormAnnouncement
                     m_preference.SaveSetting(STRING_ANNOUNCEMENT_URL_LINK_REGISTRY, linkUrl)
                     ' A new announcement clears any earlier opt-out, so the user sees it once.
                     m_preference.SaveSetting(STRING_DONT_SHOW_ANNOUNCEMENT_ON_STARTUP_REGISTRY, STRING_BOOLEAN_FALSE)
-                    WebBrowser1.Navigate(linkUrl)
-                    Me.ShowDialog(m_parentWindow)
+                    m_uiContext.Post(New SendOrPostCallback(AddressOf ShowAnnouncement), linkUrl)
                 End If
             End If
             streamResponse.Close()
@@ -214,7 +219,10 @@ Public Class FormAnnouncement
             Dim todayDate = Date.Today
             ' The date is saved only after the whole response has been handled without an
             ' exception.
-            m_preference.SaveSetting(STRING_ANNOUNCEMENT_LAST_CHECK_DATE_REGISTRY, todayDate.ToString("yyyy-MM-dd"))
+            m_preference.SaveSetting(STRING_ANNOUNCEMENT_LAST_CHECK_DATE_REGISTRY, todayDate.ToString("yyyy-MM-dd", DateTimeFormatInfo.InvariantInfo))
+            End Using
+            End Using
+            End Using
         Catch e As Exception
         End Try
     End Sub
