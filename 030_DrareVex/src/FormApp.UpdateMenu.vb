@@ -187,9 +187,12 @@ Partial Public Class FormApp
         ' groups enables it, 3 selected with 3 groups does not.
         ribSelectRefresh.Enabled = nSelect > 0 AndAlso nSelect > i
         ribSelectDelete.Enabled = nSelect > 0
-        ' With exactly one selection the two link buttons are only switched on here; they are
-        ' switched off only in the Else branch when the count is not 1.
+        ' With exactly one selection the link buttons are first switched off, then switched on
+        ' only when the element supports links; the Else branch switches them off otherwise.
         If nSelect = 1 Then
+            ribSelectFollowLink.Enabled = False
+            ribSelectLink.Enabled = False
+            ribHomeLink.Enabled = False
             KernelInstance.GetListNameSelect(ListNameSelect)
             If ListNameSelect(0) <> "" Then
                 KernelInstance.GetObjectFromName(ListNameSelect(0), Elem)
@@ -597,6 +600,7 @@ Partial Public Class FormApp
 
             'follow link on current selection
             If KernelInstance.GetNSelect = 1 Then
+                C1CmdFollowLink.Enabled = False
                 KernelInstance.GetListNameSelect(ListNameSelect)
                 If ListNameSelect(0) <> "" Then
                     KernelInstance.GetObjectFromName(ListNameSelect(0), Elem)
