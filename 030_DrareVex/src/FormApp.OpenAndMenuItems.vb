@@ -229,8 +229,10 @@ StartOpening:
         adocument.m_kernel.SetSilent(True)
 
         adocument.m_project.LoadFile(ProjetName)
-        ' Version 0 after LoadFile is taken as a failed load, and nothing more is done.
+        ' Version 0 after LoadFile is taken as a failed load; the document is closed and nothing
+        ' more is done.
         If adocument.m_project.Version = 0 Then
+            adocument.Close()
             Exit Sub
         End If
         adocument.MdiParent = Me
