@@ -22,7 +22,6 @@ Partial Public Class FormApp
     ''' </summary>
     Private Sub FormApp_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         e.Cancel = False
-        Me.m_FormBarListElements.UcObjectTree1.ClearAll()
         Dim i As Integer
         For i = 0 To Me.MdiChildren.Length - 1
             Dim form As FormDocument
@@ -32,6 +31,7 @@ Partial Public Class FormApp
                 Exit Sub
             End If
         Next
+        Me.m_FormBarListElements.UcObjectTree1.ClearAll()
         ' From here every failing step is skipped, so the preferences are still saved and the
         ' wrappers are still disposed even if an earlier step throws.
         On Error Resume Next
