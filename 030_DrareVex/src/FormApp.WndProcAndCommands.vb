@@ -15,6 +15,8 @@ Imports KernelManageObject
 Partial Public Class FormApp
     Inherits System.Windows.Forms.Form
 
+    Private m_newGroupClickDoc As FormDocument
+
     ''' <summary>
     ''' Rebuilds the Add Group submenu from the active document's group objects each time it pops
     ''' up.
@@ -44,9 +46,13 @@ Partial Public Class FormApp
             ' C1CmdNewGroup_Click more than once. The empty Catch covers a removal when nothing is
             ' attached.
             Try
+                If m_newGroupClickDoc IsNot Nothing Then RemoveHandler C1CmdNewGroup.Click, AddressOf m_newGroupClickDoc.C1CmdNewGroup_Click
+            Catch : End Try
+            Try
                 RemoveHandler C1CmdNewGroup.Click, AddressOf formdoc.C1CmdNewGroup_Click
             Catch : End Try
             AddHandler C1CmdNewGroup.Click, AddressOf formdoc.C1CmdNewGroup_Click
+            m_newGroupClickDoc = formdoc
             m_kernel.GetListObjectName(elelist)
             ' With no objects the menu still holds the New Group entry added above.
             If elelist Is Nothing Then Exit Sub
@@ -112,7 +118,10 @@ Partial Public Class FormApp
 
         Dim nullArray(0) As usSendInputInfo_MouseEvent
         nullArray(0) = miseLeftDown
-        ' A single input record is sent, holding one left-button-down event.
+        ' Two input records are sent one at a time: a left-button-down event, then the matching
+        ' left-button-up event.
+        SendInput(1, nullArray(0), 28)
+        nullArray(0) = New usSendInputInfo_MouseEvent(New usMouseInput(0, MouseEventFlags.LEFTUP))
         SendInput(1, nullArray(0), 28)
     End Sub
 

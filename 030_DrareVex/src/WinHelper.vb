@@ -29,6 +29,7 @@ Module WinHelper
 
     Public Enum MouseEventFlags As Integer
         LEFTDOWN = &H2
+        LEFTUP = &H4
     End Enum
 
     ''' <summary>MOUSEINPUT: 24 bytes, so an INPUT record is 28 bytes as SimulateClick passes.</summary>
