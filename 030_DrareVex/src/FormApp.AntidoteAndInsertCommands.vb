@@ -330,6 +330,7 @@ Partial Public Class FormApp
         ' Draws at the top-left origin of the page graphics, at the bitmap's own size, with no
         ' scaling to the printable area.
         e.Graphics.DrawImage(imgp, 0, 0)
+        imgp.Dispose()
     End Sub
     ''' <summary>
     ''' The add-object handlers read ActiveMdiChild.m_kernel without a Nothing check. They need
