@@ -281,6 +281,7 @@ Partial Public Class FormApp
 		' ProductVersion.
 		dlg.m_ServicePack = "0"
 		dlg.ShowDialog(Me)
+		dlg.Dispose()
 	End Sub
 
 	''' <summary>
