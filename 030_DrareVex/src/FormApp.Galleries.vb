@@ -185,7 +185,11 @@ Partial Public Class FormApp
         ' Image.FromFile throw instead of drawing an empty cell.
         img = Image.FromFile(data.Thumbnail)
 
-        Gallery_DrawItems(sender, e, img)
+        Try
+            Gallery_DrawItems(sender, e, img)
+        Finally
+            img.Dispose()
+        End Try
         img = Nothing
     End Sub
 
@@ -199,7 +203,11 @@ Partial Public Class FormApp
 
         img = Image.FromFile(data.Thumbnail)
 
-        Gallery_DrawItems(sender, e, img)
+        Try
+            Gallery_DrawItems(sender, e, img)
+        Finally
+            img.Dispose()
+        End Try
         img = Nothing
     End Sub
 
@@ -266,6 +274,7 @@ Partial Public Class FormApp
         Dim myTimer As Timer = CType(sender, Timer)
         myTimer.Stop()
         RemoveHandler myTimer.Tick, AddressOf GalleryElementsClick
+        myTimer.Dispose()
         myTimer = Nothing
 
         ' The item is read when the timer fires, not when the click happens. If several clicks
@@ -298,6 +307,7 @@ Partial Public Class FormApp
         Dim myTimer As Timer = CType(sender, Timer)
         myTimer.Stop()
         RemoveHandler myTimer.Tick, AddressOf GalleryLibrariesClick
+        myTimer.Dispose()
         myTimer = Nothing
 
         If m_GalleryItemSelect Is Nothing Then
@@ -305,6 +315,7 @@ Partial Public Class FormApp
         End If
         Dim it As GalleryItem = CType(m_GalleryItemSelect, GalleryItem)
         Dim form = CType(ActiveMdiChild, FormDocument)
+        If form Is Nothing Then Exit Sub
 
         ' ActiveMdiChild is read when the timer fires. A document switched to during the delay
         ' receives the element.
@@ -327,6 +338,7 @@ Partial Public Class FormApp
         Dim myTimer As Timer = CType(sender, Timer)
         myTimer.Stop()
         RemoveHandler myTimer.Tick, AddressOf GalleryPaletteClick
+        myTimer.Dispose()
         myTimer = Nothing
 
         If GalleryPalette.SelectedItem Is Nothing Then
@@ -335,6 +347,7 @@ Partial Public Class FormApp
         Dim it As GalleryItem = CType(GalleryPalette.SelectedItem, GalleryItem)
         Dim colors As ClassPalettes.PaletteStyle = CType(it.Data, ClassPalettes.PaletteStyle)
         Dim form = CType(ActiveMdiChild, FormDocument)
+        If form Is Nothing Then Exit Sub
         Dim kernel As CLMKernel = form.m_kernel
 
         ' The undo entry is pushed before any colour changes, so a single undo restores all ten.
@@ -405,6 +418,7 @@ Partial Public Class FormApp
         ' Best fit scales the page into the 250-pixel square. Because the bitmap is ARGB, any area
         ' left unfilled stays transparent.
         thumbnail.DrawBestFit(_Graphics, 0, 0, 250, 250)
+        _Graphics.Dispose()
 
         thumbnail.Clear()
         thumbnail = Nothing
