@@ -42,7 +42,7 @@ Partial Public Class FormApp
                 End If
                 FireURL(l_url)
             Case "#ALLPRODUCTS"
-                FireURL("http://www.webtools.example/" + lang)
+                FireURL("http://www.webtools.example/" + langCode)
             Case "#FAQ"
                 Dim l_url As String
                 If (m_bidonkernel.isjQueryMobileVersion()) Then
@@ -159,8 +159,12 @@ Partial Public Class FormApp
                 ' The frame spans 0 to 254 so its one-pixel outline stays inside the 255-pixel
                 ' bitmap.
                 AddRoundRect(path, 0, 0, 254, 254, 15)
-                g.FillPath(New SolidBrush(Color.FromArgb(239, 246, 253)), path)
-                g.DrawPath(New Pen(Color.FromArgb(139, 160, 188)), path)
+                Using br As New SolidBrush(Color.FromArgb(239, 246, 253))
+                    g.FillPath(br, path)
+                End Using
+                Using pn As New Pen(Color.FromArgb(139, 160, 188))
+                    g.DrawPath(pn, path)
+                End Using
                 ' A failed draw is ignored, and the tile then shows only the empty frame.
                 Try
                     If (cbmp.Active()) Then
@@ -168,6 +172,8 @@ Partial Public Class FormApp
                     End If
                 Catch
                 End Try
+                g.Dispose()
+                path.Dispose()
 
                 Me.ImageListRecent.Images.Add(bi)
                 ' The name is shown without its extension, so "Site.lwc" shows as "Site". The
@@ -274,6 +280,7 @@ Partial Public Class FormApp
                 ' which compares equal to "" in GetThumbnailFilename.
                 str.Close()
             Catch ex As Exception
+                str.Close()
                 Return ""
             End Try
         Else
@@ -290,6 +297,7 @@ Partial Public Class FormApp
                 End While
                 str.Close()
             Catch ex As Exception
+                str.Close()
                 Return ""
             End Try
         End If
@@ -394,8 +402,12 @@ Partial Public Class FormApp
             Dim g As Graphics = Graphics.FromImage(bi)
             Dim path As GraphicsPath = New GraphicsPath()
             AddRoundRect(path, 0, 0, 254, 254, 15)
-            g.FillPath(New SolidBrush(Color.FromArgb(239, 246, 253)), path)
-            g.DrawPath(New Pen(Color.FromArgb(139, 160, 188)), path)
+            Using br As New SolidBrush(Color.FromArgb(239, 246, 253))
+                g.FillPath(br, path)
+            End Using
+            Using pn As New Pen(Color.FromArgb(139, 160, 188))
+                g.DrawPath(pn, path)
+            End Using
 
             Try
                 If (cbmp.Active()) Then
@@ -403,6 +415,8 @@ Partial Public Class FormApp
                 End If
             Catch
             End Try
+            g.Dispose()
+            path.Dispose()
 
             Me.ImageListBrowse.Images.Add(bi)
             Dim fileInfo As System.IO.FileInfo = New System.IO.FileInfo(projFile)
