@@ -243,6 +243,7 @@ Partial Public Class FormApp
   ''' Both buttons move the selection into a new panel.
   ''' </summary>
   Private Sub ribSelectAddToParent_Click(sender As Object, e As EventArgs) Handles ribSelectAddToParent.Click, ribSelectAddToNewPanel.Click
+    If ActiveMdiChild Is Nothing Then Exit Sub
     Dim frmDoc As FormDocument = ActiveMdiChild
 
     frmDoc.AddObjectsInNewPanel()
@@ -558,6 +559,7 @@ Partial Public Class FormApp
       ' border. The colour name starts at X+25, just past the box.
       gfx.FillRectangle(Brushes.Black, e.Bounds.X + 1, e.Bounds.Y + 1, 22, 13)
       gfx.FillRectangle(br, e.Bounds.X + 2, e.Bounds.Y + 2, 20, 11)
+      br.Dispose()
       ' SystemBrushes.WindowText is a SolidBrush, so this cast holds.
       br = CType(SystemBrushes.WindowText, SolidBrush)
       gfx.DrawString(tc.colorName, ribTextColorCombo.Font, br, e.Bounds.X + 25, e.Bounds.Y + 1)
