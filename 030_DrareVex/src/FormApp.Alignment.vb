@@ -108,6 +108,7 @@ Partial Public Class FormApp
             ' frame around the swatch.
             g.FillRectangle(Brushes.Black, e.Bounds.X + 1, e.Bounds.Y + 1, 30, 13)
             g.FillRectangle(br, e.Bounds.X + 2, e.Bounds.Y + 2, 28, 11)
+            br.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -133,7 +134,9 @@ Partial Public Class FormApp
             If Me.ribHomeGridColor.Enabled Then
                 g.FillRectangle(Brushes.AliceBlue, rcSwatch)
             Else
-                g.FillRectangle(New SolidBrush(Drawing.Color.FromArgb(255, 229, 239, 250)), rcSwatch)
+                Using brBack As New SolidBrush(Drawing.Color.FromArgb(255, 229, 239, 250))
+                    g.FillRectangle(brBack, rcSwatch)
+                End Using
             End If
 
             '  Paint the color
@@ -155,6 +158,7 @@ Partial Public Class FormApp
             ' frame it the same way vertically.
             g.FillRectangle(br, rcSwatch.X + 4, rcSwatch.Y + 4, 15, rcSwatch.Height - 8)
             g.DrawRectangle(Pens.Black, rcSwatch.X + 3, rcSwatch.Y + 3, 16, rcSwatch.Height - 7)
+            If Not br Is Brushes.Gray Then br.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -205,8 +209,10 @@ Partial Public Class FormApp
 
         ' Only the first selected object receives the text toolbar event.
         form.m_kernel.GetListNameSelect(listselect)
+        If listselect Is Nothing OrElse listselect.Length = 0 Then Exit Sub
         form.m_kernel.GetObjectFromName(listselect(0), kobj)
 
+        If kobj Is Nothing Then Exit Sub
         kobj.RaiseTextToolbarEvent(19, 0)
     End Sub
 
@@ -321,7 +327,7 @@ Partial Public Class FormApp
         Dim docform As FormDocument
         docform = DirectCast(ActiveMdiChild(), FormDocument)
 
-        If (docform.m_kernel Is Nothing) Then
+        If (docform Is Nothing) OrElse (docform.m_kernel Is Nothing) Then
             Exit Sub
         End If
         ' These toolbar edits apply only to jQuery Mobile documents; other documents are left
@@ -366,7 +372,7 @@ Partial Public Class FormApp
         Dim docform As FormDocument
         docform = DirectCast(ActiveMdiChild(), FormDocument)
 
-        If (docform.m_kernel Is Nothing) Then
+        If (docform Is Nothing) OrElse (docform.m_kernel Is Nothing) Then
             Exit Sub
         End If
         If (docform.m_kernel.isjQueryMobileVersion() = False) Then
@@ -377,6 +383,7 @@ Partial Public Class FormApp
         ' Si on change le float des éléments enfants ne pas passer par dans la commande mais par le kernel
         docform.m_kernel.GetListNameSelect(listselect)
         If listselect Is Nothing Then
+            m_InEventParentAlignmentToolbar = False
             Exit Sub
         End If
         docform.m_kernel.UndoPropertyMarkBegin(True)
@@ -413,7 +420,7 @@ Partial Public Class FormApp
 
         docform = DirectCast(ActiveMdiChild(), FormDocument)
 
-        If (docform.m_kernel Is Nothing) Then
+        If (docform Is Nothing) OrElse (docform.m_kernel Is Nothing) Then
             Exit Sub
         End If
         If (docform.m_kernel.isjQueryMobileVersion() = False) Then
@@ -531,7 +538,7 @@ Partial Public Class FormApp
         Dim docform As FormDocument
         docform = DirectCast(ActiveMdiChild(), FormDocument)
 
-        If (docform.m_kernel Is Nothing) Then
+        If (docform Is Nothing) OrElse (docform.m_kernel Is Nothing) Then
             Exit Sub
         End If
         If (docform.m_kernel.isjQueryMobileVersion() = False) Then
@@ -602,7 +609,7 @@ Partial Public Class FormApp
         Dim docform As FormDocument
         docform = DirectCast(ActiveMdiChild(), FormDocument)
 
-        If (docform.m_kernel Is Nothing) Then
+        If (docform Is Nothing) OrElse (docform.m_kernel Is Nothing) Then
             Exit Sub
         End If
         If (docform.m_kernel.isjQueryMobileVersion() = False) Then
