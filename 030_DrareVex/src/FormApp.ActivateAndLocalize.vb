@@ -235,6 +235,7 @@ Partial Public Class FormApp
             ' throws and the rest of this setup is skipped.
             Dim iconmc As New Icon(directoryProApp & "\mobile.ico")
             Dim bitmapmc As Bitmap = iconmc.ToBitmap()
+            iconmc.Dispose()
             aboutRbnBtn.DefaultLargeImage = bitmapmc
             ribFormApp.ApplicationButtonText = projectTab.Text
             If m_bidonkernel.isjQueryMobileVersion Then
@@ -425,6 +426,7 @@ Partial Public Class FormApp
             Dim formdyk As New FormDYK_DPIScaling(m_bidonkernel)
             formdyk.ShowDialog(Me)
         End If
+        objappgraphic.Dispose()
         gformAppLeft = Me.Left
         ' The window is hidden and parked at Left = -10000 while docking and layout are built.
         ' Shown restores it from gformAppLeft after the splash closes.
@@ -561,6 +563,7 @@ Partial Public Class FormApp
                         m_antidoteinstalled = True
                     End If
                 End If
+                oAntidoteFolder.Close()
 
             End If
         Catch ex As Exception
@@ -702,8 +705,8 @@ Partial Public Class FormApp
 
     ''' <summary>
     ''' Tutorials open only for the mobile edition in a supported language, and only when the saved
-    ''' setting is exactly "False". Any other stored text suppresses them. The form is disposed when
-    ''' it is not shown.
+    ''' setting is exactly "False". Any other stored text suppresses them. The form is disposed
+    ''' whether it is shown or not.
     ''' </summary>
     Public Sub displayMcTutorials()
         Dim form As FormMCTutorials
@@ -717,6 +720,7 @@ Partial Public Class FormApp
                 value = m_preference.GetSetting("DontShowMCTutorialsOnStartup", value)
                 If value = "False" Then
                     form.ShowDialog()
+                    form.Dispose()
                 Else
                     form.Dispose()
                 End If
