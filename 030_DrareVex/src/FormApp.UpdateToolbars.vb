@@ -189,7 +189,7 @@ LBL1:
             End If
             ' allhds stays True only while every selected object is a header or footer. In that
             ' case the group is hidden.
-            If o.HeaderFooter = 0 Then
+            If o Is Nothing OrElse o.HeaderFooter = 0 Then
                 allhds = False
             End If
         Next
@@ -300,10 +300,10 @@ ETAPE_VISIBLE:
         Dim name As String
 
         For Each name In selectedName
-            ' Once a page or missing object has been seen, the loop stops at the next name.
+            ' Once a page or missing object has been seen, the loop stops.
             If Not (visible) Then GoTo ETAPE_FIN
             doc.m_kernel.GetObjectFromName(name, o)
-            If o Is Nothing OrElse o.dllname = "LMPAGE.DLL" Then visible = False
+            If o Is Nothing OrElse o.dllname = "LMPAGE.DLL" Then visible = False : GoTo ETAPE_FIN
             If o.HasAutoHeight <> 1 Then valueHasAutoHeight = False
             ' Enabling needs every object to support full width and none to be docked. The pressed
             ' state below needs every object to support full width and already be full width.
@@ -440,7 +440,7 @@ ETAPE_FIN:
 
         doc.m_kernel.GetObjectFromName(selectedName(0), o)
         p = Nothing
-        p = o.GetParentObject
+        If o IsNot Nothing Then p = o.GetParentObject
         If o Is Nothing Then
             canBeDocked = False
         Else
@@ -499,7 +499,7 @@ ETAPE_FIN:
 
         doc.m_kernel.GetObjectFromName(selectedName(0), op)
         p = Nothing
-        p = op.GetParentObject
+        If op IsNot Nothing Then p = op.GetParentObject
         If op Is Nothing Then
             valueSelect = False
         Else
