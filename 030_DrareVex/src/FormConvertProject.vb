@@ -179,6 +179,7 @@ Public Class FormConvertProject
 
 	Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 		Process()
+		e.Result = Me.DialogResult
 	End Sub
 
 	Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
@@ -188,6 +189,13 @@ Public Class FormConvertProject
 	Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 		LabelPrcnt.Text = "100 %"
 		LabelFile.Text = ""
-		Me.DialogResult = DialogResult.OK
+		If e.Error IsNot Nothing Then
+			RalreRel.VBHelpers.WriteInitLogMessage(e.Error.ToString(), False)
+			Me.DialogResult = DialogResult.Cancel
+		ElseIf Not DialogResult.OK.Equals(e.Result) Then
+			Me.DialogResult = DialogResult.Cancel
+		Else
+			Me.DialogResult = DialogResult.OK
+		End If
 	End Sub
    End Class
