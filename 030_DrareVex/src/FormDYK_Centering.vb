@@ -50,6 +50,7 @@ Public Class FormDYK_Centering
 
             key = Registry.CurrentUser.OpenSubKey(kbase, False)
             floatnb = key.GetValue("NePasAfficherInfoCentering")
+            key.Close()
 
 
             m_kernel.GetAppliactionLanguage(lisenceinfo)
@@ -78,6 +79,7 @@ Public Class FormDYK_Centering
             Else
                 key.SetValue("NePasAfficherInfoCentering", 0)
             End If
+            key.Close()
         End Set
     End Property
 
