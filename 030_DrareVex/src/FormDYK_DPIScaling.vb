@@ -38,6 +38,7 @@ Public Class FormDYK_DPIScaling
             ' is False.
             RK = Registry.CurrentUser.OpenSubKey(Skey, False)
             NePasafficher = RK.GetValue("NePasAfficherInfoDPIScaling")
+            RK.Close()
             m_kernel.GetAppliactionLanguage(mylanguage)
 
             If NePasafficher = 0 Then
@@ -62,6 +63,7 @@ Public Class FormDYK_DPIScaling
             Else
                 RK.SetValue("NePasAfficherInfoDPIScaling", 0)
             End If
+            RK.Close()
 
         End Set
     End Property
