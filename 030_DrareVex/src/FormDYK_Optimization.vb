@@ -34,6 +34,7 @@ Public Class FormDYK_Optimization
             ' DontShow is False.
             RK = Registry.CurrentUser.OpenSubKey(Skey, False)
             NePasafficher = RK.GetValue("NePasAfficherInfoSiteOptimazation")
+            RK.Close()
 
             If NePasafficher = 0 Then
                 Return (False)
@@ -55,6 +56,7 @@ Public Class FormDYK_Optimization
             Else
                 RK.SetValue("NePasAfficherInfoSiteOptimazation", 0)
             End If
+            RK.Close()
 
         End Set
     End Property
