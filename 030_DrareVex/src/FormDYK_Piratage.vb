@@ -37,6 +37,7 @@ Public Class FormDYK_Piratage
             ' DontShow is False.
             RK = Registry.CurrentUser.OpenSubKey(Skey, False)
             NePasafficher = RK.GetValue("NePasAfficherInfoPiratage")
+            RK.Close()
             m_kernel.GetAppliactionLanguage(mylanguage)
 
 
@@ -61,6 +62,7 @@ Public Class FormDYK_Piratage
             Else
                 RK.SetValue("NePasAfficherInfoPiratage", 0)
             End If
+            RK.Close()
 
         End Set
     End Property
