@@ -222,9 +222,11 @@ Partial Public Class FormDocument
         ' The panel goes under the parent of the first selected name, and every selected element
         ' is then moved into it, even ones from other parents.
         objparent = CType(obj.GetParentObject(), CLMObject) '2020 09 08
+        If objparent Is Nothing Then objparent = obj
         panelname = m_kernel.AddObjectNoDlgDim0("SyreNix")
         panel = CType(m_kernelmanage.GetManageObjectFromName(m_kernel, panelname), SyreNix.OBJPanel)
         If panel Is Nothing Then
+            Call m_kernel.UndoPropertyMarkEnd(False)
             Exit Sub
         End If
 
@@ -358,7 +360,6 @@ Partial Public Class FormDocument
         If listString.Count <= 0 Then
             Exit Sub
         End If
-        m_kernel.UndoPropertyMarkBegin()
 
         Dim objpage As CLMObject
         Dim objparent As CLMObject = Nothing
@@ -369,6 +370,7 @@ Partial Public Class FormDocument
         If objparent Is Nothing Then
             Exit Sub
         End If
+        m_kernel.UndoPropertyMarkBegin()
 
         Dim objstring As String
         Dim obj As CLMObject
