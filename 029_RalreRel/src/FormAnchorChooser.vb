@@ -137,6 +137,7 @@ Public Class FormAnchorChooser
         lbObjects.Items.Clear()
         ' Removing item 1 until the count reaches zero empties the 1-based Collection.
         Do While m_images.Count() <> 0
+            If Not m_images(1) Is Nothing Then CType(m_images(1), Bitmap).Dispose()
             m_images.Remove(1)
         Loop
     End Sub
