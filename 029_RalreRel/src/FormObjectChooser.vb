@@ -132,6 +132,7 @@ nextelem:
         lbObjects.Items.Clear()
         ' Removing item 1 until the count reaches 0 empties the 1-based collection.
         While m_images.Count > 0
+            If Not m_images.Item(1) Is Nothing Then CType(m_images.Item(1), Bitmap).Dispose()
             m_images.Remove(1)
         End While
     End Sub
