@@ -116,6 +116,7 @@ Public Class CRollOverEditor
 			obj.m_kernel.UndoPropertyMarkEnd(True)
 			obj.m_kernel.ForceEventObjectModified()
 		End If
+		f.Dispose()
 		' The property value itself is not changed, because the edit lives in the page script.
 		Return value
 	End Function
