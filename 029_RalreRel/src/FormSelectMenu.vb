@@ -173,6 +173,7 @@ Public Class FormSelectMenu
             m_newNames.Add(frmName.Filename)
             UpdateListBox()
         End If
+        frmName.Dispose()
     End Sub
 
     Private Sub butDuplicate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butDuplicate.Click
@@ -184,6 +185,7 @@ Public Class FormSelectMenu
             fi.CopyTo(frmName.Filename)
             UpdateListBox()
         End If
+        frmName.Dispose()
 
     End Sub
 
