@@ -40,6 +40,18 @@ Public Class DialogTests
         End Using
     End Sub
 
+    ' Meta tag generator of the metatags box: a double quote typed in a text stays inside the
+    ' tag's CONTENT value.
+    <Test>
+    Public Sub GeneratedMetaTagKeepsATypedQuoteInItsValue()
+        Using f As New FormMetaGenerator(New CLMKernel())
+            f.Show()
+            Find(Of TextBox)(f, "TextDescription").Text = "The ""best"" kites"
+            Find(Of Button)(f, "butOK").PerformClick()
+            StringAssert.Contains("<META NAME=""DESCRIPTION"" CONTENT=""The &quot;best&quot; kites"">", f.generatedtexte)
+        End Using
+    End Sub
+
     ' The link dialog shows the mobile link tab for a mobile site, the desktop one otherwise.
     <Test>
     Public Sub LinkTabFollowsTheKindOfSite()
