@@ -31,6 +31,22 @@ Public Class HelperTests
         End Try
     End Sub
 
+    ' Full width row of an element on a mobile site (ClassBasePropertiesObject): turning it off
+    ' again gives back the width and keeps the element where it was on the page.
+    <Test>
+    Public Sub FullWidthOffKeepsTheElementsPlace()
+        Dim obj As CLMObject
+        Dim k As CLMKernel = KernelWithObject(obj, True)
+        Dim props As New ClassBasePropertiesObject()
+        props.SetObjectBase(obj)
+        props.Init(k, New PropertyGrid())
+        obj.y = 40
+        obj.w = 120
+        props.IsFullWidth = True
+        props.IsFullWidth = False
+        Assert.AreEqual({40, 120}, {obj.y, obj.w})
+    End Sub
+
     ' Swatch combos of the mobile plug-ins: "None" then one entry per theme letter found in the
     ' theme CSS the program keeps in the kernel.
     <Test>
