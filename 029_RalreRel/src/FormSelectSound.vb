@@ -323,7 +323,7 @@ Partial Public Class FormSelectSound
 
         SaveWindowState()
 
-        Dim lvi As ListViewItem = ListView.FocusedItem
+        Dim lvi As ListViewItem = ListView.SelectedItems(0)
         If lvi IsNot Nothing Then
             Dim sou As LibSound = lvi.Tag
             Dim vh As VBHelpers = New VBHelpers()
@@ -374,7 +374,7 @@ Partial Public Class FormSelectSound
 
     Private Sub butPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPlay.Click
         If ListView.SelectedItems.Count = 0 Then Exit Sub
-        Dim lvi As ListViewItem = ListView.FocusedItem
+        Dim lvi As ListViewItem = ListView.SelectedItems(0)
         If lvi Is Nothing Then Exit Sub
 
         Dim sou As LibSound = lvi.Tag
