@@ -92,10 +92,8 @@ Public Class LMTabWCBranch
         ' Otherwise the defaults are shown.
         If OpensInNewWindow() = True Then
             chkDimension.Checked = m_branch.BrowserSetDefaultWH
-            If chkDimension.Checked = True Then
-                txtWidth.Text = m_branch.BrowserW
-                txtHeight.Text = m_branch.BrowserH
-            End If
+            txtWidth.Text = m_branch.BrowserW
+            txtHeight.Text = m_branch.BrowserH
             chkResizable.Checked = m_branch.BrowserResizeEnable
             chkMenuBar.Checked = m_branch.BrowserMenuBar
             chkToolBar.Checked = m_branch.BrowserToolBar
