@@ -42,4 +42,21 @@ Public Class ElementGridTests
         Assert.AreEqual("Title", obj.objectname)
         Assert.AreEqual(1, k.IsUndoEnable)
     End Sub
+
+    ' Element panel's Actions tab, left open while the object is renamed in the grid: an action
+    ' added then goes into the event function of the new name.
+    <Test>
+    Public Sub ActionAddedAfterARenameGoesUnderTheNewName()
+        Dim obj As CLMObject
+        Dim k As CLMKernel = KernelWithObject(obj)
+        Dim actions As New LMTabActionOnly()
+        actions.SetKernel(k)
+        actions.Init(obj, "", False, True, {"OnClick"}, {"Click"})
+        Dim props As ClassBasePropertiesObject = GridOf(k, obj)
+        Rows(props)("Name").SetValue(props, "Title")
+        Find(Of ListBox)(actions, "lbEventAction").Items.Add("OnClick : Title.Hide();")
+        actions.ActionsChange()
+        StringAssert.Contains("function Title_OnClick()", k.LMScript)
+        Assert.AreEqual(1, k.LMScript.Split({"function "}, StringSplitOptions.None).Length - 1)
+    End Sub
 End Class
