@@ -610,15 +610,17 @@ Public Class LMTabjQBranch
                 ' With no frame selected, the first frame is chosen, then the current frame is
                 ' selected again if it is still in the list.
                 If cboIFrameName.SelectedIndex = -1 And cboIFrameName.Items.Count > 0 Then
-                    cboIFrameName.SelectedIndex = 0
                     Dim name As String = m_branch.BrowserWindowName
                     If name.EndsWith("Inner") Then name = name.Substring(0, name.Length - "Inner".Length)
+                    m_blnInitDone = False
+                    cboIFrameName.SelectedIndex = 0
                     If cboIFrameName.Items.Contains(name) Then
                         cboIFrameName.Text = name
                     End If
+                    m_blnInitDone = True
                 End If
                 txtWindowName.Text = ""
-                m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
+                If cboIFrameName.Text <> "" Then m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
         End Select
         ManageControlStates()
 
@@ -662,6 +664,8 @@ Public Class LMTabjQBranch
 
     Private Sub cboIFrameName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboIFrameName.SelectedIndexChanged
         If cboIFrameName.SelectedIndex = -1 Then Exit Sub
+        If Not m_blnInitDone Then Exit Sub
+        m_kernel.PushUndoLink(m_branch)
         ' Keeps the stored target in the "<name>Inner" form that FillControls and OpensInNewWindow
         ' recognise.
         m_branch.BrowserWindowName = cboIFrameName.Text & "Inner"
