@@ -293,6 +293,7 @@ Partial Public Class UCChooseColorInPalette
         ' starts at x + 24, just past the outline.
         gr.DrawRectangle(Pens.Black, e.Bounds.X + 1, e.Bounds.Y + 1, 22, 12)
         gr.FillRectangle(br, e.Bounds.X + 2, e.Bounds.Y + 2, 21, 11)
+        br.Dispose()
         ' Row 0 never shows the number, and a fully opaque colour (0 %) shows none.
         If a <> 0 And Me.Enabled And e.Index > 0 Then
             Dim rstr As String
@@ -307,6 +308,8 @@ Partial Public Class UCChooseColorInPalette
             ' Measuring lets the digits be centred in the 22 x 12 swatch box.
             Dim newSizeF As SizeF = e.Graphics.MeasureString(rstr, myFont2, New SizeF(22, 12), StringFormat.GenericDefault, Len(rstr), 1)
             e.Graphics.DrawString(rstr, myFont2, br, e.Bounds.X + 1 + (22 - newSizeF.Width) / 2 + 1, e.Bounds.Y + 1 + (12 - newSizeF.Height) / 2)
+            myFont2.Dispose()
+            br.Dispose()
         End If
         'Determine the color of the brush to draw each item based 
         'on whether the item is selected or not.
@@ -319,6 +322,7 @@ Partial Public Class UCChooseColorInPalette
             br = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 192, 192, 192))
         End If
         gr.DrawString(ConvertColorName(sbm), ListBoxPalette.Font, br, e.Bounds.X + 24, e.Bounds.Y + 1)
+        If Me.Enabled = False Then br.Dispose()
 
         ' Only the custom ARGB row gets a raised 17-pixel box at its right edge, filled with
         ' colour bands.
