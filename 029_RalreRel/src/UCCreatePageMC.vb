@@ -658,7 +658,9 @@ Public Class UCCreatePageMC
 
 
         GC.WaitForPendingFinalizers()
-        imageListStyle.Images.Add(styleItem.Filename, System.Drawing.Bitmap.FromFile(styleItem.Thumbnail))
+        Using bmp As Image = System.Drawing.Bitmap.FromFile(styleItem.Thumbnail)
+            imageListStyle.Images.Add(styleItem.Filename, New System.Drawing.Bitmap(bmp))
+        End Using
 
 
         For n = 1 To catStyles.ListObjects.Count - 1
@@ -668,7 +670,9 @@ Public Class UCCreatePageMC
 
 
             GC.WaitForPendingFinalizers()
-            imageListStyle.Images.Add(styleItem.Filename, System.Drawing.Bitmap.FromFile(styleItem.Thumbnail))
+            Using bmp As Image = System.Drawing.Bitmap.FromFile(styleItem.Thumbnail)
+                imageListStyle.Images.Add(styleItem.Filename, New System.Drawing.Bitmap(bmp))
+            End Using
 
         Next
 
@@ -1190,6 +1194,7 @@ Public Class UCCreatePageMC
 
 
             g.FillRectangle(solidBrush, e.Bounds)
+            solidBrush.Dispose()
         Else
             myBrush = SystemBrushes.WindowText
         End If
@@ -1526,6 +1531,7 @@ Public Class UCCreatePageMC
             ' for that folder.
             cboFolders.SelectedIndex = cboFolders.Items.Count - 1
         End If
+        form.Dispose()
 
     End Sub
 
