@@ -674,7 +674,9 @@ Public Class UCCreatePage
         ' before the filtered entries are added.
         Dim [lib] As LibStyle = CType(catStyles.ListObjects(1), LibStyle)
         GC.WaitForPendingFinalizers()
-        ImageList.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+        Using bmp As Image = Image.FromFile([lib].Thumbnail)
+            ImageList.Images.Add([lib].Filename, New Bitmap(bmp))
+        End Using
         For intI As Integer = 1 To catStyles.ListObjects.Count - 1
             [lib] = CType(catStyles.ListObjects(intI + 1), LibStyle)
             Dim fileInfo As New FileInfo([lib].LibFilename)
@@ -682,7 +684,9 @@ Public Class UCCreatePage
                 Continue For
             End If
             GC.WaitForPendingFinalizers()
-            ImageList.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+            Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                ImageList.Images.Add([lib].Filename, New Bitmap(bmp))
+            End Using
 
         Next
         Me.ListViewStyleV6.BeginUpdate()
@@ -727,7 +731,9 @@ Public Class UCCreatePage
 
         [lib] = CType(catStyles.ListObjects(1), LibStyle)
         GC.WaitForPendingFinalizers()
-        ImageList2.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+        Using bmp As Image = Image.FromFile([lib].Thumbnail)
+            ImageList2.Images.Add([lib].Filename, New Bitmap(bmp))
+        End Using
         For intI As Integer = 1 To catStyles.ListObjects.Count - 1
             [lib] = CType(catStyles.ListObjects(intI + 1), LibStyle)
             Dim fileInfo As New FileInfo([lib].LibFilename)
@@ -735,7 +741,9 @@ Public Class UCCreatePage
                 Continue For
             End If
             GC.WaitForPendingFinalizers()
-            ImageList2.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+            Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                ImageList2.Images.Add([lib].Filename, New Bitmap(bmp))
+            End Using
 
         Next
 
@@ -784,7 +792,9 @@ Public Class UCCreatePage
                 Continue For
             End If
             GC.WaitForPendingFinalizers()
-            ImageList3.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+            Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                ImageList3.Images.Add([lib].Filename, New Bitmap(bmp))
+            End Using
         Next
         Me.ListViewStyleVx.BeginUpdate()
         Me.ListViewStyleVx.View = View.LargeIcon
@@ -855,13 +865,17 @@ Public Class UCCreatePage
             Dim [lib] As LibPage = CType(models.Item(intI + 1), LibPage)
             If (System.IO.File.Exists([lib].Thumbnail) = True) Then
                 GC.WaitForPendingFinalizers()
-                ImageList.Images.Add([lib].Filename, Image.FromFile([lib].Thumbnail))
+                Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                    ImageList.Images.Add([lib].Filename, New Bitmap(bmp))
+                End Using
             Else
                 ' The fallback image differs only when the missing thumbnail is named
                 ' "~tn_Empty.gif". For any other missing file, the same path is loaded again.
                 Dim fileemptygif As String = [lib].Thumbnail.Replace("~tn_Empty.gif", "notfound.bmp")
                 GC.WaitForPendingFinalizers()
-                ImageList.Images.Add([lib].Filename, Image.FromFile(fileemptygif))
+                Using bmp As Image = Image.FromFile(fileemptygif)
+                    ImageList.Images.Add([lib].Filename, New Bitmap(bmp))
+                End Using
             End If
         Next
         Me.ListViewPage.BeginUpdate()
@@ -895,7 +909,9 @@ Public Class UCCreatePage
             For intI As Integer = 0 To catThemesColorFix.ListObjects.Count - 1
                 Dim [lib] As LibTheme = CType(catThemesColorFix.ListObjects.Item(intI + 1), LibTheme)
                 GC.WaitForPendingFinalizers()
-                ImageListColorFix.Images.Add([lib].Thumbnail, Image.FromFile([lib].Thumbnail))
+                Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                    ImageListColorFix.Images.Add([lib].Thumbnail, New Bitmap(bmp))
+                End Using
             Next
             Me.ListViewThemeColorFix.BeginUpdate()
             Me.ListViewThemeColorFix.View = View.LargeIcon
@@ -917,7 +933,9 @@ Public Class UCCreatePage
             For intI As Integer = 0 To catThemesAbstract.ListObjects.Count - 1
                 Dim [lib] As LibTheme = CType(catThemesAbstract.ListObjects.Item(intI + 1), LibTheme)
                 GC.WaitForPendingFinalizers()
-                ImageListAbstract.Images.Add([lib].Thumbnail, Image.FromFile([lib].Thumbnail))
+                Using bmp As Image = Image.FromFile([lib].Thumbnail)
+                    ImageListAbstract.Images.Add([lib].Thumbnail, New Bitmap(bmp))
+                End Using
             Next
             Me.ListViewThemeAbstract.BeginUpdate()
             Me.ListViewThemeAbstract.View = View.LargeIcon
@@ -944,11 +962,15 @@ Public Class UCCreatePage
         Dim model As LibPage = CType(models.Item(1), LibPage)
         If (System.IO.File.Exists(model.Thumbnail) = True) Then
             GC.WaitForPendingFinalizers()
-            ImageListEmpty.Images.Add(model.Filename, Image.FromFile(model.Thumbnail))
+            Using bmp As Image = Image.FromFile(model.Thumbnail)
+                ImageListEmpty.Images.Add(model.Filename, New Bitmap(bmp))
+            End Using
         Else
             Dim fileemptygif As String = model.Thumbnail.Replace("~tn_Empty.gif", "notfound.bmp")
             GC.WaitForPendingFinalizers()
-            ImageListEmpty.Images.Add(model.Filename, Image.FromFile(fileemptygif))
+            Using bmp As Image = Image.FromFile(fileemptygif)
+                ImageListEmpty.Images.Add(model.Filename, New Bitmap(bmp))
+            End Using
         End If
 
         Me.ListViewThemeEmpty.View = View.LargeIcon
@@ -1788,6 +1810,7 @@ Public Class UCCreatePage
             Directory.CreateDirectory(m_kernel.ScnPath + name)
             Me.cboFolders.SelectedIndex = cboFolders.Items.Count - 1
         End If
+        dlgnfp.Dispose()
     End Sub
 
     Private Sub RadioThemeColorFix_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioThemeColorFix.CheckedChanged
