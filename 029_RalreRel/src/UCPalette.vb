@@ -294,6 +294,7 @@ Public Class UCPalette
             RefreshColors()
             m_kernel.RegenerateObjects()
         End If
+        m_FormSelectPalette.Dispose()
     End Sub
 
     ''' <summary>
