@@ -55,7 +55,7 @@ Public Class UCPageSelection
         UpdateFolderList()
         If ComboBoxFolder.Items.Count > 0 Then
             Try
-                ComboBoxFolder.Text = "Pages"
+                ComboBoxFolder.Text = ".\Pages"
             Catch ex As Exception
                 ComboBoxFolder.SelectedIndex = 0
             End Try
