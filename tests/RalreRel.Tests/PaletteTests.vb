@@ -35,4 +35,16 @@ Public Class PaletteTests
         Assert.IsTrue(TypeDescriptor.GetProperties(pal(4))("ColorName").IsReadOnly)
         Assert.IsFalse(TypeDescriptor.GetProperties(pal(10))("ColorName").IsReadOnly)
     End Sub
+
+    ' Palette list of the colour combo's dialog (FormLibComboParams): row 0 is the custom ARGB
+    ' colour, so a palette colour's row gives that colour's red, green, blue and transparency.
+    <Test>
+    Public Sub PaletteListRowGivesItsOwnColour()
+        Dim k As New CLMKernel()
+        k.SetMaskColorAt(2, &H33, &H66, &HCC, 40, "GlobalRollover")
+        Dim list As New UCChooseColorInPalette()
+        list.Init(k, "GlobalRollover")
+        Assert.AreEqual(3, Find(Of ListBox)(list, "ListBoxPalette").SelectedIndex)
+        Assert.AreEqual({&H33, &H66, &HCC, 40}, {list._R(), list._G(), list._B(), list._T()})
+    End Sub
 End Class
