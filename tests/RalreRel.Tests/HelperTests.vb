@@ -15,6 +15,23 @@ Public Class HelperTests
         Assert.IsTrue(vh.IsObjectNameValid(Nothing, "Class"))
     End Sub
 
+    ' Name box of a plug-in's tab (UCManageNameAndAlt): a rename is told to the kernel from the old
+    ' name to the new one, so what refers to the object (here the selection) follows it.
+    <Test>
+    Public Sub NameBoxRenameIsToldFromTheOldName()
+        Dim obj As CLMObject
+        Dim k As CLMKernel = KernelWithObject(obj)
+        k.SetListNameSelect({obj.objectname})
+        Dim box As New UCManageNameAndAlt()
+        box.Init(k, obj, "Text")
+        box.SetName("Title")
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of TextBox)(box, "txtName"), {New System.ComponentModel.CancelEventArgs()})
+        Dim names As String()
+        k.GetListNameSelect(names)
+        Assert.AreEqual("Title", obj.objectname)
+        Assert.AreEqual({"Title"}, names)
+    End Sub
+
     ' Localising a new project's page (program and page wizard): with no translation database
     ' (loc.mdb, read through OleDb) the page is written back unchanged.
     <Test>
