@@ -32,6 +32,29 @@ Public Class HelperTests
         Assert.AreEqual({"Title"}, names)
     End Sub
 
+    ' Event/action list of an object's events (UCEventAction2): with several objects checked, the
+    ' action picked among the ones they share is stored under each object's own name for it.
+    <Test>
+    Public Sub SharedActionIsStoredUnderEachObjectsName()
+        Dim a, b As CLMObject
+        Dim k As CLMKernel = KernelWithObject(a)
+        k.GetObjectFromName(k.AddObjectNoDlgDim0("LMTXT"), b)
+        a.SetActionsNameDescription({"Show", "Hide"}, {"Show it", "Hide it"})
+        b.SetActionsNameDescription({"Hide"}, {"Hide it"})
+        Dim ea As New UCEventAction2()
+        ea.Init(a, "", {"Click"}, {"On click"})
+        Dim elements As LMCheckedListBox = Find(Of LMCheckedListBox)(ea, "lbElements")
+        For i As Integer = 0 To elements.Items.Count - 1
+            elements.SetItemChecked(i, True)
+        Next
+        Dim actions As ListBox = Find(Of ListBox)(ea, "lbEAActions")
+        Assert.AreEqual({"Hide it"}, actions.Items.Cast(Of String)().ToArray())
+        actions.SelectedIndex = 0
+        Find(Of Button)(ea, "ButAddAction").PerformClick()
+        Dim stored As String() = ea.lbEventAction.Items.Cast(Of String)().OrderBy(Function(x) x).ToArray()
+        Assert.AreEqual({"Click : " & a.objectname & ".Hide", "Click : " & b.objectname & ".Hide"}, stored)
+    End Sub
+
     ' Localising a new project's page (program and page wizard): with no translation database
     ' (loc.mdb, read through OleDb) the page is written back unchanged.
     <Test>
