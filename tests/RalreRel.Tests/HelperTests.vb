@@ -55,6 +55,28 @@ Public Class HelperTests
         Assert.AreEqual({"Click : " & a.objectname & ".Hide", "Click : " & b.objectname & ".Hide"}, stored)
     End Sub
 
+    ' Position tab of an element (LMTabPosition): the boxes show the outer box, margins included.
+    ' Leaving the left box untouched, or the width box after Escape, leaves the element as it was.
+    <Test>
+    Public Sub PositionTabLeavesAnUntouchedElementAsItWas()
+        Dim obj As CLMObject
+        Dim k As CLMKernel = KernelWithObject(obj)
+        obj.x = 100
+        obj.w = 200
+        obj.margin_left = 10
+        Dim tab As New LMTabPosition()
+        tab.SetKernel(k)
+        tab.InitTP(obj, True, True, True, False, True, True)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim left As TextBox = Find(Of TextBox)(tab, "txtPosLeft")
+        Assert.AreEqual("90", left.Text)
+        GetType(Control).GetMethod("OnLostFocus", flags).Invoke(left, {EventArgs.Empty})
+        Dim width As TextBox = Find(Of TextBox)(tab, "txtPosWidth")
+        GetType(Control).GetMethod("OnKeyUp", flags).Invoke(width, {New KeyEventArgs(Keys.Escape)})
+        GetType(Control).GetMethod("OnLostFocus", flags).Invoke(width, {EventArgs.Empty})
+        Assert.AreEqual({100, 200}, {obj.x, obj.w})
+    End Sub
+
     ' Localising a new project's page (program and page wizard): with no translation database
     ' (loc.mdb, read through OleDb) the page is written back unchanged.
     <Test>
