@@ -287,6 +287,29 @@ Public Class WebToolsJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' Optimise keeps every image an RSS file of the web folder names, not only its first one.
+    <Test>
+    Public Sub OptimiseKeepsEveryImageOfAnRssFile()
+        Press("ribFileSave2")
+        Dim images As String() = {Path.Combine(Kernel.WebPath, "first.png"), Path.Combine(Kernel.WebPath, "second.png")}
+        For Each image As String In images
+            File.WriteAllBytes(image, {1, 2, 3})
+        Next
+        File.WriteAllText(Path.Combine(Kernel.WebPath, "news_rss.xml"),
+                          "<rss><![CDATA[http://www.example.com/first.png]]><![CDATA[http://www.example.com/second.png]]></rss>")
+        WhenShown(Of DrareVex.FormSiteOptimazation)(Sub(f)
+                                                        Activate(f)
+                                                        Dim ok As Button = Find(Of Button)(f, "ButOK")
+                                                        Assert.IsTrue(PumpUntil(Function() ok.Enabled, 30), "optimisation ends")
+                                                        If f.Visible Then ok.PerformClick()
+                                                    End Sub)
+        Press("ribWebOptimize")
+        For Each image As String In images
+            Assert.IsTrue(File.Exists(image), image)
+        Next
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
     ' Rebuild writes again the web file of every page of the project (the open page and a page
     ' that was never generated).
     <Test>
