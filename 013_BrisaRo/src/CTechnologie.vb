@@ -118,7 +118,7 @@ Public Class CTechnologie
         End With
         tagattributes = tagattributes + " width='" & w & "'"
         tagattributes = tagattributes + " height='" & h & "'"
-        fio.WriteString("   <embed name='" + userid + "Inner' src='" + src + "'" + tagattributes + "></ebmed>")
+        fio.WriteString("   <embed name='" + userid + "Inner' src='" + src + "'" + tagattributes + "></embed>")
     End Sub
     '-------------------------------------------------------------------------------
     '-------------------------------------------------------------------------------
