@@ -229,6 +229,7 @@ Public Class CTechnologieHTML5Video
             fio.WriteString("document.getElementById('" & userid & "').Stop = function(){this.Pause(); this.children.item().currentTime=0};")
             ' Toggling off calls Stop, not Pause, so the video also rewinds to 0.
             fio.WriteString("document.getElementById('" & userid & "').TogglePlayState = function(){(this.children.item().paused)?this.Play():this.Stop();};")
+            Return True
         Else
             ' This registers the object for the page script. The autostart flag and the technology
             ' tag are the last two arguments.
