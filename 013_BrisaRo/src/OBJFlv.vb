@@ -222,7 +222,7 @@ Public Class OBJFlv
         If m_filename = "" Then
             Return True
         Else
-            m_technologieObject.ExportHTMLLayoutObjectPre(fio, strFrameStart, strFrameEnd, alt, userid)
+            Return m_technologieObject.ExportHTMLLayoutObjectPre(fio, strFrameStart, strFrameEnd, alt, userid)
         End If
 
     End Function
@@ -253,7 +253,7 @@ Public Class OBJFlv
         If m_filename = "" Then
             Return True
         Else
-            m_technologieObject.ExportToDHTML(fio, userid, strBaseParam)
+            Return m_technologieObject.ExportToDHTML(fio, userid, strBaseParam)
         End If
 
     End Function
