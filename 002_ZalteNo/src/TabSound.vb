@@ -86,6 +86,7 @@ Public Class TabSound
         m_video.m_filename = fSndSelect.SoundSelect.Filename
 
         ChangeFilenameInForm()
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End Using
     End Sub
 
@@ -116,6 +117,7 @@ Public Class TabSound
         m_video.m_filename = filename
 
         ChangeFilenameInForm()
+        m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 
     '------------------------------------------------------------------------------------
