@@ -182,7 +182,11 @@ Public Class FormSelectFlashVideo
         Dim catName As String
         Dim thumb As String
 
-        rdr = New StreamReader(libfilename, System.Text.Encoding.UTF8)
+        Try
+            rdr = New StreamReader(libfilename, System.Text.Encoding.UTF8)
+        Catch ex As Exception
+            Exit Sub
+        End Try
 
         Try
             s = rdr.ReadLine.Trim 'Ligne "Description {"
@@ -310,14 +314,18 @@ Public Class FormSelectFlashVideo
         ' LoadFile, with "NULL" for empty fields and paths made relative to the application
         ' folder.
         For Each cat In Me.Categories
-            If cat.read_only = False Then
+            If cat.read_only = False AndAlso File.Exists(cat.Filename) Then
                 lib_name = cat.Filename
                 filename = lib_name
                 LibFile = New System.IO.StreamWriter(filename, False, System.Text.Encoding.UTF8)
                 LibFile.Write("Description {" & vbCrLf)
                 LibFile.Write(cat.name & vbCrLf)
                 LibFile.Write(BrisaRo.FormSelectFlashVideo.Identifier & vbCrLf)
-                LibFile.Write("Read_Write" & vbCrLf)
+                If cat.removable Then
+                    LibFile.Write("Read_Write Removable" & vbCrLf)
+                Else
+                    LibFile.Write("Read_Write" & vbCrLf)
+                End If
                 LibFile.Write(cat.Thumbnail & vbCrLf)
                 LibFile.Write("}" & vbCrLf & vbCrLf)
                 LibFile.Write("FlashVideos {" & vbCrLf)
@@ -364,9 +372,7 @@ Public Class FormSelectFlashVideo
 
         SaveWindowState()
 
-        ' If no item has focus, the dialog still closes with OK and FlashVideoSelect keeps its
-        ' previous value.
-        Dim lvItem As ListViewItem = Me.ListView.FocusedItem
+        Dim lvItem As ListViewItem = Me.ListView.SelectedItems(0)
 
         If lvItem IsNot Nothing Then
             Dim objFlash As LibFlashVideo = lvItem.Tag
@@ -474,6 +480,7 @@ Public Class FormSelectFlashVideo
         End If
 
         mainkey.SetValue("SplitPosition", Splitter1.SplitPosition)
+        mainkey.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -503,6 +510,7 @@ Public Class FormSelectFlashVideo
         ' The window state is applied after the bounds, so restoring from maximized returns to the
         ' saved size.
         Me.WindowState = mainkey.GetValue("WindowState", System.Windows.Forms.FormWindowState.Normal)
+        mainkey.Close()
         m_loadingReg = False
     End Function
 
