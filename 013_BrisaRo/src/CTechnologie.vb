@@ -289,6 +289,7 @@ Public Class CTechnologieQT
             Catch ex As Exception
             End Try
             m_panPreview.Controls.Remove(playerQT)
+            playerQT.Dispose()
             playerQT = Nothing
         End If
         MyBase.PlayerDestroy()
