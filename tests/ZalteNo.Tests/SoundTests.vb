@@ -70,6 +70,18 @@ Public Class SoundTests
         Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound(p,true,'VideoFlash');"}, js)
     End Sub
 
+    ' QuickTime player: its embed tags are closed by </embed>.
+    <Test>
+    Public Sub QuickTimePlayerClosesItsEmbedTags()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k)
+        snd.m_filename = "http://example.org/a.mp3"
+        snd.CreateTechnologieObject(OBJSnd.TechoQuicktime)
+        Dim tabi As Integer
+        Dim html As String() = OnFile("page.html", True, Sub(f) snd.ExportHTMLLayoutObjectPre(f, "", "", "", "s", tabi))
+        Assert.That(html, Has.Member("   <embed name='sInner' src='http://example.org/a.mp3' scale='tofit' autoplay='true' controller='true' EnableContextMenu='true' width='300' height='32'></embed>"))
+    End Sub
+
     ' Mobile pages: HTML5 audio only, not started by itself, and the page's script drives it.
     <Test>
     Public Sub MobileSoundIsHtml5AudioDrivenByThePage()
