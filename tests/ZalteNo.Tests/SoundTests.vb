@@ -82,6 +82,25 @@ Public Class SoundTests
         Assert.That(html, Has.Member("   <embed name='sInner' src='http://example.org/a.mp3' scale='tofit' autoplay='true' controller='true' EnableContextMenu='true' width='300' height='32'></embed>"))
     End Sub
 
+    ' Flash preview of a clip whose folder holds a lmplayer.swf of its own (an exported site's): the
+    ' copy beside the clip fails, and closing the preview leaves that file.
+    <Test>
+    Public Sub FlashPreviewLeavesTheClipFoldersOwnPlayer()
+        Dim k As CLMKernel = Nothing
+        Dim snd As OBJSnd = AddSound(k)
+        Dim clip As String = Path.Combine(m_dir, "a.mp3")
+        Dim own As String = Path.Combine(m_dir, "lmplayer.swf")
+        IO.File.WriteAllText(clip, "x")
+        IO.File.WriteAllText(own, "site's")
+        snd.CreateTechnologieObject(OBJSnd.TechnoFlashVideo)
+        Using p As New Panel()
+            snd.m_technologieObject.PlayerCreate(p)
+            snd.m_technologieObject.PlayerLoadFile(clip)
+            snd.m_technologieObject.PlayerDestroy()
+        End Using
+        Assert.AreEqual("site's", IO.File.ReadAllText(own))
+    End Sub
+
     ' Mobile pages: HTML5 audio only, not started by itself, and the page's script drives it.
     <Test>
     Public Sub MobileSoundIsHtml5AudioDrivenByThePage()
