@@ -73,6 +73,16 @@ Public Class VideoTests
         Assert.AreEqual({"LMObjects[objindex++] = LMVideoSound(p,true,'VideoFlash');"}, Written("page.js", Sub(f) video.ExportToDHTML(f, "v", "p")))
     End Sub
 
+    ' QuickTime: its embed tags are closed by </embed>.
+    <Test>
+    Public Sub QuickTimeVideoClosesItsEmbedTags()
+        Dim video As OBJFlv = AddVideo(NewKernel(False), "http://example.org/v.mov")
+        video.CreateTechnologieObject(OBJFlv.TechoQuicktime)
+        Dim tabs As Integer
+        Dim html As String() = Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs))
+        Assert.That(html, Has.Member("   <embed name='vInner' src='http://example.org/v.mov' scale='tofit' autoplay='true' controller='true' EnableContextMenu='true' width='300' height='250'></embed>"))
+    End Sub
+
     ' Mobile pages: HTML5 video only, not started by itself, mp4 source alone, inner margins zeroed,
     ' and the page's script drives it.
     <Test>
