@@ -99,6 +99,16 @@ Public Class VideoTests
         Assert.AreEqual({"base", "document.getElementById('v').Play = function(){this.children.item().play();};"}, js.Take(2).ToArray())
     End Sub
 
+    ' Mobile video at an address without an extension: the address is the base of its source.
+    <Test>
+    Public Sub MobileVideoAddressWithoutExtensionIsWritten()
+        Dim video As OBJFlv = AddVideo(NewKernel(True), "http://localhost/clip")
+        Dim tabs As Integer
+        Assert.AreEqual({"<div id='v'>", "  <video ID='vInner' width='" & video.m_objectwrp.w & "' height='" & video.m_objectwrp.h & "' controls='true' >",
+                         "    <source src='http://localhost/clip.mp4' type='video/mp4' />", "  </video>", "</div>"},
+                        Written("page.html", Sub(f) video.ExportHTMLLayoutObjectPre(f, "", "", "", "v", tabs)))
+    End Sub
+
     ' No file: nothing on the page. The file drop asks a new, not initialised video which files it takes.
     <Test>
     Public Sub NoFileWritesNothingAndTheDropTakesVideoFilesOnly()
