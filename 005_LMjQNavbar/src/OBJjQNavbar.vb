@@ -84,7 +84,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Sub
 
     Public Overrides Sub Destroy()
-
+        ZapBitmap()
     End Sub
 
     Public Overrides ReadOnly Property ObjectName() As String
@@ -117,7 +117,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         item.m_data_theme = GetStringFromLoad(splitted(2))
         item.m_data_icon = splitted(3)
         item.m_active = splitted(4)
-        item.m_branch.LinkTo = GetStringFromLoad(m_kernel.FileToAbsolutePath(splitted(5)))
+        item.m_branch.LinkTo = m_kernel.FileToAbsolutePath(GetStringFromLoad(splitted(5)))
         item.m_branch.jQEffect = GetStringFromLoad(splitted(6))
     End Sub
 
@@ -326,6 +326,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
             Dim bmp As Bitmap = CType(m_ResMan.GetObject("ImageThumbnail"), Bitmap)
             bmp.MakeTransparent(Color.Magenta)
             graf.DrawImage(bmp, 0, 0, wi, hi)
+            bmp.Dispose()
         End If
     End Sub
 
@@ -335,6 +336,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         strCSSObj = updateStrCSSObj(strCSSObj, overrideMap)
 
         fio.WriteString(strCSSObj & BuildCSSString())
+        Return True
     End Function
 
     ''' <summary>
@@ -415,7 +417,9 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         textFontN = "font-weight: " & ffont.lfWeight & ";"
         fontFamilyN = "font-family: """ & ffont.lfFaceName.Replace("~", " ") & """;"
 
-        fontSizeN = "font-size: " & ffont.CreateFont().Size & "px !important;"
+        Using sizeFont As Font = ffont.CreateFont()
+            fontSizeN = "font-size: " & sizeFont.Size & "px !important;"
+        End Using
 
         If ffont.lfItalic = 1 Then fontStyleN = "font-style: italic;"
         If ffont.lfUnderline = 1 Then fontDecorN = "text-decoration: underline;"
@@ -629,7 +633,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         tab.Visible = True
     End Sub
 
-    Public Sub GetKernel(ByVal kern As CLMKernel)
+    Public Sub GetKernel(ByRef kern As CLMKernel)
         m_objectwrp.GetKernel(kern)
     End Sub
     Public Function GetNavItemCount() As Integer
