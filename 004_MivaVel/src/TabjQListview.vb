@@ -593,10 +593,12 @@ Public Class TabjQListview
 
   Private Sub ButPrjH1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButPrjH1.Click
     Dim choose As FormChooseFont
+    m_kernel.PushUndoModifyObject(m_objWrp, False)
     Dim logf As New LMUtilRes9.CLogFont("", 0, 0)
     logf = m_jQListview.m_textFontItem
     choose = New FormChooseFont(m_kernel)
     choose.ChooseFontStr(logf.fontcolorStr)
+    choose.Dispose()
     m_jQListview.m_textFontItem = logf
     m_kernel.ReflectPropertyChange(m_objWrp.objectname)
     m_jQListview.ReGenerate()
@@ -609,10 +611,12 @@ Public Class TabjQListview
 
   Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
     Dim choose As FormChooseFont
+    m_kernel.PushUndoModifyObject(m_objWrp, False)
     Dim logf As New LMUtilRes9.CLogFont("", 0, 0)
     logf = m_jQListview.m_textFontCategory
     choose = New FormChooseFont(m_kernel)
     choose.ChooseFontStr(logf.fontcolorStr)
+    choose.Dispose()
     m_jQListview.m_textFontCategory = logf
     m_kernel.ReflectPropertyChange(m_objWrp.objectname)
     m_jQListview.ReGenerate()
