@@ -29,11 +29,10 @@ Public Class TabjQListview
     m_objwrp = obj
     m_objwrp.GetKernel(m_kernel)
     m_kernel.GetAppliactionLanguage(str)
-    ' The application language must contain a hyphen: "fr-FR" gives lang "fr" and slang "FR"; a
-    ' value without one makes value(1) throw.
+    ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
     value = str.Split("-"c)
     lang = value(0)
-    slang = value(1)
+    If value.Length > 1 Then slang = value(1) Else slang = ""
 
     ' Cet appel est requis par le concepteur.
     InitializeComponent()
