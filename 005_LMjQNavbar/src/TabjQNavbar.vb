@@ -30,11 +30,10 @@ Public Class TabjQNavbar
         m_objwrp.GetKernel(m_kernel)
         Dim res As String
         m_kernel.GetAppliactionLanguage(res)
-        ' The application language must contain a dash. For example "fr-FR" gives lang "fr" and
-        ' slang "FR". With no dash, ptabf(1) throws and the control is never built.
+        ' For example "fr-FR" gives lang "fr" and slang "FR". With no dash, slang is empty.
         ptabf = res.Split(New Char() {CChar("-")})
         lang = ptabf(0)
-        slang = ptabf(1)
+        If ptabf.Length > 1 Then slang = ptabf(1) Else slang = ""
 
 
         InitializeComponent()
