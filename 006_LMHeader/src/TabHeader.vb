@@ -15,10 +15,10 @@ Public Class TabHeader
         m_objwrp.GetKernel(m_kernel)
         Dim app As String
         m_kernel.GetAppliactionLanguage(app)
-        ' A value such as "fr-FR" gives lang "fr" and slang "FR"; without a hyphen lng(1) throws.
+        ' A value such as "fr-FR" gives lang "fr" and slang "FR"; without a hyphen slang is empty.
         Dim lng() As String = app.Split("-"c)
         lang = lng(0)
-        slang = lng(1)
+        If lng.Length > 1 Then slang = lng(1) Else slang = ""
 
         InitializeComponent()
         RalreRel.VBHelpers.LMInitControls(Me.Controls, m_kernel)
