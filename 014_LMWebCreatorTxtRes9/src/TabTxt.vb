@@ -26,10 +26,10 @@ Public Class TabTxt
         ' m_kernel is first read by the mobile check below, so it must be obtained here first.
         m_txt.GetKernel(m_kernel)
         Dim langParts() As String
-        ' The lang value must hold a hyphen, such as "fr-FR", or reading langParts(1) throws.
+        ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         langParts = lang.Split("-"c)
         Me.lang = langParts(0)
-        slang = langParts(1)
+        If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
         If (m_kernel.isjQueryMobileVersion() = False) Then
             PanelName.Visible = False
