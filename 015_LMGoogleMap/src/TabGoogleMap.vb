@@ -20,10 +20,10 @@ Public Class TabGoogleMap
         m_objwrp.GetKernel(m_kernel)
         Dim str As String
         m_kernel.GetAppliactionLanguage(str)
-        ' The language string must hold a hyphen, as in "fr-FR", or ar(1) fails.
+        ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         Dim ar() As String = str.Split("-")
         lang = ar(0)
-        slang = ar(1)
+        If ar.Length > 1 Then slang = ar(1) Else slang = ""
         InitializeComponent()
 
         If Not m_kernel.isjQueryMobileVersion Then
