@@ -132,4 +132,19 @@ Public Class ListviewTests
         Dim o As OBJjQListview = Named(k, list.ObjectName)
         Assert.AreEqual({"Contact", "False"}, {o.GetListItem(3).m_caption, CStr(o.GetListItem(3).m_bubbleVisible)})
     End Sub
+
+    ' An item's count bubble takes the item bubble theme, a category's the category bubble theme.
+    <Test>
+    Public Sub ItemBubblesTakeTheItemBubbleTheme()
+        Dim list As OBJjQListview = Add(Open(True), "MivaVel", onPage:=True)
+        list.m_themeBubbleCategorie = "a"
+        list.m_themeBubbleItem = "b"
+        list.m_auto_bubbles = True
+        list.GetListItem(1).m_bubbleVisible = True
+        list.GetListItem(1).m_bubbleCount = 7
+        Dim html As String = list.BuildHTMLString("", False)
+        StringAssert.Contains(">Category1<span class=""ui-li-count"" data-count-theme=""a"">2</span>", html)
+        StringAssert.Contains(">Item1<span class=""ui-li-count"" data-count-theme=""b"">7</span>", html)
+    End Sub
+
 End Class
