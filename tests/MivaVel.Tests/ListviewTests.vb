@@ -147,4 +147,18 @@ Public Class ListviewTests
         StringAssert.Contains(">Item1<span class=""ui-li-count"" data-count-theme=""b"">7</span>", html)
     End Sub
 
+    ' Text that is not a number in the item's bubble count box is refused: the box shows the stored
+    ' count again and the item keeps it.
+    <Test>
+    Public Sub BubbleCountThatIsNotANumberIsRefused()
+        Dim list As OBJjQListview = Add(Open(True), "MivaVel", onPage:=True)
+        Using page As New TabPage()
+            list.ShowTabElement(page)
+            ClickRow(1)
+            Dim box As TextBox = Find(Of TextBox)(page, "txtBubbleCount")
+            box.Text = "abc"
+            Raise(box, "OnLostFocus", EventArgs.Empty)
+            Assert.AreEqual({"0", "0"}, {box.Text, CStr(list.GetListItem(1).m_bubbleCount)})
+        End Using
+    End Sub
 End Class
