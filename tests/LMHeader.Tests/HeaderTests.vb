@@ -87,6 +87,15 @@ Public Class HeaderTests
         Assert.AreEqual(New String() {}, Written("frame.css", Sub(f) header.ExportCSSObject(f, "#" & id & "{width:400px;}", "border:1px;", id, 1, True, 0, 0, 400, 100)))
     End Sub
 
+    ' The central gradient (style 5), drawn from the middle out in the editor, is a radial gradient
+    ' in the published CSS.
+    <Test>
+    Public Sub CentralGradientIsPublishedAsARadialGradient()
+        Dim header As OBJHeader = Add(NewKernel(False), "LMHeader", onPage:=True)
+        header.m_GradientStyle = 5
+        StringAssert.Contains("background-image: radial-gradient(circle farthest-corner at center, rgba(255, 255, 255, 0.749) 0%, rgba(0, 0, 0, 0.749) 100%);", header.GetBackgroundColor())
+    End Sub
+
     ' The property grid (030 FormDocument: the element's property class, Init with the kernel and the
     ' grid): turning auto height off is one undo step, and undo gives it back.
     <Test>
