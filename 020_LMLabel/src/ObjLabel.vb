@@ -40,7 +40,7 @@ Public Class OBJLabel
             m_objectwrp.margin_top = 3
             m_objectwrp.margin_bottom = 3
             m_objectwrp.margin_left = 0
-            m_objectwrp.margin_left = 0
+            m_objectwrp.margin_right = 0
             m_objectwrp.IsFullWidth = -1
         End If
     End Sub
