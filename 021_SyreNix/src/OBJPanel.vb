@@ -53,7 +53,7 @@ Public Class OBJPanel
             m_objectwrp.margin_top = 3 'margin for jquery mobile
             m_objectwrp.margin_bottom = 3 'margin for jquery mobile
             m_objectwrp.margin_left = 0 'margin left for jquery mobile
-            m_objectwrp.margin_left = 0
+            m_objectwrp.margin_right = 0
             m_objectwrp.IsFullWidth = True 'Is possible to full width a panel inside a parent
             If m_kernel.isjQueryMobileVersion Then
                 m_objectwrp.NeedContentAlignmentToolbar = True  'On veut avoir la toolbar content alignment
