@@ -87,7 +87,7 @@ Public Class OBJImg
             m_objectwrp.margin_top = 3
             m_objectwrp.margin_bottom = 3
             m_objectwrp.margin_left = 0
-            m_objectwrp.margin_left = 0
+            m_objectwrp.margin_right = 0
             m_objectwrp.IsFullWidth = 0
             m_objectwrp.NeedContentAlignmentToolbar = -1
             m_objectwrp.NeedPaddingToolbar = -1
