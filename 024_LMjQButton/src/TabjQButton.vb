@@ -152,6 +152,7 @@ Public Class TabjQButton
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_jQButton.m_disabled = CheckDisabled.Checked
+        RedrawObject()
 
     End Sub
 
