@@ -1029,7 +1029,7 @@ Public Class OBJFormW
     End Sub
 
     Private Function EscapeHtml(ByVal str As String) As String
-        Return str.Replace(Chr(34), "&quot;").Replace(Chr(39), "&#39;")
+        Return str.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace(Chr(34), "&quot;").Replace(Chr(39), "&#39;")
     End Function
 
     Public Overrides Sub OnActivated()
