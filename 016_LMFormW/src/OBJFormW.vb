@@ -918,6 +918,7 @@ Public Class OBJFormW
 
         fio.WriteString(strCSSObj + BuildCSSString())
 
+        Return True
     End Function
 
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String, ByRef tab As Integer) As Boolean
