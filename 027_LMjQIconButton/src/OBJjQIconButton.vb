@@ -643,6 +643,7 @@ Public Class OBJjQIconButton
         strCSSObj = strCSSObj.Replace("{", "_Container{")
         fio.WriteString(strCSSObj & BuildCSSString(full_w))
 
+        Return True
     End Function
 
     Public Function BuildCSSString(Optional ByVal fullWidthVal As String = "100%") As String
