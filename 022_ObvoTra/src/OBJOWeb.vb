@@ -94,7 +94,9 @@ Public Class OBJOWeb
 
     Public Overrides Sub Draw(ByVal graf As Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         ' Translucent black placeholder, with alpha 70 of 255.
-        graf.FillRectangle(New SolidBrush(FromArgb(70, 0, 0, 0)), xi, yi, wi, hi)
+        Using br As New SolidBrush(FromArgb(70, 0, 0, 0))
+            graf.FillRectangle(br, xi, yi, wi, hi)
+        End Using
         ' DrawRectangle covers width+1 pixels, so wi-1 and hi-1 keep the outline inside the filled
         ' area.
         graf.DrawRectangle(Pens.Black, xi, yi, wi - 1, hi - 1)
