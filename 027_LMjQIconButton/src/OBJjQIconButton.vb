@@ -762,7 +762,9 @@ Public Class OBJjQIconButton
 
         fontFamilyString = "font-family: """ & m_textFont.lfFaceName.Replace("~", " ") & """;"
 
-        fontSizeString = "font-size: " & m_textFont.CreateFont.Size & "px !important;"
+        Using textFont As Font = m_textFont.CreateFont
+            fontSizeString = "font-size: " & textFont.Size & "px !important;"
+        End Using
 
         ' Only AUTO buttons get 10 px of inner padding.
         padding = 0
