@@ -120,6 +120,19 @@ Public Class SimpleFormTests
         Assert.AreEqual("<p>Your form will appear here after you have added some elements to it.</p>", f.BuildHTMLString(""))
     End Sub
 
+    ' A switch and a slider are rows of the form's table, as the other elements are, so the browser
+    ' keeps them in the table.
+    <Test>
+    Public Sub SwitchAndSliderAreRowsOfTheTable()
+        Dim f As OBJSimpleForm = NewForm()
+        f.RemoveAllElements()
+        For Each t In {"switch", "slider"} : f.AddFormElement(t) : Next
+        Dim html As String = f.BuildFormElementsHTML()
+        Assert.That(html, Does.StartWith("<tr><td><label for='Switch1' class='form-text-label'>"))
+        Assert.That(html, Does.Contain("</select></td></tr><tr><td><p style='margin-top: 0px; padding-top: 0px;' class='form-text-label'>"))
+        Assert.That(html, Does.EndWith("name='Slider1' /></td></tr>"))
+    End Sub
+
     ' A form saved before the button text colour existed keeps the current one; a line that is not
     ' the form's JSON does not load.
     <Test>
