@@ -133,6 +133,20 @@ Public Class SimpleFormTests
         Assert.That(html, Does.EndWith("name='Slider1' /></td></tr>"))
     End Sub
 
+    ' Texts typed for the form are written as text: a caption holding markup and a subject holding
+    ' an apostrophe.
+    <Test>
+    Public Sub TextsAreWrittenAsText()
+        Dim f As OBJSimpleForm = NewForm()
+        f.RemoveAllElements()
+        f.AddFormElement("text")
+        f.m_content("elements")(0)("caption") = "Size <cm> & weight"
+        f.m_content("config")("subject") = "Jo's order"
+        Dim html As String = f.BuildHTMLString("")
+        Assert.That(html, Does.Contain("'>Size &lt;cm&gt; &amp; weight</label>"))
+        Assert.That(html, Does.Contain("<input type='hidden' name='lmsubject' value='Jo&#39;s order'>"))
+    End Sub
+
     ' A form saved before the button text colour existed keeps the current one; a line that is not
     ' the form's JSON does not load.
     <Test>
