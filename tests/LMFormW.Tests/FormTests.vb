@@ -130,6 +130,16 @@ Public Class FormTests
         Assert.AreEqual("<p>Your form will appear here after you have added some elements to it.</p>", f.BuildHTMLString(""))
     End Sub
 
+    ' A caption typed with markup is written as text.
+    <Test>
+    Public Sub CaptionIsWrittenAsText()
+        Dim f As OBJFormW = NewForm()
+        f.RemoveAllElements()
+        f.AddFormElement("text")
+        f.m_content("elements")(0)("caption") = "Size <cm> & weight"
+        Assert.That(f.BuildFormElementsHTML(), Does.Contain("class='form-text-label'>Size &lt;cm&gt; &amp; weight</p>"))
+    End Sub
+
     ' A form saved before the button text colour existed takes the current one; a line that is not
     ' the form's JSON does not load.
     <Test>
