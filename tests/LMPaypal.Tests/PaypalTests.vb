@@ -114,4 +114,15 @@ Public Class PaypalTests
                                  End Sub)
         Assert.AreEqual({"USD", "-1", "True", "shop@example.org", "", "}"}, {p.m_currencystr, CStr(p.m_currency), CStr(p.m_morethanone), p.m_email, p.m_productname, rest})
     End Sub
+
+    ' An older block saved without an account ("NULL") loads an empty account: the form's business
+    ' field is empty, not the word NULL.
+    <Test>
+    Public Sub OlderBlockWithoutAccountLoadsItEmpty()
+        Dim k As CLMKernel = NewKernel(False)
+        Dim p As OBJPaypal = Add(k, "LMPAYPAL")
+        IO.File.WriteAllLines(Path.Combine(m_dir, "old.txt"), {"0 0 0", "NULL", "}"})
+        OnFile("old.txt", False, Sub(f) Assert.IsTrue(p.Load(f)))
+        Assert.That(Html(p, "old.html"), Has.Member("   <input type='hidden' name='business' value=''>"))
+    End Sub
 End Class
