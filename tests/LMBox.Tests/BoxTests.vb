@@ -63,6 +63,22 @@ Public Class BoxTests
         End Using
     End Sub
 
+    ' With the light from the lower right the shadow is up and left and the box moves 10 px right
+    ' and down: its stretched picture (red left half, blue right half) moves with it, unwrapped.
+    <Test>
+    Public Sub PictureMovesWithTheBoxWhenTheShadowIsUpLeft()
+        Dim b As OBJBox = Add(NewKernel(), "LMBOX")
+        b.m_BodyBGFilename = Path.Combine(m_dir, "halves.png")
+        Using bmp As New Bitmap(20, 20), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.Blue)
+            g.FillRectangle(Brushes.Red, 0, 0, 10, 20)
+            bmp.Save(b.m_BodyBGFilename, Imaging.ImageFormat.Png)
+        End Using
+        b.m_LightAngle = 315
+        b.ReGenerate()
+        Assert.AreEqual({Color.Red.ToArgb(), Color.Blue.ToArgb()}, {Pixel(b, 145, 120).ToArgb(), Pixel(b, 285, 120).ToArgb()})
+    End Sub
+
     ' A square box of auto height holding an element is written as Top, Middle (the children) and
     ' Bottom divs, with no rule of its own; a circle holding it is one div around it.
     <Test>
