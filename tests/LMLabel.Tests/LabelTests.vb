@@ -39,6 +39,28 @@ Public Class LabelTests
         StringAssert.Contains("LMObjects[objindex++] = LMDiv(document, '" & id & "', ", File.ReadAllText(m_dir & "Web/index.js"))
     End Sub
 
+    ' A double click on the heading opens its editor on the page; Enter keeps the typed text and
+    ' closes the editor.
+    <Test>
+    Public Sub EnterInTheHeadingsEditorKeepsTheText()
+        Using host As New Form(), view As New Panel()
+            view.Dock = DockStyle.Fill
+            host.Controls.Add(view)
+            host.Show()
+            Dim k As New CLMKernel()
+            k.Initialise(view, "LMLabelTests", "", "", "", "", "", "", "", 0, 0)
+            k.ScnPath = m_dir
+            k.SetCurrentPageFilename(m_dir & "index.pag")
+            Dim label As OBJLabel = Add(k, "LMLABEL", onPage:=True)
+            label.DoubleClick(10, 10)
+            Dim editor As TextBox = label.m_edittextbox
+            editor.Text = "Our menu"
+            Dim enter As Message = Message.Create(editor.Handle, &H102, New IntPtr(13), IntPtr.Zero)
+            GetType(TextBox).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(editor, {enter})
+            Assert.AreEqual({"Our menu", "True"}, {label.m_text, CStr(label.m_edittextbox Is Nothing)})
+        End Using
+    End Sub
+
     ' The project's heading settings (FormTagHn: SetGlobalHn) give the level its font and colour, in
     ' the editor and in the tab's preview; a level without one is drawn in black.
     <Test>
