@@ -18,11 +18,10 @@ Public Class TabFooter
         Dim lng(), lcountry As String
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(lcountry)
-        ' The language must contain a hyphen, or lng(1) throws; "fr-FR" gives lang "fr" and slang
-        ' "FR".
+        ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         lng = lcountry.Split("-"c)
         lang = lng(0)
-        slang = lng(1)
+        If lng.Length > 1 Then slang = lng(1) Else slang = ""
         InitializeComponent()
         VBHelpers.LMInitControls(Me.Controls, m_kernel)
 
