@@ -42,10 +42,10 @@ Public Class TabSound
         m_kernel.getAppliactionLanguage(language)
 
         ' The language is split on dashes. lang takes the part before the first dash and slang the
-        ' part after it, so a dash is required.
+        ' part after it, or is empty without a dash.
         Dim LangSplitted() As String = language.Split("-"c)
         lang = LangSplitted(0)
-        slang = LangSplitted(1)
+        If LangSplitted.Length > 1 Then slang = LangSplitted(1) Else slang = ""
 
 
         ' This call is required by the Windows Form Designer.
