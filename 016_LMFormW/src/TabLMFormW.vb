@@ -35,13 +35,12 @@ Public Class TabLMFormW
         Dim langParts() As String
         Dim appLanguage As String
 
-        ' The application language must look like "xx-YY". Without a hyphen, langParts(1) is out of
-        ' range and construction fails.
+        ' The application language looks like "xx-YY"; without a hyphen, slang is empty.
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(appLanguage)
         langParts = appLanguage.Split("-")
         lang = langParts(0)
-        slang = langParts(1)
+        If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
         ' Must run before LMInitControls and the colour combo setup below, because it creates
         ' those controls.
