@@ -23,10 +23,9 @@ Public Class TabIFrame
         Dim langParts() As String
         Dim Lang1 As String
         m_kernel.GetAppliactionLanguage(Lang1)
-        ' Expects a code like "fr-FR", giving lang "fr" and slang "FR"; a code without a hyphen
-        ' throws here.
+        ' A code like "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         langParts = Lang1.Split("-"c)
-        lang = langParts(0) : slang = langParts(1)
+        lang = langParts(0) : If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
