@@ -28,10 +28,9 @@ Public Class TabPanel
         m_kernel.GetAppliactionLanguage(strLang)
         ' SL=[VERSION ULTIMATE ONLY]
         aLang = strLang.Split("-"c)
-        ' The language must contain a hyphen: "fr-FR" gives lang "fr" and slang "FR". Without one,
-        ' aLang(1) throws.
+        ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         lang = aLang(0)
-        slang = aLang(1)
+        If aLang.Length > 1 Then slang = aLang(1) Else slang = ""
         ' SL=[VERSION ULTIMATE ONLY]
 
         ' This call is required by the Windows Form Designer.
