@@ -22,7 +22,7 @@ Public Class TabObjWeb
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(ln)
         Dim tab() = ln.Split("-"c)
-        lang = tab(0) : slang = tab(1)
+        lang = tab(0) : If tab.Length > 1 Then slang = tab(1) Else slang = ""
 
         InitializeComponent()
         If Not m_kernel.isjQueryMobileVersion Then
