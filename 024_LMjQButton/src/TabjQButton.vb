@@ -23,7 +23,7 @@ Public Class TabjQButton
         m_kernel.GetAppliactionLanguage(strLanguage)
         strarray = strLanguage.Split("-"c)
         lang = strarray(0)
-        slang = strarray(1)
+        If strarray.Length > 1 Then slang = strarray(1) Else slang = ""
 
         InitializeComponent()
         ' This call needs the controls, which exist only after InitializeComponent.
