@@ -34,11 +34,10 @@ Partial Public Class TabBox
         m_objwrp = obj
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(lang)
-        ' The application language must contain a hyphen. For "en-US", lang becomes "en" and slang
-        ' becomes "US". Without a hyphen, temp(1) throws and construction fails.
+        ' For "en-US", lang becomes "en" and slang becomes "US". Without a hyphen, slang is empty.
         Dim temp() As String = lang.Split("-"c)
         Me.lang = temp(0)
-        Me.slang = temp(1)
+        If temp.Length > 1 Then Me.slang = temp(1) Else Me.slang = ""
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
