@@ -24,7 +24,7 @@ Public Class TabImage
         m_kernel.GetAppliactionLanguage(applang)
         parts = applang.Split("-")
         lang = parts(0)
-        slang = parts(1)
+        If parts.Length > 1 Then slang = parts(1) Else slang = ""
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         Dim pp As IO.FileInfo = New IO.FileInfo(System.Windows.Forms.Application.ExecutablePath)
