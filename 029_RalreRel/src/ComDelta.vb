@@ -26,11 +26,10 @@ Imports System.Runtime.InteropServices
 
         Dim myForm As FormDelta = New FormDelta(lang, Me, m_kernel)
 
-        ' lang must contain a hyphen: "zh-TW" gives lang "zh" and slang "TW". Without a hyphen,
-        ' slang(1) throws IndexOutOfRangeException.
+        ' "zh-TW" gives lang "zh" and slang "TW"; without a hyphen, slang is empty.
         slang = lang.Split("-")
         myForm.lang = slang(0)
-        myForm.slang = slang(1)
+        If slang.Length > 1 Then myForm.slang = slang(1) Else myForm.slang = ""
 
         myForm.ShowDialog()
 
