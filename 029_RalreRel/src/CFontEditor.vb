@@ -52,10 +52,10 @@ Public Class CFontEditor
         tKernel.GetAppliactionLanguage(tstring)
         If tstring = "cht-TW" Then tstring = "zh-TW"
 
-        ' The language string must contain a hyphen. Otherwise num(1) is out of range.
+        ' Without a hyphen in the language string, region is empty.
         Dim num() As String = tstring.Split("-")
         Dim language As Object = num(0)
-        Dim region As Object = num(1)
+        Dim region As Object = If(num.Length > 1, num(1), "")
 
 
         Dim tVBHelper As New VBHelpers
