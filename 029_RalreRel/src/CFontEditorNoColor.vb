@@ -53,10 +53,10 @@ Public Class CFontEditorNoColor
         ' The "cht-TW" code is mapped to "zh-TW" before splitting.
         If tstring = "cht-TW" Then tstring = "zh-TW"
 
-        ' The language string must contain a hyphen. Otherwise num(1) is out of range.
+        ' Without a hyphen in the language string, region is empty.
         Dim num() As String = tstring.Split("-")
         Dim language As Object = num(0)
-        Dim region As Object = num(1)
+        Dim region As Object = If(num.Length > 1, num(1), "")
 
         Dim tVBHelper As New VBHelpers
 
