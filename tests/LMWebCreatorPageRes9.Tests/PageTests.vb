@@ -124,6 +124,53 @@ Public Class PageTests
         Assert.AreEqual({"True", "member", "secret1", "1.5", m_dir & "sorry.pag"}, shown)
     End Sub
 
+    ' Enter in the password dialog with the session time box emptied: the box's check asks for a
+    ' time (answered OK) and the dialog stays open; with 30 minutes Enter saves.
+    <Test>
+    Public Sub EnterInAnEmptiedSessionTimeAsksForATime()
+        Dim k As CLMKernel = Nothing
+        Dim pg As CLMPage = OpenPage(k)
+        k.SetApplicationData("SHOW_PAGEPASSWORD", "1")
+        Dim asked As Integer = 0, failure As Exception = Nothing
+        Dim tm As New Timer() With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each m As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                    If m.GetType().Name = "MessageBoxForm" AndAlso m.Visible Then
+                                        asked += 1
+                                        m.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                    End If
+                                Next
+                            End Sub
+        WhenShown(Of LMWebCreatorPageRes9.FormPassword)(
+            Sub(f)
+                Find(Of CheckBox)(f, "CheckPassword").Checked = True
+                Find(Of TextBox)(f, "TextLogin").Text = "member"
+                Find(Of TextBox)(f, "TextPassword").Text = "secret1"
+                Dim time As TextBox = Find(Of TextBox)(f, "TextSessionTime")
+                time.Text = ""
+                f.ActiveControl = time
+                tm.Start()
+                Dim enter = Sub() GetType(LMWebCreatorPageRes9.FormPassword).GetMethod("ProcessDialogKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Keys.Enter})
+                Try
+                    enter()
+                    Assert.IsTrue(f.Visible)
+                    time.Text = "30"
+                    enter()
+                Catch ex As Exception
+                    failure = ex
+                    time.Text = "30"
+                    f.Close()
+                End Try
+            End Sub)
+        Using form As New LMWebCreatorPageRes9.FormPassword(pg)
+            form.ShowDialog()
+        End Using
+        tm.Stop()
+        Assert.IsNull(failure)
+        Assert.AreEqual(1, asked)
+        Assert.AreEqual(1800, pg.TimeSession)
+    End Sub
+
     ' Runs answer on the dialog of type T once it shows (the dialog's modal loop runs the timer).
     ' FormPassword loads the page when activated; the window manager's focus may come after the
     ' timer (or never, with no window manager), so the shown dialog is activated here first (a
