@@ -187,7 +187,10 @@ Public Class FormPageBackground
     End Sub
 
     Private Sub butFNSelUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butFNSelUp.Click
-        LmBackgroundFile.Text = OpenFile.GetImageFile(Me, LmBackgroundFile.Text, True)
+        Dim sFile As String = OpenFile.GetImageFile(Me, LmBackgroundFile.Text, True)
+        ' An empty result means no file was chosen, so the file shown and kept stays.
+        If sFile = "" Then Return
+        LmBackgroundFile.Text = sFile
         m_BackgroundFile = LmBackgroundFile.Text
     End Sub
     Private Sub RadioColor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioColor.CheckedChanged
