@@ -181,6 +181,7 @@ Public Class FormMediumDetection
             LmPathBoxDesktop.Text = frm.PageName
 
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -215,6 +216,7 @@ Public Class FormMediumDetection
             LmPathBoxMobile.Text = frm.PageName
 
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -235,6 +237,7 @@ Public Class FormMediumDetection
             LmPathBoxiPad.Text = frm.PageName
 
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -304,6 +307,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = DialogResult.OK Then
             LmPathBoxDesktop.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub butMobileURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butMobileURL.Click
@@ -313,6 +317,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = DialogResult.OK Then
             LmPathBoxMobile.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub butTabletURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTabletURL.Click
@@ -322,6 +327,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = DialogResult.OK Then
             LmPathBoxiPad.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
     End Sub
 
 End Class
