@@ -350,6 +350,7 @@ Public Class FormConnection
             m_server = form.m_server
             FillControls()
         End If
+        form.Dispose()
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
