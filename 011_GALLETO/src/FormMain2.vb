@@ -1410,6 +1410,7 @@ InvokeExit:
             If dlgresult = DialogResult.OK Then
                 Me.m_hosting.m_servers.Add(dlg1.m_server)
             End If
+            dlg1.Dispose()
 
 
         End If
@@ -1427,6 +1428,7 @@ InvokeExit:
             Me.m_hosting.Save()
 
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub butRemoveServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRemoveServer.Click
@@ -1467,6 +1469,7 @@ InvokeExit:
         Dim res As DialogResult = dlg.ShowDialog()
 
         If (res <> DialogResult.OK) Then
+            dlg.Dispose()
             Exit Sub
         End If
 
@@ -1478,6 +1481,7 @@ InvokeExit:
         Me.m_hosting.m_servers.Remove(server)
 
         server = dlg.m_server
+        dlg.Dispose()
 
         ' This keeps the folder shown for the default connection in step with the edited server.
         If server.displayName = Me.m_hosting.m_defaultCon Then
