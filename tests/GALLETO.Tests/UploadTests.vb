@@ -173,4 +173,14 @@ Public Class UploadTests
         Assert.AreEqual({Text("uploadSiteDone")}, m_messages.ToArray())
         FileAssert.AreEqual(m_dir & "proj/Web/index.html", m_ftpRoot & "public_html/mobile/index.html")
     End Sub
+
+    ' The same in a site kept in a sub-folder: the "mobile" folder is made inside it.
+    <Test>
+    Public Sub MobileFolderIsCreatedInASubFolder()
+        Directory.CreateDirectory(m_ftpRoot & "public_html/shop")
+        KeepConnection("pass", "public_html/shop/mobile")
+        Upload().Close()
+        Assert.AreEqual({Text("uploadSiteDone")}, m_messages.ToArray())
+        FileAssert.AreEqual(m_dir & "proj/Web/index.html", m_ftpRoot & "public_html/shop/mobile/index.html")
+    End Sub
 End Class
