@@ -96,9 +96,9 @@ Public Class UploadTests
 
     ''' <summary>
     ''' Opens the dialog as FormApp does, presses Upload; message boxes are noted and answered
-    ''' (Yes where asked).
+    ''' (Yes where asked, or No when not agree).
     ''' </summary>
-    Private Function Upload(Optional ByVal since As Date = Nothing) As FormMain2
+    Private Function Upload(Optional ByVal since As Date = Nothing, Optional ByVal agree As Boolean = True) As FormMain2
         Dim dlg As New FormMain2(New DALSATIXHosting("", "", m_project), New CLMLicence())
         dlg.Show()
         ' Mono raises Activated only where a window manager activates the window: the dialog
@@ -115,7 +115,7 @@ Public Class UploadTests
                                     If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                                         m_messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                         Dim buttons = f.Controls.OfType(Of Button)()
-                                        Dim answer = If(buttons.FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes), buttons.First())
+                                        Dim answer = If(buttons.FirstOrDefault(Function(b) If(agree, b.DialogResult = DialogResult.Yes, b.Text = "No")), buttons.First())
                                         answer.PerformClick()
                                     End If
                                 Next
@@ -182,5 +182,17 @@ Public Class UploadTests
         Upload().Close()
         Assert.AreEqual({Text("uploadSiteDone")}, m_messages.ToArray())
         FileAssert.AreEqual(m_dir & "proj/Web/index.html", m_ftpRoot & "public_html/shop/mobile/index.html")
+    End Sub
+
+    ' A filtered upload the user declines sends nothing and keeps the date chosen, so the next
+    ' filtered upload still offers those files.
+    <Test>
+    Public Sub DeclinedFilteredUploadKeepsTheDate()
+        KeepConnection("pass", "public_html")
+        Dim since As Date = Now.AddDays(-1)
+        Dim dlg As FormMain2 = Upload(since, False)
+        Assert.IsEmpty(Directory.GetFileSystemEntries(m_ftpRoot & "public_html"))
+        Assert.AreEqual(since.Date, Find(Of DateTimePicker)(dlg, "dtDate").Value.Date)
+        dlg.Close()
     End Sub
 End Class
