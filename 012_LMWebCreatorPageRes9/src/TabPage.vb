@@ -28,11 +28,10 @@ Public Class TabPage
         m_objwrp = pg
         m_objwrp.GetKernel(m_kernel)
 
-        ' lang must have the form "xx-YY". For example, "fr-FR" gives lang "fr" and slang "FR".
-        ' Without a hyphen, langLoc(1) throws.
+        ' For example, "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
         langLoc = lang.Split("-")
         Me.lang = langLoc(0)
-        Me.slang = langLoc(1)
+        If langLoc.Length > 1 Then Me.slang = langLoc(1) Else Me.slang = ""
         m_kernel.isjQueryMobileVersion()
         LMInitControls(Me.Controls, m_kernel)
     End Sub
