@@ -227,8 +227,8 @@ Public Class OBJPanel
         strD = ""
 
         ' Style 0 makes both colours equal, so the filter draws a flat colour. Style 2 is the only
-        ' vertical one, so it sets gradientType to 0. Styles 3 and 4 keep 1. Style 5 has no case
-        ' here, so only the filter is written for it.
+        ' vertical one, so it sets gradientType to 0. Styles 3 and 4 keep 1. Style 5 is radial, the
+        ' first colour in the centre, as Draw paints it.
         Select Case m_GradientStyle
             Case 0
                 strD = ""
@@ -243,6 +243,8 @@ Public Class OBJPanel
                 strD = "background-image: -ms-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-gradient(linear, left top, right bottom, color-stop(0, " + tp2 + "), color-stop(1, " + tp1 + "));background-image: -webkit-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: linear-gradient(to bottom right, " + tp2 + " 0%, " + tp1 + " 100%);"
             Case 4
                 strD = "background-image: -ms-linear-gradient(bottom left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-linear-gradient(bottom left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-linear-gradient(bottom left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-gradient(linear, left bottom, right top, color-stop(0, " + tp2 + "), color-stop(1, " + tp1 + "));background-image: -webkit-linear-gradient(bottom left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: linear-gradient(to top right, " + tp2 + " 0%, " + tp1 + " 100%);"
+            Case 5
+                strD = "background-image: -ms-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: radial-gradient(circle farthest-corner at center, " + tp2 + " 0%, " + tp1 + " 100%);"
         End Select
         strD = strD + "filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" + str1 + ",endColorstr=" + str2 + ", gradientType=" & GradientCount & ");"
         str = ""
