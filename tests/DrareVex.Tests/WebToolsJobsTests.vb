@@ -264,13 +264,8 @@ Public Class WebToolsJobsTests
         Assert.IsFalse(File.Exists(Kernel.WebPath & "sitemap.xml"))
     End Sub
 
-    ' Optimise deletes the files of the web folder that no page uses and keeps the pages' own.
-    <Test>
-    Public Sub OptimiseDeletesWhatNoPageUses()
-        Press("ribFileSave2")
-        Dim orphan As String = Path.Combine(Kernel.WebPath, "unused", "orphan.png")
-        Directory.CreateDirectory(Path.GetDirectoryName(orphan))
-        File.WriteAllBytes(orphan, {1, 2, 3})
+    ' Runs Optimise from the ribbon and answers its dialog with OK once the scan has ended.
+    Private Sub Optimise()
         WhenShown(Of DrareVex.FormSiteOptimazation)(Sub(f)
                                                         Activate(f)
                                                         Dim ok As Button = Find(Of Button)(f, "ButOK")
@@ -278,6 +273,16 @@ Public Class WebToolsJobsTests
                                                         If f.Visible Then ok.PerformClick()
                                                     End Sub)
         Press("ribWebOptimize")
+    End Sub
+
+    ' Optimise deletes the files of the web folder that no page uses and keeps the pages' own.
+    <Test>
+    Public Sub OptimiseDeletesWhatNoPageUses()
+        Press("ribFileSave2")
+        Dim orphan As String = Path.Combine(Kernel.WebPath, "unused", "orphan.png")
+        Directory.CreateDirectory(Path.GetDirectoryName(orphan))
+        File.WriteAllBytes(orphan, {1, 2, 3})
+        Optimise()
         Assert.IsFalse(File.Exists(orphan))
         Assert.IsFalse(Directory.Exists(Path.GetDirectoryName(orphan)))
         Assert.IsTrue(File.Exists(PageHtml()))
@@ -297,13 +302,7 @@ Public Class WebToolsJobsTests
         Next
         File.WriteAllText(Path.Combine(Kernel.WebPath, "news_rss.xml"),
                           "<rss><![CDATA[http://www.example.com/first.png]]><![CDATA[http://www.example.com/second.png]]></rss>")
-        WhenShown(Of DrareVex.FormSiteOptimazation)(Sub(f)
-                                                        Activate(f)
-                                                        Dim ok As Button = Find(Of Button)(f, "ButOK")
-                                                        Assert.IsTrue(PumpUntil(Function() ok.Enabled, 30), "optimisation ends")
-                                                        If f.Visible Then ok.PerformClick()
-                                                    End Sub)
-        Press("ribWebOptimize")
+        Optimise()
         For Each image As String In images
             Assert.IsTrue(File.Exists(image), image)
         Next
