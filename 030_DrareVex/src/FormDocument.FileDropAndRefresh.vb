@@ -16,6 +16,7 @@ Partial Public Class FormDocument
     ''' False, the target parent is the element under (mx, my).
     ''' </summary>
     Private Sub FDrop(ByRef filenames() As String, ByVal mx As Integer, ByVal my As Integer, ByVal parentfromselection As Boolean)
+        Dim markopen As Boolean = False
         Try
 
 
@@ -25,6 +26,7 @@ Partial Public Class FormDocument
             ' Every element this drop adds falls inside one undo mark, so a single undo reverts
             ' the whole drop. Each early Exit Sub below closes the mark first.
             m_kernel.UndoPropertyMarkBegin(False)
+            markopen = True
             '''''''''''''''''''''''''''''''''''
 
             Dim usereject As Boolean = False
@@ -97,16 +99,17 @@ Partial Public Class FormDocument
                                 Dim hlp As New RalreRel.VBHelpers
                                 Dim importimgobj As LMImg.OBJImg
                                 Dim objname As Object
+                                ' The file is copied into the project's Images folder, and
+                                ' dest receives the new path. If the copy fails, the rest of
+                                ' the dropped files are abandoned.
+                                If hlp.CopyFileSrcToDest(Me, m_kernel, "Images", filenames(i), dest) = False Then
+                                    markopen = False
+                                    m_kernel.UndoPropertyMarkEnd(False)
+                                    Exit Sub
+                                End If
                                 objname = m_kernel.AddObjectNoDlgDim0("LMIMG")
                                 importimgobj = m_kernelmanage.GetManageObjectFromName(m_kernel, objname)
                                 If Not importimgobj Is Nothing Then
-                                    ' The file is copied into the project's Images folder, and
-                                    ' dest receives the new path. If the copy fails, the rest of
-                                    ' the dropped files are abandoned.
-                                    If hlp.CopyFileSrcToDest(Me, m_kernel, "Images", filenames(i), dest) = False Then
-                                        m_kernel.UndoPropertyMarkEnd(False)
-                                        Exit Sub
-                                    End If
                                     importimgobj.Filename = dest
                                     If importimgobj.m_bmp.Active Then
                                         iw = importimgobj.m_bmp.Width
@@ -167,6 +170,7 @@ Partial Public Class FormDocument
                                 Dim hlp As New RalreRel.VBHelpers
                                 Dim dest As String
                                 If hlp.CopyFileSrcToDest(Me, m_kernel, "Sounds", filenames(i), dest) = False Then
+                                    markopen = False
                                     m_kernel.UndoPropertyMarkEnd(False)
                                     Exit Sub
                                 End If
@@ -218,6 +222,7 @@ Partial Public Class FormDocument
                                 Dim hlp As New RalreRel.VBHelpers
                                 Dim dest As String
                                 If Not hlp.CopyFileSrcToDest(Me, m_kernel, "Videos", filenames(i), dest) Then
+                                    markopen = False
                                     m_kernel.UndoPropertyMarkEnd(False)
                                     Exit Sub
                                 End If
@@ -271,9 +276,12 @@ Partial Public Class FormDocument
                 End If
             Next
 
+            markopen = False
             m_kernel.UndoPropertyMarkEnd(False)
             '''''''''''''''''''''''''''''''''''
         Finally
+            ' An undo mark still open after an exception is closed here.
+            If markopen Then m_kernel.UndoPropertyMarkEnd(False)
             ' Focus returns to the page panel even if the drop ended by an exception or an early
             ' exit.
             Me.panelPlay.Focus()
