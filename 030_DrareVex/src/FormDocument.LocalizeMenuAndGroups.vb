@@ -254,6 +254,7 @@ NextObject:
 
 
         m_kernel.GetListNameSelect(ListText)
+        If ListText Is Nothing Then Exit Sub
         ' m starts as the number of originally selected names and is the next free slot. For a
         ' selection {G, X} where G holds A, B and X, m is 2, A lands at 2, B at 3, X is skipped as
         ' already present, and m ends at 4.
