@@ -72,9 +72,11 @@ Partial Public Class FormDocument
         AddHandler Me.C1CmdNewGroup.Click, AddressOf Me.C1CmdNewGroup_Click
 
         m_kernel.GetListObjectName(name)
+        If name Is Nothing Then Return
 
         For i = 0 To UBound(name)
             m_kernel.GetObjectFromName(name(i), obj)
+            If obj Is Nothing Then Continue For
             If obj.isGroup Then
                 ' Each existing group gets its own command, and UserData carries the group object
                 ' that AddGroup_Click reads back.
@@ -182,9 +184,10 @@ Partial Public Class FormDocument
     Public Sub C1CmdMetaPage_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdMetaPage.Click
         Dim tempopage As LMHypPageWRP9.CLMPage
         m_kernel.GetObjectFromName(m_kernel.GetPageObjectName, tempopage)
-        Dim formtag As New FormTagHn(m_project, tempopage)
-        ' The caption is refreshed only when the dialog is confirmed with OK.
-        If formtag.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+        Using formtag As New FormTagHn(m_project, tempopage)
+            ' The caption is refreshed only when the dialog is confirmed with OK.
+            If formtag.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+        End Using
         UpdateCaptionTitle()
     End Sub
 
@@ -240,7 +243,7 @@ Partial Public Class FormDocument
             Dim obj As LMHypKernelWrp9.CLMObject
             m_kernel.GetListNameSelect(tabstr)
             ' With no selection the first entry is empty and nothing is followed.
-            If tabstr(0) = "" Then Return
+            If tabstr Is Nothing OrElse tabstr(0) = "" Then Return
             m_kernel.GetObjectFromName(tabstr(0), obj)
             If obj Is Nothing Then Return
             If obj.SupportLink = False Then Return
@@ -386,7 +389,7 @@ Partial Public Class FormDocument
         m_kernel.GetListNameSelect(tabstr)
 
         ' An empty selection returns before any object lookup.
-        If tabstr.Length = 0 Then Return
+        If tabstr Is Nothing OrElse tabstr.Length = 0 Then Return
         m_kernel.GetObjectFromName(tabstr(0), obj)
 
         If obj Is Nothing Then Return
@@ -401,10 +404,10 @@ Partial Public Class FormDocument
         ' The video object is created and listed before the undo mark begins.
         tempo = m_kernel.AddObjectNoDlgDim0("BRISARO")
         m_formapp.m_FormBarListElements.AddElement(tempo)
+        m_kernel.UndoPropertyMarkBegin(False)
         ' Any exception in these steps is swallowed and the handler simply returns.
         Try
 
-            m_kernel.UndoPropertyMarkBegin(False)
 
             Dim oControl As Object
             ' Late-bound: the first control on the first element tab is expected to expose
@@ -420,9 +423,10 @@ Partial Public Class FormDocument
             m_formapp.ribObjVideo.Invalidate()
             m_formapp.ribObjVideo.Update()
             m_formapp.ribObjVideo.Refresh()
-            m_kernel.UndoPropertyMarkEnd(False)
 
         Catch
+        Finally
+            m_kernel.UndoPropertyMarkEnd(False)
         End Try
     End Sub
 
