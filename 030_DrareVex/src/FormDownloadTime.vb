@@ -117,7 +117,8 @@ Public Class FormDownloadTime
 
             fil = New FileInfo(abspath)
 
-            ' FileInfo.Length throws if the file does not exist, which stops the whole listing.
+            ' Files missing from the web folder are neither listed nor counted in the total.
+            If Not fil.Exists Then Continue For
             totalsize = totalsize + fil.Length
 
             item = Me.ListView1.Items.Add(fil.Name)
