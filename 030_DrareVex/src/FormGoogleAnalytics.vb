@@ -43,7 +43,7 @@ Public Class FormGoogleAnalytics
 
     Private Sub FormGoogleAnalytiques_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ButCancel_Click(Nothing, Nothing)
+        If Me.DialogResult <> DialogResult.OK Then ButCancel_Click(Nothing, Nothing)
     End Sub
 
     Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
@@ -90,6 +90,7 @@ Public Class FormGoogleAnalytics
             regK.SetValue("X", CInt(Me.Location.X))
             regK.SetValue("Y", CInt(Me.Location.Y))
         End If
+        regK.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -112,8 +113,10 @@ Public Class FormGoogleAnalytics
         End If
         ' With no stored value the dialog stays centered on its parent.
         Me.StartPosition = CInt(regK.GetValue("StartPosition", FormStartPosition.CenterParent))
+        Me.Size = New Size(CInt(regK.GetValue("Width", Me.Width)), CInt(regK.GetValue("Height", Me.Height)))
         Me.Location = New Point(regK.GetValue("X", Me.Location.X), regK.GetValue("Y", Me.Location.Y))
         Me.WindowState = CInt(regK.GetValue("WindowState", FormWindowState.Normal))
+        regK.Close()
         Me.m_loadingReg = False
     End Function
 
