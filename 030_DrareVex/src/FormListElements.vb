@@ -110,7 +110,7 @@ Public Class FormListElements
 
     Public Function GetPropertyClass(ByVal username As String) As Object
         Dim colobj As Object = Nothing
-        Dim form As FormDocument = CType(m_app.MdiChildren(0), FormDocument)
+        Dim form As FormDocument = CType(m_app.ActiveMdiChild, FormDocument)
         Dim kern As LMHypKernelWrp9.CLMKernel = form.m_kernel
 
         ' The lookup order is the kernel's own properties, then the managed object, then a
@@ -259,7 +259,7 @@ Public Class FormListElements
                 For i = 0 To ubc
                     Dim propclass As Object = GetPropertyClass(colnames(i))
                     If propclass Is Nothing Then
-                        ReDim Preserve colpropclass(ubc - 1) '!!!!! la collection doit tjrs contenir des elements
+                        ReDim Preserve colpropclass(UBound(colpropclass) - 1) '!!!!! la collection doit tjrs contenir des elements
                     Else
                         ' Each property object is initialised with the kernel and the grid before
                         ' it is handed to the grid.
