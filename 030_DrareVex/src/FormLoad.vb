@@ -39,10 +39,11 @@ Public Class FormLoad
 
     Public Sub CloseEnd(Optional ByVal closeImmediately As Boolean = False)
         run = False
-        ' delay is only tested for zero; the actual wait is Timer1.Interval, 1000 ms.
+        ' A delay of zero closes at once; otherwise the timer waits delay milliseconds.
         If delay = 0 Or closeImmediately Then
             Close()
         Else
+            Timer1.Interval = delay
             Timer1.Start()
         End If
     End Sub
