@@ -90,9 +90,9 @@ Public Class FormMetatags
     Private Sub FormMetatags_FormClosing(ByVal sender As Object, _
          ByVal e As System.Windows.Forms.FormClosingEventArgs) _
          Handles Me.FormClosing
-        ' Every close goes through the cancel path, including the title-bar close button, so the
-        ' window state is saved however the dialog is closed.
-        ButCancel_Click(Nothing, Nothing)
+        ' Every close but OK goes through the cancel path, including the title-bar close button, so
+        ' the window state is saved however the dialog is closed; OK has saved it already.
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then ButCancel_Click(Nothing, Nothing)
     End Sub
 
     ''' <summary>
@@ -168,6 +168,7 @@ Public Class FormMetatags
         If frm.blnOkPressed Then
             TxtPrjMetagtags.Text = frm.generatedtexte
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -206,6 +207,7 @@ Public Class FormMetatags
         If frm.blnOkPressed Then
             TxtPageMetagtags.Text = frm.generatedtexte
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -237,6 +239,7 @@ Public Class FormMetatags
             state.SetValue("X", Me.Location.X)
             state.SetValue("Y", Me.Location.Y)
         End If
+        state.Close()
     End Function
     ''' <summary>
     ''' Charge les propriétés du formulaire.
@@ -264,6 +267,7 @@ Public Class FormMetatags
         ' If X or Y is missing from the key, the current location is kept.
         Me.Location = New Point(CInt(state.GetValue("X", Location.X)), CInt(state.GetValue("Y", Location.Y)))
         Me.WindowState = CInt(state.GetValue("WindowState", FormWindowState.Normal))
+        state.Close()
         m_loadingReg = False
     End Function
 
