@@ -252,6 +252,7 @@ Public Class FormPages
                 End If
 
                 e.Graphics.FillRectangle(itemBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                itemBrush.Dispose()
 
                 ' Set the text color to the highlight text color.
                 textColor = SystemColors.HighlightText
@@ -299,6 +300,7 @@ Public Class FormPages
                         info.thumb = New Bitmap(MThumbnailWH, MThumbnailWH, Imaging.PixelFormat.Format32bppArgb)
                         Dim gfxscreen As Graphics = Graphics.FromImage(info.thumb)
                         bmp.DrawBestFit(gfxscreen, 0, 0, MThumbnailWH, MThumbnailWH)
+                        gfxscreen.Dispose()
                         bmp.Clear()
                         bmp = Nothing
                     End If
@@ -335,7 +337,7 @@ Public Class FormPages
                 ' The title is the line after a line exactly equal to "PAGE {", with "TT:"
                 ' removed. "NULL" means no title. The whole file is scanned, so a later match
                 ' overwrites an earlier one.
-                If info.logicalName = "" Then
+                If info.logicalName = "" AndAlso IO.File.Exists(CStr(ListBoxPages.Items(e.Index))) Then
                     Dim sr As New System.IO.StreamReader(CStr(ListBoxPages.Items(e.Index)), System.Text.Encoding.UTF8)
                     Dim strtmp As String
                     strtmp = sr.ReadLine
@@ -401,6 +403,8 @@ Public Class FormPages
                     e.Graphics.DrawString(info.logicalName, myFont, itemBrush, New PointF(x, y - Font.Height / 2))
                     e.Graphics.DrawString(objectname, myFont, itemBrush, New PointF(x, y + Font.Height / 2))
                 End If
+                itemBrush.Dispose()
+                myFont.Dispose()
             End If
 
         End With
@@ -680,29 +684,35 @@ Public Class FormPages
             Dim newf As String = frmFileName.Filename
 
             Dim iFile As Integer = FreeFile
-            FileOpen(iFile, xf.FullName, OpenMode.Input)
-            Dim oFile As Integer = FreeFile
-            FileOpen(oFile, newf, OpenMode.Output)
-            Do While (Not EOF(iFile))
-                If Data Is Nothing Then
-                    ReDim Data(0)
-                Else
-                    ReDim Preserve Data(0 To UBound(Data, 1) + 1)
-                End If
+            Dim oFile As Integer = 0
+            Try
+                FileOpen(iFile, xf.FullName, OpenMode.Input)
+                oFile = FreeFile
+                FileOpen(oFile, newf, OpenMode.Output)
+                Do While (Not EOF(iFile))
+                    If Data Is Nothing Then
+                        ReDim Data(0)
+                    Else
+                        ReDim Preserve Data(0 To UBound(Data, 1) + 1)
+                    End If
 
-                Data(UBound(Data, 1)) = LineInput(iFile)
-                ' Any line containing "~gen" or "_gen" is replaced whole by "NULL" in the copy.
-                ' Every line is written back ending in CRLF.
-                If InStr(Data(UBound(Data, 1)), "~gen") Then Data(UBound(Data, 1)) = "NULL"
-                If InStr(Data(UBound(Data, 1)), "_gen") Then Data(UBound(Data, 1)) = "NULL"
+                    Data(UBound(Data, 1)) = LineInput(iFile)
+                    ' Any line containing "~gen" or "_gen" is replaced whole by "NULL" in the copy.
+                    ' Every line is written back ending in CRLF.
+                    If InStr(Data(UBound(Data, 1)), "~gen") Then Data(UBound(Data, 1)) = "NULL"
+                    If InStr(Data(UBound(Data, 1)), "_gen") Then Data(UBound(Data, 1)) = "NULL"
 
-            Loop
+                Loop
 
-            FileClose(iFile)
-            For i2 As Integer = 0 To UBound(Data, 1)
-                Print(oFile, Data(i2) & vbCrLf)
-            Next
-            FileClose(oFile)
+                FileClose(iFile)
+                For i2 As Integer = 0 To UBound(Data, 1)
+                    Print(oFile, Data(i2) & vbCrLf)
+                Next
+                FileClose(oFile)
+            Finally
+                FileClose(iFile)
+                If oFile <> 0 Then FileClose(oFile)
+            End Try
 
             'Copy thumbnail
 
@@ -1089,6 +1099,7 @@ Public Class FormPages
 
         ' True is stored as -1, and any nonzero value reads back as True.
         k.SetValue("CheckPreview", CInt(CheckPreview.Checked))
+        k.Close()
 
     End Function
 
@@ -1120,6 +1131,7 @@ Public Class FormPages
         Me.WindowState = CType(k.GetValue("WindowState", FormWindowState.Normal), Integer)
 
         CheckPreview.Checked = CType(k.GetValue("CheckPreview", True), Boolean)
+        k.Close()
 
         m_loadingReg = False
     End Function
@@ -1186,6 +1198,7 @@ Public Class FormPages
                 ' Magenta pixels in the kernel thumbnail become transparent.
                 m_bmpcache.MakeTransparent(Color.Magenta)
                 m_hbitmap = hbitmap
+                m_hbmpcache = m_hbitmap
 
                 Return m_bmpcache
             End Get
