@@ -103,12 +103,12 @@ Public Class FormPages2
         End If
     End Sub
     ''' <summary>
-    ''' A non-empty image list counts as already loaded, so ClearPagesList must run first to rebuild
-    ''' it. Each thumbnail's index is its position in ImageListPages: the third thumbnail added gets
+    ''' Items that already have a thumbnail are skipped, so ClearPagesList must run first to rebuild
+    ''' them. Each thumbnail's index is its position in ImageListPages: the third thumbnail added gets
     ''' index 2. Pages without a thumbnail keep -1 and do not use up an index.
     ''' </summary>
     Public Sub LoadListImages()
-        If (Me.ImageListPages.Images.Count > 0) Then Exit Sub
+
         Dim savedCursor As Cursor = Me.Cursor
         Me.Cursor = Cursors.WaitCursor
         Dim pinfo As ClassPages.PageInfo
@@ -116,6 +116,7 @@ Public Class FormPages2
         Dim pageindex As Object
         Dim itm As System.Windows.Forms.ListViewItem
         For Each itm In Me.ListViewPages.Items
+            If (itm.ImageIndex >= 0) Then Continue For
             pinfo = CType(itm.Tag, ClassPages.PageInfo)
             bmp = pinfo.CreateThumbnail()
             If (Not (bmp Is Nothing)) Then
@@ -174,6 +175,7 @@ Public Class FormPages2
         ' CInt(True) is -1 in VB, so the value stored is -1 or 0; any non-zero value reads back as
         ' checked.
         reg.SetValue("CheckPreview", CInt(Me.CheckPreview.Checked))
+        reg.Close()
     End Function
     ''' <summary>
     ''' Runs from the constructor, before the window is shown. When the key is missing, the window
@@ -204,6 +206,7 @@ Public Class FormPages2
         ' Normal.
         Me.WindowState = reg.GetValue("WindowState", System.Windows.Forms.FormWindowState.Normal)
         Me.CheckPreview.Checked = reg.GetValue("CheckPreview", True)
+        reg.Close()
 
         m_loadingReg = False
     End Function
@@ -284,14 +287,14 @@ Public Class FormPages2
         If (m_app.ActiveMdiChild Is Nothing) Then Exit Sub
         Dim mdi As FormDocument = CType(m_app.ActiveMdiChild, FormDocument)
 
-        Dim res As System.Windows.Forms.DialogResult = CType(MsgBox(m_ResMan.GetString("RES_CONFIRM_PAGES_DELETE"), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
+        Dim res As System.Windows.Forms.DialogResult = CType(MsgBox(m_ResMan.GetString("RES_CONFIRM_PAGES_DELETE"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
         If (res <> System.Windows.Forms.DialogResult.Yes) Then Exit Sub
         Dim i As Integer
 
         Me.Cursor = Cursors.WaitCursor
         Me.ListViewPages.BeginUpdate()
 
-        For i = 0 To Me.ListViewPages.Items.Count - 1
+        For i = 0 To Me.ListViewPages.SelectedItems.Count - 1
             Dim itm As System.Windows.Forms.ListViewItem = Me.ListViewPages.SelectedItems(i)
             Dim pageinfo As ClassPages.PageInfo = itm.Tag()
             If (pageinfo.m_physiquename = CType(mdi.m_project, LMHypAppWRP9.ILMProject).FirstPageFilename) Then
@@ -306,13 +309,18 @@ Public Class FormPages2
         For i = Me.ListViewPages.SelectedIndices.Count - 1 To 0 Step -1
             Dim itm As System.Windows.Forms.ListViewItem = Me.ListViewPages.SelectedItems(i)
             Dim pageinfo As ClassPages.PageInfo = itm.Tag()
-            Me.ListViewPages.Items.Remove(itm)
             Dim filename As String = pageinfo.m_physiquename
             Dim extension As String = m_kernel.GetWebExtensionFromPageFile(filename)
             Dim fi As New System.IO.FileInfo(filename)
             ' File name without extension: "home.pag" gives "home".
             Dim filtername As String = Mid(fi.Name, 1, Len(fi.Name) - Len(fi.Extension))
+            Err.Clear()
             Kill(filename)
+            If (Err.Number <> 0 And System.IO.File.Exists(filename)) Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
+                Continue For
+            End If
+            Me.ListViewPages.Items.Remove(itm)
 
             Dim pagepath As String = fi.DirectoryName
             ' Both thumbnail forms, ~tn_home.gif and ~tn_home.png, are removed.
@@ -417,28 +425,32 @@ Public Class FormPages2
 
         i = FreeFile()
         FileOpen(i, fi.FullName, OpenMode.Input)
+        Try
+            j = FreeFile()
+            FileOpen(j, filename, OpenMode.Output)
 
-        j = FreeFile()
-        FileOpen(j, filename, OpenMode.Output)
-
-        Dim sTab() As String
-        While Not EOF(i)
-            If (sTab Is Nothing) Then
-                ReDim sTab(0)
-            Else
-                ReDim Preserve sTab(UBound(sTab) + 1)
-            End If
-            sTab(UBound(sTab)) = LineInput(i)
-            ' InStr returns a position, and any non-zero position converts to True, so a match
-            ' anywhere in the line turns it into "NULL".
-            If (InStr(sTab(UBound(sTab)), "~gen")) Then sTab(UBound(sTab)) = "NULL"
-            If (InStr(sTab(UBound(sTab)), "_gen")) Then sTab(UBound(sTab)) = "NULL"
-        End While
-        FileClose(i)
-        For i = 0 To UBound(sTab)
-            Print(j, sTab(i) & vbCrLf)
-        Next
-        FileClose(j)
+            Dim sTab() As String
+            While Not EOF(i)
+                If (sTab Is Nothing) Then
+                    ReDim sTab(0)
+                Else
+                    ReDim Preserve sTab(UBound(sTab) + 1)
+                End If
+                sTab(UBound(sTab)) = LineInput(i)
+                ' InStr returns a position, and any non-zero position converts to True, so a match
+                ' anywhere in the line turns it into "NULL".
+                If (InStr(sTab(UBound(sTab)), "~gen")) Then sTab(UBound(sTab)) = "NULL"
+                If (InStr(sTab(UBound(sTab)), "_gen")) Then sTab(UBound(sTab)) = "NULL"
+            End While
+            FileClose(i)
+            i = 0
+            For k As Integer = 0 To UBound(sTab)
+                Print(j, sTab(k) & vbCrLf)
+            Next
+        Finally
+            If (i <> 0) Then FileClose(i)
+            If (j <> 0) Then FileClose(j)
+        End Try
 
         Dim fname As New System.IO.FileInfo(fi.FullName)
         Dim tname As New System.IO.FileInfo(filename)
