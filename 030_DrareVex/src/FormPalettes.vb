@@ -197,6 +197,7 @@ Public Class FormPalettes
             rk.SetValue("X", CInt(Location.X))
             rk.SetValue("Y", CInt(Location.Y))
         End If
+        rk.Close()
     End Function
 
     Public Function LoadWindowState()
@@ -223,6 +224,7 @@ Public Class FormPalettes
         Height = CType(rk.GetValue("Height", CInt(Height)), Integer)
         Location = New Point(CType(rk.GetValue("X", CInt(Location.X)), Integer), CType(rk.GetValue("Y", CInt(Location.Y)), Integer))
         WindowState = CType(rk.GetValue("WindowState", FormWindowState.Normal), FormWindowState)
+        rk.Close()
         m_loadingReg = False
     End Function
 #End Region
