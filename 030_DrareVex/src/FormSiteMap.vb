@@ -89,8 +89,8 @@ Public Class FormSiteMap
             Dim xmllistmgr As Xml.XmlNodeList
             xmllistmgr = m_xmld.GetElementsByTagName("url")
             xmllistmgr(0).SelectSingleNode("loc").InnerXml = xmllist(0).SelectSingleNode("loc").InnerXml
-            xmllistmgr(0).SelectSingleNode("changefreq").InnerText = xmllist(0).SelectSingleNode("changefreq").InnerText
-            xmllistmgr(0).SelectSingleNode("priority").InnerText = xmllist(0).SelectSingleNode("priority").InnerText
+            If xmllist(0).SelectSingleNode("changefreq") IsNot Nothing Then xmllistmgr(0).SelectSingleNode("changefreq").InnerText = xmllist(0).SelectSingleNode("changefreq").InnerText
+            If xmllist(0).SelectSingleNode("priority") IsNot Nothing Then xmllistmgr(0).SelectSingleNode("priority").InnerText = xmllist(0).SelectSingleNode("priority").InnerText
 
             For i As Integer = 1 To xmllist.Count - 1
 
@@ -100,8 +100,8 @@ Public Class FormSiteMap
                 ' Pages in the old file that no longer exist are ignored, and new pages keep their
                 ' defaults.
                 If fileref2 Is Nothing = False Then
-                    fileref2.SelectSingleNode("changefreq").InnerText = xmllist(i).SelectSingleNode("changefreq").InnerText
-                    fileref2.SelectSingleNode("priority").InnerText = xmllist(i).SelectSingleNode("priority").InnerText
+                    If xmllist(i).SelectSingleNode("changefreq") IsNot Nothing Then fileref2.SelectSingleNode("changefreq").InnerText = xmllist(i).SelectSingleNode("changefreq").InnerText
+                    If xmllist(i).SelectSingleNode("priority") IsNot Nothing Then fileref2.SelectSingleNode("priority").InnerText = xmllist(i).SelectSingleNode("priority").InnerText
                 End If
             Next
         Catch exp As Exception
@@ -335,7 +335,7 @@ Public Class FormSiteMap
             Exit Sub
         End If
 
-        If TextWebSite.Text.StartsWith("http:") = False Then
+        If TextWebSite.Text.StartsWith("http:") = False And TextWebSite.Text.StartsWith("https:") = False Then
             Dim result As Integer = MsgBox(m_ResMan.GetString("RES_BADLINK"), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo Or MsgBoxStyle.OkCancel, m_ResMan.GetString("RES_ERROR"))
             If result = MsgBoxResult.Cancel Then
                 TextWebSite.Undo()
@@ -445,6 +445,7 @@ Public Class FormSiteMap
             key.SetValue("X", Me.Location.X)
             key.SetValue("Y", Me.Location.Y)
         End If
+        key.Close()
     End Function
 
     Function LoadWindowState()
@@ -472,6 +473,7 @@ Public Class FormSiteMap
         Me.Height = key.GetValue("Height", Me.Height)
         Me.Location = New Point(key.GetValue("X", Me.Location.X), key.GetValue("Y", Me.Location.Y))
         Me.WindowState = key.GetValue("WindowState", FormWindowState.Normal)
+        key.Close()
 
         m_loadingReg = False
     End Function
