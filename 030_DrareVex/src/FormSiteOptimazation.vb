@@ -98,6 +98,7 @@ Public Class FormSiteOptimazation
             m_init = True
             BackgroundWorker1.RunWorkerAsync()
         End If
+        MyBase.OnActivated(e)
     End Sub
 
     Private Sub FormSiteOptimazation_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -129,14 +130,14 @@ Public Class FormSiteOptimazation
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         On Error Resume Next
-        TInfo.Text = TTerminated.Text
+        If e.Error IsNot Nothing Then TInfo.Text = e.Error.Message Else TInfo.Text = TTerminated.Text
         ProgressBar1.Value = ProgressBar1.Maximum
         ButOK.Enabled = True
         ButCancel.Visible = False
 
         ' Runs after a normal end and after a cancel alike. Setting DialogResult closes a modally
         ' shown form.
-        If CheckBox1.Checked Then
+        If CheckBox1.Checked And e.Error Is Nothing Then
             cpwf.CleanEmptyFolders()
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
