@@ -124,8 +124,8 @@ Public Class FormSiteOptimazationNew
         CheckedListBox1.Items.Clear()
         For Each f As ClassProcessWebFilesNew.CFile In cpwf.m_cfilesToParseAndToFind
             f.title = f.filename
-            ' Each listed file must still exist, or GetAttributes throws.
-            Dim attr As IO.FileAttributes = IO.File.GetAttributes(f.filename)
+            ' A listed file that no longer exists is shown without the read-only mark.
+            Dim attr As IO.FileAttributes = If(IO.File.Exists(f.filename), IO.File.GetAttributes(f.filename), IO.FileAttributes.Normal)
             If ((attr And IO.FileAttributes.ReadOnly) = IO.FileAttributes.ReadOnly) Then
                 f.title = f.title + "  " + LabelReadOnly.Text
             End If
@@ -133,7 +133,7 @@ Public Class FormSiteOptimazationNew
         Next
         For Each f As ClassProcessWebFilesNew.CFile In cpwf.m_cfilesToFind
             f.title = f.filename
-            Dim attr As IO.FileAttributes = IO.File.GetAttributes(f.filename)
+            Dim attr As IO.FileAttributes = If(IO.File.Exists(f.filename), IO.File.GetAttributes(f.filename), IO.FileAttributes.Normal)
             If ((attr And IO.FileAttributes.ReadOnly) = IO.FileAttributes.ReadOnly) Then
                 f.title = f.title + "  " + LabelReadOnly.Text
             End If
@@ -220,6 +220,7 @@ Public Class FormSiteOptimazationNew
             key.SetValue("X", Location.X)
             key.SetValue("Y", Location.Y)
         End If
+        key.Close()
         Return Nothing
 
     End Function
@@ -246,6 +247,7 @@ Public Class FormSiteOptimazationNew
         Height = CInt(key.GetValue("Height", Height))
         Location = New Point(CInt(key.GetValue("X", Location.X)), CInt(key.GetValue("Y", Location.Y)))
         WindowState = CType(key.GetValue("WindowState", Windows.Forms.FormWindowState.Normal), FormWindowState)
+        key.Close()
         m_loadingReg = False
         Return Nothing
     End Function
