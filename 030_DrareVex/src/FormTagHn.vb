@@ -104,7 +104,9 @@ Private Sub InitPageFont(ByVal idx As Integer)
 End Sub
 
 Private Sub FormTagHn_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-    ButCancel_Click(Nothing, Nothing)
+    If DialogResult <> Windows.Forms.DialogResult.OK Then
+        ButCancel_Click(Nothing, Nothing)
+    End If
 End Sub
 Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
     Dim f As String
@@ -279,6 +281,7 @@ Function SaveWindowState()
         regKey.SetValue("X", Location.X)
         regKey.SetValue("Y", Location.Y)
     End If
+    regKey.Close()
 
 End Function
 
@@ -310,6 +313,7 @@ Function LoadWindowState()
     ' GetValue returns Object, and the stored values are converted implicitly to Integer here.
     Location = New Point(regKey.GetValue("X", Location.X), regKey.GetValue("Y", Location.Y))
     WindowState = CType(regKey.GetValue("WindowState", FormWindowState.Normal), FormWindowState)
+    regKey.Close()
 
     m_loadingReg = False
 
