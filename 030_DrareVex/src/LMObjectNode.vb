@@ -174,6 +174,9 @@ Public Class LMObjectNode
             End If
         End If
 
+        testg.Dispose()
+        normFont.Dispose()
+        italicFont.Dispose()
         maxW += pos
         Return maxW
     End Function
@@ -265,6 +268,7 @@ tryagain:
 
             If once Then
                 ' Already tried once, same result , finished.
+                m_bmp = Nothing
                 Return Nothing
             End If
 
@@ -276,18 +280,24 @@ tryagain:
                 ' PAS DE THUMBNALL losque c'est un son ( vers PageRament?)
                 Dim noCaseBitmap As Bitmap = New Bitmap(32, 32, Imaging.PixelFormat.Format24bppRgb)
 
+                m_bmp = Nothing
                 Return noCaseBitmap
             End If
 
+            Dim oldhbmp As Integer = m_tree.m_hbitmaps(m_idx)
             hbmp = obj.GetThumnail(32, 32)
             If hbmp = 0 Then
                 m_tree.m_hbitmaps(m_idx) = hbmp
             Else
                 Dim otherbits As Bitmap = Bitmap.FromHbitmap(New IntPtr(hbmp))
                 ' GetHbitmap makes a new GDI bitmap from the managed copy, so the tree keeps a
-                ' handle of its own rather than the one GetThumnail returned.
+                ' handle of its own rather than the one GetThumnail returned, which the kernel
+                ' keeps and frees itself.
                 m_tree.m_hbitmaps(m_idx) = otherbits.GetHbitmap()
+                otherbits.Dispose()
+                hbmp = m_tree.m_hbitmaps(m_idx)
             End If
+            UCObjectTree.FreeHBitmap(oldhbmp)
 
             GoTo tryagain
 
@@ -625,26 +635,36 @@ suite:
             ' kernel reports a selection. Other selected rows, and a single selection, get the
             ' lighter blue.
             If m_tree.m_names(m_idx) = masterName AndAlso list.Count > 1 Then
-                graf.FillRectangle(New SolidBrush(Color.FromArgb(25, 139, 252)), bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                Using fillBrush As New SolidBrush(Color.FromArgb(25, 139, 252))
+                    graf.FillRectangle(fillBrush, bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                End Using
                 If m_kernel.GetNSelect > 0 Then
                     graf.DrawRectangle(Pens.Black, bounds.X, bounds.Y, bounds.Width - 1, bounds.Height - 1)
                 End If
             Else
-                graf.FillRectangle(New SolidBrush(Color.FromArgb(76, 164, 252)), bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                Using fillBrush As New SolidBrush(Color.FromArgb(76, 164, 252))
+                    graf.FillRectangle(fillBrush, bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                End Using
             End If
 
             Myforecolor = SystemColors.HighlightText
         Else
 
             If m_tree.m_isgroup(m_idx) Then
-                graf.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 225)), bounds.X, bounds.Y, bounds.Width, bounds.Height)
-                graf.DrawLine(New Pen(Color.FromArgb(128, 128, 112)), bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
-                graf.DrawLine(New Pen(Color.FromArgb(128, 128, 112)), bounds.X, bounds.Y + bounds.Height - 1, bounds.X + bounds.Width, bounds.Y + bounds.Height - 1)
+                Using fillBrush As New SolidBrush(Color.FromArgb(255, 255, 225))
+                    graf.FillRectangle(fillBrush, bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                End Using
+                Using linePen As New Pen(Color.FromArgb(128, 128, 112))
+                    graf.DrawLine(linePen, bounds.X, bounds.Y, bounds.X + bounds.Width, bounds.Y)
+                    graf.DrawLine(linePen, bounds.X, bounds.Y + bounds.Height - 1, bounds.X + bounds.Width, bounds.Y + bounds.Height - 1)
+                End Using
             Else
                 If pair Then
                     graf.FillRectangle(Brushes.White, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                 Else
-                    graf.FillRectangle(New SolidBrush(Color.FromArgb(239, 246, 253)), bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                    Using fillBrush As New SolidBrush(Color.FromArgb(239, 246, 253))
+                        graf.FillRectangle(fillBrush, bounds.X, bounds.Y, bounds.Width, bounds.Height)
+                    End Using
                 End If
             End If
 
@@ -668,6 +688,7 @@ suite:
             bits = bmp
             If Not bits Is Nothing Then
                 graf.DrawImage(bits, destRect, 0, 0, bits.Width, bits.Height, GraphicsUnit.Pixel)
+                bits.Dispose()
             End If
         Else
             ' Group rows have no thumbnail, so the label moves left by the 32 pixels the image
@@ -692,7 +713,7 @@ suite:
             glabel = Me.Text
             If matching Then
                 graf.FillRectangle(Brushes.Red, New Rectangle(xpos - 3, ypos + 1, nSize.Width + 6, nSize.Height + 1))
-                graf.DrawString(glabel, NormalFont, New SolidBrush(Color.White), xpos, ypos)
+                graf.DrawString(glabel, NormalFont, Brushes.White, xpos, ypos)
             Else
 
                 graf.DrawString(glabel, NormalFont, mybrush, xpos - 0, ypos)
@@ -705,6 +726,7 @@ suite:
         Else
             If m_tree.m_isgroup(m_idx) Then
                 ypos = bounds.Y + 1
+                NormalFont.Dispose()
                 NormalFont = New Font(m_kernel.GetEditFont, 9, FontStyle.Bold)
             Else
                 ypos = bounds.Y + 10
@@ -713,7 +735,7 @@ suite:
             glabel = Me.Text
             If matching Then
                 graf.FillRectangle(Brushes.Red, New Rectangle(xpos - 3, ypos + 1, nSize.Width + 6, nSize.Height + 1))
-                graf.DrawString(glabel, NormalFont, New SolidBrush(Color.White), xpos, ypos)
+                graf.DrawString(glabel, NormalFont, Brushes.White, xpos, ypos)
 
             Else
 
@@ -721,6 +743,10 @@ suite:
             End If
 
         End If
+
+        NormalFont.Dispose()
+        ItalicFont.Dispose()
+        mybrush.Dispose()
 
         If Not groupMode Then
             Dim gray As Pen = New Pen(Color.FromArgb(193, 193, 193), 1)
@@ -763,6 +789,7 @@ suite:
                 testnode = testnode.Parent
 
             End While
+            gray.Dispose()
         End If
 
         ' Draw expand sign
