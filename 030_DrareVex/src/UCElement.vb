@@ -310,6 +310,9 @@ Partial Public Class UCElement
             Return
         End If
 
+        If GetKernel() Is Nothing Then
+            Return
+        End If
         GetKernel.GetObjectFromName(strObjectName, myobject)
         If myobject Is Nothing Then
             Return
@@ -447,6 +450,8 @@ Partial Public Class UCElement
                     m_tabLink.Visible = False
                 End If
             End If
+            ' A group, menu or text object hid m_tabLink; the page and the plug-ins show it again.
+            If tabtoshow Is m_tabLink Then m_tabLink.Visible = True
             Dim ctrlobject As Object
             ' TabLink holds at most one control. The current one is removed only when it differs
             ' from the one to show, and m_tabLink is never disposed because it is reused for every
