@@ -17,6 +17,8 @@ Public Class UCObjectTree
     Dim m_h As Integer = 0 'Total height covered by all node rows
     Dim m_bmp As Bitmap = Nothing 'UCObjectTree background image on which node rows are drawn
     Dim m_kernel As LMHypKernelWrp9.CLMKernel
+    Private Declare Function DeleteObject Lib "gdi32.dll" (ByVal hObject As IntPtr) As Boolean
+    Private Declare Function GdipDisposeImage Lib "gdiplus.dll" (ByVal image As IntPtr) As Integer
     Public m_formapp As FormApp
 
     Public m_names() As String
@@ -72,7 +74,7 @@ Public Class UCObjectTree
 
     ''' <summary>
     ''' None only repaints. SelectedItemsOnly drops the cached thumbnails of selected nodes so they
-    ''' are redrawn, and does a full reload when nothing is selected.
+    ''' are redrawn, and does a full reload when nothing is selected. AllItems drops those of all nodes.
     ''' </summary>
     Sub RefreshVisibleNodes(ByVal mode As ThumbnailRefreshOptions, ByVal selectionsOnly As Boolean)
         If mode <> ThumbnailRefreshOptions.None Then
@@ -84,6 +86,8 @@ Public Class UCObjectTree
                 Else
                     FlushSelectedThumbs(namesel, m_rootNode)
                 End If
+            ElseIf mode = ThumbnailRefreshOptions.AllItems Then
+                FlushSelectedThumbs(Nothing, m_rootNode)
             End If
         End If
 
@@ -113,12 +117,35 @@ Public Class UCObjectTree
     ''' RecalcWH computes.
     ''' </summary>
     Private Sub RefreshAll()
+        If m_bmp IsNot Nothing Then m_bmp.Dispose()
         m_bmp = Nothing
         RecalcWH(Nothing)
         Me.PictureBoxTree.Invalidate()
         Me.PictureBoxTree.Refresh()
 
         CheckControlStates()
+    End Sub
+    ''' <summary>
+    ''' Frees a thumbnail handle the tree made with GetHbitmap (0 is none). Under Mono that handle
+    ''' is a GDI+ image, and gdi32 maps to libgdiplus, which has no DeleteObject.
+    ''' </summary>
+    Friend Shared Sub FreeHBitmap(ByVal hbmp As Integer)
+        If hbmp = 0 Then Return
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            GdipDisposeImage(New IntPtr(hbmp))
+        Else
+            DeleteObject(New IntPtr(hbmp))
+        End If
+    End Sub
+    ''' <summary>
+    ''' Frees the tree's own copies in m_hbitmaps; the handles the kernel returned stay the kernel's.
+    ''' </summary>
+    Private Sub FreeHBitmaps()
+        If m_hbitmaps IsNot Nothing Then
+            For Each hold As Integer In m_hbitmaps
+                FreeHBitmap(hold)
+            Next
+        End If
     End Sub
     Sub ClearAll()
         m_kernel = Nothing
@@ -129,6 +156,7 @@ Public Class UCObjectTree
         m_names = Nothing
         m_checksedit = Nothing
         m_checkslock = Nothing
+        FreeHBitmaps()
         m_hbitmaps = Nothing
 
         RefreshAll()
@@ -139,22 +167,26 @@ Public Class UCObjectTree
         If m_kernel IsNot Nothing Then
             ' The returned arrays are parallel by index. Entry 0 is the page object, used below
             ' for the page title and as the first tree node.
+            FreeHBitmaps()
             m_kernel.GetListObjectNameTree(m_names, m_checksedit, m_checkslock, m_hbitmaps, w, h, m_parents, m_groupnames, m_isgroup)
             Dim i As Integer = 0
+            ' Leaving here skips the clearing below, so the tree keeps its previous nodes after
+            ' the warning.
+            If (m_names Is Nothing) = True Then
+                MsgBox(m_ResMan.GetString("RES_CORRUPTPAGE") + vbCrLf + vbCrLf + m_kernel.GetCurrentPageFilename(), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
+                ' Handles returned here are the kernel's, not copies the tree may free later.
+                m_hbitmaps = Nothing
+                Exit Sub
+            End If
             ' Each nonzero handle is replaced by a new GDI handle taken from a Bitmap copy; zero
             ' means the object has no thumbnail.
             For i = 0 To m_hbitmaps.Count - 1
                 If m_hbitmaps(i) <> 0 Then
                     Dim bmp As Bitmap = Bitmap.FromHbitmap(New IntPtr(m_hbitmaps(i)))
                     m_hbitmaps(i) = bmp.GetHbitmap()
+                    bmp.Dispose()
                 End If
             Next
-            ' Leaving here skips the clearing below, so the tree keeps its previous nodes after
-            ' the warning.
-            If (m_names Is Nothing) = True Then
-                MsgBox(m_ResMan.GetString("RES_CORRUPTPAGE") + vbCrLf + vbCrLf + m_kernel.GetCurrentPageFilename(), MsgBoxStyle.Exclamation, m_ResMan.GetString("RES_ERROR"))
-                Exit Sub
-            End If
             m_kernel.GetObjectFromName(m_names(0), m_objetPage) 'Pour le titre de la page
         Else
             m_names = Nothing
@@ -625,8 +657,14 @@ Public Class UCObjectTree
                         If found = True Then
                             Exit Do
                         End If
-                        ExpandNodeBranch(namesel(0))
+                        If ExpandNodeBranch(namesel(0)) Is Nothing Then
+                            Exit Do
+                        End If
                     Loop
+                    index = m_nodeList.IndexOf(refnode)
+                    If found = False Then
+                        idx = index
+                    End If
                     ' Holds |idx - index| + 1 names, walked from the anchor, so the anchor stays
                     ' first. Example: anchor row 5, click row 2 gives rows 5, 4, 3, 2.
                     Dim newnames(Math.Abs(idx - index)) As String
@@ -659,7 +697,7 @@ Public Class UCObjectTree
                         Dim swap As String = namesel(0)
                         namesel(0) = refnode.Text
                         namesel(i) = swap
-                        Dim newnames(namesel.Count) As String
+                        Dim newnames(namesel.Count - 1) As String
                         For i = 0 To namesel.Count - 1
                             newnames(i) = namesel(i)
                         Next
@@ -948,6 +986,7 @@ again:
             If m_bmp IsNot Nothing Then
                 g.DrawImage(m_bmp, 0, 0)
             End If
+            g.Dispose()
         Else
             SCTree.DefWndProc(m)
         End If
