@@ -123,13 +123,14 @@ Module VBHelpers
             ' The default value of this key, opened read-only, is the command line Windows
             ' runs for http links.
             key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("HTTP\shell\open\command", False)
+            If key Is Nothing Then Return String.Empty
 
             ' Quotes are stripped and case lowered so the ".exe" search below matches however
             ' the registry writes the path.
             browser = key.GetValue(Nothing).ToString().ToLower().Replace("""", "")
 
             ' A value already ending in exe has no arguments to strip.
-            If Not browser.EndsWith("exe") Then
+            If Not browser.EndsWith("exe") AndAlso browser.LastIndexOf(".exe") >= 0 Then
                 ' Example: c:\apps\web.exe -url %1 becomes c:\apps\web.exe, keeping the text
                 ' through the last ".exe".
                 browser = browser.Substring(0, browser.LastIndexOf(".exe") + 4)
