@@ -22,8 +22,9 @@ Public Class XCopyProgress
     End Sub
 
     Private Sub panFilename_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panFilename.Paint
-        Dim fmt As New StringFormat(StringFormatFlags.NoWrap)
-        fmt.Trimming = StringTrimming.EllipsisPath
-        e.Graphics.DrawString(m_filename, Label1.Font, New SolidBrush(Label1.ForeColor), New RectangleF(0, 0, panFilename.Width, panFilename.Height), fmt)
+        Using fmt As New StringFormat(StringFormatFlags.NoWrap), brush As New SolidBrush(Label1.ForeColor)
+            fmt.Trimming = StringTrimming.EllipsisPath
+            e.Graphics.DrawString(m_filename, Label1.Font, brush, New RectangleF(0, 0, panFilename.Width, panFilename.Height), fmt)
+        End Using
     End Sub
 End Class
