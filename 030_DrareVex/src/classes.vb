@@ -26,6 +26,7 @@ Public Class ClassPages
                         ' With a width of 249, DrawRectangle covers pixels 0 through 249, which
                         ' frames the full 250×250 image.
                         G.DrawRectangle(Pens.Black, 0, 0, 249, 249)
+                        G.Dispose()
                         Return bmp
                     End If
                     Dim code As New RalreRel.VBHelpers
@@ -69,7 +70,7 @@ Public Class ClassPages
             ' Only the first "PAGE {" block counts. Its next line, with "TT:" removed, is the
             ' logical name, and "NULL" means no name.
             If s = "PAGE {" Then
-                name = r.ReadLine().Replace("TT:", "")
+                name = If(r.ReadLine(), "").Replace("TT:", "")
                 If Not name = "NULL" Then
                     Exit While
                 End If
@@ -297,16 +298,20 @@ Public Class ClassPalettes
         Dim ps As New PaletteStyle
         ps.m_styleName = name
         ps.m_section = ""
-        Dim s As String = r.ReadLine.Trim
+        Dim s As String = If(r.ReadLine, "").Trim
         If s <> "MASKCOLOR {" Then
+            r.Close()
             Exit Sub
         End If
         Dim i As Integer = 0
         Dim ln() As String
         Do
-            s = r.ReadLine.Trim
+            s = If(r.ReadLine, "").Trim
             ln = s.Split(" ")
-            If Not ln.Length = 5 Then Exit Sub
+            If Not ln.Length = 5 Then
+                r.Close()
+                Exit Sub
+            End If
             ps.colorName(i) = ln(0)
             ps.t(i) = 100 - CInt(ln(1))
             ps.r(i) = CByte(ln(2))
