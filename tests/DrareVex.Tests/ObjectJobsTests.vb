@@ -676,4 +676,18 @@ Public Class ObjectJobsTests
 
 #End Region
 
+    ' An image dropped on the page whose file is gone asks for it; when that question is
+    ' cancelled, the drop leaves no image object behind.
+    <Test>
+    Public Sub ADroppedImageWhoseFileIsGoneAndNotPickedAddsNoObject()
+        ' In a folder of its own: no other image there for the file dialog to make a thumbnail of.
+        Dim png As String = Path.Combine(m_app.Work, "gone", "gone.png")
+        Directory.CreateDirectory(Path.GetDirectoryName(png))
+        WhenFormShown(Function(f) f.GetType().Name = "DialogForm",
+                      Sub(f) AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick())
+        Dim at As Point = Find(Of Control)(Doc, "panelPlay").PointToScreen(New Point(300, 200))
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {png})
+        Assert.IsEmpty(Added(Sub() Raise(Find(Of Control)(Doc, "panelPlay"), "OnDragDrop", New DragEventArgs(data, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))))
+    End Sub
+
 End Class
