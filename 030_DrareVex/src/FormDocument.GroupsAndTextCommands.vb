@@ -194,8 +194,9 @@ Partial Public Class FormDocument
     Public Sub C1CmdMetaProject_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdMetaProject.Click
         Dim tempopage As LMHypPageWRP9.CLMPage
         m_kernel.GetObjectFromName(m_kernel.GetPageObjectName, tempopage)
-        Dim formmeta As New FormMetatags(m_project, tempopage)
-        If formmeta.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+        Using formmeta As New FormMetatags(m_project, tempopage)
+            If formmeta.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+        End Using
         UpdateCaptionTitle()
     End Sub
 
