@@ -577,6 +577,61 @@ Public Class WebToolsJobsTests
         Assert.IsTrue(Unhandled(New InvalidOperationException("test failure")).ExitApplication)
     End Sub
 
+    ' The meta tags, headings and tracking code dialogs confirmed with OK say OK to their caller.
+    <Test>
+    Public Sub WebDialogsConfirmedWithOkSayOk()
+        Dim shown As New List(Of Form)
+        Dim confirm As Action(Of Form) = Sub(f)
+                                             Activate(f)
+                                             shown.Add(f)
+                                             Find(Of Button)(f, "ButOK").PerformClick()
+                                         End Sub
+        WhenShown(Of DrareVex.FormMetatags)(confirm)
+        Press("ribWebMetatags")
+        WhenShown(Of DrareVex.FormTagHn)(confirm)
+        Press("ribWebHeaders")
+        WhenShown(Of DrareVex.FormGoogleAnalytics)(confirm)
+        Press("ribWebGoogleAnalytics")
+        Assert.AreEqual({DialogResult.OK, DialogResult.OK, DialogResult.OK}, shown.Select(Function(f) f.DialogResult).ToArray())
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    ' A site served over https gets its site map under its https address.
+    <Test>
+    Public Sub SiteMapTakesAnHttpsAddress()
+        Press("ribFileSave2")
+        WhenShown(Of DrareVex.FormSiteMap)(Sub(f)
+                                               Activate(f)
+                                               Dim address As TextBox = Find(Of TextBox)(f, "TextWebSite")
+                                               address.Focus()
+                                               address.Text = "https://www.kites.test"
+                                               Find(Of Button)(f, "ButOk").Focus()
+                                               Find(Of Button)(f, "ButOk").PerformClick()
+                                               If f.Visible Then Find(Of Button)(f, "ButCancel").PerformClick()
+                                           End Sub)
+        Press("ribWebSitemap")
+        Assert.IsEmpty(m_messages)
+        StringAssert.Contains("<loc><![CDATA[https://www.kites.test/]]></loc>", File.ReadAllText(Kernel.WebPath & "sitemap.xml"))
+    End Sub
+
+    ' A site map entry without the optional changefreq and priority keeps the settings of the
+    ' entries after it.
+    <Test>
+    Public Sub SiteMapKeepsSettingsAfterAnEntryWithoutOptions()
+        Press("ribFileSave2")
+        Dim page As String = "http://www.kites.test/" & PageHtml().Substring(Kernel.WebPath.Length).Replace("\", "/")
+        File.WriteAllText(Kernel.WebPath & "sitemap.xml", "<?xml version=""1.0"" encoding=""utf-8""?><urlset xmlns=""http://www.sitemaps.org/schemas/sitemap/0.9"">" &
+                          "<url><loc>http://www.kites.test/</loc></url>" &
+                          "<url><loc>" & page & "</loc><changefreq>weekly</changefreq><priority>0.9</priority></url></urlset>")
+        WhenShown(Of DrareVex.FormSiteMap)(Sub(f)
+                                               Activate(f)
+                                               Find(Of Button)(f, "ButOk").PerformClick()
+                                           End Sub)
+        Press("ribWebSitemap")
+        StringAssert.IsMatch("<loc><!\[CDATA\[" & Text.RegularExpressions.Regex.Escape(page) & "\]\]></loc>\s*<changefreq>weekly</changefreq>\s*<priority>0.9</priority>", File.ReadAllText(Kernel.WebPath & "sitemap.xml"))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
 #End Region
 
 End Class
