@@ -471,4 +471,62 @@ Public Class PageJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' Preview off, a page copied (its thumbnail joins the list), then preview on: the other pages
+    ' that have a thumbnail show it too.
+    <Test>
+    Public Sub ManagePagesPreviewShowsEveryThumbnailAfterACopy()
+        For Each page As String In {"index", "second"}
+            Using b As New Bitmap(40, 30)
+                b.Save(Path.Combine(m_app.Site, "~tn_" & page & ".png"), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        m_app.Doc.UpdateListPages()
+        ManagePages("second.pag", Sub(f) Find(Of CheckBox)(f, "CheckPreview").Checked = False)
+        Dim missing As String() = Nothing
+        ManagePages("second.pag", Sub(f)
+                                      WhenShown(Of RalreRel.FormPageName)(Sub(n)
+                                                                              Find(Of TextBox)(n, "txtPageName").Text = "previewed"
+                                                                              Find(Of Button)(n, "ButOk").PerformClick()
+                                                                          End Sub)
+                                      Find(Of Button)(f, "butCopyPage").PerformClick()
+                                      Find(Of CheckBox)(f, "CheckPreview").Checked = True
+                                      missing = Find(Of ListView)(f, "ListViewPages").Items.Cast(Of ListViewItem)().Where(Function(i) i.ImageIndex < 0 AndAlso CType(i.Tag, DrareVex.ClassPages.PageInfo).m_thumbnail <> "").Select(Function(i) i.Text).ToArray()
+                                  End Sub)
+        Assert.IsTrue(File.Exists(Path.Combine(m_app.Site, "previewed.pag")))
+        Assert.IsEmpty(missing)
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
+    ' Of two pages deleted together, the one whose file cannot be removed stays listed and on disk.
+    <Test>
+    Public Sub ManagePagesKeepsListedAPageItCannotDelete()
+        Dim locked As String = CopyOfSecond("locked.pag")
+        Dim freed As String = CopyOfSecond("freed.pag")
+        Dim chattr As Func(Of String, Boolean) = Function(flag)
+                                                     Using p As Process = Process.Start(New ProcessStartInfo("chattr", flag & " """ & locked & """") With {.UseShellExecute = False})
+                                                         p.WaitForExit()
+                                                         Return p.ExitCode = 0
+                                                     End Using
+                                                 End Function
+        Assume.That(chattr("+i"), "chattr +i (an immutable file) is not available")
+        Dim listed As String() = Nothing
+        Try
+            ManagePages("locked.pag", Sub(f)
+                                          Dim list As ListView = Find(Of ListView)(f, "ListViewPages")
+                                          list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text.StartsWith("freed.pag" & vbNewLine)).Selected = True
+                                          WhenTitled(Strings.GetString("RES_WARNING"), Sub(box) Click(box, "Yes"))
+                                          WhenTitled(Strings.GetString("RES_ERROR"), Sub(box) Click(box, "OK"))
+                                          Find(Of Button)(f, "butDeletePage").PerformClick()
+                                          listed = list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Substring(0, i.Text.IndexOf(vbNewLine))).ToArray()
+                                      End Sub)
+        Finally
+            chattr("-i")
+        End Try
+        Assert.IsTrue(File.Exists(locked))
+        Assert.IsFalse(File.Exists(freed))
+        CollectionAssert.Contains(listed, "locked.pag")
+        CollectionAssert.DoesNotContain(listed, "freed.pag")
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
 End Class
