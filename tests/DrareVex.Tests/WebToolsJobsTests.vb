@@ -634,4 +634,27 @@ Public Class WebToolsJobsTests
 
 #End Region
 
+    ' The page's web file missing, its web folder gone (deleted by hand since the page was saved):
+    ' the page weight still opens, with nothing to size.
+    <Test>
+    Public Sub PageWeightOpensWithoutThePageWebFile()
+        Press("ribFileSave2")
+        Dim web As String = Path.GetDirectoryName(PageHtml())
+        Directory.Move(web, web & "-kept")
+        Dim listed As String() = Nothing
+        Try
+            WhenShown(Of DrareVex.FormDownloadTime)(Sub(f)
+                                                        listed = Find(Of ListView)(f, "ListView1").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+                                                        Find(Of Button)(f, "ButClose").PerformClick()
+                                                    End Sub)
+            Press("ribHomePageWeight")
+        Finally
+            If Directory.Exists(web) Then Directory.Delete(web, True)
+            Directory.Move(web & "-kept", web)
+        End Try
+        Assert.IsNotNull(listed, "the page weight dialog")
+        Assert.IsEmpty(listed)
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
 End Class
