@@ -370,6 +370,26 @@ Public Class SessionJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' A project whose library folder holds an empty palette file opens with the library's
+    ' palettes in the gallery.
+    <Test>
+    Public Sub AnEmptyLibraryPaletteKeepsTheGalleryPalettes()
+        Dim project As String = Site("empty palette")
+        ' The program looks for it as "lib\default" beside itself (the project's library is default.lml).
+        Dim libDir As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "lib")
+        Directory.CreateDirectory(Path.Combine(libDir, "default"))
+        Try
+            File.WriteAllText(Path.Combine(libDir, "default", "Empty.lmpal"), "")
+            m_app.App.OpenDocument(project, False)
+            Dim names = Ctl(Of Elegant.Ui.Gallery)("GalleryPalette").Items.Cast(Of Elegant.Ui.GalleryItem)().Select(Function(i) i.TooltipText)
+            CollectionAssert.IsSupersetOf(names, {"Default", "Ocean", "Forest"})
+        Finally
+            Directory.Delete(Path.Combine(libDir, "default"), True)
+            If Not Directory.EnumerateFileSystemEntries(libDir).Any() Then Directory.Delete(libDir)
+        End Try
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
 End Class
 
 ''' <summary>Exit from the backstage (it closes the main window, so it has its own main window).</summary>
