@@ -632,6 +632,25 @@ Public Class WebToolsJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' The display-scaling notice (shown at start on a screen not at 96 dpi) opens its web page in
+    ' the browser the registry names; with none there, as under Mono, its link says so.
+    <Test>
+    Public Sub ScalingNoticeLinkSaysWhenNoBrowserIsFound()
+        WhenShown(Of DrareVex.FormDYK_DPIScaling)(Sub(f)
+                                                      Try
+                                                          GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of LinkLabel)(f, "LinkLabel1"), {New LinkLabelLinkClickedEventArgs(Nothing)})
+                                                      Finally
+                                                          f.Close()
+                                                      End Try
+                                                  End Sub)
+        Using notice As New DrareVex.FormDYK_DPIScaling(Kernel)
+            notice.ShowDialog(App)
+        End Using
+        Assert.AreEqual(1, m_messages.Count)
+        StringAssert.StartsWith("Could not launch URL.", m_messages(0))
+        Assert.IsEmpty(m_app.Errors)
+    End Sub
+
 #End Region
 
     ' The page's web file missing, its web folder gone (deleted by hand since the page was saved):
