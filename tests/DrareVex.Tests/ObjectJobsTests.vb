@@ -690,4 +690,51 @@ Public Class ObjectJobsTests
         Assert.IsEmpty(Added(Sub() Raise(Find(Of Control)(Doc, "panelPlay"), "OnDragDrop", New DragEventArgs(data, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy))))
     End Sub
 
+    ' Shift+click on a row of the object tree selects the rows from the first selected object to
+    ' the clicked one; when that object sits in a collapsed branch, the branch opens first.
+    <Test>
+    Public Sub AShiftClickInTheTreeSelectsFromAnObjectInACollapsedBranch()
+        Dim panel As String = AddFromRibbon("ribObjPanel")
+        Dim child As String = AddFromRibbon("ribObjBox")
+        Dim other As String = AddFromRibbon("ribObjIFrame")
+        SelectObjects(child)
+        App.AddSelectionToParent(Obj(panel))
+        Dim node As Object = CType(TreeField("m_nodeList"), ArrayList).Cast(Of Object)().First(Function(n) n.Text = panel)
+        Dim sign As Rectangle = node.GetExpandRect(False)
+        Dim y As Integer = CType(Tree(), Object).GetNodeY(node) + node.GetHeight(False) - (sign.Y + 4)
+        Raise(Find(Of Control)(Tree(), "PictureBoxTree"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, sign.X + 4, y, 0))
+        Assert.IsFalse(CType(TreeField("m_nodeList"), ArrayList).Cast(Of Object)().Any(Function(n) n.Text = child), "collapsed")
+
+        SelectObjects(child)
+        Dim keys As Byte() = MonoKeyStates()
+        keys(Windows.Forms.Keys.ShiftKey) = &H80
+        Try
+            ClickTreeRow(other, MouseButtons.Left)
+        Finally
+            keys(Windows.Forms.Keys.ShiftKey) = 0
+        End Try
+        CollectionAssert.AreEqual({child, other}, Selection())
+    End Sub
+
+    ''' <summary>Mono's table of pressed keys, which Control.ModifierKeys reads.</summary>
+    Private Shared Function MonoKeyStates() As Byte()
+        Dim keyboard As Object = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(keyboard.GetType().GetField("key_state_table", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(keyboard), Byte())
+    End Function
+
+    ' The element panel's Link tab shows a box's link editor, also after a group was shown on the
+    ' property grid tab, which hides the editors.
+    <Test>
+    Public Sub TheLinkTabShowsItsEditorAfterAGroupWasShown()
+        Dim box As String = TwoPlacedObjects()(0)
+        Dim group As String = Added(Sub() Click("ribSelectAddToNewGroup")).Single()
+        Dim tabs As TabControl = Find(Of TabControl)(App.m_UcElement, "TabControl1")
+        SelectObjects(group)
+        tabs.SelectedTab = tabs.TabPages("TabPropertyGrid")
+        SelectObjects(box)
+        tabs.SelectedTab = tabs.TabPages("TabLink")
+        Dim editor As Control = tabs.SelectedTab.Controls.Cast(Of Control)().Single()
+        Assert.IsTrue(editor.Visible)
+    End Sub
+
 End Class
