@@ -112,6 +112,15 @@ Public Class PageJobsTests
     Private Shared ReadOnly Strings As New Resources.ResourceManager("DrareVex.strings", GetType(DrareVex.FormApp).Assembly)
 
     ''' <summary>A page of the project made for a test: a copy of the second page.</summary>
+    ' Copy in the Manage pages dialog, the copy named in the page name dialog.
+    Private Sub CopyPage(ByVal f As DrareVex.FormPages2, ByVal name As String)
+        WhenShown(Of RalreRel.FormPageName)(Sub(n)
+                                                Find(Of TextBox)(n, "txtPageName").Text = name
+                                                Find(Of Button)(n, "ButOk").PerformClick()
+                                            End Sub)
+        Find(Of Button)(f, "butCopyPage").PerformClick()
+    End Sub
+
     Private Function CopyOfSecond(ByVal name As String) As String
         Dim file As String = Path.Combine(m_app.Site, name)
         IO.File.Copy(m_second, file, True)
@@ -123,13 +132,7 @@ Public Class PageJobsTests
 
     <Test>
     Public Sub ManagePagesCopiesAPage()
-        ManagePages("second.pag", Sub(f)
-                                      WhenShown(Of RalreRel.FormPageName)(Sub(n)
-                                                                              Find(Of TextBox)(n, "txtPageName").Text = "copied"
-                                                                              Find(Of Button)(n, "ButOk").PerformClick()
-                                                                          End Sub)
-                                      Find(Of Button)(f, "butCopyPage").PerformClick()
-                                  End Sub)
+        ManagePages("second.pag", Sub(f) CopyPage(f, "copied"))
         Dim copy As String = Path.Combine(m_app.Site, "copied.pag")
         Assert.IsTrue(File.Exists(copy))
         Assert.AreEqual(File.ReadAllLines(m_second).Length, File.ReadAllLines(copy).Length)
@@ -484,11 +487,7 @@ Public Class PageJobsTests
         ManagePages("second.pag", Sub(f) Find(Of CheckBox)(f, "CheckPreview").Checked = False)
         Dim missing As String() = Nothing
         ManagePages("second.pag", Sub(f)
-                                      WhenShown(Of RalreRel.FormPageName)(Sub(n)
-                                                                              Find(Of TextBox)(n, "txtPageName").Text = "previewed"
-                                                                              Find(Of Button)(n, "ButOk").PerformClick()
-                                                                          End Sub)
-                                      Find(Of Button)(f, "butCopyPage").PerformClick()
+                                      CopyPage(f, "previewed")
                                       Find(Of CheckBox)(f, "CheckPreview").Checked = True
                                       missing = Find(Of ListView)(f, "ListViewPages").Items.Cast(Of ListViewItem)().Where(Function(i) i.ImageIndex < 0 AndAlso CType(i.Tag, DrareVex.ClassPages.PageInfo).m_thumbnail <> "").Select(Function(i) i.Text).ToArray()
                                   End Sub)

@@ -226,20 +226,27 @@ Public Class WebToolsJobsTests
         Assert.IsEmpty(m_app.Errors)
     End Sub
 
+    ' The site saved, then its site map made under the address typed in the dialog (cancelled
+    ' if the address is refused).
+    Private Sub MakeSiteMap(ByVal address As String)
+        Press("ribFileSave2")
+        WhenShown(Of DrareVex.FormSiteMap)(Sub(f)
+                                               Activate(f)
+                                               Dim box As TextBox = Find(Of TextBox)(f, "TextWebSite")
+                                               box.Focus()
+                                               box.Text = address
+                                               Find(Of Button)(f, "ButOk").Focus()
+                                               Find(Of Button)(f, "ButOk").PerformClick()
+                                               If f.Visible Then Find(Of Button)(f, "ButCancel").PerformClick()
+                                           End Sub)
+        Press("ribWebSitemap")
+    End Sub
+
     ' The site map lists the site's address (ended by "/" when the box is left) and every web page
     ' of the site under it.
     <Test>
     Public Sub SiteMapListsTheGeneratedPages()
-        Press("ribFileSave2")
-        WhenShown(Of DrareVex.FormSiteMap)(Sub(f)
-                                               Activate(f)
-                                               Dim address As TextBox = Find(Of TextBox)(f, "TextWebSite")
-                                               address.Focus()
-                                               address.Text = "http://www.kites.test"
-                                               Find(Of Button)(f, "ButOk").Focus()
-                                               Find(Of Button)(f, "ButOk").PerformClick()
-                                           End Sub)
-        Press("ribWebSitemap")
+        MakeSiteMap("http://www.kites.test")
         Dim sitemap As String = File.ReadAllText(Kernel.WebPath & "sitemap.xml")
         Dim pages As String() = Directory.GetFiles(Kernel.WebPath, "*.htm*", SearchOption.AllDirectories)
         CollectionAssert.IsNotEmpty(pages)
@@ -599,17 +606,7 @@ Public Class WebToolsJobsTests
     ' A site served over https gets its site map under its https address.
     <Test>
     Public Sub SiteMapTakesAnHttpsAddress()
-        Press("ribFileSave2")
-        WhenShown(Of DrareVex.FormSiteMap)(Sub(f)
-                                               Activate(f)
-                                               Dim address As TextBox = Find(Of TextBox)(f, "TextWebSite")
-                                               address.Focus()
-                                               address.Text = "https://www.kites.test"
-                                               Find(Of Button)(f, "ButOk").Focus()
-                                               Find(Of Button)(f, "ButOk").PerformClick()
-                                               If f.Visible Then Find(Of Button)(f, "ButCancel").PerformClick()
-                                           End Sub)
-        Press("ribWebSitemap")
+        MakeSiteMap("https://www.kites.test")
         Assert.IsEmpty(m_messages)
         StringAssert.Contains("<loc><![CDATA[https://www.kites.test/]]></loc>", File.ReadAllText(Kernel.WebPath & "sitemap.xml"))
     End Sub
