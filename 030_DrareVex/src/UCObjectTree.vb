@@ -17,7 +17,6 @@ Public Class UCObjectTree
     Dim m_h As Integer = 0 'Total height covered by all node rows
     Dim m_bmp As Bitmap = Nothing 'UCObjectTree background image on which node rows are drawn
     Dim m_kernel As LMHypKernelWrp9.CLMKernel
-    Private Declare Function DeleteObject Lib "gdi32.dll" (ByVal hObject As IntPtr) As Boolean
     Private Declare Function GdipDisposeImage Lib "gdiplus.dll" (ByVal image As IntPtr) As Integer
     Public m_formapp As FormApp
 
@@ -134,7 +133,7 @@ Public Class UCObjectTree
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
             GdipDisposeImage(New IntPtr(hbmp))
         Else
-            DeleteObject(New IntPtr(hbmp))
+            DeleteObject(hbmp)
         End If
     End Sub
     ''' <summary>
