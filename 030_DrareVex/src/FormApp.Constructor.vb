@@ -113,7 +113,7 @@ Partial Public Class FormApp
 
     Dim formload As FormLoad
 
-    Dim toto As New System.Windows.Forms.Timer
+    Dim unusedTimer As New System.Windows.Forms.Timer
 
     Public stateRestored As Boolean = False
 
