@@ -13,9 +13,9 @@ Partial Public Class FormApp
     Inherits System.Windows.Forms.Form
 
     Private Sub C1CmdFamille_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdFamille.Click
-        ' Each writing-aid handler goes on only when AntidoteNotInstalled returns True. When
+        ' Each writing-aid handler goes on only when CheckAntidoteInstalled returns True. When
         ' it returns False, the click does nothing.
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -32,7 +32,7 @@ Partial Public Class FormApp
         app.LanceOutil("Famille", tmpobject)
     End Sub
     Private Sub C1CmdAnalogies_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdAnalogies.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -44,7 +44,7 @@ Partial Public Class FormApp
         app.LanceOutil("Analogies", tmpobject)
     End Sub
     Private Sub C1CmdCitations_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdCitations.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -56,7 +56,7 @@ Partial Public Class FormApp
         app.LanceOutil("Citations", tmpobject)
     End Sub
     Private Sub C1CmdAnagrammes_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdAnagrammes.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -68,7 +68,7 @@ Partial Public Class FormApp
         app.LanceOutil("Anagrammes", tmpobject)
     End Sub
     Private Sub C1CmdOrthographe_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdOrthographe.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -80,7 +80,7 @@ Partial Public Class FormApp
         app.LanceOutil("Orthographe", tmpobject)
     End Sub
     Private Sub C1CmdLexique_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdLexique.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -92,7 +92,7 @@ Partial Public Class FormApp
         app.LanceOutil("Lexique", tmpobject)
     End Sub
     Private Sub C1CmdGrammaire_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdGrammaire.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -104,7 +104,7 @@ Partial Public Class FormApp
         app.LanceOutil("Grammaire", tmpobject)
     End Sub
     Private Sub C1CmdSyntaxe_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdSyntaxe.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -116,7 +116,7 @@ Partial Public Class FormApp
         app.LanceOutil("Syntaxe", tmpobject)
     End Sub
     Private Sub C1CmdPonctuation_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdPonctuation.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -128,7 +128,7 @@ Partial Public Class FormApp
         app.LanceOutil("Ponctuation", tmpobject)
     End Sub
     Private Sub C1CmdStyle_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdStyle.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -140,7 +140,7 @@ Partial Public Class FormApp
         app.LanceOutil("Style", tmpobject)
     End Sub
     Private Sub C1CmdRedaction_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdRedaction.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -152,7 +152,7 @@ Partial Public Class FormApp
         app.LanceOutil("Redaction", tmpobject)
     End Sub
     Private Sub C1CmdTypographie_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTypographie.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
@@ -163,7 +163,7 @@ Partial Public Class FormApp
         app.LanceOutil("Typographie", tmpobject)
     End Sub
     Private Sub C1CmdRectifications_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdRectifications.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -175,7 +175,7 @@ Partial Public Class FormApp
         app.LanceOutil("Rectifications", tmpobject)
     End Sub
     Private Sub C1CmdPointsDeLangue_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdPointsDeLangue.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -187,7 +187,7 @@ Partial Public Class FormApp
         app.LanceOutil("PointsDeLangue", tmpobject)
     End Sub
     Private Sub C1CmdDictionnaires_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdDictionnaires.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -201,7 +201,7 @@ Partial Public Class FormApp
         app.LanceOutil("DictionnaireParDefaut", tmpobject)
     End Sub
     Private Sub C1CmdGuides_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdGuides.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -517,7 +517,7 @@ Partial Public Class FormApp
         PrintDocument1.Print()
     End Sub
     Private Sub correctRbnBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles correctRbnBtn.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -618,7 +618,7 @@ Partial Public Class FormApp
     ''' Same tool as C1CmdPointsDeLangue_Click, with the same tool name.
     ''' </summary>
     Private Sub pointsguideBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pointsguideBtn.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -634,7 +634,7 @@ Partial Public Class FormApp
     ''' Same tool as C1CmdRectifications_Click.
     ''' </summary>
     Private Sub rectiguideBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rectiguideBtn.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 
@@ -650,7 +650,7 @@ Partial Public Class FormApp
     ''' Same tool as C1CmdTypographie_Click.
     ''' </summary>
     Private Sub typeguideBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles typeguideBtn.Click
-        If AntidoteNotInstalled() = False Then
+        If CheckAntidoteInstalled() = False Then
             Return
         End If
 

@@ -43,10 +43,10 @@ Partial Public Class FormApp
 
 	''' <summary>
 	''' All Antidote handlers share this shape and differ only in the tool name passed to
-	''' LanceOutil. They go on only when AntidoteNotInstalled() returns True.
+	''' LanceOutil. They go on only when CheckAntidoteInstalled() returns True.
 	''' </summary>
 	Private Sub redacguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles redacguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -62,7 +62,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub styleguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles styleguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -75,7 +75,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub poncguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles poncguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -88,7 +88,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub synguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles synguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -101,7 +101,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub gramguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles gramguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -114,7 +114,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub lexguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lexguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -127,7 +127,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub orthoguideBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles orthoguideBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -140,7 +140,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub anagramdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles anagramdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -153,7 +153,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub citedictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles citedictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -166,7 +166,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub analogdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles analogdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -179,7 +179,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub famdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles famdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -192,7 +192,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub conjugdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conjugdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -205,7 +205,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub cooccurdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cooccurdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -218,7 +218,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub antodictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles antodictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -231,7 +231,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub syndictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles syndictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -244,7 +244,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub locutdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles locutdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -257,7 +257,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub defdictBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles defdictBtn.Click
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -339,7 +339,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub guideRbnBtn_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles guideRbnBtn.ButtonClick
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 
@@ -352,7 +352,7 @@ Partial Public Class FormApp
 	End Sub
 
 	Private Sub dictRbnBtn_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dictRbnBtn.ButtonClick
-		If Not AntidoteNotInstalled() Then
+		If Not CheckAntidoteInstalled() Then
 			Return
 		End If
 

@@ -534,7 +534,7 @@ Partial Public Class FormApp
     ''' Returns True when m_antidoteinstalled is set. Otherwise it opens a web page and returns
     ''' False, and every caller then exits.
     ''' </summary>
-    Private Function AntidoteNotInstalled() As Boolean
+    Private Function CheckAntidoteInstalled() As Boolean
         If Not m_antidoteinstalled Then
             Dim c As New System.Diagnostics.Process
             System.Diagnostics.Process.Start("http://www.dalsatix.com/antidote.asp")
@@ -546,7 +546,7 @@ Partial Public Class FormApp
     Private Sub C1CmdCorrecteur_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdCorrecteur.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         ' Objects are counted before the tool starts. The handlers below differ only in the tool
@@ -558,7 +558,7 @@ Partial Public Class FormApp
     Private Sub C1SubDictionnaires_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1SubDictionnaires.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -568,7 +568,7 @@ Partial Public Class FormApp
     Private Sub C1SubGuides_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1SubGuides.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -578,7 +578,7 @@ Partial Public Class FormApp
     Private Sub C1CmdDefinitions_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdDefinitions.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -588,7 +588,7 @@ Partial Public Class FormApp
     Private Sub C1CmdLocutions_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdLocutions.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -598,7 +598,7 @@ Partial Public Class FormApp
     Private Sub C1CmdSynonymes_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdSynonymes.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -608,7 +608,7 @@ Partial Public Class FormApp
     Private Sub C1CmdAntonymes_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdAntonymes.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -618,7 +618,7 @@ Partial Public Class FormApp
     Private Sub C1CmdCooccurences_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdCooccurences.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
@@ -628,7 +628,7 @@ Partial Public Class FormApp
     Private Sub C1CmdConjugaison_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdConjugaison.Click
         Dim antidoteapp As CLMAntidoteApp
         Dim antidoteObjMgr As CLMAntidoteObjectMgr
-        If Not AntidoteNotInstalled() Then Exit Sub
+        If Not CheckAntidoteInstalled() Then Exit Sub
         antidoteapp = CType(m_antidoteapp, CLMAntidoteApp)
         antidoteObjMgr = CType(m_antidoteobjectmgr, CLMAntidoteObjectMgr)
         antidoteObjMgr.CountObjectforAntidote()
