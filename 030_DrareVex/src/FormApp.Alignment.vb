@@ -213,7 +213,7 @@ Partial Public Class FormApp
         form.m_kernel.GetObjectFromName(listselect(0), kobj)
 
         If kobj Is Nothing Then Exit Sub
-        kobj.RaiseTextToolbarEvent(19, 0)
+        kobj.RaiseTextToolbarEvent(TTB_RESETTEXT, 0)
     End Sub
 
     Private Sub ribProjectBackupCreator_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribProjectBackupCreator.Click

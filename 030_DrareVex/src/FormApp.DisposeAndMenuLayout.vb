@@ -83,7 +83,7 @@ Partial Public Class FormApp
 
                 ' Colour event 4 carries the colour as "r,g,b", for example "255,128,0". The flag
                 ' is set only while the object handles it.
-                lmobj.RaiseTextToolbarEvent(4, tc.r & "," & tc.g & "," & tc.b)
+                lmobj.RaiseTextToolbarEvent(TTB_COLOR, tc.r & "," & tc.g & "," & tc.b)
                 Me.m_InEventTextToolbar = False
             End If
         End If

@@ -354,7 +354,7 @@ Partial Public Class FormApp
           'on renvoie au textblock le nom de la nouvelle fonte
           Dim PhysicalFontName = ConvertToPhysicalFontName(ribTextFontCombo.Text)
           m_InEventTextToolbar = True
-          obj.RaiseTextToolbarEvent(5, PhysicalFontName)
+          obj.RaiseTextToolbarEvent(TTB_FONT, PhysicalFontName)
           m_InEventTextToolbar = False
 
           'par contre, s'il s'agit d'un changement par setclavier, la fonte
@@ -366,7 +366,7 @@ Partial Public Class FormApp
       'si aucun nom n'a été saisi manuellement, on prend la valeur du textblock
       If bFindFont = False Then
         Dim PhysicalFontName As String, LogicFontName
-        obj.GetTextToolbarState(5, PhysicalFontName)
+        obj.GetTextToolbarState(TTB_FONT, PhysicalFontName)
 
         'la fonte affichée doit toujours être exprimée en nom logique
         LogicFontName = ConvertToLogicalFontName(PhysicalFontName)
@@ -397,12 +397,12 @@ Partial Public Class FormApp
     Dim state As String
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.GetTextToolbarState(3, state)
+    obj.GetTextToolbarState(TTB_UNDERLINE, state)
     ' The same code reads and writes the state. "1" becomes "0", and anything else, including an
     ' empty string, becomes "1".
     If state = "1" Then state = "0" Else state = "1"
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(3, state)
+    obj.RaiseTextToolbarEvent(TTB_UNDERLINE, state)
     m_InEventTextToolbar = False
   End Sub
 
@@ -415,10 +415,10 @@ Partial Public Class FormApp
     Dim state As String
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.GetTextToolbarState(2, state)
+    obj.GetTextToolbarState(TTB_ITALIC, state)
     If state = "1" Then state = "0" Else state = "1"
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(2, state)
+    obj.RaiseTextToolbarEvent(TTB_ITALIC, state)
     m_InEventTextToolbar = False
   End Sub
 
@@ -431,10 +431,10 @@ Partial Public Class FormApp
     Dim state As String
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.GetTextToolbarState(1, state)
+    obj.GetTextToolbarState(TTB_BOLD, state)
     If state = "1" Then state = "0" Else state = "1"
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(1, state)
+    obj.RaiseTextToolbarEvent(TTB_BOLD, state)
     m_InEventTextToolbar = False
   End Sub
 
@@ -449,7 +449,7 @@ Partial Public Class FormApp
     m_InEventTextToolbar = True
     ' The alignment value is fixed, whether the button is pressed or released. The four handlers
     ' send left "0", centre "1", right "2" and justify "3".
-    obj.RaiseTextToolbarEvent(9, "0")
+    obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "0")
     m_InEventTextToolbar = False
   End Sub
 
@@ -462,7 +462,7 @@ Partial Public Class FormApp
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(9, "1")
+    obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "1")
     m_InEventTextToolbar = False
   End Sub
 
@@ -475,7 +475,7 @@ Partial Public Class FormApp
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(9, "2")
+    obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "2")
     m_InEventTextToolbar = False
   End Sub
 
@@ -488,7 +488,7 @@ Partial Public Class FormApp
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
     m_InEventTextToolbar = True
-    obj.RaiseTextToolbarEvent(9, "3")
+    obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "3")
     m_InEventTextToolbar = False
   End Sub
 
@@ -499,10 +499,10 @@ Partial Public Class FormApp
     Dim state As String
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.GetTextToolbarState(7, state)
+    obj.GetTextToolbarState(TTB_BULLET, state)
     ' Bullets are a toggle of the reported state, in the same way as bold.
     If state = "1" Then state = "0" Else state = "1"
-    obj.RaiseTextToolbarEvent(7, state)
+    obj.RaiseTextToolbarEvent(TTB_BULLET, state)
   End Sub
 
   Private Sub ribTextNumbered_Click(sender As Object, e As System.EventArgs) Handles ribTextNumbered.Click
@@ -512,9 +512,9 @@ Partial Public Class FormApp
     Dim state As String
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.GetTextToolbarState(8, state)
+    obj.GetTextToolbarState(TTB_BULLETNUM, state)
     If state = "1" Then state = "0" Else state = "1"
-    obj.RaiseTextToolbarEvent(8, state)
+    obj.RaiseTextToolbarEvent(TTB_BULLETNUM, state)
   End Sub
 
   Private Sub ribTextIndentLeft_Click(sender As Object, e As System.EventArgs) Handles ribTextIndentLeft.Click
@@ -524,7 +524,7 @@ Partial Public Class FormApp
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
     ' The indent handlers send "0" for left and "1" for right, and no state is read first.
-    obj.RaiseTextToolbarEvent(10, "0")
+    obj.RaiseTextToolbarEvent(TTB_TABULATE, "0")
   End Sub
 
   Private Sub ribTextIndentRight_Click(sender As Object, e As System.EventArgs) Handles ribTextIndentRight.Click
@@ -533,7 +533,7 @@ Partial Public Class FormApp
     Dim obj As CLMObject
     frmDoc.m_kernel.GetListNameSelect(listSel)
     frmDoc.m_kernel.GetObjectFromName(listSel(0), obj)
-    obj.RaiseTextToolbarEvent(10, "1")
+    obj.RaiseTextToolbarEvent(TTB_TABULATE, "1")
   End Sub
 
   Private Sub ribTextNextLink_Click(sender As Object, e As System.EventArgs) Handles ribTextNextLink.Click
