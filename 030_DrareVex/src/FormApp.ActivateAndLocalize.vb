@@ -115,7 +115,7 @@ Partial Public Class FormApp
                 parent = CType(Me.ActiveMdiChild, FormDocument)
                 'Kernel Sub Menu Pare KeyPress cLMKeyEvent.ESCAPE sur document active
                 If Not parent.m_kernel Is Nothing Then
-                    parent.m_kernel.KeyPress(27)
+                    parent.m_kernel.KeyPress(LMHypKernelWrp9.LMKEY.ESCAPEKEY)
                 End If
             End If
         End If

@@ -662,7 +662,7 @@ Partial Public Class FormApp
             ' IsCapture is read before the Esc key is sent, because the key press can end the
             ' capture. The selection is cleared only when no capture was in progress.
             isencapture = d.m_kernel.IsCapture
-            d.m_kernel.KeyPress(27) '27 = Esc
+            d.m_kernel.KeyPress(LMKEY.ESCAPEKEY)
 
             If isencapture = False Then
                 d.m_kernel.UnSelectAll()
