@@ -89,7 +89,7 @@ Partial Public Class FormApp
         Dim heigthText = 3
         Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak
 
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
 
         If it.Image IsNot Nothing Then
             ' Centres the icon horizontally, e.g. a 100-pixel-wide cell puts a 32-pixel icon at X
@@ -120,7 +120,7 @@ Partial Public Class FormApp
         Dim BottomText = 3
         Dim heigthText = 3
         Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
 
         If GalleryPalette.Enabled AndAlso it.Image IsNot Nothing Then
             e.Graphics.DrawImage(it.Image, e.Bounds.X + CInt((e.Bounds.Width - leftImage) / 2),
@@ -157,7 +157,7 @@ Partial Public Class FormApp
         Dim BottomText = 3
         Dim heigthText = 3
         Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
 
         If img IsNot Nothing Then
             e.Graphics.DrawImage(img, e.Bounds.X + CInt((e.Bounds.Width - leftImage) / 2),
@@ -176,7 +176,7 @@ Partial Public Class FormApp
 
     Private Sub GalleryImages_DrawItem(ByVal sender As Object, ByVal e As GalleryDrawItemEventArgs) _
         Handles GalleryImages.DrawItem
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
         Dim data As ClassLibraries.LibImage = CType(it.Data, ClassLibraries.LibImage)
         Dim img As Image
         GC.WaitForPendingFinalizers()
@@ -195,7 +195,7 @@ Partial Public Class FormApp
 
     Private Sub GalleryVideos_DrawItem(ByVal sender As Object, ByVal e As GalleryDrawItemEventArgs) _
         Handles GalleryVideos.DrawItem
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
         Dim data As ClassLibraries.LibAnim = CType(it.Data, ClassLibraries.LibAnim)
 
         Dim img As Image
@@ -233,7 +233,7 @@ Partial Public Class FormApp
         Dim BottomText = 3
         Dim heigthText = 3
         Dim flags As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak
-        Dim it As GalleryItem = CType(e.Item, GalleryItem)
+        Dim it As GalleryItem = e.Item
         Dim data As ClassPages.PageInfo = CType(it.Data, ClassPages.PageInfo)
 
         ' With no thumbnail file, only the two text lines are drawn.
@@ -344,7 +344,7 @@ Partial Public Class FormApp
         If GalleryPalette.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        Dim it As GalleryItem = CType(GalleryPalette.SelectedItem, GalleryItem)
+        Dim it As GalleryItem = GalleryPalette.SelectedItem
         Dim colors As ClassPalettes.PaletteStyle = CType(it.Data, ClassPalettes.PaletteStyle)
         Dim form = CType(ActiveMdiChild, FormDocument)
         If form Is Nothing Then Exit Sub
@@ -393,7 +393,7 @@ Partial Public Class FormApp
         If GallerySelectPage.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        Dim it As GalleryItem = CType(GallerySelectPage.SelectedItem, GalleryItem)
+        Dim it As GalleryItem = GallerySelectPage.SelectedItem
         Dim PageInfo As ClassPages.PageInfo = CType(it.Data, ClassPages.PageInfo)
         ' Pages are switched by physical name. The logical name is only shown in the gallery.
         SwitchToPage(PageInfo.m_physiquename)
