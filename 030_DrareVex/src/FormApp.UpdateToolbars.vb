@@ -40,7 +40,7 @@ Partial Public Class FormApp
         Dim doc As FormDocument = CType(Me.ActiveMdiChild, FormDocument)
         If doc Is Nothing OrElse doc.m_kernel Is Nothing Then Exit Sub
 
-        Dim m_kernel As LMHypKernelWrp9.CLMKernel = doc.m_kernel
+        Dim kernel As LMHypKernelWrp9.CLMKernel = doc.m_kernel
         If m_disabledPalette Is Nothing Then
             ' This image is built once, from the first style, before the jQuery Mobile filter
             ' runs. That style may then be removed below.
@@ -49,7 +49,7 @@ Partial Public Class FormApp
 
 
         Dim i As Integer
-        If m_kernel.isjQueryMobileVersion Then
+        If kernel.isjQueryMobileVersion Then
             ' Removing by index shifts later items down, so the loop counts down from the end; the
             ' indexes still to be visited stay valid. The collection is 1-based.
             For i = m_palettes.m_paletteStyles.Count To 1 Step -1
@@ -278,8 +278,8 @@ ETAPE_VISIBLE:
 
         Dim valueHasAutoHeight As Boolean = True
         Dim valueHasFullWidth As Boolean = True
-        Dim valueHasAutoHeight2 As Boolean = True
-        Dim valueHasFullWidth2 As Boolean = True
+        Dim valueIsAutoHeight As Boolean = True
+        Dim valueIsFullWidth As Boolean = True
 
         Dim valueCanSetHeight As Boolean = True
         Dim valueCanSetWidth As Boolean = True
@@ -308,8 +308,8 @@ ETAPE_VISIBLE:
             ' Enabling needs every object to support full width and none to be docked. The pressed
             ' state below needs every object to support full width and already be full width.
             If o.HasFullWidth <> 1 Or o.DockInParent <> 0 Then valueHasFullWidth = False
-            If o.HasFullWidth <> 1 Or o.IsFullWidth <> 1 Then valueHasFullWidth2 = False
-            If o.HasAutoHeight <> 1 Or o.autoheight = False Then valueHasAutoHeight2 = False
+            If o.HasFullWidth <> 1 Or o.IsFullWidth <> 1 Then valueIsFullWidth = False
+            If o.HasAutoHeight <> 1 Or o.autoheight = False Then valueIsAutoHeight = False
             Dim canSetWidth As Integer = o.IsWidthResizable
             Dim canSetHeight As Integer = o.IsHeightResizable
             If canSetWidth = 0 Then valueCanSetWidth = False
@@ -318,8 +318,8 @@ ETAPE_VISIBLE:
 
 ETAPE_FIN:
         If visible = True Then
-            Me.ribDimensionsFullWidth.Pressed = valueHasFullWidth2
-            Me.ribDimensionsAutoHeight.Pressed = valueHasAutoHeight2
+            Me.ribDimensionsFullWidth.Pressed = valueIsFullWidth
+            Me.ribDimensionsAutoHeight.Pressed = valueIsAutoHeight
 
             Me.ribDimensionsAutoHeight.Enabled = valueHasAutoHeight
             Me.ribDimensionsFullWidth.Enabled = valueHasFullWidth
@@ -346,21 +346,21 @@ ETAPE_VISIBLE:
         If m_InEventRelativeAlignmentToolbar Then Exit Sub
         m_updatetoolbar = True
         Dim visible As Boolean = False
-        Dim o2 As LMHypKernelWrp9.CLMKernel
+        Dim k As LMHypKernelWrp9.CLMKernel
         Dim selectedName() As String
 
         Dim doc As FormDocument = CType(Me.ActiveMdiChild, FormDocument)
         If doc Is Nothing Then GoTo ETAPE_FIN
         If doc.m_kernel Is Nothing Then GoTo ETAPE_FIN
-        o2 = doc.m_kernel
-        If o2.isjQueryMobileVersion = False Then GoTo ETAPE_FIN
+        k = doc.m_kernel
+        If k.isjQueryMobileVersion = False Then GoTo ETAPE_FIN
 
-        o2.GetListNameSelect(selectedName)
+        k.GetListNameSelect(selectedName)
         If selectedName Is Nothing OrElse selectedName.Length = 0 Then
             GoTo ETAPE_FIN
         End If
 
-        Dim needText As Boolean = False
+        Dim hasNonTextObject As Boolean = False
         Dim canBeLine As Boolean = True
         Dim canBeFloating As Boolean = True
         Dim canBeLeft As Boolean = True
@@ -373,16 +373,16 @@ ETAPE_VISIBLE:
         For Each name In selectedName
 
             ' Each flag only moves one way: canBeLine, canBeFloating, canBeLeft, canBeRight and
-            ' canBeLineBreak go to False, and needText goes to True. Once this test holds, later
+            ' canBeLineBreak go to False, and hasNonTextObject goes to True. Once this test holds, later
             ' objects cannot change those flags.
-            If Not (canBeLine) Or (Not (canBeFloating) And needText And Not (canBeLeft) And Not (canBeRight) And Not (canBeLineBreak)) Then Exit For
+            If Not (canBeLine) Or (Not (canBeFloating) And hasNonTextObject And Not (canBeLeft) And Not (canBeRight) And Not (canBeLineBreak)) Then Exit For
             doc.m_kernel.GetObjectFromName(name, o)
 
             parent = o.GetParentObject
             If o.NeedRelativeAlignmentToolbar = False Then
                 canBeLine = False
             End If
-            If o.NeedTextToolbar = False Then needText = True
+            If o.NeedTextToolbar = False Then hasNonTextObject = True
             ' Left is pressed only if every object floats left under a parent that is not
             ' centre-aligned. Right needs floating = 2 on every object, and line break needs a
             ' non-zero clear on every object.
@@ -396,7 +396,7 @@ ETAPE_VISIBLE:
         Next
         If canBeLine = False Then GoTo ETAPE_FIN
         ' The group is shown only if at least one selected object reports NeedTextToolbar False.
-        If needText = False Then GoTo ETAPE_FIN
+        If hasNonTextObject = False Then GoTo ETAPE_FIN
 
         visible = True
         ' canBeLine is always True here, so Enabled ends up as canBeFloating.
@@ -418,18 +418,18 @@ ETAPE_FIN:
         If m_InEventDockingToolbar Then Exit Sub
         m_updatetoolbar = True
         Dim visible As Boolean = False
-        Dim o2 As LMHypKernelWrp9.CLMKernel
+        Dim k As LMHypKernelWrp9.CLMKernel
         Dim selectedName() As String
 
         Dim doc As FormDocument = CType(Me.ActiveMdiChild, FormDocument)
         If doc Is Nothing Then GoTo ETAPE_FIN
         If doc.m_kernel Is Nothing Then GoTo ETAPE_FIN
-        o2 = doc.m_kernel
+        k = doc.m_kernel
         ' Docking is offered only when exactly one object is selected.
-        If o2.GetNSelect <> 1 OrElse o2.isjQueryMobileVersion = False Then GoTo ETAPE_FIN
+        If k.GetNSelect <> 1 OrElse k.isjQueryMobileVersion = False Then GoTo ETAPE_FIN
 
 
-        o2.GetListNameSelect(selectedName)
+        k.GetListNameSelect(selectedName)
         If selectedName Is Nothing OrElse selectedName.Length = 0 Then
             GoTo ETAPE_FIN
         End If
@@ -503,21 +503,21 @@ ETAPE_FIN:
         If op Is Nothing Then
             valueSelect = False
         Else
-            Dim needText As Boolean = False
+            Dim hasNonTextObject As Boolean = False
             Dim parent As LMHypKernelWrp9.CLMObject = Nothing
             For Each name In selectedName
 
                 doc.m_kernel.GetObjectFromName(name, o)
 
                 If o.NeedTextToolbar = False Then
-                    needText = True
+                    hasNonTextObject = True
                     Exit For
                 End If
 
 
             Next
 
-            If needText Then
+            If hasNonTextObject Then
                 For Each name In selectedName
                     doc.m_kernel.GetObjectFromName(name, o)
 
@@ -566,7 +566,7 @@ ETAPE_VISIBLE:
         If m_InEventMarginToolbar Then Exit Sub
         m_updatetoolbar = True
         Dim visible As Boolean = False
-        Dim o2 As LMHypKernelWrp9.CLMKernel
+        Dim k As LMHypKernelWrp9.CLMKernel
 
         Dim doc As FormDocument = CType(Me.ActiveMdiChild, FormDocument)
 
@@ -577,10 +577,10 @@ ETAPE_VISIBLE:
         ' Early exits above jump past this line while valueSelect is still False, so the group is
         ' hidden.
         Dim valueSelect As Boolean = True
-        Dim needText As Boolean = False
-        o2 = doc.m_kernel
+        Dim hasNonTextObject As Boolean = False
+        k = doc.m_kernel
         Dim selectedName() As String
-        o2.GetListNameSelect(selectedName)
+        k.GetListNameSelect(selectedName)
         If selectedName Is Nothing OrElse selectedName.Length = 0 Then
             valueSelect = False
             GoTo ETAPE_FIN
@@ -592,20 +592,20 @@ ETAPE_VISIBLE:
 
         Dim parent As LMHypKernelWrp9.CLMObject = Nothing
         For Each name In selectedName
-            o2.GetObjectFromName(name, o)
+            k.GetObjectFromName(name, o)
             ' Every selected object must exist and ask for the margin toolbar.
             If o Is Nothing OrElse o.NeedMarginToolbar <> 1 Then
                 valueSelect = False
                 Exit For
             End If
             If o.NeedTextToolbar = False Then
-                needText = True
+                hasNonTextObject = True
             End If
         Next
 
         ' Margin values and the enabled state come from the first selected object only.
-        o2.GetObjectFromName(selectedName(0), p)
-        If valueSelect = False OrElse needText = False Then valueSelect = False
+        k.GetObjectFromName(selectedName(0), p)
+        If valueSelect = False OrElse hasNonTextObject = False Then valueSelect = False
 
         If valueSelect Then
             Me.ribMarginLeft.Value = p.margin_left
