@@ -455,8 +455,7 @@ ETAPE_FIN:
         If canBeDocked Then
             ' IsDockInParentAllowed 0 hides the group. 1 shows it enabled. Any other non-zero
             ' value shows it disabled.
-            Dim c As Boolean = (o.IsDockInParentAllowed = 1)
-            Me.RibbonGroupDocking.Enabled = c
+            Me.RibbonGroupDocking.Enabled = (o.IsDockInParentAllowed = 1)
             ' DockInParent 1 is top, 2 is bottom and 0 is none.
             Me.ribRelativeAlignmentTop.Pressed = (o.DockInParent = 1)
             Me.ribRelativeAlignmentBottom.Pressed = (o.DockInParent = 2)
