@@ -408,10 +408,10 @@ Partial Public Class FormApp
         Dim docform As FormDocument
         Dim _float As FLOAT
         Dim objParent As LMHypObject
-        Dim j As Integer, tabsrPRops() As String
+        Dim j As Integer, siblingNames() As String
         Dim objitem As LMHypObject
-        Dim f1 As Boolean
-        Dim oldclear As Integer, oldDockInParent As Integer
+        Dim allAcceptToolbar As Boolean
+        Dim newClear As Integer, newDockInParent As Integer
 
 
         If (m_updatetoolbar = True) Then
@@ -434,15 +434,15 @@ Partial Public Class FormApp
         End If
         ' All or nothing: if any selected object has NeedRelativeAlignmentToolbar = 0, no object
         ' is changed.
-        f1 = True
+        allAcceptToolbar = True
         For Each kname In listselect
             docform.m_kernel.GetObjectFromName(kname, obj)
             If obj.NeedRelativeAlignmentToolbar = 0 Then
-                f1 = False
+                allAcceptToolbar = False
                 Exit For
             End If
         Next
-        If f1 = False Then
+        If allAcceptToolbar = False Then
             Exit Sub
         End If
 
@@ -455,27 +455,27 @@ Partial Public Class FormApp
             docform.m_kernel.PushUndoModifyObject(obj, True)
 
             _float = CType(obj.floating, FLOAT)
-            oldDockInParent = obj.DockInParent
-            oldclear = obj.clear
+            newDockInParent = obj.DockInParent
+            newClear = obj.clear
             ' Positions 0, 3 and 4 set DockInParent to 0, 1 and 2. Positions 1 and 2 float left or
             ' right. Position 5 sets clear to 3 or 0 from the line-break toggle. Position 0 only
             ' undocks and keeps the existing float.
             Select Case position
                 Case 0
-                    oldDockInParent = 0
+                    newDockInParent = 0
                 Case 1
                     _float = FLOAT.LEFT
                 Case 2
                     _float = FLOAT.RIGHT
                 Case 3
-                    oldDockInParent = 1
+                    newDockInParent = 1
                 Case 4
-                    oldDockInParent = 2
+                    newDockInParent = 2
                 Case 5
                     If (ribRelativeAlignmentLineBreak.Pressed) Then
-                        oldclear = 3
+                        newClear = 3
                     Else
-                        oldclear = 0
+                        newClear = 0
                     End If
             End Select
             ' An explicit left or right float resets the parent's content-alignment mode to 0, so
@@ -489,7 +489,7 @@ Partial Public Class FormApp
             ' child of the parent already docked to the same side, so each side holds at most one
             ' docked child. The loop includes obj itself; its new dock value is written back
             ' afterwards.
-            If (oldDockInParent <> 0) Then
+            If (newDockInParent <> 0) Then
                 _float = FLOAT.LEFT
                 obj.IsFullWidth = True
                 obj.margin = 0
@@ -498,10 +498,10 @@ Partial Public Class FormApp
                 obj.margin_right = 0
                 obj.margin_top = 0
                 objParent = obj.GetParentObject()
-                objParent.GetChildsName(tabsrPRops)
-                For j = 0 To UBound(tabsrPRops)
-                    docform.m_kernel.GetObjectFromName(tabsrPRops(j), objitem)
-                    If ((Not objitem Is Nothing) And (objitem.DockInParent = oldDockInParent)) Then
+                objParent.GetChildsName(siblingNames)
+                For j = 0 To UBound(siblingNames)
+                    docform.m_kernel.GetObjectFromName(siblingNames(j), objitem)
+                    If ((Not objitem Is Nothing) And (objitem.DockInParent = newDockInParent)) Then
                         docform.m_kernel.PushUndoModifyObject(objitem, True)
                         objitem.DockInParent = 0
                     End If
@@ -511,8 +511,8 @@ Partial Public Class FormApp
             ' The computed values are assigned only here, after the sibling pass, so the sibling
             ' reset cannot undo them.
             obj.floating = CInt(_float)
-            obj.DockInParent = oldDockInParent
-            obj.clear = oldclear
+            obj.DockInParent = newDockInParent
+            obj.clear = newClear
 
             docform.m_kernel.ReflectSizeChange(obj.objectname)
         Next
