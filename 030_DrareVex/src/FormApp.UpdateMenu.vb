@@ -35,14 +35,14 @@ Partial Public Class FormApp
         ' does not stop the rest of the refresh.
         On Error Resume Next
 
-        Dim PropertyEditor As Object
+        Dim canPaste As Object
         Dim Index As Object
         Dim nSelect As Integer
         Dim ListNameSelect() As String
         Dim Elem As LMHypKernelWrp9.CLMObject
         Dim Access As Boolean
-        Dim i, v As Integer
-        Dim IsImage As Boolean
+        Dim groupCount, v As Integer
+        Dim hasPageElement As Boolean
         Dim CurrentDir As String
         Dim RegKey, RegKey2 As Microsoft.Win32.RegistryKey
         Dim KernelInstance As LMHypKernelWrp9.CLMKernel
@@ -61,10 +61,10 @@ Partial Public Class FormApp
 
         KernelInstance = Nothing
         nSelect = 0
-        IsImage = False
-        i = 0
-        ' Scans the selection once: i counts elements whose dllname is LMGRP.DLL and IsImage is
-        ' set when any element comes from LMPAGE.DLL. Every command below guarded by i = 0 goes
+        hasPageElement = False
+        groupCount = 0
+        ' Scans the selection once: groupCount counts elements whose dllname is LMGRP.DLL and hasPageElement is
+        ' set when any element comes from LMPAGE.DLL. Every command below guarded by groupCount = 0 goes
         ' grey as soon as one group is selected.
         If ChildActive Then
             ' Every MDI child is expected to be a FormDocument with its own kernel; KernelInstance
@@ -79,10 +79,10 @@ Partial Public Class FormApp
                         KernelInstance.GetObjectFromName(ListNameSelect(v), Elem)
                         If Elem IsNot Nothing Then
                             If Elem.dllname = "LMPAGE.DLL" Then
-                                IsImage = True
+                                hasPageElement = True
                             ElseIf Elem.dllname = "LMGRP.DLL" Then
                                 'group
-                                i += 1
+                                groupCount += 1
                             End If
                         End If
                     Next
@@ -185,7 +185,7 @@ Partial Public Class FormApp
 
         ' Refresh needs at least one selected element that is not a group, e.g. 3 selected with 2
         ' groups enables it, 3 selected with 3 groups does not.
-        ribSelectRefresh.Enabled = nSelect > 0 AndAlso nSelect > i
+        ribSelectRefresh.Enabled = nSelect > 0 AndAlso nSelect > groupCount
         ribSelectDelete.Enabled = nSelect > 0
         ' With exactly one selection the link buttons are first switched off, then switched on
         ' only when the element supports links; the Else branch switches them off otherwise.
@@ -220,36 +220,36 @@ Partial Public Class FormApp
 
         ' Copy, cut, arrange and grouping commands need a selection without groups; align,
         ' same-size, spacing and enlarge need at least two such elements.
-        ribSelectionCopy.Enabled = nSelect > 0 And i = 0
-        ribSelectionCut.Enabled = nSelect > 0 And i = 0
+        ribSelectionCopy.Enabled = nSelect > 0 And groupCount = 0
+        ribSelectionCut.Enabled = nSelect > 0 And groupCount = 0
         ribSelectDelete.Enabled = nSelect > 0
-        ribSelectAlignTop.Enabled = nSelect > 1 And i = 0
-        ribSelectAlignMiddle.Enabled = nSelect > 1 And i = 0
-        ribSelectAlignBottom.Enabled = nSelect > 1 And i = 0
-        ribSelectAlignLeft.Enabled = nSelect > 1 And i = 0
-        ribSelectAlignCenter.Enabled = nSelect > 1 And i = 0
-        ribSelectAlignRight.Enabled = nSelect > 1 And i = 0
-        ribSelectSameWidth.Enabled = nSelect > 1 And i = 0
-        ribSelectSameHeight.Enabled = nSelect > 1 And i = 0
-        ribSelectSameSizeBoth.Enabled = nSelect > 1 And i = 0
+        ribSelectAlignTop.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectAlignMiddle.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectAlignBottom.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectAlignLeft.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectAlignCenter.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectAlignRight.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectSameWidth.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectSameHeight.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectSameSizeBoth.Enabled = nSelect > 1 And groupCount = 0
         ' Centering on the page is refused when the selection includes the LMPAGE.DLL element.
-        ribSelectCenterHorz.Enabled = (nSelect > 0 And i = 0) AndAlso Not IsImage
-        ribSelectCenterVert.Enabled = (nSelect > 0 And i = 0) AndAlso Not IsImage
-        ribSelectSpaceHorz.Enabled = nSelect > 1 And i = 0
-        ribSelectSpaceVert.Enabled = nSelect > 1 And i = 0
+        ribSelectCenterHorz.Enabled = (nSelect > 0 And groupCount = 0) AndAlso Not hasPageElement
+        ribSelectCenterVert.Enabled = (nSelect > 0 And groupCount = 0) AndAlso Not hasPageElement
+        ribSelectSpaceHorz.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectSpaceVert.Enabled = nSelect > 1 And groupCount = 0
 
-        ribSelectEnlargeTop.Enabled = nSelect > 1 And i = 0
-        ribSelectEnlargeBottom.Enabled = nSelect > 1 And i = 0
-        ribSelectEnlargeLeft.Enabled = nSelect > 1 And i = 0
-        ribSelectEnlargeRight.Enabled = nSelect > 1 And i = 0
+        ribSelectEnlargeTop.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectEnlargeBottom.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectEnlargeLeft.Enabled = nSelect > 1 And groupCount = 0
+        ribSelectEnlargeRight.Enabled = nSelect > 1 And groupCount = 0
 
-        ribSelectBringToFront.Enabled = nSelect > 0 And i = 0
-        ribSelectSendToBack.Enabled = nSelect > 0 And i = 0
+        ribSelectBringToFront.Enabled = nSelect > 0 And groupCount = 0
+        ribSelectSendToBack.Enabled = nSelect > 0 And groupCount = 0
 
-        ribSelectAddToGroup.Enabled = nSelect > 0 And i = 0
-        ribSelectRemoveFromGroup.Enabled = nSelect > 0 And i = 0
+        ribSelectAddToGroup.Enabled = nSelect > 0 And groupCount = 0
+        ribSelectRemoveFromGroup.Enabled = nSelect > 0 And groupCount = 0
 
-        ribSelectAddToParent.Enabled = nSelect > 0 And i = 0
+        ribSelectAddToParent.Enabled = nSelect > 0 And groupCount = 0
 
         'Gallery
         GalleryElements.Enabled = ChildActive
@@ -268,15 +268,15 @@ Partial Public Class FormApp
 
 
         ribHomeUndo.Enabled = (KernelInstance IsNot Nothing) AndAlso KernelInstance.IsUndoEnable <> 0
-        ribHomeCut.Enabled = nSelect > 0 And i = 0
-        ribHomeCopy.Enabled = nSelect > 0 And i = 0
+        ribHomeCut.Enabled = nSelect > 0 And groupCount = 0
+        ribHomeCopy.Enabled = nSelect > 0 And groupCount = 0
         ' True when the clipboard holds data in the private clipboard format; paste also needs an
         ' open page.
-        PropertyEditor = VBHelpers.GetClipboardPasteInfo(m_clipboardFormatID)
-        ribHomePaste.Enabled = ChildActive And PropertyEditor
+        canPaste = VBHelpers.GetClipboardPasteInfo(m_clipboardFormatID)
+        ribHomePaste.Enabled = ChildActive And canPaste
         ' Delete is refused only when the single selected element comes from LMPAGE.DLL; 2
         ' selected elements including it still enable delete.
-        ribHomeDelete.Enabled = nSelect > 0 And Not (IsImage And nSelect = 1)
+        ribHomeDelete.Enabled = nSelect > 0 And Not (hasPageElement And nSelect = 1)
         ribHomeSelectAll.Enabled = ChildActive
         ribHomeRefresh.Enabled = ChildActive
         ribHomeReload.Enabled = ChildActive
@@ -446,8 +446,8 @@ Partial Public Class FormApp
                 C1SubAlign.Enabled = False
                 C1SubEnlarge.Enabled = False
             Else
-                C1SubAlign.Enabled = i = 0
-                C1SubEnlarge.Enabled = i = 0
+                C1SubAlign.Enabled = groupCount = 0
+                C1SubEnlarge.Enabled = groupCount = 0
             End If
 
             'Test if links can be created
@@ -474,9 +474,9 @@ Partial Public Class FormApp
 
             'Selected Elements
             If KernelInstance.GetNSelect = 0 Then
-                EnableSelectedElementsTools(False, PageSel, i)
+                EnableSelectedElementsTools(False, PageSel, groupCount)
             Else
-                EnableSelectedElementsTools(True, PageSel, i)
+                EnableSelectedElementsTools(True, PageSel, groupCount)
             End If
 
             C1CmdNewPage.Enabled = DiffCanSee
@@ -510,7 +510,7 @@ Partial Public Class FormApp
             'Selected Elements
             C1CmdPaste.Enabled = VBHelpers.GetClipboardPasteInfo(m_clipboardFormatID) And DiffCanSee
 
-            C1CmdLink.Enabled = LinkSel And DiffCanSee And i = 0
+            C1CmdLink.Enabled = LinkSel And DiffCanSee And groupCount = 0
             C1CmdProperties.Enabled = KernelInstance.GetNSelect >= 1 And DiffCanSee
 
             C1CmdMetaPage.Enabled = DiffCanSee
