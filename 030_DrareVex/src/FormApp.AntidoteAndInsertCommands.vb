@@ -474,15 +474,15 @@ Partial Public Class FormApp
         If page Is Nothing Then
             Return
         End If
-        Dim code As LMHypKernelWrp9.CLMKernel
-        code = page.m_kernel
-        If code Is Nothing Then
+        Dim kernel As LMHypKernelWrp9.CLMKernel
+        kernel = page.m_kernel
+        If kernel Is Nothing Then
             Return
         End If
         Dim f As FormEditCode
         ' The code editor works directly on the page's kernel. It is shown modal and owned by
         ' this form, so the main window is blocked until it closes.
-        f = New FormEditCode(code)
+        f = New FormEditCode(kernel)
         f.ShowDialog(Me)
     End Sub
     Private Sub C1CmdTabs_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTabs.Click

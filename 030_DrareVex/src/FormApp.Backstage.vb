@@ -263,41 +263,41 @@ Partial Public Class FormApp
     ''' case-sensitive.
     ''' </summary>
     Private Function GetPageName(ByVal projectname As String) As String
-        Dim str As System.IO.StreamReader = New System.IO.StreamReader(projectname, System.Text.Encoding.UTF8)
+        Dim reader As System.IO.StreamReader = New System.IO.StreamReader(projectname, System.Text.Encoding.UTF8)
         If (projectname.EndsWith(".xsc")) Then
             Try
-                While (Not str.EndOfStream())
-                    Dim s As String = str.ReadLine().Trim()
+                While (Not reader.EndOfStream())
+                    Dim s As String = reader.ReadLine().Trim()
                     Dim l_int As Object = InStr(s, "FirstNode=")
                     If (l_int > 0) Then
                         Dim b As Object = Mid(s, l_int + 10)
-                        str.Close()
+                        reader.Close()
                         Return b
                     End If
 
                 End While
                 ' With no marker found, the function ends without a value and returns Nothing,
                 ' which compares equal to "" in GetThumbnailFilename.
-                str.Close()
+                reader.Close()
             Catch ex As Exception
-                str.Close()
+                reader.Close()
                 Return ""
             End Try
         Else
             Try
-                While (Not str.EndOfStream())
-                    Dim s As String = str.ReadLine().Trim()
+                While (Not reader.EndOfStream())
+                    Dim s As String = reader.ReadLine().Trim()
                     If (s = "GENERAL {") Then
                         ' If "GENERAL {" is the last line, ReadLine gives Nothing, Trim
                         ' throws, and the catch returns "".
-                        Dim s2 As Object = str.ReadLine().Trim()
-                        str.Close()
+                        Dim s2 As Object = reader.ReadLine().Trim()
+                        reader.Close()
                         Return s2
                     End If
                 End While
-                str.Close()
+                reader.Close()
             Catch ex As Exception
-                str.Close()
+                reader.Close()
                 Return ""
             End Try
         End If
@@ -491,9 +491,9 @@ Partial Public Class FormApp
             m_bidonkernel.SetOpenFileInitialDirectory("Path_Projects", initialdir)
         End If
 
-        Dim m_noerror = proj.CreateNewProject()
+        Dim projectCreated = proj.CreateNewProject()
         ' copy from new
-        If (m_noerror = True) Then
+        If (projectCreated = True) Then
             ' Read Project xml file              
             Me.ribFormApp.Cursor = Cursors.WaitCursor
 
@@ -512,7 +512,7 @@ Partial Public Class FormApp
         proj.Close()
         proj.Dispose()
         proj = Nothing
-        If (m_noerror = 0) Then
+        If (projectCreated = 0) Then
             Exit Sub
 
 

@@ -328,18 +328,18 @@ StartOpening:
             projectdir = fileinfof.Directory.Parent.FullName + "\"
         End If
 
-        Dim fnok As Boolean = False
+        Dim loadFailed As Boolean = False
         ' A False result and an exception from LoadFile are handled the same way: the document is
         ' closed and the open ends.
         Try
             If adocument.LoadFile(ProjetName, origprojectname) = False Then
-                fnok = True
+                loadFailed = True
             End If
         Catch
             'project was not loaded because of an exception
-            fnok = True
+            loadFailed = True
         End Try
-        If fnok Then
+        If loadFailed Then
             adocument.Close()
 
             Me.Refresh()

@@ -621,14 +621,14 @@ Partial Public Class FormApp
 
         ap = CType(Me.ActiveMdiChild, FormDocument)
 
-        Dim cls As CLMKernel = ap.m_kernel
-        If cls Is Nothing Then Exit Sub
+        Dim kernel As CLMKernel = ap.m_kernel
+        If kernel Is Nothing Then Exit Sub
 
         ' When the single selected object uses the text toolbar, every shortcut here is
         ' skipped so keys reach text editing.
-        If cls.GetNSelect = 1 Then
-            cls.GetListNameSelect(listoflayers)
-            cls.GetObjectFromName(listoflayers(0), objl)
+        If kernel.GetNSelect = 1 Then
+            kernel.GetListNameSelect(listoflayers)
+            kernel.GetObjectFromName(listoflayers(0), objl)
             If objl IsNot Nothing Then
                 If objl.NeedTextToolbar Then
                     Exit Sub

@@ -116,13 +116,13 @@ Partial Public Class FormApp
         'leftdown
         Dim miseLeftDown As usSendInputInfo_MouseEvent = New usSendInputInfo_MouseEvent(mi)
 
-        Dim nullArray(0) As usSendInputInfo_MouseEvent
-        nullArray(0) = miseLeftDown
+        Dim inputs(0) As usSendInputInfo_MouseEvent
+        inputs(0) = miseLeftDown
         ' Two input records are sent one at a time: a left-button-down event, then the matching
         ' left-button-up event.
-        SendInput(1, nullArray(0), 28)
-        nullArray(0) = New usSendInputInfo_MouseEvent(New usMouseInput(0, MouseEventFlags.LEFTUP))
-        SendInput(1, nullArray(0), 28)
+        SendInput(1, inputs(0), 28)
+        inputs(0) = New usSendInputInfo_MouseEvent(New usMouseInput(0, MouseEventFlags.LEFTUP))
+        SendInput(1, inputs(0), 28)
     End Sub
 
     ''' <summary>
@@ -473,11 +473,11 @@ Partial Public Class FormApp
 
     Public Function PrevInstance() As Boolean
         Dim myProcName As String = Process.GetCurrentProcess.ProcessName
-        Dim myProcessname() As Process = Process.GetProcessesByName(myProcName)
+        Dim processes() As Process = Process.GetProcessesByName(myProcName)
 
         ' The current process is in the list too, so UBound 0 means one instance and anything
         ' higher means another is running.
-        If UBound(myProcessname) > 0 Then 'Two instances launced. Actually it will have-the first instance, itself.
+        If UBound(processes) > 0 Then 'Two instances launced. Actually it will have-the first instance, itself.
             Return True
         End If
         Return False
