@@ -20,16 +20,16 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         ' m_antidoteapp and m_antidoteobjectmgr are declared As Object. These assignments
         ' convert at run time and throw InvalidCastException if the fields hold another type.
         ' If the fields are Nothing, the calls below throw instead.
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
+        antidoteObjMgr = m_antidoteobjectmgr
         ' The object count is refreshed on every click, before LanceOutil receives the
         ' manager. The same two-step order is repeated in every writing-aid handler.
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Famille", tmpobject)
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Famille", antidoteObjMgr)
     End Sub
     Private Sub C1CmdAnalogies_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdAnalogies.Click
         If CheckAntidoteInstalled() = False Then
@@ -37,11 +37,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Analogies", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Analogies", antidoteObjMgr)
     End Sub
     Private Sub C1CmdCitations_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdCitations.Click
         If CheckAntidoteInstalled() = False Then
@@ -49,11 +49,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Citations", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Citations", antidoteObjMgr)
     End Sub
     Private Sub C1CmdAnagrammes_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdAnagrammes.Click
         If CheckAntidoteInstalled() = False Then
@@ -61,11 +61,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Anagrammes", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Anagrammes", antidoteObjMgr)
     End Sub
     Private Sub C1CmdOrthographe_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdOrthographe.Click
         If CheckAntidoteInstalled() = False Then
@@ -73,11 +73,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Orthographe", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Orthographe", antidoteObjMgr)
     End Sub
     Private Sub C1CmdLexique_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdLexique.Click
         If CheckAntidoteInstalled() = False Then
@@ -85,11 +85,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Lexique", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Lexique", antidoteObjMgr)
     End Sub
     Private Sub C1CmdGrammaire_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdGrammaire.Click
         If CheckAntidoteInstalled() = False Then
@@ -97,11 +97,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Grammaire", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Grammaire", antidoteObjMgr)
     End Sub
     Private Sub C1CmdSyntaxe_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdSyntaxe.Click
         If CheckAntidoteInstalled() = False Then
@@ -109,11 +109,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Syntaxe", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Syntaxe", antidoteObjMgr)
     End Sub
     Private Sub C1CmdPonctuation_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdPonctuation.Click
         If CheckAntidoteInstalled() = False Then
@@ -121,11 +121,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Ponctuation", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Ponctuation", antidoteObjMgr)
     End Sub
     Private Sub C1CmdStyle_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdStyle.Click
         If CheckAntidoteInstalled() = False Then
@@ -133,11 +133,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Style", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Style", antidoteObjMgr)
     End Sub
     Private Sub C1CmdRedaction_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdRedaction.Click
         If CheckAntidoteInstalled() = False Then
@@ -145,22 +145,22 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Redaction", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Redaction", antidoteObjMgr)
     End Sub
     Private Sub C1CmdTypographie_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTypographie.Click
         If CheckAntidoteInstalled() = False Then
             Return
         End If
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Typographie", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Typographie", antidoteObjMgr)
     End Sub
     Private Sub C1CmdRectifications_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdRectifications.Click
         If CheckAntidoteInstalled() = False Then
@@ -168,11 +168,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Rectifications", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Rectifications", antidoteObjMgr)
     End Sub
     Private Sub C1CmdPointsDeLangue_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdPointsDeLangue.Click
         If CheckAntidoteInstalled() = False Then
@@ -180,11 +180,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("PointsDeLangue", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("PointsDeLangue", antidoteObjMgr)
     End Sub
     Private Sub C1CmdDictionnaires_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdDictionnaires.Click
         If CheckAntidoteInstalled() = False Then
@@ -192,13 +192,13 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
         ' The tool name passed to LanceOutil differs from the command name here, as it also
         ' does for GuideParDefaut.
-        app.LanceOutil("DictionnaireParDefaut", tmpobject)
+        app.LanceOutil("DictionnaireParDefaut", antidoteObjMgr)
     End Sub
     Private Sub C1CmdGuides_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdGuides.Click
         If CheckAntidoteInstalled() = False Then
@@ -206,11 +206,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("GuideParDefaut", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("GuideParDefaut", antidoteObjMgr)
     End Sub
 
     Private Sub C1CmdNextLink_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdNextLink.Click
@@ -522,11 +522,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Correcteur", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Correcteur", antidoteObjMgr)
     End Sub
 
     ''' <summary>
@@ -623,11 +623,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("PointsDeLangue", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("PointsDeLangue", antidoteObjMgr)
     End Sub
 
     ''' <summary>
@@ -639,11 +639,11 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Rectifications", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Rectifications", antidoteObjMgr)
     End Sub
 
     ''' <summary>
@@ -655,10 +655,10 @@ Partial Public Class FormApp
         End If
 
         Dim app As LMAntidoteWRP9.CLMAntidoteApp
-        Dim tmpobject As LMAntidoteWRP9.CLMAntidoteObjectMgr
+        Dim antidoteObjMgr As LMAntidoteWRP9.CLMAntidoteObjectMgr
         app = m_antidoteapp
-        tmpobject = m_antidoteobjectmgr
-        tmpobject.CountObjectforAntidote()
-        app.LanceOutil("Typographie", tmpobject)
+        antidoteObjMgr = m_antidoteobjectmgr
+        antidoteObjMgr.CountObjectforAntidote()
+        app.LanceOutil("Typographie", antidoteObjMgr)
     End Sub
 End Class

@@ -111,15 +111,15 @@ Partial Public Class FormApp
     Public Overloads Sub OpenDocument(ByVal ProjetName As String, ByVal force As Boolean)
 
 
-        Dim numstart As System.Text.StringBuilder
+        Dim longPathBuffer As System.Text.StringBuilder
         ' A name with "~" is taken as a short path and expanded, so the filename comparison with
         ' open documents below can match. When GetLongPathName writes nothing, the name is kept as
         ' given.
         If ProjetName.Contains("~") = True Then
-            numstart = New StringBuilder(4096)
-            Dim ret As Integer = GetLongPathName(ProjetName, numstart, numstart.Capacity)
-            If numstart.Length > 0 Then
-                ProjetName = numstart.ToString
+            longPathBuffer = New StringBuilder(4096)
+            Dim ret As Integer = GetLongPathName(ProjetName, longPathBuffer, longPathBuffer.Capacity)
+            If longPathBuffer.Length > 0 Then
+                ProjetName = longPathBuffer.ToString
             End If
 
         End If

@@ -140,7 +140,7 @@ Partial Public Class FormApp
         Dim gi As GalleryItem
         Dim ps As ClassPalettes.PaletteStyle
         Dim kernel As CLMKernel
-        Dim elyStyleCustom As GalleryItem = Nothing
+        Dim styleItemToSelect As GalleryItem = Nothing
         Dim fSameStyle As Boolean
         Dim i As Integer
 
@@ -166,7 +166,7 @@ Partial Public Class FormApp
             For Each gi In GalleryPalette.Items
                 ps = CType(gi.Data, ClassPalettes.PaletteStyle)
                 If ps.IsSameAsKernel(kernel) Then
-                    elyStyleCustom = gi
+                    styleItemToSelect = gi
                     fSameStyle = True
                     Exit For
                 End If
@@ -196,7 +196,7 @@ Partial Public Class FormApp
                 gi.Data = ps
                 GalleryPalette.Items.Add(gi)
 
-                elyStyleCustom = gi
+                styleItemToSelect = gi
             Else
                 ' The kernel now matches a stock style, so a leftover trailing custom item is
                 ' removed. This keeps one item per style.
@@ -207,13 +207,13 @@ Partial Public Class FormApp
             End If
         End If
 
-        If elyStyleCustom IsNot Nothing Then
+        If styleItemToSelect IsNot Nothing Then
 
             ' The flag is raised only while the selection is set from code here, and it is
             ' lowered straight after.
             m_setpaletteindexmanually = True
-            GalleryPalette.SelectedItem = elyStyleCustom
-            GalleryPalette.EnsureItemVisible(elyStyleCustom)
+            GalleryPalette.SelectedItem = styleItemToSelect
+            GalleryPalette.EnsureItemVisible(styleItemToSelect)
             m_setpaletteindexmanually = False
 
         End If
@@ -399,7 +399,7 @@ Partial Public Class FormApp
         Dim state As Object
         Dim fp As FormLoadLog
         Dim fileLoadLog As String
-        Dim pbi As Integer
+        Dim lastSeparator As Integer
         Dim kernel As CLMKernel
 
         If Me.ActiveMdiChild Is Nothing Then Exit Sub
@@ -437,8 +437,8 @@ Partial Public Class FormApp
         fileLoadLog = ap.m_project.Filename
         ' The project Filename must contain a separator (\ or /). Otherwise LastIndexOfAny returns
         ' -1 and Remove throws. For example, C:\Sites\a.wcp gives C:\Sites\WC6LOAD.LOG.
-        pbi = fileLoadLog.LastIndexOfAny("\/".ToCharArray)
-        fileLoadLog = fileLoadLog.Remove(pbi)
+        lastSeparator = fileLoadLog.LastIndexOfAny("\/".ToCharArray)
+        fileLoadLog = fileLoadLog.Remove(lastSeparator)
         'If the file already exitst we delete it before each loading
         'else it's complete
         fileLoadLog = fileLoadLog + "\WC6LOAD.LOG"

@@ -110,19 +110,19 @@ Partial Public Class FormApp
     ' The begin and end undo marks bracket both the group's creation and the additions to it. The
     ' end mark runs even when no group was created.
     frmDoc.m_kernel.UndoPropertyMarkBegin(False)
-    Dim _l_C1CmdAddGroup = ""
+    Dim newGroupName = ""
     Dim _listoldsel() As String
     ' AddGroup_Click adds whatever is selected, so the selection taken before the group was
     ' created is put back before calling it.
     frmDoc.m_kernel.GetListNameSelect(_listoldsel)
-    _l_C1CmdAddGroup = frmDoc.m_kernel.AddObjectNoDlgDim0("LMGRP")
+    newGroupName = frmDoc.m_kernel.AddObjectNoDlgDim0("LMGRP")
     ' An empty name means no group was created, and nothing is added.
-    If _l_C1CmdAddGroup <> "" Then
+    If newGroupName <> "" Then
       ' AddGroup_Click reads the target group from the sender's Tag, so a throwaway button carries
       ' the new group.
       Dim oButton As Button = New Button
       Dim obj As CLMObject
-      frmDoc.m_kernel.GetObjectFromName(_l_C1CmdAddGroup, obj)
+      frmDoc.m_kernel.GetObjectFromName(newGroupName, obj)
       oButton.Tag = obj
       frmDoc.m_kernel.SetListNameSelect(_listoldsel)
       AddGroup_Click(oButton, Nothing)

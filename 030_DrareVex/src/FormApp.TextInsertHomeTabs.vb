@@ -135,9 +135,9 @@ Partial Public Class FormApp
         If singlesel Then
             Dim listnamesel() As String
             form.m_kernel.GetListNameSelect(listnamesel)
-            Dim u1 As CLMObject
-            form.m_kernel.GetObjectFromName(listnamesel(0), u1)
-            singlesel = Not (u1 Is Nothing) AndAlso (u1.NeedTextToolbar)
+            Dim textObject As CLMObject
+            form.m_kernel.GetObjectFromName(listnamesel(0), textObject)
+            singlesel = Not (textObject Is Nothing) AndAlso (textObject.NeedTextToolbar)
             If singlesel Then
                 ' The flag is True only while the change is pushed to the object, so code reacting
                 ' to that object can tell the change came from the toolbar.
@@ -145,7 +145,7 @@ Partial Public Class FormApp
                 ' Id 6 carries the font size everywhere in this file. A free size is sent as
                 ' Single.ToString in the current culture, so "13.5" typed here is sent as 13.5
                 ' even though it is not in the list.
-                u1.RaiseTextToolbarEvent(TTB_FONTSIZE, font_size.ToString)
+                textObject.RaiseTextToolbarEvent(TTB_FONTSIZE, font_size.ToString)
                 m_InEventTextToolbar = False
                 form.Focus()
                 Return
@@ -166,9 +166,9 @@ Partial Public Class FormApp
         If singlesel Then
             Dim listnamesel() As String
             form.m_kernel.GetListNameSelect(listnamesel)
-            Dim u1 As CLMObject
-            form.m_kernel.GetObjectFromName(listnamesel(0), u1)
-            singlesel = Not (u1 Is Nothing) AndAlso (u1.NeedTextToolbar)
+            Dim textObject As CLMObject
+            form.m_kernel.GetObjectFromName(listnamesel(0), textObject)
+            singlesel = Not (textObject Is Nothing) AndAlso (textObject.NeedTextToolbar)
             If Not singlesel Then
                 Return
             End If
@@ -178,7 +178,7 @@ Partial Public Class FormApp
 
                 If ribTextFontSizeCombo.Text.ToUpper = CStr(Me.ribTextFontSizeCombo.Items(i)).ToUpper Then
                     Me.m_InEventTextToolbar = True
-                    u1.RaiseTextToolbarEvent(TTB_FONTSIZE, ribTextFontSizeCombo.Text)
+                    textObject.RaiseTextToolbarEvent(TTB_FONTSIZE, ribTextFontSizeCombo.Text)
                     Me.m_InEventTextToolbar = False
                     ' Rewrites the box with the list's own spelling of the matching entry. The
                     ' loop does not stop at the first match, so every matching entry sends the
@@ -197,7 +197,7 @@ Partial Public Class FormApp
                 End Try
                 Dim sz As String = Format("0.0", CStr(sz1))
                 If sz = ribTextFontSizeCombo.Text Then
-                    u1.RaiseTextToolbarEvent(TTB_FONTSIZE, ribTextFontSizeCombo.Text)
+                    textObject.RaiseTextToolbarEvent(TTB_FONTSIZE, ribTextFontSizeCombo.Text)
                     Accept = True
                 End If
 
@@ -207,7 +207,7 @@ Partial Public Class FormApp
             ' (id 6) is read back into the box, undoing what was typed.
             If Not (Accept) Then
                 Dim str As String
-                u1.GetTextToolbarState(TTB_FONTSIZE, str)
+                textObject.GetTextToolbarState(TTB_FONTSIZE, str)
                 If ribTextFontSizeCombo.Text <> str Then
                     ribTextFontSizeCombo.Text = str 'change font
                 End If
@@ -254,14 +254,14 @@ Partial Public Class FormApp
         If singlesel Then
             Dim listnamesel() As String
             form.m_kernel.GetListNameSelect(listnamesel)
-            Dim u1 As CLMObject
-            form.m_kernel.GetObjectFromName(listnamesel(0), u1)
-            singlesel = Not (u1 Is Nothing) AndAlso (u1.NeedTextToolbar)
+            Dim textObject As CLMObject
+            form.m_kernel.GetObjectFromName(listnamesel(0), textObject)
+            singlesel = Not (textObject Is Nothing) AndAlso (textObject.NeedTextToolbar)
             If Not singlesel Then Return
             Me.m_InEventTextToolbar = True
             ' Id 4 takes the colour as a comma-separated string, for example "255,0,0" for pure
             ' red.
-            u1.RaiseTextToolbarEvent(TTB_COLOR, txc.r & "," & txc.g & "," & txc.b)
+            textObject.RaiseTextToolbarEvent(TTB_COLOR, txc.r & "," & txc.g & "," & txc.b)
             Me.m_InEventTextToolbar = False
         End If
         form.Focus()

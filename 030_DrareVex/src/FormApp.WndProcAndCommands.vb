@@ -114,10 +114,10 @@ Partial Public Class FormApp
         Dim mi As usMouseInput = New usMouseInput(0, MouseEventFlags.LEFTDOWN)
 
         'leftdown
-        Dim miseLeftDown As usSendInputInfo_MouseEvent = New usSendInputInfo_MouseEvent(mi)
+        Dim leftDownEvent As usSendInputInfo_MouseEvent = New usSendInputInfo_MouseEvent(mi)
 
         Dim inputs(0) As usSendInputInfo_MouseEvent
-        inputs(0) = miseLeftDown
+        inputs(0) = leftDownEvent
         ' Two input records are sent one at a time: a left-button-down event, then the matching
         ' left-button-up event.
         SendInput(1, inputs(0), 28)
