@@ -401,10 +401,10 @@ Partial Public Class FormDocument
 #End Region
 
     Public Sub MenuItemAddFLV_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdFLV.Click
-        Dim tempo As String
+        Dim newname As String
         ' The video object is created and listed before the undo mark begins.
-        tempo = m_kernel.AddObjectNoDlgDim0("BRISARO")
-        m_formapp.m_FormBarListElements.AddElement(tempo)
+        newname = m_kernel.AddObjectNoDlgDim0("BRISARO")
+        m_formapp.m_FormBarListElements.AddElement(newname)
         m_kernel.UndoPropertyMarkBegin(False)
         ' Any exception in these steps is swallowed and the handler simply returns.
         Try
@@ -432,21 +432,21 @@ Partial Public Class FormDocument
     End Sub
 
     Public Sub MenuItemAddMenuSystem_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs)
-        Dim tempo As String
-        tempo = m_kernel.AddObjectNoDlgDim0("LMMENUSYSTEM")
-        m_formapp.m_FormBarListElements.AddElement(tempo)
+        Dim newname As String
+        newname = m_kernel.AddObjectNoDlgDim0("LMMENUSYSTEM")
+        m_formapp.m_FormBarListElements.AddElement(newname)
     End Sub
 
     Public Sub MenuItemAddBox_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs)
-        Dim tempo As String
-        tempo = m_kernel.AddObjectNoDlgDim0("LMBOX")
-        m_formapp.m_FormBarListElements.AddElement(tempo)
+        Dim newname As String
+        newname = m_kernel.AddObjectNoDlgDim0("LMBOX")
+        m_formapp.m_FormBarListElements.AddElement(newname)
     End Sub
 
     Public Sub MenuItemAddLine_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs)
-        Dim tempo As String
-        tempo = m_kernel.AddObjectNoDlgDim0("LMLINE")
-        m_formapp.m_FormBarListElements.AddElement(tempo)
+        Dim newname As String
+        newname = m_kernel.AddObjectNoDlgDim0("LMLINE")
+        m_formapp.m_FormBarListElements.AddElement(newname)
     End Sub
 
 #Region "buttons palette handler"
