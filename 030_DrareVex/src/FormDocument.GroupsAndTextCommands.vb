@@ -103,17 +103,17 @@ Partial Public Class FormDocument
         obj = cmd.UserData
         If m_kernel.GetNSelect = 0 Then Return
         Dim i As Integer
-        Dim ttype() As Object
+        Dim names() As Object
         Dim name As String
         Dim tobj As LMHypKernelWrp9.CLMObject
-        m_kernel.GetListObjectName(ttype)
-        If ttype Is Nothing Then Return
+        m_kernel.GetListObjectName(names)
+        If names Is Nothing Then Return
         ' The first name in the full object list is remembered and never added to a group.
-        name = ttype(0)
-        m_kernel.GetListNameSelect(ttype)
-        If ttype Is Nothing Then Return
-        For i = 0 To UBound(ttype)
-            m_kernel.GetObjectFromName(ttype(i), tobj)
+        name = names(0)
+        m_kernel.GetListNameSelect(names)
+        If names Is Nothing Then Return
+        For i = 0 To UBound(names)
+            m_kernel.GetObjectFromName(names(i), tobj)
             If tobj Is Nothing Then Continue For
             ' Skipped: objects already in the target group, groups themselves, and the
             ' first-listed object. Every other selected object is added to the group.
@@ -132,16 +132,16 @@ Partial Public Class FormDocument
     Public Function AddGroupEnabled() As Boolean
         If m_kernel.GetNSelect = 0 Then Return False
         Dim i As Integer
-        Dim ttype() As Object
+        Dim names() As Object
         Dim name As String
         Dim tobj As LMHypKernelWrp9.CLMObject
-        m_kernel.GetListObjectName(ttype)
-        If ttype Is Nothing Then Return False
-        name = ttype(0)
-        m_kernel.GetListNameSelect(ttype)
-        If ttype Is Nothing Then Return False
-        For i = 0 To UBound(ttype)
-            m_kernel.GetObjectFromName(ttype(i), tobj)
+        m_kernel.GetListObjectName(names)
+        If names Is Nothing Then Return False
+        name = names(0)
+        m_kernel.GetListNameSelect(names)
+        If names Is Nothing Then Return False
+        For i = 0 To UBound(names)
+            m_kernel.GetObjectFromName(names(i), tobj)
             If tobj Is Nothing Then Continue For
             If tobj.isGroup Then Continue For
             If tobj.objectname = name Then Continue For
@@ -150,8 +150,8 @@ Partial Public Class FormDocument
     End Function
 
     Public Sub C1CmdNewGroup_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs)
-        Dim i As String
-        Dim ttype() As String
+        Dim groupName As String
+        Dim names() As String
         Dim cmd As C1Command.C1Command
         Dim tobj As CLMObject
 
@@ -159,16 +159,16 @@ Partial Public Class FormDocument
         m_kernel.UndoPropertyMarkBegin(False)
         ' The selection is read before the group is created and restored afterwards, so
         ' AddGroup_Click sees the user's original selection.
-        m_kernel.GetListNameSelect(ttype)
-        i = m_kernel.AddObjectNoDlgDim0("LMGRP")
+        m_kernel.GetListNameSelect(names)
+        groupName = m_kernel.AddObjectNoDlgDim0("LMGRP")
         ' An empty name means no group was created, and nothing is added.
-        If i <> "" Then
+        If groupName <> "" Then
             cmd = sender
-            m_kernel.GetObjectFromName(i, tobj)
+            m_kernel.GetObjectFromName(groupName, tobj)
             ' The clicked command's UserData is pointed at the new group, because AddGroup_Click
             ' takes its target from the sender.
             cmd.UserData = tobj
-            m_kernel.SetListNameSelect(ttype)
+            m_kernel.SetListNameSelect(names)
             AddGroup_Click(cmd, Nothing)
         End If
         m_kernel.UndoPropertyMarkEnd(False)
@@ -207,12 +207,12 @@ Partial Public Class FormDocument
 
     Public Sub C1CmdRefreshObjects_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdRefreshObjects.Click
         Dim i As Integer
-        Dim ttype() As Object
+        Dim names() As Object
         Dim obj As LMHypKernelWrp9.CLMObject
-        m_kernel.GetListNameSelect(ttype)
-        If ttype Is Nothing Then Return
-        For i = 0 To UBound(ttype)
-            m_kernel.GetObjectFromName(ttype(i), obj)
+        m_kernel.GetListNameSelect(names)
+        If names Is Nothing Then Return
+        For i = 0 To UBound(names)
+            m_kernel.GetObjectFromName(names(i), obj)
             If obj Is Nothing Then Continue For
             ' Only objects that report regeneration support are rebuilt. The panel is repainted
             ' once after the whole loop.
