@@ -317,7 +317,7 @@ Partial Public Class FormDocument
             m_formapp.StatusBar1.Panels.Item(2).Text = ResultLink
 
 			' This is the number of pixels scrolled per mouse-move event while dragging.
-			Dim possran As Integer = 5
+			Dim scrollStep As Integer = 5
 
 			If dodrag = 1 Then
 				' Fetching the point
@@ -335,12 +335,12 @@ Partial Public Class FormDocument
 				' and the form is already scrolled. The position is clamped at 0: for example,
 				' AutoScrollPosition.X = -3 gives -3 + 5 = 2, which becomes 0.
 				If p.X < 5 And currx < 0 Then
-					currx = currx + possran
+					currx = currx + scrollStep
 					If currx > 0 Then currx = 0
 				End If
 
 				If p.Y < 5 And curry < 0 Then
-					curry = curry + possran
+					curry = curry + scrollStep
 					If curry > 0 Then curry = 0
 				End If
 
@@ -357,11 +357,11 @@ Partial Public Class FormDocument
 				' The right edge is measured against Me.Width, but the bottom edge is measured
 				' against ClientRectangle.Height. Both use a 10-pixel margin.
 				If p.X > Me.Width - 10 Then
-					currx = currx - possran
+					currx = currx - scrollStep
 				End If
 
 				If p.Y > Me.ClientRectangle.Height - 10 Then
-					curry = curry - possran
+					curry = curry - scrollStep
 				End If
 
 				If currx <> Me.AutoScrollPosition.X Or curry <> Me.AutoScrollPosition.Y Then
