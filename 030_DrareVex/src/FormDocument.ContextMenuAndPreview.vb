@@ -20,7 +20,7 @@ Partial Public Class FormDocument
     End Enum
     Private Sub C1ContextMenuDoc_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles C1ContextMenuDoc.Popup
 
-        Dim primer As Boolean
+        Dim isFirstEntry As Boolean
         Dim i As Integer
         Dim l As C1.Win.C1Command.C1CommandLink
 
@@ -35,25 +35,25 @@ Partial Public Class FormDocument
             Dim objects_list() As String
             m_kernel.GetListObjectName(objects_list)
             If objects_list Is Nothing Then Exit Sub
-            primer = True
+            isFirstEntry = True
             ' Elements are listed in reverse of the kernel's name order.
             For i = UBound(objects_list) To 0 Step -1
                 Dim obj As CLMObject
                 m_kernel.GetObjectFromName(objects_list(i), obj)
                 ' Both edges count as inside, so with X 10 and w 20 any point from 10 to 30 is a
                 ' hit.
-                Dim boolx As Boolean = point.X >= obj.XRelativeToPage And point.X <= obj.XRelativeToPage + obj.w
-                Dim booly As Boolean = point.Y >= obj.YRelativeToPage And point.Y <= obj.YRelativeToPage + obj.h
-                If boolx And booly Then
+                Dim insideX As Boolean = point.X >= obj.XRelativeToPage And point.X <= obj.XRelativeToPage + obj.w
+                Dim insideY As Boolean = point.Y >= obj.YRelativeToPage And point.Y <= obj.YRelativeToPage + obj.h
+                If insideX And insideY Then
                     Dim cmd As New C1.Win.C1Command.C1Command
                     cmd.Text = m_ResMan.GetString("RES_SELECT_ELEMENT") + " " + obj.objectname
                     cmd.UserData = obj
                     l = New C1.Win.C1Command.C1CommandLink(cmd)
                     ' Only the first element entry gets a delimiter, which sets the list apart
                     ' from the fixed items.
-                    If primer Then
+                    If isFirstEntry Then
                         l.Delimiter = True
-                        primer = False
+                        isFirstEntry = False
                     End If
                     C1ContextMenuDoc.CommandLinks.Add(l)
                     ' Locked elements are still listed, but disabled and with no click handler.
