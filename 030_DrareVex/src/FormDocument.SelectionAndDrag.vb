@@ -429,9 +429,9 @@ Partial Public Class FormDocument
 
     Private Sub FormDocument_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not m_kernel Is Nothing Then
-            ' 27 is the Escape key code, sent so the kernel drops its drag state when the drag
+            ' The Escape key is sent so the kernel drops its drag state when the drag
             ' leaves without a drop.
-            m_kernel.KeyPress(27)    'avoid problem, if left and not effective action
+            m_kernel.KeyPress(LMKEY.ESCAPEKEY)    'avoid problem, if left and not effective action
         End If
     End Sub
 
@@ -456,7 +456,7 @@ Partial Public Class FormDocument
 
     Private Sub panelPlay_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles panelPlay.DragLeave
         If Not m_kernel Is Nothing Then
-            m_kernel.KeyPress(27)    'avoid problem, if left and not effective action
+            m_kernel.KeyPress(LMKEY.ESCAPEKEY)    'avoid problem, if left and not effective action
         End If
     End Sub
 
