@@ -221,7 +221,7 @@ Partial Public Class FormDocument
         Call m_kernel.GetObjectFromName(listString(0), obj)
         ' The panel goes under the parent of the first selected name, and every selected element
         ' is then moved into it, even ones from other parents.
-        objparent = CType(obj.GetParentObject(), CLMObject) '2020 09 08
+        objparent = obj.GetParentObject() '2020 09 08
         If objparent Is Nothing Then objparent = obj
         panelname = m_kernel.AddObjectNoDlgDim0("SyreNix")
         panel = CType(m_kernelmanage.GetManageObjectFromName(m_kernel, panelname), SyreNix.OBJPanel)

@@ -85,10 +85,10 @@ Public Class FormGoogleAnalytics
         ' Bounds are saved only in Normal state, so a maximized or minimized close keeps the last
         ' normal bounds.
         If Me.WindowState = FormWindowState.Normal Then
-            regK.SetValue("Width", CInt(Me.Width))
-            regK.SetValue("Height", CInt(Me.Height))
-            regK.SetValue("X", CInt(Me.Location.X))
-            regK.SetValue("Y", CInt(Me.Location.Y))
+            regK.SetValue("Width", Me.Width)
+            regK.SetValue("Height", Me.Height)
+            regK.SetValue("X", Me.Location.X)
+            regK.SetValue("Y", Me.Location.Y)
         End If
         regK.Close()
     End Function

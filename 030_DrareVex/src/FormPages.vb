@@ -1090,10 +1090,10 @@ Public Class FormPages
             ' Size and position are saved only in the Normal state, so maximized bounds never
             ' overwrite them.
             If .WindowState = FormWindowState.Normal Then
-                k.SetValue("Width", CInt(.Width))
-                k.SetValue("Height", CInt(.Height))
-                k.SetValue("X", CInt(.Location.X))
-                k.SetValue("Y", CInt(.Location.Y))
+                k.SetValue("Width", .Width)
+                k.SetValue("Height", .Height)
+                k.SetValue("X", .Location.X)
+                k.SetValue("Y", .Location.Y)
             End If
         End With
 

@@ -192,10 +192,10 @@ Public Class FormPalettes
         ' Size and position are written only in the normal state; otherwise the last normal bounds
         ' stay in the registry.
         If (WindowState = FormWindowState.Normal) Then
-            rk.SetValue("Width", CInt(Width))
-            rk.SetValue("Height", CInt(Height))
-            rk.SetValue("X", CInt(Location.X))
-            rk.SetValue("Y", CInt(Location.Y))
+            rk.SetValue("Width", Width)
+            rk.SetValue("Height", Height)
+            rk.SetValue("X", Location.X)
+            rk.SetValue("Y", Location.Y)
         End If
         rk.Close()
     End Function
@@ -220,9 +220,9 @@ Public Class FormPalettes
         End If
 
         StartPosition = CType(rk.GetValue("StartPosition", FormStartPosition.CenterParent), FormStartPosition)
-        Width = CType(rk.GetValue("Width", CInt(Width)), Integer)
-        Height = CType(rk.GetValue("Height", CInt(Height)), Integer)
-        Location = New Point(CType(rk.GetValue("X", CInt(Location.X)), Integer), CType(rk.GetValue("Y", CInt(Location.Y)), Integer))
+        Width = CType(rk.GetValue("Width", Width), Integer)
+        Height = CType(rk.GetValue("Height", Height), Integer)
+        Location = New Point(CType(rk.GetValue("X", Location.X), Integer), CType(rk.GetValue("Y", Location.Y), Integer))
         WindowState = CType(rk.GetValue("WindowState", FormWindowState.Normal), FormWindowState)
         rk.Close()
         m_loadingReg = False
