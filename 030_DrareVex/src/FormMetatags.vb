@@ -227,7 +227,7 @@ Public Class FormMetatags
             If state Is Nothing Then Exit Function
         End If
         ' Enregistrement des propriétés.
-        state.SetValue("StartPosition", 0) 'MANUAL
+        state.SetValue("StartPosition", CInt(FormStartPosition.Manual))
         ' Size and position are written only in the Normal state, so a minimized or maximized size
         ' never becomes the saved bounds.
         state.SetValue("WindowState", CInt(Me.WindowState))

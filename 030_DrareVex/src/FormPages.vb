@@ -1084,8 +1084,8 @@ Public Class FormPages
 
 
         With Me
-            ' 0 is FormStartPosition.Manual, so on the next load the saved Location is used.
-            k.SetValue("StartPosition", CInt(0))
+            ' Saved as Manual, so on the next load the saved Location is used.
+            k.SetValue("StartPosition", CInt(FormStartPosition.Manual))
             k.SetValue("WindowState", CInt(.WindowState))
             ' Size and position are saved only in the Normal state, so maximized bounds never
             ' overwrite them.

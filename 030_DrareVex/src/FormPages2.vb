@@ -160,9 +160,9 @@ Public Class FormPages2
             reg = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(basekey)
             If (reg Is Nothing) Then Exit Function
         End If
-        ' 0 is FormStartPosition.Manual, so the next load places the window at the stored X and Y
+        ' Saved as Manual, so the next load places the window at the stored X and Y
         ' instead of centring it.
-        reg.SetValue("StartPosition", 0)
+        reg.SetValue("StartPosition", CInt(FormStartPosition.Manual))
         reg.SetValue("WindowState", CInt(Me.WindowState))
         ' Bounds are stored only in the Normal state, so a maximized or minimized size never
         ' replaces the restored one.

@@ -432,8 +432,8 @@ Public Class FormSiteMap
             key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyBase)
             If key Is Nothing Then Exit Function
         End If
-        ' 0 is FormStartPosition.Manual, so the next load uses the stored X and Y.
-        key.SetValue("StartPosition", 0)
+        ' Saved as Manual, so the next load uses the stored X and Y.
+        key.SetValue("StartPosition", CInt(FormStartPosition.Manual))
         key.SetValue("WindowState", CInt(Me.WindowState))
 
         ' Size and position are stored only in the normal state, so maximized bounds are never
