@@ -792,19 +792,19 @@ Public Class UCObjectTree
         Dim pos As Integer
         Dim matches As Integer
 
-        Dim tmp As LMObjectNode
+        Dim hitNode As LMObjectNode
 search:
         pos = 0
         matches = 0
         ' A new hit must lie past m_lastPos and differ from the last hit.
-        tmp = SearchNode(txtFind.Text, m_rootNode, m_lastNode, pos, matches)
-        m_lastNode = tmp
+        hitNode = SearchNode(txtFind.Text, m_rootNode, m_lastNode, pos, matches)
+        m_lastNode = hitNode
         m_lastPos = pos
         ' Past the last node of the whole tree, the next search starts again from the top.
         If m_lastPos >= m_rootNode.GetNodeCount(True) Then
             m_lastPos = -1
         End If
-        If tmp Is Nothing Then
+        If hitNode Is Nothing Then
             m_lastPos = -1
             ' Nothing beyond the last position but some matches exist: wrap to the top. With
             ' m_lastNode now Nothing, the retry returns the first match. Zero matches stops here.
@@ -826,10 +826,10 @@ again:
         Dim i As Integer = 0
         For i = 0 To m_nodeList.Count - 1
             Dim locnode As LMObjectNode = m_nodeList.Item(i)
-            If locnode.Text = tmp.Text Then
+            If locnode.Text = hitNode.Text Then
                 found = True
-                m_foundNode = tmp.Text
-                PaintSingleNode(tmp, True)
+                m_foundNode = hitNode.Text
+                PaintSingleNode(hitNode, True)
 
                 If found = True Then
                     Panel2.AutoScrollPosition = New Point(0, GetNodeY(locnode))
@@ -841,7 +841,7 @@ again:
             Exit Sub
         End If
 
-        ExpandNodeBranch(tmp.Text)
+        ExpandNodeBranch(hitNode.Text)
         GoTo again
 
 
