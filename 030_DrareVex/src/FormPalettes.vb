@@ -39,7 +39,7 @@ Public Class FormPalettes
     End Function
 #End Region
 
-    Public Sub New(ByRef app As FormApp, ByRef kern As LMHypKernelWrp9.CLMKernel, ByRef ftoolobectjs As FormListElements)
+    Public Sub New(ByRef app As FormApp, ByRef kern As LMHypKernelWrp9.CLMKernel, ByRef formtoolobjects As FormListElements)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
