@@ -146,15 +146,15 @@ Public Class LMObjectNode
         ' Example: GetLevel 1 in normal mode, parent not the root: 25 + 80 = 105, +5, +32 +4 gives
         ' a text start of 146. The result is 146 plus the wider of name and info.
         width = GetLevel() * GetIndentation(groupMode)
-        Dim test As Integer
+        Dim indent As Integer
         If Me.Parent Is GetRootNode() Then
-            test = width
+            indent = width
         Else
-            test = width + 80
+            indent = width + 80
         End If
 
 
-        Dim pos As Integer = test + 5
+        Dim pos As Integer = indent + 5
         pos += limgwidth + 4
 
 
@@ -579,7 +579,7 @@ suite:
 
     End Function
 
-    Public Sub PaintNode(ByVal graf As Graphics, ByVal bounds As Rectangle, ByVal pair As Boolean, ByVal groupMode As Boolean, ByVal matching As Boolean, ByVal istarget As Boolean)
+    Public Sub PaintNode(ByVal graf As Graphics, ByVal bounds As Rectangle, ByVal oddRow As Boolean, ByVal groupMode As Boolean, ByVal matching As Boolean, ByVal istarget As Boolean)
 
         Dim list As String()
         Dim size As Integer
@@ -659,7 +659,7 @@ suite:
                     graf.DrawLine(linePen, bounds.X, bounds.Y + bounds.Height - 1, bounds.X + bounds.Width, bounds.Y + bounds.Height - 1)
                 End Using
             Else
-                If pair Then
+                If oddRow Then
                     graf.FillRectangle(Brushes.White, bounds.X, bounds.Y, bounds.Width, bounds.Height)
                 Else
                     Using fillBrush As New SolidBrush(Color.FromArgb(239, 246, 253))
