@@ -368,10 +368,10 @@ Public Class FormPages2
         Dim itm As System.Windows.Forms.ListViewItem
         If (util.GetNewPageFromLibrairie(Me, Me.m_kernel, filename, extension)) Then
             mdi.m_document.LoadFile(filename)
-            Dim m_CurrentShapeIntoApp2 As LMHypPageWRP9.CLMPage
-            m_kernel.GetObjectFromName(m_kernel.GetPageObjectName(), m_CurrentShapeIntoApp2)
+            Dim page As LMHypPageWRP9.CLMPage
+            m_kernel.GetObjectFromName(m_kernel.GetPageObjectName(), page)
 
-            m_CurrentShapeIntoApp2.SetWebExtension(extension)
+            page.SetWebExtension(extension)
 
             m_kernel.SaveClick()
             pinfo = mdi.m_folder_pages.CreatePageInfo(filename)

@@ -153,9 +153,9 @@ Partial Public Class UCElement
         ' m_tabLink is built from the active document's kernel but is not added to TabLink here;
         ' the Link tab adds it only when it is the control to show.
         If m_tabLink Is Nothing Then
-            Dim m_app1 As FormDocument = m_app.ActiveMdiChild
+            Dim formdoc As FormDocument = m_app.ActiveMdiChild
             Dim kern As LMHypKernelWrp9.CLMKernel
-            kern = m_app1.m_kernel
+            kern = formdoc.m_kernel
 
             m_tabLink = New RalreRel.LMFactoryTabBranch().CreateLMTabBranch(kern)
             m_tabLink.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -227,12 +227,12 @@ Partial Public Class UCElement
     ''' Callers then fall back to the dllname checks.
     ''' </summary>
     Public Function GetManageObjectFromName(ByVal username As String) As CLMManageObject
-        Dim m_app1 As FormDocument = m_app.ActiveMdiChild
-        If m_app1 Is Nothing Then
+        Dim formdoc As FormDocument = m_app.ActiveMdiChild
+        If formdoc Is Nothing Then
             Return Nothing
         End If
         Dim kern As LMHypKernelWrp9.CLMKernel
-        kern = m_app1.m_kernel
+        kern = formdoc.m_kernel
         If m_kernelmanage Is Nothing Then
             Return Nothing
         End If
@@ -267,9 +267,9 @@ Partial Public Class UCElement
     ''' </summary>
     Private Sub PropertyGrid_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles PropertyGrid.PropertyValueChanged
         If m_app.ActiveMdiChild Is Nothing Then Return
-        Dim m_app1 As FormDocument = m_app.ActiveMdiChild
+        Dim formdoc As FormDocument = m_app.ActiveMdiChild
         Dim kern As LMHypKernelWrp9.CLMKernel
-        kern = m_app1.m_kernel
+        kern = formdoc.m_kernel
         m_app.m_FormBarListElements.UcObjectTree1.ReloadAll()
         If e.ChangedItem.PropertyDescriptor.Name = "Width" Or _
            e.ChangedItem.PropertyDescriptor.Name = "Height" Or _
@@ -278,7 +278,7 @@ Partial Public Class UCElement
        e.ChangedItem.PropertyDescriptor.Name = "Padding_Top" Or _
        e.ChangedItem.PropertyDescriptor.Name = "Padding_Right" Or _
        e.ChangedItem.PropertyDescriptor.Name = "Padding_Bottom" Then
-            m_app1.UpdatePlayerPanel()
+            formdoc.UpdatePlayerPanel()
         End If
     End Sub
     ''' <summary>
@@ -286,9 +286,9 @@ Partial Public Class UCElement
     ''' </summary>
     Private Function GetKernel() As LMHypKernelWrp9.CLMKernel
         If m_app.ActiveMdiChild Is Nothing Then Return Nothing
-        Dim m_app1 As FormDocument = m_app.ActiveMdiChild
+        Dim formdoc As FormDocument = m_app.ActiveMdiChild
         Dim kern As LMHypKernelWrp9.CLMKernel
-        kern = m_app1.m_kernel
+        kern = formdoc.m_kernel
         Return kern
     End Function
 
