@@ -248,11 +248,11 @@ Partial Public Class FormDocument
             m_kernel.GetObjectFromName(tabstr(0), obj)
             If obj Is Nothing Then Return
             If obj.SupportLink = False Then Return
-            Dim tempobj As LMHypKernelWrp9.CLMBranch
+            Dim branch As LMHypKernelWrp9.CLMBranch
             ' Only branch 0's link target is followed.
-            obj.GetBranch(0, tempobj)
+            obj.GetBranch(0, branch)
 
-            FollowLink(tempobj.LinkTo)
+            FollowLink(branch.LinkTo)
         Else
             FollowLink(menuright_link)
             menuright_link = Nothing

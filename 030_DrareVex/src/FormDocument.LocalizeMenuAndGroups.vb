@@ -250,7 +250,7 @@ NextObject:
         Dim ChildElements() As String
         Dim ob As Object
 
-        Dim Ellement As LMHypKernelWrp9.CLMObject
+        Dim element As LMHypKernelWrp9.CLMObject
 
 
         m_kernel.GetListNameSelect(ListText)
@@ -297,11 +297,11 @@ NextObject:
         ' Positions 0 to ob still hold the original names, because children were only appended
         ' after them.
         For CpI = 0 To ob
-            m_kernel.GetObjectFromName(ListText(CpI), Ellement)
+            m_kernel.GetObjectFromName(ListText(CpI), element)
 
-            If Ellement Is Nothing Then Continue For
-            If Ellement.isGroup Then
-                Ellement.IsGroupOpen = ListPageWasClosed(CpI)
+            If element Is Nothing Then Continue For
+            If element.isGroup Then
+                element.IsGroupOpen = ListPageWasClosed(CpI)
             End If
         Next CpI
 
