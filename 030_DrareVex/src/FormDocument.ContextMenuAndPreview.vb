@@ -86,14 +86,14 @@ Partial Public Class FormDocument
         m_kernel.SetListNameSelect(listname)
     End Sub
     ''' <summary>
-    ''' Both named messages and message 7 are answered here and never reach the default procedure.
+    ''' The three named messages are answered here and never reach the default procedure.
     ''' </summary>
     Private Sub panelPlaySC_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles panelPlaySC.CallBackProc
         Select Case m.Msg
             Case WM_QUERYUISTATE
                 m.Result = New IntPtr(0)
                 Exit Sub
-            Case 7
+            Case WM_SETFOCUS
                 panelPlay.Focus()
                 If Not m_kernel Is Nothing Then
                     m_kernel.SetFocus()
