@@ -479,9 +479,9 @@ Partial Public Class FormDocument
         If m_formapp.m_apputil Is Nothing Then Return
         ' The close is cancelled only when undo is enabled and IsSave returns 0.
         If m_kernel.IsUndoEnable = 1 Then
-            Dim ax As Object
-            ax = m_kernel.IsSave
-            If ax = 0 Then
+            Dim saveResult As Object
+            saveResult = m_kernel.IsSave
+            If saveResult = 0 Then
                 e.Cancel = True
                 m_allowClose = False
                 Return

@@ -224,13 +224,13 @@ Partial Public Class FormDocument
 		Dim x As Object = MousePosition.X
 		Dim y As Object = MousePosition.Y
 
-		Dim RE As String
+		Dim linkTarget As String
 		' Follow Link is enabled only when exactly one element is selected and the link target
 		' ends in .PAG, ignoring case.
 		If m_kernel.GetNSelect() = 1 Then
-			RE = m_kernel.IsLink(x, y)
-			If RE <> "" Then
-				If RE.ToUpper.EndsWith(".PAG") Then
+			linkTarget = m_kernel.IsLink(x, y)
+			If linkTarget <> "" Then
+				If linkTarget.ToUpper.EndsWith(".PAG") Then
 					Me.C1CmdFollowLink.Enabled = True
 				Else
 					Me.C1CmdFollowLink.Enabled = False
@@ -243,7 +243,7 @@ Partial Public Class FormDocument
 		End If
 		' The link is kept for the follow-link command. It stays Nothing when the selection is not
 		' a single element.
-		menuright_link = RE
+		menuright_link = linkTarget
 
 		' The text menu replaces the document menu only for a single selected object that has text
 		' focus.
