@@ -267,8 +267,7 @@ Partial Public Class FormDocument
     End Sub
 
     ''' <summary>
-    ''' Toggle handlers act on the first selected object only. Bold, italic, underline, bullet and
-    ''' numbered list use states 1, 2, 3, 7 and 8.
+    ''' Toggle handlers act on the first selected object only.
     ''' </summary>
     Public Sub C1CmdTxtBold_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtBold.Click
         Dim tabstr() As String
@@ -276,10 +275,10 @@ Partial Public Class FormDocument
         Dim sval As String
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.GetTextToolbarState(1, sval)
+        obj.GetTextToolbarState(TTB_BOLD, sval)
         ' Only "1" turns off. Any other state, including empty, becomes "1".
         If sval = "1" Then sval = "0" Else sval = "1"
-        obj.RaiseTextToolbarEvent(1, sval)
+        obj.RaiseTextToolbarEvent(TTB_BOLD, sval)
     End Sub
 
     Public Sub C1CmdTxtItalic_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtItalic.Click
@@ -288,9 +287,9 @@ Partial Public Class FormDocument
         Dim sval As String
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.GetTextToolbarState(2, sval)
+        obj.GetTextToolbarState(TTB_ITALIC, sval)
         If sval = "1" Then sval = "0" Else sval = "1"
-        obj.RaiseTextToolbarEvent(2, sval)
+        obj.RaiseTextToolbarEvent(TTB_ITALIC, sval)
     End Sub
 
     Public Sub C1CmdTxtUnderline_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtUnderline.Click
@@ -299,9 +298,9 @@ Partial Public Class FormDocument
         Dim sval As String
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.GetTextToolbarState(3, sval)
+        obj.GetTextToolbarState(TTB_UNDERLINE, sval)
         If sval = "1" Then sval = "0" Else sval = "1"
-        obj.RaiseTextToolbarEvent(3, sval)
+        obj.RaiseTextToolbarEvent(TTB_UNDERLINE, sval)
     End Sub
 
     Public Sub C1CmdTxtBullet_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtBullet.Click
@@ -310,9 +309,9 @@ Partial Public Class FormDocument
         Dim sval As String
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.GetTextToolbarState(7, sval)
+        obj.GetTextToolbarState(TTB_BULLET, sval)
         If sval = "1" Then sval = "0" Else sval = "1"
-        obj.RaiseTextToolbarEvent(7, sval)
+        obj.RaiseTextToolbarEvent(TTB_BULLET, sval)
     End Sub
 
     Public Sub C1CmdTxtBulletNum_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtBulletNum.Click
@@ -321,20 +320,20 @@ Partial Public Class FormDocument
         Dim sval As String
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.GetTextToolbarState(8, sval)
+        obj.GetTextToolbarState(TTB_BULLETNUM, sval)
         If sval = "1" Then sval = "0" Else sval = "1"
-        obj.RaiseTextToolbarEvent(8, sval)
+        obj.RaiseTextToolbarEvent(TTB_BULLETNUM, sval)
     End Sub
 
     ''' <summary>
-    ''' Event 9 takes alignment as a string: "0" left, "1" centered, "2" right, "3" justified.
+    ''' TTB_ALIGNMENT takes alignment as a string: "0" left, "1" centered, "2" right, "3" justified.
     ''' </summary>
     Public Sub C1CmdTxtLeftJusti_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtLeftJusti.Click
         Dim tabstr() As String
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(9, "0")
+        obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "0")
     End Sub
 
     Public Sub C1CmdTxtCentered_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtCentered.Click
@@ -342,7 +341,7 @@ Partial Public Class FormDocument
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(9, "1")
+        obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "1")
     End Sub
 
     Public Sub C1CmdTxtRightJusti_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtRightJusti.Click
@@ -350,7 +349,7 @@ Partial Public Class FormDocument
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(9, "2")
+        obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "2")
     End Sub
 
     Public Sub C1CmdTxtJustified_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtJustified.Click
@@ -358,18 +357,18 @@ Partial Public Class FormDocument
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(9, "3")
+        obj.RaiseTextToolbarEvent(TTB_ALIGNMENT, "3")
     End Sub
 
     ''' <summary>
-    ''' Event 10 takes "0" for indent left and "1" for indent right.
+    ''' TTB_TABULATE takes "0" for indent left and "1" for indent right.
     ''' </summary>
     Public Sub C1CmdTxtIndentLeft_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtIndentLeft.Click
         Dim tabstr() As String
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(10, "0")
+        obj.RaiseTextToolbarEvent(TTB_TABULATE, "0")
     End Sub
 
     Public Sub C1CmdTxtIndentRight_Click(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles C1CmdTxtIndentRight.Click
@@ -377,7 +376,7 @@ Partial Public Class FormDocument
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        obj.RaiseTextToolbarEvent(10, "1")
+        obj.RaiseTextToolbarEvent(TTB_TABULATE, "1")
     End Sub
 
     Private Sub tabControl1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -394,8 +393,8 @@ Partial Public Class FormDocument
         m_kernel.GetObjectFromName(tabstr(0), obj)
 
         If obj Is Nothing Then Return
-        ' Event 18 is raised with no value.
-        obj.RaiseTextToolbarEvent(18, Nothing)
+        ' TTB_NEXTLINK is raised with no value.
+        obj.RaiseTextToolbarEvent(TTB_NEXTLINK, Nothing)
     End Sub
 
 #End Region
@@ -456,8 +455,8 @@ Partial Public Class FormDocument
         Dim obj As LMHypKernelWrp9.CLMObject
         m_kernel.GetListNameSelect(tabstr)
         m_kernel.GetObjectFromName(tabstr(0), obj)
-        ' Event 19 is raised with the number 0, not a string.
-        obj.RaiseTextToolbarEvent(19, 0)
+        ' TTB_RESETTEXT is raised with the number 0, not a string.
+        obj.RaiseTextToolbarEvent(TTB_RESETTEXT, 0)
     End Sub
 
 #End Region

@@ -572,7 +572,7 @@ Partial Public Class FormDocument
             End If
 
             If bisoneselect = True Then
-                objelement.RaiseTextToolbarEvent(12, "")
+                objelement.RaiseTextToolbarEvent(TTB_CUT, "")
                 Exit Sub
             End If
 
@@ -670,7 +670,7 @@ Partial Public Class FormDocument
             ' With exactly one element selected and its text focused, the copy goes to the text
             ' editor and the method returns here.
             If bisoneselect = True Then
-                objelement.RaiseTextToolbarEvent(13, "")
+                objelement.RaiseTextToolbarEvent(TTB_COPY, "")
                 Exit Sub
             End If
 

@@ -37,7 +37,7 @@ Partial Public Class FormDocument
             If bIsText Then
                 ' The command is passed on as a text toolbar event, so the element itself stays in
                 ' place.
-                obj.RaiseTextToolbarEvent(16, "")
+                obj.RaiseTextToolbarEvent(TTB_DELETE, "")
             Else
                 ' The wait cursor covers the kernel delete. The object tree is then reloaded so it
                 ' no longer lists deleted names.
@@ -78,7 +78,7 @@ Partial Public Class FormDocument
             If bIsText = False Then
                 m_kernel.SelectAllClick()
             Else
-                obj.RaiseTextToolbarEvent(17, "")
+                obj.RaiseTextToolbarEvent(TTB_SELECTALL, "")
             End If
         Else
             m_kernel.SelectAllClick()
