@@ -366,7 +366,7 @@ Public Class GlobalizedCategoryAttribute
   ''' The argument is ignored. The category text is fixed when the attribute is built, and it is
   ''' Nothing if the key is missing.
   ''' </summary>
-  Protected Overrides Function GetLocalizedString(ByVal toto As String) As String
+  Protected Overrides Function GetLocalizedString(ByVal value As String) As String
     Return m_catlocalize
   End Function
 
