@@ -27,10 +27,10 @@ Public Class GlobalizedPropertyDescriptor
     Get
 
       Dim a As Attribute
-      Dim attributes__1 As AttributeCollection = basePropertyDescriptor.Attributes
+      Dim baseAttributes As AttributeCollection = basePropertyDescriptor.Attributes
 
       ' On sauvegarde le nom du namespace dans un globalizedcategoryattribute s'il y en a un
-      For Each a In attributes__1
+      For Each a In baseAttributes
         ' Each read stamps the table name on any category attribute, e.g. namespace "A.B" and type
         ' "C" give "A.B.C".
         If TypeOf a Is GlobalizedCategoryAttribute Then
@@ -39,7 +39,7 @@ Public Class GlobalizedPropertyDescriptor
         End If
       Next a
 
-      Return attributes__1
+      Return baseAttributes
     End Get
   End Property
 
@@ -71,8 +71,8 @@ Public Class GlobalizedPropertyDescriptor
       Dim localString As String
 
       ' We won't find a resource file with an empty string.
-      Dim resourceTable__2 As String = ""
-      Dim resourceName__3 As String = ""
+      Dim resourceTable As String = ""
+      Dim resourceName As String = ""
       Dim a As Attribute
 
       ' Only an attribute of exactly GlobalizedPropertyAttribute type matches, not a subclass. If
@@ -85,8 +85,8 @@ Public Class GlobalizedPropertyDescriptor
 
           Dim gpa As GlobalizedPropertyAttribute = CType(a, GlobalizedPropertyAttribute)
 
-          resourceName__3 = gpa.Name
-          resourceTable__2 = gpa.Table
+          resourceName = gpa.Name
+          resourceTable = gpa.Table
 
         End If
 
@@ -95,37 +95,37 @@ Public Class GlobalizedPropertyDescriptor
       ' If no GlobalizedPropertyAttribute was declared we just assume the
       ' Name is the resource key.
 
-      If resourceTable__2.Length = 0 Then
+      If resourceTable.Length = 0 Then
 
         ' Lookup order for the resource base name is: the property attribute's Table, then the
         ' class's GlobalizedObjectAttribute, then the component type's Namespace.Name.
         Dim goas() As GlobalizedObjectAttribute = CType((basePropertyDescriptor.ComponentType.GetCustomAttributes(GetType(GlobalizedObjectAttribute), False)), GlobalizedObjectAttribute())
         If (goas.Length > 0) Then
-          resourceTable__2 = goas(0).Table
+          resourceTable = goas(0).Table
         End If
       End If
 
       ' Last if we didn't declare any resource file table name, we assume the 
       ' default naming convention.
-      If resourceTable__2.Length = 0 Then
+      If resourceTable.Length = 0 Then
 
-        resourceTable__2 = basePropertyDescriptor.ComponentType.Namespace + "." + basePropertyDescriptor.ComponentType.Name
+        resourceTable = basePropertyDescriptor.ComponentType.Namespace + "." + basePropertyDescriptor.ComponentType.Name
 
       End If
 
       ' With no explicit key, the unlocalized display name is used as the resource key.
-      If resourceName__3.Length = 0 Then
+      If resourceName.Length = 0 Then
 
-        resourceName__3 = basePropertyDescriptor.DisplayName
+        resourceName = basePropertyDescriptor.DisplayName
 
       End If
 
       ' The resources are read from the component type's own assembly. A missing resource set
       ' throws and is swallowed; a missing key returns Nothing. Either way localString stays
       ' Nothing and the plain display name is used.
-      Dim resourceData As New System.Resources.ResourceManager(resourceTable__2, basePropertyDescriptor.ComponentType.Assembly)
+      Dim resourceData As New System.Resources.ResourceManager(resourceTable, basePropertyDescriptor.ComponentType.Assembly)
       Try
-        localString = resourceData.GetString(resourceName__3)
+        localString = resourceData.GetString(resourceName)
       Catch ex As Exception
       End Try
 
