@@ -326,7 +326,7 @@ FIN:
     Public Sub butImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butImport.Click
         Dim isDlg = New System.Windows.Forms.OpenFileDialog()
         Dim palinfo As System.IO.FileInfo
-        Dim dummy As System.Windows.Forms.DialogResult
+        Dim answer As System.Windows.Forms.DialogResult
         Dim newpalinfo As System.IO.FileInfo
 
         isDlg.Title = m_ResMan.GetString("RES_IMPORT_FILE")
@@ -358,9 +358,9 @@ FIN:
             If newpalinfo.Exists Then
                 ' MsgBoxResult.Yes and DialogResult.Yes share the value 6, so the cast compares
                 ' correctly.
-                dummy = CType(MsgBox(m_ResMan.GetString("RES_REPLACE_PALETTE"), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
+                answer = CType(MsgBox(m_ResMan.GetString("RES_REPLACE_PALETTE"), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, m_ResMan.GetString("RES_WARNING")), System.Windows.Forms.DialogResult)
 
-                If dummy <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
+                If answer <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
             End If
 
             ' CopyTo without overwrite throws if the target exists, so a confirmed replacement
