@@ -97,50 +97,49 @@ Public Class UCLibColorCombo
     Public ReadOnly Property R() As Integer
         Get
             If m_kernel Is Nothing Then Return 0
-            Dim A, V, B As Integer
+            Dim blue, green, red As Integer
             Dim T As Double
             Dim auxi As Integer
-            ' Red is the second out slot of FindColorInPalette. R returns that slot, here held in
-            ' the local named B.
-            m_kernel.FindColorInPalette(m_colorstr, T, B, V, A, auxi, 0)
-            Return B
+            ' Red is the second out slot of FindColorInPalette. R returns that slot.
+            m_kernel.FindColorInPalette(m_colorstr, T, red, green, blue, auxi, 0)
+            Return red
         End Get
     End Property
 
     Public ReadOnly Property G() As Integer
         Get
             If m_kernel Is Nothing Then Return 0
-            Dim A, V, B As Integer
+            Dim blue, green, red As Integer
             Dim T As Double
             Dim auxi As Integer
-            ' Green is the third out slot, held in V.
-            m_kernel.FindColorInPalette(m_colorstr, T, B, V, A, auxi, 0)
-            Return V
+            ' Green is the third out slot.
+            m_kernel.FindColorInPalette(m_colorstr, T, red, green, blue, auxi, 0)
+            Return green
         End Get
     End Property
 
     Public ReadOnly Property B() As Integer
         Get
             If m_kernel Is Nothing Then Return 0
-            Dim A, V, R As Integer
+            Dim blue, green, red As Integer
             Dim T As Double
             Dim auxi As Integer
-            ' Blue is the fourth out slot, held in the local named A.
-            m_kernel.FindColorInPalette(m_colorstr, T, R, V, A, auxi, 0)
-            Return A
+            ' Blue is the fourth out slot.
+            m_kernel.FindColorInPalette(m_colorstr, T, red, green, blue, auxi, 0)
+            Return blue
         End Get
     End Property
 
     Public ReadOnly Property T() As Double
         Get
             If m_kernel Is Nothing Then Return 0
-            Dim A, V, R As Integer
+            Dim blue, green, red As Integer
             Dim Trans As Double
             Dim auxi As Integer
             ' Strings starting with "ARGB:" go to the kernel even though they contain a colon, so
             ' they never reach the hex parsing below.
             If m_colorstr.StartsWith("ARGB:") Then
-                m_kernel.FindColorInPalette(m_colorstr, Trans, R, V, A, auxi, 0)
+                m_kernel.FindColorInPalette(m_colorstr, Trans, red, green, blue, auxi, 0)
             Else
                 Dim pos1 As Integer = InStr(m_colorstr, ":")
                 If pos1 > 0 Then
@@ -149,7 +148,7 @@ Public Class UCLibColorCombo
                     ' scaled to 0..1. For example "x:80" gives 128 / 255, about 0.502.
                     Trans = Val("&H" + coul) / 255
                 Else
-                    m_kernel.FindColorInPalette(m_colorstr, Trans, R, V, A, auxi, 0)
+                    m_kernel.FindColorInPalette(m_colorstr, Trans, red, green, blue, auxi, 0)
                 End If
             End If
             Return Trans
@@ -237,21 +236,21 @@ Public Class UCLibColorCombo
         End If
 
         Dim pinceau As Brush
-        Dim cr, cv, cb, auxi, Transparency As Integer
+        Dim green, red, blue, auxi, Transparency As Integer
         Dim T As Double
-        ' The out order matches R, G and B: slot two is red (cv), three is green (cr), four is
-        ' blue (cb). The last argument is -1 here but 0 in the properties.
-        m_kernel.FindColorInPalette(m_colorstr, T, cv, cr, cb, auxi, -1)
+        ' The out order matches R, G and B: slot two is red, three is green, four is blue. The
+        ' last argument is -1 here but 0 in the properties.
+        m_kernel.FindColorInPalette(m_colorstr, T, red, green, blue, auxi, -1)
         ' A T of 0.75 shows "25%". A fully opaque colour (T = 1) gives 0 and no text is drawn.
         Transparency = 100 - CInt(T * 100)
-        pinceau = New SolidBrush(System.Drawing.Color.FromArgb(cv, cr, cb))
+        pinceau = New SolidBrush(System.Drawing.Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(pinceau, e.ClipRectangle)
         pinceau.Dispose()
         If Transparency <> 0 Then
             Dim trans As String = CStr(Transparency) & "%"
             ' Light colours get black text and dark ones white. For example 200 + 200 + 0 = 400 is
             ' over 384, so the text is black.
-            If CInt(cv) + CInt(cr) + CInt(cb) > 384 Then
+            If CInt(red) + CInt(green) + CInt(blue) > 384 Then
                 pinceau = New SolidBrush(System.Drawing.Color.FromArgb(0, 0, 0))
             Else
                 pinceau = New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
