@@ -250,7 +250,7 @@ Public Class UCLibColorCombo
             Dim trans As String = CStr(Transparency) & "%"
             ' Light colours get black text and dark ones white. For example 200 + 200 + 0 = 400 is
             ' over 384, so the text is black.
-            If CInt(red) + CInt(green) + CInt(blue) > 384 Then
+            If red + green + blue > 384 Then
                 pinceau = New SolidBrush(System.Drawing.Color.FromArgb(0, 0, 0))
             Else
                 pinceau = New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
