@@ -167,8 +167,8 @@ Public Class FormAnchorPageChooser
 
         ClearElementsInList()
 
-        Dim TextsFont() As Integer
-        Dim TextsStyle() As Integer
+        Dim groupIds() As Integer
+        Dim parentIds() As Integer
         Dim ImgPtr() As Integer
         ' Load the page
         Dim w As Integer
@@ -177,7 +177,7 @@ Public Class FormAnchorPageChooser
 
         ' The icon size is the row height minus 2, the same size DrawItem uses for taille.
         w = lbObjects.ItemHeight - 2
-        Me.m_activekernel.GetListObjectNameFull(Texts, TextsFont, TextsStyle, ImgPtr, w, w)
+        Me.m_activekernel.GetListObjectNameFull(Texts, groupIds, parentIds, ImgPtr, w, w)
 
         lbObjects.BeginUpdate()
         ' Fill with images & texts

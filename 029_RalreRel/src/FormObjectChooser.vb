@@ -52,9 +52,9 @@ Public Class FormObjectChooser
 
     Private Sub FillElementList(ByVal removeGroup As Boolean, ByVal namenotshowen As String)
         Dim names() As String
-        Dim ids() As Integer
-        Dim widths() As Integer
-        Dim heights() As Integer
+        Dim hbitmaps() As Integer
+        Dim groupIds() As Integer
+        Dim parentIds() As Integer
         Dim index As Integer
         Dim h As Integer
         Dim groupnam As String
@@ -68,7 +68,7 @@ Public Class FormObjectChooser
         ' minus 2 for the icon square.
         h = lbObjects.ItemHeight - 2
 
-        m_kernel.GetListObjectNameFull(names, widths, heights, ids, h, h)
+        m_kernel.GetListObjectNameFull(names, groupIds, parentIds, hbitmaps, h, h)
 
         lbObjects.BeginUpdate()
         ' Walks from UBound down to 1, so index 0 is never listed and the list shows names in
@@ -102,11 +102,11 @@ Public Class FormObjectChooser
             ' Every listed name adds exactly one m_images entry, Nothing when there is no icon.
             ' This keeps the 1-based collection aligned with the 0-based list, which DrawItem
             ' relies on through e.Index + 1.
-            If ids(index) = 0 Then
+            If hbitmaps(index) = 0 Then
                 m_images.Add(Nothing)
             Else
-                ' The id value is used as a bitmap handle.
-                Dim ptrBitmap As IntPtr = New IntPtr(ids(index))
+                ' Each value is used as a bitmap handle.
+                Dim ptrBitmap As IntPtr = New IntPtr(hbitmaps(index))
                 GC.WaitForPendingFinalizers()
 
                 Dim bmpSrc As Bitmap = System.Drawing.Bitmap.FromHbitmap(ptrBitmap)

@@ -101,8 +101,8 @@ Public Class LMTabAction
     End Function
 
     Public Sub ActivateForm()
-        Dim ttla() As Int32
-        Dim tbnameset() As Int32
+        Dim groupIds() As Int32
+        Dim parentIds() As Int32
         Dim tb0() As String
         Dim tbnameObject() As String
         Dim tb As CLMObject
@@ -145,7 +145,7 @@ Public Class LMTabAction
                 Dim memiconsize As Object = LbRollOver.ItemHeight - 2
                 ' m_hbitmaps comes back parallel to tbnameObject and is indexed with the same
                 ' index below.
-                m_kernel.GetListObjectNameFull(tbnameObject, ttla, tbnameset, m_hbitmaps, memiconsize, memiconsize)
+                m_kernel.GetListObjectNameFull(tbnameObject, groupIds, parentIds, m_hbitmaps, memiconsize, memiconsize)
                 fctnames = m_ObjectName + m_SubSet + "_OnMouseEnter"
                 scriptparser.GetRollOverObjectsInFunction(m_kernel.LMScript, fctnames, tb0)
 

@@ -95,8 +95,8 @@ Public Class LMTabRollOver
     End Function
 
     Public Sub ActivateForm()
-        Dim names() As Integer
-        Dim flags() As Integer
+        Dim groupIds() As Integer
+        Dim parentIds() As Integer
         Dim texts() As String
         Dim i, j As Integer
         Dim obj As LMHypKernelWrp9.CLMObject
@@ -145,7 +145,7 @@ Public Class LMTabRollOver
 
         If lbRollOver.Enabled Then
             Dim itemSize As Object = lbRollOver.ItemHeight - 2
-            m_kernel.GetListObjectNameFull(texts, names, flags, m_hbitmaps, itemSize, itemSize)
+            m_kernel.GetListObjectNameFull(texts, groupIds, parentIds, m_hbitmaps, itemSize, itemSize)
 
             ' Example: object "Btn" with subset "A" gives "Btn_A_OnMouseEnter"; an empty subset
             ' gives "Btn_OnMouseEnter".

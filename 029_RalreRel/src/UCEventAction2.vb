@@ -28,8 +28,8 @@ Public Class UCEventAction2
     Public Function Init(ByVal _object As LMHypKernelWrp9.CLMObject, ByVal _subset As String, ByVal _ListEventsName() As String, ByVal _ListEventsDescription() As String)
         Dim nIndex%, nIndex2%
         Dim objnames() As String
-        Dim objtypes() As Integer
-        Dim objflags() As Integer
+        Dim groupIds() As Integer
+        Dim parentIds() As Integer
         m_object = _object
         m_subset = _subset
         m_ListEventsName = _ListEventsName
@@ -43,7 +43,7 @@ Public Class UCEventAction2
         Try
             Dim ImageHeight
             ImageHeight = lbElements.ItemHeight - 2
-            m_kernel.GetListObjectNameFull(objnames, objtypes, objflags, m_hbitmaps, ImageHeight, ImageHeight)
+            m_kernel.GetListObjectNameFull(objnames, groupIds, parentIds, m_hbitmaps, ImageHeight, ImageHeight)
         Catch ex As Exception
 
         End Try

@@ -17,15 +17,15 @@ Public Class UCRollOver
 
     Public Sub Init(ByVal service As System.Windows.Forms.Design.IWindowsFormsEditorService, ByVal kernel As CLMKernel, ByVal fcts() As String)
         Dim texts() As String
-        Dim names() As Integer
-        Dim flags() As Integer
+        Dim groupIds() As Integer
+        Dim parentIds() As Integer
         Dim hbitmaps() As Integer
         Dim obj As CLMObject
         m_service = service
         lbRollOver.m_kernel = kernel
         lbRollOver.ItemsClear()
         Dim itemSize As Integer = lbRollOver.ItemHeight - 2
-        kernel.GetListObjectNameFull(texts, names, flags, hbitmaps, itemSize, itemSize)
+        kernel.GetListObjectNameFull(texts, groupIds, parentIds, hbitmaps, itemSize, itemSize)
         If texts Is Nothing Then Exit Sub
         lbRollOver.BeginUpdate()
         ' Index 0 is the page itself and is not listed.
