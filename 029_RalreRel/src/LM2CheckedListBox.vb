@@ -324,7 +324,7 @@ Public Class LM2CheckedListBox
         Dim b As SolidBrush
         Dim selected As Object
         Dim checkb1, checkb2 As Boolean
-        Dim indi As Integer, indb As Object, yetselected As Integer = 32
+        Dim indi As Integer, indb As Object, iconSize As Integer = 32
         Dim color As System.Drawing.Color
         Dim lec As Object
 
@@ -429,11 +429,11 @@ Public Class LM2CheckedListBox
                 bmpObj = m_images(Me.Items(e.Index) + 1)
 
                 If Not bmpObj Is Nothing Then
-                    Dim defaultRect As New Rectangle(x, y, yetselected, yetselected)
+                    Dim defaultRect As New Rectangle(x, y, iconSize, iconSize)
                     e.Graphics.DrawImage(bmpObj, defaultRect, 0, 0, bmpObj.Width, bmpObj.Height, GraphicsUnit.Pixel)
                 End If
 
-                x = x + yetselected + 4
+                x = x + iconSize + 4
                 y = e.Bounds.Y + 1
 
                 Dim titfont As New Font(m_kernel.GetEditFont, 9)
@@ -544,11 +544,11 @@ Public Class LM2CheckedListBox
             bmpObj2 = m_images(Me.Items(e.Index) + 1)
 
             If Not bmpObj2 Is Nothing Then
-                Dim defaultRect As New Rectangle(x, y, yetselected, yetselected)
+                Dim defaultRect As New Rectangle(x, y, iconSize, iconSize)
                 e.Graphics.DrawImage(bmpObj2, defaultRect, 0, 0, bmpObj2.Width, bmpObj2.Height, GraphicsUnit.Pixel)
             End If
 
-            x = x + yetselected + 4
+            x = x + iconSize + 4
             y = e.Bounds.Y + 1
 
             Dim titfont As New Font(m_kernel.GetEditFont, 9)
