@@ -66,16 +66,16 @@ Public Class LM2CheckedListBox
 
     Public Sub Add(ByVal name As String, ByVal info As String, ByVal netcomclass As Object, ByVal check1 As Integer, ByVal check2 As Integer, ByVal lbitmap As Integer, ByVal bmp As System.Drawing.Bitmap)
         Dim hdepend As LMHypKernelWrp9.CLMObject
-        Dim lec As Object
+        Dim rowObject As Object
 
         ' Rows whose group is closed are never stored, so opening a group needs the list rebuilt.
         ' netcomclass must expose m_object, and m_kernel must be set before a grouped object is
         ' added.
-        lec = netcomclass.m_object
-        If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
-            If lec.GroupName <> "" Then
+        rowObject = netcomclass.m_object
+        If TypeOf rowObject Is LMHypKernelWrp9.CLMObject Then
+            If rowObject.GroupName <> "" Then
                 hdepend = Nothing
-                Call m_kernel.GetObjectFromName(lec.GroupName, hdepend)
+                Call m_kernel.GetObjectFromName(rowObject.GroupName, hdepend)
                 If hdepend Is Nothing Then Exit Sub
                 If Not hdepend.IsGroupOpen Then Exit Sub
             End If
@@ -128,14 +128,14 @@ Public Class LM2CheckedListBox
 
     Public Sub Insert(ByVal Index As Integer, ByVal name As String, ByVal info As String, ByVal netcomclass As Object, ByVal check1 As Integer, ByVal check2 As Integer, ByVal lbitmap As Integer, ByVal bmp As System.Drawing.Bitmap)
         Dim hdepend As LMHypKernelWrp9.CLMObject
-        Dim lec As Object
+        Dim rowObject As Object
 
-        lec = netcomclass.m_object
-        If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
-            If lec.GroupName <> "" Then
+        rowObject = netcomclass.m_object
+        If TypeOf rowObject Is LMHypKernelWrp9.CLMObject Then
+            If rowObject.GroupName <> "" Then
                 ' Insert also skips the row when the group name finds no object.
                 hdepend = Nothing
-                Call m_kernel.GetObjectFromName(lec.GroupName, hdepend)
+                Call m_kernel.GetObjectFromName(rowObject.GroupName, hdepend)
                 If hdepend Is Nothing Then Exit Sub
                 If Not hdepend.IsGroupOpen Then Exit Sub
             End If
@@ -326,7 +326,7 @@ Public Class LM2CheckedListBox
         Dim checkb1, checkb2 As Boolean
         Dim indi As Integer, indb As Object, iconSize As Integer = 32
         Dim color As System.Drawing.Color
-        Dim lec As Object
+        Dim rowObject As Object
 
         indb = 10
         selected = e.State And DrawItemState.Selected
@@ -340,9 +340,9 @@ Public Class LM2CheckedListBox
         End If
 
         Dim x, y As Integer
-        lec = m_netcomclass(Me.Items(e.Index) + 1).m_object
-        If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
-            If lec.IsGroup Then
+        rowObject = m_netcomclass(Me.Items(e.Index) + 1).m_object
+        If TypeOf rowObject Is LMHypKernelWrp9.CLMObject Then
+            If rowObject.IsGroup Then
 
                 ''dessin fond
                 If selected Then
@@ -356,7 +356,7 @@ Public Class LM2CheckedListBox
                 End If
                 b.Dispose()
 
-                If lec.IsInitialyVisible = False Then
+                If rowObject.IsInitialyVisible = False Then
                     color = Drawing.Color.FromArgb(150, 150, 150) '' côté invisible
                 End If
 
@@ -368,7 +368,7 @@ Public Class LM2CheckedListBox
                 checkplusmoinx = 6
                 checkplusmoiny = 4
 
-                If lec.IsGroupOpen Then
+                If rowObject.IsGroupOpen Then
                     e.Graphics.DrawImage(Me.ImageListPlusMinus.Images(0), New Point(x, y))
 
                 Else
@@ -386,7 +386,7 @@ Public Class LM2CheckedListBox
                 b.Dispose()
 
             Else
-                If lec.GroupName <> "" Then
+                If rowObject.GroupName <> "" Then
                     indi = 20
 
                     ''dessin fond
@@ -415,7 +415,7 @@ Public Class LM2CheckedListBox
                     End If
                 End If
 
-                If lec.IsInitialyVisible = False Then
+                If rowObject.IsInitialyVisible = False Then
                     color = Drawing.Color.FromArgb(150, 150, 150) '' côté invisible
                 End If
 
@@ -463,8 +463,8 @@ Public Class LM2CheckedListBox
 
             ' Object rows repaint a strip from 38 pixels short of the right edge, e.g. from x 162
             ' in a 200-pixel row, in the row's background colour before the toggles go on top.
-            If lec.IsGroup = False Then
-                If lec.GroupName <> "" Then
+            If rowObject.IsGroup = False Then
+                If rowObject.GroupName <> "" Then
                     If selected Then
                         b = New SolidBrush(System.Drawing.SystemColors.Highlight)
                         e.Graphics.FillRectangle(b, e.Bounds.X + e.Bounds.Width - 1 - 32 - 5, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height - 1)
@@ -623,7 +623,7 @@ Public Class LM2CheckedListBox
         Dim drawrect As System.Drawing.Rectangle
 
         i = -1
-        Dim lec As Object
+        Dim rowObject As Object
 
         Dim ptclick As Point
 
@@ -645,14 +645,14 @@ Public Class LM2CheckedListBox
         check1x = drawrect.X + Me.Width - 55
         check2x = drawrect.X + Me.Width - 38
 
-        lec = m_netcomclass(Me.Items(i) + 1).m_object
-        If TypeOf lec Is LMHypKernelWrp9.CLMObject Then
+        rowObject = m_netcomclass(Me.Items(i) + 1).m_object
+        If TypeOf rowObject Is LMHypKernelWrp9.CLMObject Then
             ' Group rows always react. Object rows react only when IsGroupLock is False.
-            If lec.IsGroup Or lec.IsGroupLock = False Then
-                If (lec.IsGroup And (mouseposx >= checkplusmoinx) And (mouseposx <= checkplusmoinx + checkplusmoinwh) And (mouseposy >= checkplusmoiny) And (mouseposy <= checkplusmoiny + checkplusmoinwh)) Then '' Plus moins
+            If rowObject.IsGroup Or rowObject.IsGroupLock = False Then
+                If (rowObject.IsGroup And (mouseposx >= checkplusmoinx) And (mouseposx <= checkplusmoinx + checkplusmoinwh) And (mouseposy >= checkplusmoiny) And (mouseposy <= checkplusmoiny + checkplusmoinwh)) Then '' Plus moins
                     ' Closed members are skipped by Add, so the host rebuilds the list on
                     ' NeedRefresh. Exiting here also skips the right-click selection below.
-                    lec.IsGroupOpen = Not lec.IsGroupOpen
+                    rowObject.IsGroupOpen = Not rowObject.IsGroupOpen
                     RaiseEvent NeedRefresh()
                     Exit Sub
                 ElseIf i < Me.Items.Count - 2 Then
