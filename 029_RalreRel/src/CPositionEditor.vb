@@ -101,34 +101,34 @@ Public Class CPositionEditor
     End Function
 
     Public Overrides Sub PaintValue(ByVal e As PaintValueEventArgs)
-        Dim tmp As Object
+        Dim positionCode As Object
 
         If e.Value Is Nothing Then
-            tmp = 0
+            positionCode = 0
         Else
-            tmp = e.Value
+            positionCode = e.Value
         End If
 
         Dim varPosition As Object
         ' Image indexes run 1, 3, 5 ... 17 in grid order, from top-left to bottom-right. For
         ' example, code 5 (top-left) draws image 1 and code 0 (centre) draws image 9.
-        If tmp = POS_TOP_LEFT Then
+        If positionCode = POS_TOP_LEFT Then
             varPosition = 1
-        ElseIf tmp = POS_TOP_CENTER Then
+        ElseIf positionCode = POS_TOP_CENTER Then
             varPosition = 3
-        ElseIf tmp = POS_TOP_RIGHT Then
+        ElseIf positionCode = POS_TOP_RIGHT Then
             varPosition = 5
-        ElseIf tmp = POS_CENTER_LEFT Then
+        ElseIf positionCode = POS_CENTER_LEFT Then
             varPosition = 7
-        ElseIf tmp = POS_CENTER_CENTER Then
+        ElseIf positionCode = POS_CENTER_CENTER Then
             varPosition = 9
-        ElseIf tmp = POS_CENTER_RIGHT Then
+        ElseIf positionCode = POS_CENTER_RIGHT Then
             varPosition = 11
-        ElseIf tmp = POS_BOTTOM_LEFT Then
+        ElseIf positionCode = POS_BOTTOM_LEFT Then
             varPosition = 13
-        ElseIf tmp = POS_BOTTOM_CENTER Then
+        ElseIf positionCode = POS_BOTTOM_CENTER Then
             varPosition = 15
-        ElseIf tmp = POS_BOTTOM_RIGTH Then
+        ElseIf positionCode = POS_BOTTOM_RIGTH Then
             varPosition = 17
         End If
 
