@@ -26,24 +26,24 @@ Public Class CPalette
         m_kernel = kernel
         m_propertygrid = propGrid
         'Initialisieren der Elementenliste
-        Dim emp As CPaletteColor
+        Dim paletteColor As CPaletteColor
         Dim cnt As Integer
         ' Indices run from 0 to GetNMaskColor() - 1, so the list is empty when the kernel reports
         ' no colours.
         For cnt = 0 To m_kernel.GetNMaskColor() - 1
             ' The grid is passed both as the grid and as the control refreshed after an edit.
             ' Realtime True makes every edit push undo and regenerate objects.
-            emp = New CPaletteColor(kernel, m_propertygrid, cnt, m_propertygrid, True, Me)
-            Add(emp)
+            paletteColor = New CPaletteColor(kernel, m_propertygrid, cnt, m_propertygrid, True, Me)
+            Add(paletteColor)
         Next
     End Sub
 
-    Public Sub Add(ByVal emp As CPaletteColor)
-        List.Add(emp)
+    Public Sub Add(ByVal paletteColor As CPaletteColor)
+        List.Add(paletteColor)
     End Sub
 
-    Public Sub Remove(ByVal emp As CPaletteColor)
-        List.Remove(emp)
+    Public Sub Remove(ByVal paletteColor As CPaletteColor)
+        List.Remove(paletteColor)
     End Sub
 
     Default Public Property Items(ByVal index As Integer) As CPaletteColor
