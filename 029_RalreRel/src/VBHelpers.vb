@@ -330,7 +330,7 @@ Public Class VBHelpers
         Dim Number1, Number2 As Integer
         Dim _l As Integer = CInt(Value.Length() / 2)
         Dim _sr As New StringReader(Value)
-        Dim abc(_l) As Byte
+        Dim bytes(_l) As Byte
         Dim j As Integer = 0
         Dim i As Integer = 0
         Dim MyByte As Byte
@@ -353,12 +353,12 @@ Public Class VBHelpers
                 End If
                 ' For example, "0AFF" gives 0x0A and then 0xFF.
                 MyByte = Number1 * 16 + Number2
-                abc(j) = MyByte
+                bytes(j) = MyByte
                 j = j + 1
             Next
         Catch ex As Exception
         End Try
-        Return abc
+        Return bytes
     End Function
 
 #End Region
