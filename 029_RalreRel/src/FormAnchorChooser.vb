@@ -101,17 +101,17 @@ Public Class FormAnchorChooser
         ClearElementsInList()
 
 
-        Dim objTypeNames() As String
+        Dim objNames() As String
         Dim objGroupID() As Integer, objFatherID() As Integer, objHbitOffset() As Integer
         Dim i As Integer
 
         Dim ihb As Integer = lbObjects.ItemHeight - 2
-        m_activekernel.GetListObjectNameFull(objTypeNames, objGroupID, objFatherID, objHbitOffset, ihb, ihb)
+        m_activekernel.GetListObjectNameFull(objNames, objGroupID, objFatherID, objHbitOffset, ihb, ihb)
         lbObjects.BeginUpdate()
         ' Walks from the top index down to 1, so entry 0 is never listed. m_images is filled in
         ' the same order as Items, so they stay parallel.
-        For i = UBound(objTypeNames) To 1 Step -1
-            lbObjects.Items.Add(objTypeNames(i))
+        For i = UBound(objNames) To 1 Step -1
+            lbObjects.Items.Add(objNames(i))
             If objHbitOffset(i) = 0 Then
                 m_images.Add(Nothing)
             Else
