@@ -254,11 +254,11 @@ Public Class CLinkCollection
     Inherits CollectionBase
     Implements ICustomTypeDescriptor
 
-    Public Sub Add(ByVal emp As CLink)
-        List.Add(emp)
+    Public Sub Add(ByVal link As CLink)
+        List.Add(link)
     End Sub
-    Public Sub Remove(ByVal emp As CLink)
-        List.Remove(emp)
+    Public Sub Remove(ByVal link As CLink)
+        List.Remove(link)
     End Sub
     Default Public Property Items(ByVal index As Integer) As CLink
         Get
