@@ -238,10 +238,10 @@ Public Class FormAnchorChooser
         ' Size and location are stored only for a normal window, so a maximised close keeps the
         ' last normal bounds.
         If WindowState = FormWindowState.Normal Then
-            oKey.SetValue("Width", CInt(Me.Width))
-            oKey.SetValue("Height", CInt(Me.Height))
-            oKey.SetValue("X", CInt(Me.Location.X))
-            oKey.SetValue("Y", CInt(Me.Location.Y))
+            oKey.SetValue("Width", Me.Width)
+            oKey.SetValue("Height", Me.Height)
+            oKey.SetValue("X", Me.Location.X)
+            oKey.SetValue("Y", Me.Location.Y)
         End If
         oKey.Close()
         Return Nothing
