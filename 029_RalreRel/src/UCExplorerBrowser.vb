@@ -708,7 +708,7 @@ Public Class UCExplorerBrowser
 
         ' Add code to layer draw the flag
         Dim nodeImage As Bitmap = ImageList1.Images(0), bmp As Bitmap
-        bmp = CType(nodeImage, Bitmap)
+        bmp = nodeImage
         If (e.Node.IsExpanded) Then
             bmp = CType(ImageList1.Images(1), Bitmap)
         End If

@@ -758,7 +758,7 @@ Public Class CBrowserWindow
 
 
       m_kernel.PushUndoLink(m_branch, True)
-      m_branch.BrowserW = CInt(value1)
+      m_branch.BrowserW = value1
     End Set
   End Property
 
@@ -783,7 +783,7 @@ Public Class CBrowserWindow
 
 
       m_kernel.PushUndoLink(m_branch, True)
-      m_branch.BrowserH = CInt(value1)
+      m_branch.BrowserH = value1
     End Set
   End Property
 
