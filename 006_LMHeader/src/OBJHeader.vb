@@ -196,7 +196,7 @@ Public Class OBJHeader
         Dim param2 As String = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", ColorTo.A, ColorTo.R, ColorTo.G, ColorTo.B)
         Dim opt As Integer = 1
         Dim gradcss As String = ""
-        Select Case (CInt(m_GradientStyle))
+        Select Case (m_GradientStyle)
             Case 0
                 gradcss = ""
                 ' For a solid fill the end color is set to the start color, so the filter draws a
