@@ -232,8 +232,7 @@ Public Class OBJHeader
         If m_GradientStyle = 0 Then
             soliduniformette = "background-color: " + tmpFrom + "; "
         End If
-        Dim strBackgroundColor As String = soliduniformette + " " + gradcss
-        Return strBackgroundColor
+        Return soliduniformette + " " + gradcss
     End Function
     Public Function GetPaddingCSSString(ByRef strPaddingCSS As String, ByRef strWidthCSS As String, ByRef strHeightCSS As String) As String
 
