@@ -278,7 +278,7 @@ Public Class OBJHeader
     End Function
 
     Public Overrides Function ExportCSSObject(ByVal fio As KernFileIO.KernFileIO, ByVal strCSSObj As String, ByVal strCSSFrame As String, ByVal userid As String, ByVal zindex As Integer, ByVal visible As Boolean, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As Boolean
-        Dim temp As Integer
+        Dim openBrace As Integer
         Dim i As Integer
         Dim lst() As String
         Dim currentTag As String
@@ -307,13 +307,13 @@ Public Class OBJHeader
 
 
         ' strCSSObj must contain "{" and "}"; only the text between the first of each is kept.
-        temp = strCSSObj.IndexOf("{")
+        openBrace = strCSSObj.IndexOf("{")
 
         i = strCSSObj.IndexOf("}")
 
         ' Each entry must contain a colon, and only the text up to a second colon is kept as the
         ' value.
-        strCSSObj = strCSSObj.Substring(temp + 1, i - temp - 1)
+        strCSSObj = strCSSObj.Substring(openBrace + 1, i - openBrace - 1)
 
 
         lst = strCSSObj.Split(New Char() {";"c})
