@@ -52,8 +52,8 @@ Public Class OBJFooter
             containerClassAllowedTag.Add("height")
         End If
 
-        Dim temp As Integer = strCSSObj.IndexOf("{")
-        Dim lst() As String = strCSSObj.Substring(temp + 1, strCSSObj.IndexOf("}") - temp - 1).Split(New Char() {";"c})
+        Dim openBrace As Integer = strCSSObj.IndexOf("{")
+        Dim lst() As String = strCSSObj.Substring(openBrace + 1, strCSSObj.IndexOf("}") - openBrace - 1).Split(New Char() {";"c})
         Dim containerClass As String = "#" + userid + "_Container{"
         strCSSObj = "#" + userid + "{"
         For i As Integer = 0 To lst.Length - 2
