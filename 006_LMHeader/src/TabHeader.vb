@@ -13,10 +13,10 @@ Public Class TabHeader
         m_Header = objmanage
         m_objwrp = obj
         m_objwrp.GetKernel(m_kernel)
-        Dim app As String
-        m_kernel.GetAppliactionLanguage(app)
+        Dim appLanguage As String
+        m_kernel.GetAppliactionLanguage(appLanguage)
         ' A value such as "fr-FR" gives lang "fr" and slang "FR"; without a hyphen slang is empty.
-        Dim lng() As String = app.Split("-"c)
+        Dim lng() As String = appLanguage.Split("-"c)
         lang = lng(0)
         If lng.Length > 1 Then slang = lng(1) Else slang = ""
 
