@@ -4,7 +4,7 @@
 ''' right cap.
 ''' </summary>
 Public Class CTechnologie
-    Public m_video As OBJSnd
+    Public m_sound As OBJSnd
     Public m_kernel As LMHypKernelWrp9.CLMKernel
 
 
@@ -12,7 +12,7 @@ Public Class CTechnologie
 
     Public Sub New(k As LMHypKernelWrp9.CLMKernel, v As OBJSnd)
         m_kernel = k
-        m_video = v
+        m_sound = v
     End Sub
 
     Public m_bmpCB1 As Bitmap
@@ -22,10 +22,10 @@ Public Class CTechnologie
     Public Overridable Sub PlayerCreate(p As Panel)
         ' Tear down whichever technology last owned the preview first, so only one DrawPreview
         ' handler is attached at a time.
-        If Not m_video.m_lasttechnologieObject Is Nothing Then
-            m_video.m_lasttechnologieObject.PlayerDestroy()
+        If Not m_sound.m_lasttechnologieObject Is Nothing Then
+            m_sound.m_lasttechnologieObject.PlayerDestroy()
         End If
-        m_video.m_lasttechnologieObject = Nothing
+        m_sound.m_lasttechnologieObject = Nothing
 
         m_panPreview = p
 
@@ -36,7 +36,7 @@ Public Class CTechnologie
         End Try
 
         m_panPreview.Invalidate()
-        m_video.m_lasttechnologieObject = Me
+        m_sound.m_lasttechnologieObject = Me
     End Sub
 
     Public Overridable Sub PlayerDestroy()
@@ -48,7 +48,7 @@ Public Class CTechnologie
 
         End Try
         m_panPreview = Nothing
-        m_video.m_lasttechnologieObject = Nothing
+        m_sound.m_lasttechnologieObject = Nothing
     End Sub
 
     Public Overridable Sub PlayerLoadFile(filename As String)
@@ -58,11 +58,11 @@ Public Class CTechnologie
     Public Overridable Sub DrawPreview(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         ' The saved flag is put back after drawing, so previewing never changes the setting used
         ' for export.
-        Dim controlbar As Boolean = m_video.m_controlbar
-        m_video.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
+        Dim controlbar As Boolean = m_sound.m_controlbar
+        m_sound.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
         ' Draws into an area 4 pixels narrower and shorter than the panel.
         Draw(e.Graphics, 0, 0, m_panPreview.Width - 4, m_panPreview.Height - 4)
-        m_video.m_controlbar = controlbar
+        m_sound.m_controlbar = controlbar
     End Sub
 
     Public Overridable Sub Draw(ByVal graf As Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
@@ -70,7 +70,7 @@ Public Class CTechnologie
         Dim nb As Integer
 
         nb = m_bmpCB1.Height
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             graf.DrawImage(m_bmpCB1, xi, yi, m_bmpCB1.Width, m_bmpCB1.Height)
 
             ' The middle tile repeats from the end of the left cap up to xi + wi and can run past
@@ -137,23 +137,23 @@ Public Class CTechnologie
 
         ' loop is written only when set. autoplay, controller and EnableContextMenu are always
         ' written with an explicit true or false.
-        If m_video.m_loop Then
+        If m_sound.m_loop Then
             strEmbed = strEmbed & " loop='true'"
         End If
 
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             strEmbed = strEmbed & " autoplay='true'"
         Else
             strEmbed = strEmbed & " autoplay='false'"
         End If
 
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             strEmbed = strEmbed & " controller='true'"
         Else
             strEmbed = strEmbed & " controller='false'"
         End If
 
-        If m_video.m_contextmenu Then
+        If m_sound.m_contextmenu Then
             strEmbed = strEmbed & " EnableContextMenu='true'"
         Else
             strEmbed = strEmbed & " EnableContextMenu='false'"
@@ -161,7 +161,7 @@ Public Class CTechnologie
 
         ' The size comes from the object's wrapper, not from the preview panel.
         Dim w, h As Integer
-        With m_video.m_objectwrp
+        With m_sound.m_objectwrp
             w = .w
             h = .h
         End With

@@ -16,10 +16,10 @@ Public Class CTechnologieHTML5Audio
     End Sub
 
     Public Overrides Sub DrawPreview(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim controlbar As Boolean = m_video.m_controlbar
-        m_video.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
+        Dim controlbar As Boolean = m_sound.m_controlbar
+        m_sound.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
         Draw(e.Graphics, 0, 0, m_panPreview.Width - 4, m_panPreview.Height - 4)
-        m_video.m_controlbar = controlbar
+        m_sound.m_controlbar = controlbar
 
         Dim w, h As Integer
         Dim wimg, himg As Integer
@@ -30,7 +30,7 @@ Public Class CTechnologieHTML5Audio
 
         ' The note is drawn over the bar. For a 200x30 panel and 120x14 text, x = 40 and y = 8 - 3
         ' = 5. Text wider than the panel gives a negative x.
-        strNoPrev = m_video.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
+        strNoPrev = m_sound.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
 
         Dim fontArial As New Font("Arial", 12, FontStyle.Regular, GraphicsUnit.Pixel)
 
@@ -109,8 +109,8 @@ Public Class CTechnologieHTML5Audio
 
         Dim w, h As Integer
         ' Without a control bar, the player is written with width and height 0.
-        If m_video.m_controlbar Then
-            With m_video.m_objectwrp
+        If m_sound.m_controlbar Then
+            With m_sound.m_objectwrp
                 w = .w
                 h = .h
             End With
@@ -122,10 +122,10 @@ Public Class CTechnologieHTML5Audio
         ' Names containing "/" are written exactly as stored, skipping ExportFilename and its
         ' relative-path conversion.
         Dim fn As String
-        fn = m_video.m_filename
+        fn = m_sound.m_filename
 
         ' FILENAME
-        If (m_video.m_filename.IndexOf("/") > 0) Then
+        If (m_sound.m_filename.IndexOf("/") > 0) Then
             'Rien
         Else
             fn = ExportFilename(fn)
@@ -135,15 +135,15 @@ Public Class CTechnologieHTML5Audio
         ' The inner element id is userid & "Inner", and the loop script selects it by that id.
         extraparam = "  <audio " & "ID='" & userid & "Inner' width='" & w & "' height='" & h & "' "
 
-        If m_video.m_loop Then
+        If m_sound.m_loop Then
             extraparam = extraparam & "loop='true' "
         End If
 
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             extraparam = extraparam & "controls='true' "
         End If
 
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             extraparam = extraparam & "autoplay='true' "
         End If
 
@@ -181,7 +181,7 @@ Public Class CTechnologieHTML5Audio
             Dim strJS As String
             ' Other pages register the object with LMVideoSound, passing the autostart flag.
             strJS = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
-            If (m_video.m_autostart) Then
+            If (m_sound.m_autostart) Then
                 strJS = strJS & "true,"
             Else
                 strJS = strJS & "false,"
@@ -191,7 +191,7 @@ Public Class CTechnologieHTML5Audio
 
             ' Looping also restarts playback from the 'ended' event through jQuery, so $ must
             ' exist on the page.
-            If (m_video.m_loop) Then
+            If (m_sound.m_loop) Then
                 fio.WriteString("$(""#" & userid & "Inner"").bind('ended', function(){this.play();});")
             End If
 

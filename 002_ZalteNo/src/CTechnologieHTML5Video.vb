@@ -15,10 +15,10 @@ Public Class CTechnologieHTML5Video
     End Sub
 
     Public Overrides Sub DrawPreview(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim controlbar As Boolean = m_video.m_controlbar
-        m_video.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
+        Dim controlbar As Boolean = m_sound.m_controlbar
+        m_sound.m_controlbar = True ' TOUJOURS CLASSIQUE POUR L'RPERCUTION
         Draw(e.Graphics, 0, 0, m_panPreview.Width - 4, m_panPreview.Height - 4)
-        m_video.m_controlbar = controlbar
+        m_sound.m_controlbar = controlbar
 
         Dim w, h As Integer
         Dim wimg, himg As Integer
@@ -29,7 +29,7 @@ Public Class CTechnologieHTML5Video
 
         ' The note is centred over the bar. A 200x30 panel with 120x14 text gives x = 40 and y = 5
         ' after the 3-pixel lift.
-        strNoPrev = m_video.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
+        strNoPrev = m_sound.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
 
         Using fontArial As New Font("Arial", 12, FontStyle.Regular, GraphicsUnit.Pixel)
 
@@ -107,8 +107,8 @@ Public Class CTechnologieHTML5Video
         End If
         Dim w, h As Integer
         ' Width and height are 0 when the control bar is off.
-        If m_video.m_controlbar Then
-            With m_video.m_objectwrp
+        If m_sound.m_controlbar Then
+            With m_sound.m_objectwrp
                 w = .w
                 h = .h
             End With
@@ -119,10 +119,10 @@ Public Class CTechnologieHTML5Video
 
         ' A name containing "/" bypasses ExportFilename and is written as stored.
         Dim fn As String
-        fn = m_video.m_filename
+        fn = m_sound.m_filename
 
         ' FILENAME
-        If (m_video.m_filename.IndexOf("/") > 0) Then
+        If (m_sound.m_filename.IndexOf("/") > 0) Then
             'Rien
         Else
             fn = ExportFilename(fn)
@@ -132,15 +132,15 @@ Public Class CTechnologieHTML5Video
         ' The loop script selects userid & "Inner", so this id must match it.
         extraparam = "  <video " & "ID='" & userid & "Inner' width='" & w & "' height='" & h & "' "
 
-        If m_video.m_loop Then
+        If m_sound.m_loop Then
             extraparam = extraparam & "loop='true' "
         End If
 
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             extraparam = extraparam & "controls='true' "
         End If
 
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             extraparam = extraparam & "autoplay='true' "
         End If
 
@@ -167,7 +167,7 @@ Public Class CTechnologieHTML5Video
         ' There is no jQuery Mobile branch here, so the object is always registered with
         ' LMVideoSound.
         strJS = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
-        If (m_video.m_autostart) Then
+        If (m_sound.m_autostart) Then
             strJS = strJS & "true,"
         Else
             strJS = strJS & "false,"
@@ -177,7 +177,7 @@ Public Class CTechnologieHTML5Video
 
         ' Looping is also driven from the 'ended' event through jQuery, so $ must exist on the
         ' page.
-        If (m_video.m_loop) Then
+        If (m_sound.m_loop) Then
             fio.WriteString("$(""#" & userid & "Inner"").bind('ended', function(){this.play();});")
         End If
 

@@ -13,7 +13,7 @@ Public Class TabSound
     Inherits System.Windows.Forms.UserControl
 
     Public m_objwrp As CLMObject
-    Public m_video As OBJSnd
+    Public m_sound As OBJSnd
     Public m_kernel As CLMKernel
     Public lang As String
     Public slang As String
@@ -33,7 +33,7 @@ Public Class TabSound
         MyBase.New()
 
         'Bug fix
-        m_video = objmanage
+        m_sound = objmanage
         m_objwrp = obj
         m_objwrp.getKernel(m_kernel)
 
@@ -62,11 +62,11 @@ Public Class TabSound
 
 
     Private Sub ChangeFilenameInForm()
-        txtFilename.text = m_video.m_filename
+        txtFilename.text = m_sound.m_filename
         ' Only names containing a backslash, meaning local paths, are loaded into the preview
         ' here. A URL is shown but not loaded.
-        If m_video.m_filename.Length > 0 And Not m_video.m_filename.IndexOf("\") = -1 Then
-            m_video.m_technologieObject.PlayerLoadFile(m_video.m_filename)
+        If m_sound.m_filename.Length > 0 And Not m_sound.m_filename.IndexOf("\") = -1 Then
+            m_sound.m_technologieObject.PlayerLoadFile(m_sound.m_filename)
         End If
     End Sub
 
@@ -83,7 +83,7 @@ Public Class TabSound
         ' file.
         m_kernel.PushUndoModifyObject(m_objwrp, False)
 
-        m_video.m_filename = fSndSelect.SoundSelect.Filename
+        m_sound.m_filename = fSndSelect.SoundSelect.Filename
 
         ChangeFilenameInForm()
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
@@ -114,7 +114,7 @@ Public Class TabSound
 
         m_kernel.PushUndoModifyObject(m_objwrp, False)
 
-        m_video.m_filename = filename
+        m_sound.m_filename = filename
 
         ChangeFilenameInForm()
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
@@ -130,7 +130,7 @@ Public Class TabSound
         If m_blnInitDone Then Exit Sub
         m_objwrp.getKernel(m_kernel)
         OpenFile.m_kernel = Me.m_kernel
-        UcManageNameAndAlt1.Init(m_kernel, m_objwrp, m_video.GetPresetName())
+        UcManageNameAndAlt1.Init(m_kernel, m_objwrp, m_sound.GetPresetName())
         ' FillVideoTab runs before m_blnInitDone is set, so the CheckedChanged handlers it
         ' triggers exit early and push no undo entries.
         FillVideoTab()
@@ -142,9 +142,9 @@ Public Class TabSound
 
         ' The player is destroyed and its reference cleared. A later reload in
         ' TabSound_VisibleChanged then fails inside its Try and is ignored.
-        If m_video.m_technologieObject IsNot Nothing Then m_video.m_technologieObject.PlayerDestroy()
+        If m_sound.m_technologieObject IsNot Nothing Then m_sound.m_technologieObject.PlayerDestroy()
 
-        m_video.m_technologieObject = Nothing
+        m_sound.m_technologieObject = Nothing
 
     End Sub
 
@@ -155,7 +155,7 @@ Public Class TabSound
     Private Sub FillVideoTab()
 
         'set m_Technologie checkboxes
-        Select Case m_video.m_technologieflag
+        Select Case m_sound.m_technologieflag
             ' Stored flags are 0, 1, 2 and 4, with no 3. Any other value leaves every radio
             ' unchanged.
             Case 0
@@ -169,10 +169,10 @@ Public Class TabSound
         End Select
         SelectPlayer()
         ChangeFilenameInForm()
-        chkLoop.Checked = m_video.m_loop
-        chkAutoStart.Checked = m_video.m_autostart
-        chkControlBar.Checked = m_video.m_controlbar
-        chkContextMenu.Checked = m_video.m_contextmenu
+        chkLoop.Checked = m_sound.m_loop
+        chkAutoStart.Checked = m_sound.m_autostart
+        chkControlBar.Checked = m_sound.m_controlbar
+        chkContextMenu.Checked = m_sound.m_contextmenu
         If m_kernel.isjQueryMobileVersion Then
             RadioHTML5Video.Visible = True
             ' On mobile sites the HTML5 radio is the only one visible, so it moves to the top left
@@ -204,12 +204,12 @@ Public Class TabSound
             mycase = 3
         End If
 
-        m_video.CreateTechnologieObject(mycase)
-        m_video.m_technologieObject.PlayerCreate(Me.panPreview)
+        m_sound.CreateTechnologieObject(mycase)
+        m_sound.m_technologieObject.PlayerCreate(Me.panPreview)
 
         'initialisation
-        If m_video.m_filename <> "" Then
-            m_video.m_technologieObject.PlayerLoadFile(m_video.m_filename)
+        If m_sound.m_filename <> "" Then
+            m_sound.m_technologieObject.PlayerLoadFile(m_sound.m_filename)
         End If
     End Sub
 
@@ -235,7 +235,7 @@ Public Class TabSound
             ' An unchanged URL returns here, so no undo entry is pushed for it.
             If url = txtFilename.Text Then Exit Sub '-- no change whatsoever
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_filename = url
+            m_sound.m_filename = url
             ChangeFilenameInForm()
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
@@ -251,7 +251,7 @@ Public Class TabSound
         If RadioFlashVideo.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 0
+            m_sound.m_technologieflag = 0
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -262,7 +262,7 @@ Public Class TabSound
         If RadioWMP.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 1
+            m_sound.m_technologieflag = 1
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -273,7 +273,7 @@ Public Class TabSound
         If RadioQuickTime.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 2
+            m_sound.m_technologieflag = 2
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -284,7 +284,7 @@ Public Class TabSound
         If RadioHTML5Video.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 4
+            m_sound.m_technologieflag = 4
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -293,38 +293,38 @@ Public Class TabSound
         If Not m_blnInitDone Then Exit Sub
         ' Every toggle pushes its own undo entry before the value changes.
         m_kernel.PushUndoModifyObject(m_objwrp, False)
-        m_video.m_autostart = chkAutoStart.Checked
+        m_sound.m_autostart = chkAutoStart.Checked
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 
     Private Sub chkControlBar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkControlBar.CheckedChanged
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
-        m_video.m_controlbar = chkControlBar.Checked
+        m_sound.m_controlbar = chkControlBar.Checked
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 
     Private Sub chkLoop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLoop.CheckedChanged
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
-        m_video.m_loop = chkLoop.Checked
+        m_sound.m_loop = chkLoop.Checked
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 
     Private Sub chkContextMenu_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkContextMenu.CheckedChanged
         If Not m_blnInitDone Then Exit Sub
         m_kernel.PushUndoModifyObject(m_objwrp, False)
-        m_video.m_contextmenu = chkContextMenu.Checked
+        m_sound.m_contextmenu = chkContextMenu.Checked
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
     End Sub
 
     Private Sub TabSound_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Try
             If Me.Visible Then
-                If m_video IsNot Nothing AndAlso m_video.m_filename <> "" Then
+                If m_sound IsNot Nothing AndAlso m_sound.m_filename <> "" Then
                     ' The file is reloaded each time the tab becomes visible. Any error from the
                     ' player is swallowed.
-                    m_video.m_technologieObject.PlayerLoadFile(m_video.m_filename)
+                    m_sound.m_technologieObject.PlayerLoadFile(m_sound.m_filename)
                 End If
             End If
         Catch

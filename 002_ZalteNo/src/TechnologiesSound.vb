@@ -42,7 +42,7 @@ Public Class CTechnologieQT
 
         ' With no file name no control is created. PlayerLoadFile then still finds playerQT empty
         ' and returns without loading.
-        If Me.m_video.m_filename = "" Then Exit Sub
+        If Me.m_sound.m_filename = "" Then Exit Sub
         m_panPreview.Controls.Clear()
 
         Try
@@ -96,18 +96,18 @@ Public Class CTechnologieQT
         fio.WriteString("   <param name='scale' value='tofit'>")
         ' Loop is written only when on, so when it is off the plug-in default applies. The other
         ' three parameters are always written with an explicit value.
-        If m_video.m_loop Then fio.WriteString("   <param name='Loop' value='true'>")
-        If m_video.m_autostart Then
+        If m_sound.m_loop Then fio.WriteString("   <param name='Loop' value='true'>")
+        If m_sound.m_autostart Then
             fio.WriteString("   <param name='autoplay' value='true'>")
         Else
             fio.WriteString("   <param name='autoplay' value='false'>")
         End If
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             fio.WriteString("   <param name='controller' value='true'>")
         Else
             fio.WriteString("   <param name='controller' value='false'>")
         End If
-        If m_video.m_contextmenu Then
+        If m_sound.m_contextmenu Then
             fio.WriteString("   <param name='EnableContextMenu' value='true'>")
         Else
             fio.WriteString("   <param name='EnableContextMenu' value='false'>")
@@ -124,30 +124,30 @@ Public Class CTechnologieQT
         ' player is written as 0 by 0.
         Dim w As Integer = 0
         Dim h As Integer = 0
-        If m_video.m_controlbar Then
-            Dim o As LMHypKernelWrp9.CLMObject = m_video.m_objectwrp
+        If m_sound.m_controlbar Then
+            Dim o As LMHypKernelWrp9.CLMObject = m_sound.m_objectwrp
             w = o.w
             h = o.h
         End If
 
         Dim urlMovie As String = ""
-        If Me.m_video.m_filename <> "" Then
+        If Me.m_sound.m_filename <> "" Then
             ' A name containing "/" is taken as a URL. A name containing WebPath already sits in
             ' the export folder. Either way the name is used without copying.
-            If m_video.m_filename.IndexOf("/") > 0 Then
-                urlMovie = m_video.m_filename
-            ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
-                urlMovie = m_video.m_filename
+            If m_sound.m_filename.IndexOf("/") > 0 Then
+                urlMovie = m_sound.m_filename
+            ElseIf m_sound.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
+                urlMovie = m_sound.m_filename
             Else
                 'copy file
-                Dim ires As Integer = Me.m_kernel.GetExportName(m_video.m_filename, urlMovie)
+                Dim ires As Integer = Me.m_kernel.GetExportName(m_sound.m_filename, urlMovie)
                 ' GetExportName results 0 and 1 skip the copy. Any other result creates the target
                 ' folder and copies with a date check.
                 If (ires <> 0) And (ires <> 1) Then
                     'recopy videos
                     Dim fi = New FileInfo(urlMovie)
                     Directory.CreateDirectory(fi.DirectoryName)
-                    m_kernel.FCopyCheckDate(m_video.m_filename, urlMovie)
+                    m_kernel.FCopyCheckDate(m_sound.m_filename, urlMovie)
                 End If
             End If
             'change path
@@ -190,7 +190,7 @@ Public Class CTechnologieQT
         ' This appends one entry to the page's LMObjects array, with autostart written as a script
         ' literal. The trailing tag is the only part that differs between the three classes.
         Dim s As String = "LMObjects[objindex++] = LMVideoSound(" + strBaseParam + ","
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             s += "true,"
         Else
             s += "false,"
@@ -299,7 +299,7 @@ Public Class CTechnologieVideoFlash
 
 #Region "Export WEB"
     Public Sub WriteParam(ByVal fio As KernFileIO.KernFileIO)
-        If m_video.m_contextmenu Then
+        If m_sound.m_contextmenu Then
             ' Flash parameters use double quotes, built with Chr(34). The other classes use single
             ' quotes.
             fio.WriteString("   <param name=" + Chr(34) + "menu" + Chr(34) + " value=" + Chr(34) + "true" + Chr(34) + ">")
@@ -319,8 +319,8 @@ Public Class CTechnologieVideoFlash
 
         Dim w As Integer = 0
         Dim h As Integer = 0
-        If m_video.m_controlbar Then
-            Dim o As LMHypKernelWrp9.CLMObject = m_video.m_objectwrp
+        If m_sound.m_controlbar Then
+            Dim o As LMHypKernelWrp9.CLMObject = m_sound.m_objectwrp
             w = o.w
             h = o.h
         End If
@@ -331,18 +331,18 @@ Public Class CTechnologieVideoFlash
         urlFlash = m_kernel.FileToRelatifPathWeb(urlFlash)
         'copy file
         Dim urlMovie As String = ""
-        If Me.m_video.m_filename <> "" Then
-            If m_video.m_filename.IndexOf("/") > 0 Then
-                urlMovie = m_video.m_filename
-            ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
-                urlMovie = m_video.m_filename
+        If Me.m_sound.m_filename <> "" Then
+            If m_sound.m_filename.IndexOf("/") > 0 Then
+                urlMovie = m_sound.m_filename
+            ElseIf m_sound.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
+                urlMovie = m_sound.m_filename
             Else
-                Dim ires As Integer = Me.m_kernel.GetExportName(m_video.m_filename, urlMovie)
+                Dim ires As Integer = Me.m_kernel.GetExportName(m_sound.m_filename, urlMovie)
                 If (ires <> 0) And (ires <> 1) Then
                     'recopy videos
                     Dim fi = New FileInfo(urlMovie)
                     Directory.CreateDirectory(fi.DirectoryName)
-                    m_kernel.FCopyCheckDate(m_video.m_filename, urlMovie)
+                    m_kernel.FCopyCheckDate(m_sound.m_filename, urlMovie)
                 End If
             End If
             'change path
@@ -357,13 +357,13 @@ Public Class CTechnologieVideoFlash
             ' references so that they sit safely inside the quoted attributes.
             urlFlash += "?file=&#39;&#39;"
         End If
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             urlFlash += "&autostart=true"
         End If
-        If m_video.m_controlbar = False Then
+        If m_sound.m_controlbar = False Then
             urlFlash += "&controlbar=false"
         End If
-        If m_video.m_loop Then
+        If m_sound.m_loop Then
             urlFlash += "&repeat=always"
         End If
 
@@ -401,7 +401,7 @@ Public Class CTechnologieVideoFlash
     End Function
     Public Overrides Function ExportToDHTML(ByVal fio As KernFileIO.KernFileIO, ByVal userid As String, ByVal strBaseParam As String) As Boolean
         Dim s As String = "LMObjects[objindex++] = LMVideoSound(" + strBaseParam + ","
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             s += "true,"
         Else
             s += "false,"
@@ -483,21 +483,21 @@ Public Class CTechnologieWMP
         fio.WriteString("   <param name='ClickToPlay' value='true'>")
         fio.WriteString("   <param name='AutoSize' value='false'>")
         ' Looping is written as a play count of 9999 and only when looping is on.
-        If m_video.m_loop Then fio.WriteString("   <param name='PlayCount' value='9999'>")
-        If m_video.m_autostart Then
+        If m_sound.m_loop Then fio.WriteString("   <param name='PlayCount' value='9999'>")
+        If m_sound.m_autostart Then
             fio.WriteString("   <param name='AutoStart' value='true'>")
         Else
             fio.WriteString("   <param name='AutoStart' value='false'>")
         End If
         ' ShowControls and uiMode are always written together and always agree.
-        If m_video.m_controlbar Then
+        If m_sound.m_controlbar Then
             fio.WriteString("   <param name='ShowControls' value='true'>")
             fio.WriteString("   <param name='uiMode' value='full'>")
         Else
             fio.WriteString("   <param name='ShowControls' value='false'>")
             fio.WriteString("   <param name='uiMode' value='none'>")
         End If
-        If m_video.m_contextmenu Then
+        If m_sound.m_contextmenu Then
             fio.WriteString("   <param name='EnableContextMenu' value='true'>")
         Else
             fio.WriteString("   <param name='EnableContextMenu' value='false'>")
@@ -511,26 +511,26 @@ Public Class CTechnologieWMP
 
         Dim w As Integer = 0
         Dim h As Integer = 0
-        If m_video.m_controlbar Then
-            Dim o As LMHypKernelWrp9.CLMObject = m_video.m_objectwrp
+        If m_sound.m_controlbar Then
+            Dim o As LMHypKernelWrp9.CLMObject = m_sound.m_objectwrp
             w = o.w
             h = o.h
         End If
 
         Dim urlMovie As String = ""
-        If Me.m_video.m_filename <> "" Then
-            If m_video.m_filename.IndexOf("/") > 0 Then
-                urlMovie = m_video.m_filename
-            ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
-                urlMovie = m_video.m_filename
+        If Me.m_sound.m_filename <> "" Then
+            If m_sound.m_filename.IndexOf("/") > 0 Then
+                urlMovie = m_sound.m_filename
+            ElseIf m_sound.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
+                urlMovie = m_sound.m_filename
             Else
                 'copy file
-                Dim ires As Integer = Me.m_kernel.GetExportName(m_video.m_filename, urlMovie)
+                Dim ires As Integer = Me.m_kernel.GetExportName(m_sound.m_filename, urlMovie)
                 If (ires <> 0) And (ires <> 1) Then
                     'recopy videos
                     Dim fi = New FileInfo(urlMovie)
                     Directory.CreateDirectory(fi.DirectoryName)
-                    m_kernel.FCopyCheckDate(m_video.m_filename, urlMovie)
+                    m_kernel.FCopyCheckDate(m_sound.m_filename, urlMovie)
                 End If
             End If
             'change path
@@ -567,7 +567,7 @@ Public Class CTechnologieWMP
     End Function
     Public Overrides Function ExportToDHTML(ByVal fio As KernFileIO.KernFileIO, ByVal userid As String, ByVal strBaseParam As String) As Boolean
         Dim s As String = "LMObjects[objindex++] = LMVideoSound(" + strBaseParam + ","
-        If m_video.m_autostart Then
+        If m_sound.m_autostart Then
             s += "true,"
         Else
             s += "false,"
