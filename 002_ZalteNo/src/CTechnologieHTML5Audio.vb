@@ -65,7 +65,6 @@ Public Class CTechnologieHTML5Audio
     End Sub
 
     Public Function ExportFilename(filename As String) As String
-        Dim exportname As String
         Dim tmpfn As String
 
         tmpfn = ""
@@ -94,8 +93,7 @@ Public Class CTechnologieHTML5Audio
             tmpfn = m_kernel.FileToRelatifPathWeb(tmpfn)
         End If
 
-        exportname = tmpfn
-        Return exportname
+        Return tmpfn
 
     End Function
 

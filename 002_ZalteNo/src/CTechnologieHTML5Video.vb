@@ -64,7 +64,6 @@ Public Class CTechnologieHTML5Video
 
 
     Public Function ExportFilename(filename As String) As String
-        Dim exportname As String
         Dim tmpfn As String
 
         tmpfn = ""
@@ -93,8 +92,7 @@ Public Class CTechnologieHTML5Video
             tmpfn = m_kernel.FileToRelatifPathWeb(tmpfn)
         End If
 
-        exportname = tmpfn
-        Return exportname
+        Return tmpfn
 
     End Function
 
