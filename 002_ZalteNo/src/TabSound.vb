@@ -158,13 +158,13 @@ Public Class TabSound
         Select Case m_sound.m_technologieflag
             ' Stored flags are 0, 1, 2 and 4, with no 3. Any other value leaves every radio
             ' unchanged.
-            Case 0
+            Case OBJSnd.TechnoFlashVideo
                 RadioFlashVideo.Checked = True
-            Case 1
+            Case OBJSnd.TechoWindowsMediaPlayer
                 RadioWMP.Checked = True
-            Case 2
+            Case OBJSnd.TechoQuicktime
                 RadioQuickTime.Checked = True
-            Case 4
+            Case OBJSnd.TechoHTML5Audio
                 RadioHTML5Video.Checked = True
         End Select
         SelectPlayer()
@@ -251,7 +251,7 @@ Public Class TabSound
         If RadioFlashVideo.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_sound.m_technologieflag = 0
+            m_sound.m_technologieflag = OBJSnd.TechnoFlashVideo
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -262,7 +262,7 @@ Public Class TabSound
         If RadioWMP.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_sound.m_technologieflag = 1
+            m_sound.m_technologieflag = OBJSnd.TechoWindowsMediaPlayer
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -273,7 +273,7 @@ Public Class TabSound
         If RadioQuickTime.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_sound.m_technologieflag = 2
+            m_sound.m_technologieflag = OBJSnd.TechoQuicktime
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
@@ -284,7 +284,7 @@ Public Class TabSound
         If RadioHTML5Video.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_sound.m_technologieflag = 4
+            m_sound.m_technologieflag = OBJSnd.TechoHTML5Audio
             m_kernel.ReflectSizeChange(m_objwrp.objectname)
         End If
     End Sub
