@@ -220,13 +220,13 @@ Public Class TabVideo
         ' The flag mapping is 0 Flash, 1 WMP, 2 QuickTime, 3 HTML5. The same numbers are used in
         ' SelectPlayer, the radio handlers and CreateTechnologieObject.
         Select Case m_video.m_technologieflag
-            Case 0
+            Case OBJFlv.TechnoFlashVideo
                 RadioFlashVideo.Checked = True
-            Case 1
+            Case OBJFlv.TechoWindowsMediaPlayer
                 RadioWMP.Checked = True
-            Case 2
+            Case OBJFlv.TechoQuicktime
                 RadioQuickTime.Checked = True
-            Case 3
+            Case OBJFlv.TechoHTML5Video
                 RadioHTML5Video.Checked = True
         End Select
         ' SelectPlayer is called directly because the radio handlers exit before init is done.
@@ -264,19 +264,19 @@ Public Class TabVideo
     Private Sub SelectPlayer()
         Dim iTech As Integer
         If RadioFlashVideo.Checked Then
-            iTech = 0
+            iTech = OBJFlv.TechnoFlashVideo
             LabelQuality.Enabled = True
             ComboQuality.Enabled = True
         ElseIf RadioWMP.Checked Then
-            iTech = 1
+            iTech = OBJFlv.TechoWindowsMediaPlayer
             LabelQuality.Enabled = False
             ComboQuality.Enabled = False
         ElseIf RadioQuickTime.Checked Then
-            iTech = 2
+            iTech = OBJFlv.TechoQuicktime
             LabelQuality.Enabled = False
             ComboQuality.Enabled = False
         ElseIf RadioHTML5Video.Checked Then
-            iTech = 3
+            iTech = OBJFlv.TechoHTML5Video
             LabelQuality.Enabled = False
             ComboQuality.Enabled = False
         End If
@@ -321,7 +321,7 @@ Public Class TabVideo
             ' SelectPlayer rebuilds the preview first. The undo push must come before the flag
             ' write so the old flag is saved.
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 0
+            m_video.m_technologieflag = OBJFlv.TechnoFlashVideo
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
     End Sub
@@ -330,7 +330,7 @@ Public Class TabVideo
         If RadioWMP.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 1
+            m_video.m_technologieflag = OBJFlv.TechoWindowsMediaPlayer
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
     End Sub
@@ -339,7 +339,7 @@ Public Class TabVideo
         If RadioQuickTime.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 2
+            m_video.m_technologieflag = OBJFlv.TechoQuicktime
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
     End Sub
@@ -349,7 +349,7 @@ Public Class TabVideo
         If RadioHTML5Video.Checked = True Then
             SelectPlayer()
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_video.m_technologieflag = 3
+            m_video.m_technologieflag = OBJFlv.TechoHTML5Video
             m_kernel.ReflectPropertyChange(m_objwrp.objectname)
         End If
     End Sub
