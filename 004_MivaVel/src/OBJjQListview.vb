@@ -275,9 +275,9 @@ Public Class OBJjQListview
         Dim density As Double
         Dim cssString As String = ""
         Dim tempString As String = ""
-        Dim selecotr_listItem As String = ".ui-li"
-        Dim selecotr_listItemAndLink As String = ""
-        Dim selecotr_listItemAndLink_last_child As String = ""
+        Dim selector_listItem As String = ".ui-li"
+        Dim selector_listItemAndLink As String = ""
+        Dim selector_listItemAndLink_last_child As String = ""
         Dim cssFontFamilyString As String = ""
         Dim backGroundImageString As String = ""
         Dim cssColorString As String = ""
@@ -314,12 +314,12 @@ Public Class OBJjQListview
         If isCategory Then
             ' Appended without a space, so the rule matches elements that carry both ui-li and
             ' ui-li-divider.
-            selecotr_listItem &= ".ui-li-divider"
+            selector_listItem &= ".ui-li-divider"
             textFont = m_textFontCategory
         End If
-        selecotr_listItemAndLink = "#" & ObjectName & " " & selecotr_listItem & ", #" & ObjectName & " " & selecotr_listItem & " .ui-btn-text a"
+        selector_listItemAndLink = "#" & ObjectName & " " & selector_listItem & ", #" & ObjectName & " " & selector_listItem & " .ui-btn-text a"
 
-        selecotr_listItemAndLink_last_child &= "#" & ObjectName & " .ui-li.ui-last-child"
+        selector_listItemAndLink_last_child &= "#" & ObjectName & " .ui-li.ui-last-child"
 
         Dim selectedColor = textFont.col
         backGroundImageString = " background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & startColorStr & ",endColorstr=" & endColorstr & ", gradientType=0);"
@@ -340,14 +340,14 @@ Public Class OBJjQListview
         Using sizeFont As Font = textFont.CreateFont()
             cssSizeString = "font-size: " & sizeFont.Size & "px !important;"
         End Using
-        cssString = selecotr_listItemAndLink & " { " & cssColorString & vbNewLine & _
+        cssString = selector_listItemAndLink & " { " & cssColorString & vbNewLine & _
                 cssFontString & vbNewLine & _
                 cssFontFamilyString & vbNewLine & _
                 cssSizeString & vbNewLine & "}"
 
-        cssString &= "#" & ObjectName & " " & selecotr_listItem & "{" & backGroundImageString & vbNewLine & tempString & "}"
+        cssString &= "#" & ObjectName & " " & selector_listItem & "{" & backGroundImageString & vbNewLine & tempString & "}"
         If isCategory = False Then
-            cssString &= "#" & ObjectName & " " & selecotr_listItem & " .ui-btn-inner {border-top: 0px !important; border-bottom: 1px solid " & endColorRgbaStr & ";}"
+            cssString &= "#" & ObjectName & " " & selector_listItem & " .ui-btn-inner {border-top: 0px !important; border-bottom: 1px solid " & endColorRgbaStr & ";}"
         End If
 
         Return cssString
