@@ -159,9 +159,9 @@ Public Class OBJjQListview
                 If buffer = "[~]" Then
                     Exit Do
                 End If
-                Dim temp As New jQListItem(m_kernel)
-                LoadItemFromString(temp, buffer)
-                m_items.Add(temp)
+                Dim loadedItem As New jQListItem(m_kernel)
+                LoadItemFromString(loadedItem, buffer)
+                m_items.Add(loadedItem)
             Loop
             fio.LoadStringW(m_ColorItem)
             fio.LoadStringW(m_ColorCategory)
@@ -270,11 +270,11 @@ Public Class OBJjQListview
         Dim startColorStr, middleColorStr, endColorstr, endColorRgbaStr As String
         Dim startColor, endColor As Color
         Dim ColorStr_temp As String
-        Dim Color_temp As Color
+        Dim paletteColor As Color
         Dim lightDelta, darkDelta As Integer
         Dim density As Double
         Dim cssString As String = ""
-        Dim tempString As String = ""
+        Dim gradientString As String = ""
         Dim selector_listItem As String = ".ui-li"
         Dim selector_listItemAndLink As String = ""
         Dim selector_listItemAndLink_last_child As String = ""
@@ -290,13 +290,13 @@ Public Class OBJjQListview
         ' points lighter to 10 points darker, clamped to 0..100. For example, 50 gives 60% and
         ' 40%, and 95 gives 100% and 85%.
         m_kernel.FindColorInPalette(objectColor, density, R1, G1, B1, A1, -1)
-        Color_temp = System.Drawing.Color.FromArgb(R1, G1, B1)
+        paletteColor = System.Drawing.Color.FromArgb(R1, G1, B1)
         lightDelta = Math.Min(A1 + 10, 100)
         darkDelta = Math.Max(A1 - 10, 0)
         ' GetHue returns degrees, so it is divided by 360. All three HSL arguments are passed as
         ' fractions from 0 to 1.
-        Dim newLightRgb As Color = RalreRel.HSL.ToRGB(Color_temp.GetHue() / 360, Color_temp.GetSaturation(), lightDelta / 100.0)
-        Dim newDarkRgb As Color = RalreRel.HSL.ToRGB(Color_temp.GetHue() / 360, Color_temp.GetSaturation(), darkDelta / 100.0)
+        Dim newLightRgb As Color = RalreRel.HSL.ToRGB(paletteColor.GetHue() / 360, paletteColor.GetSaturation(), lightDelta / 100.0)
+        Dim newDarkRgb As Color = RalreRel.HSL.ToRGB(paletteColor.GetHue() / 360, paletteColor.GetSaturation(), darkDelta / 100.0)
 
         ' Density becomes the alpha byte: 0.5 gives 128 and 1.0 gives 255. The legacy IE filter
         ' takes colours as #AARRGGBB.
@@ -325,7 +325,7 @@ Public Class OBJjQListview
         backGroundImageString = " background-image: none; filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" & startColorStr & ",endColorstr=" & endColorstr & ", gradientType=0);"
         ' The prefixed forms come first and the unprefixed linear-gradient last, so browsers that
         ' understand the standard form use it.
-        tempString = "background-image: -ms-linear-gradient(top, " & middleColorStr & " 0%, " & endColorRgbaStr & " 100%);" & _
+        gradientString = "background-image: -ms-linear-gradient(top, " & middleColorStr & " 0%, " & endColorRgbaStr & " 100%);" & _
                 "background-image: -moz-linear-gradient(top, " & middleColorStr & " 0%, " & endColorRgbaStr & " 100%);" & _
                 "background-image: -o-linear-gradient(top, " & middleColorStr & " 0%, " & endColorRgbaStr & " 100%);" & _
                 "background-image: -webkit-gradient(linear, left top, left bottom, color-stop(0, " & middleColorStr & "), color-stop(1, " & endColorRgbaStr & "));" & _
@@ -345,7 +345,7 @@ Public Class OBJjQListview
                 cssFontFamilyString & vbNewLine & _
                 cssSizeString & vbNewLine & "}"
 
-        cssString &= "#" & ObjectName & " " & selector_listItem & "{" & backGroundImageString & vbNewLine & tempString & "}"
+        cssString &= "#" & ObjectName & " " & selector_listItem & "{" & backGroundImageString & vbNewLine & gradientString & "}"
         If isCategory = False Then
             cssString &= "#" & ObjectName & " " & selector_listItem & " .ui-btn-inner {border-top: 0px !important; border-bottom: 1px solid " & endColorRgbaStr & ";}"
         End If
@@ -615,19 +615,19 @@ Public Class OBJjQListview
         ' Items are rebuilt field by field into a new list, so editing the copy's items does not
         ' touch the source's item objects.
         For Each item As jQListItem In m_obj.m_items
-            Dim temp As New jQListItem(m_kernel)
-            temp.m_caption = item.m_caption
-            temp.m_itemType = item.m_itemType
-            temp.m_bubbleCount = item.m_bubbleCount
-            temp.m_bubbleVisible = item.m_bubbleVisible
-            temp.m_data_icon = item.m_data_icon
-            temp.m_branchLeft.LinkTo = item.m_branchLeft.LinkTo
-            temp.m_branchLeft.jQEffect = item.m_branchLeft.jQEffect
-            temp.m_branchRight.LinkTo = item.m_branchRight.LinkTo
-            temp.m_branchRight.jQEffect = item.m_branchRight.jQEffect
-            temp.m_imgVisible = item.m_imgVisible
-            temp.m_imgSrc = item.m_imgSrc
-            m_items.Add(temp)
+            Dim copiedItem As New jQListItem(m_kernel)
+            copiedItem.m_caption = item.m_caption
+            copiedItem.m_itemType = item.m_itemType
+            copiedItem.m_bubbleCount = item.m_bubbleCount
+            copiedItem.m_bubbleVisible = item.m_bubbleVisible
+            copiedItem.m_data_icon = item.m_data_icon
+            copiedItem.m_branchLeft.LinkTo = item.m_branchLeft.LinkTo
+            copiedItem.m_branchLeft.jQEffect = item.m_branchLeft.jQEffect
+            copiedItem.m_branchRight.LinkTo = item.m_branchRight.LinkTo
+            copiedItem.m_branchRight.jQEffect = item.m_branchRight.jQEffect
+            copiedItem.m_imgVisible = item.m_imgVisible
+            copiedItem.m_imgSrc = item.m_imgSrc
+            m_items.Add(copiedItem)
         Next
         m_ColorItem = m_obj.m_ColorItem
         m_ColorCategory = m_obj.m_ColorCategory
