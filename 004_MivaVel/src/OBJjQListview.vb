@@ -353,9 +353,7 @@ Public Class OBJjQListview
         Return cssString
     End Function
     Public Function BuildCSSString() As String
-        Dim cssString As String = BuildCSSStringForObject(m_ColorItem, False) & vbNewLine & BuildCSSStringForObject(m_ColorCategory, True)
-
-        Return cssString
+        Return BuildCSSStringForObject(m_ColorItem, False) & vbNewLine & BuildCSSStringForObject(m_ColorCategory, True)
     End Function
     ''' <summary>
     ''' Counts the rows after index i up to the next category or the end. For [Cat, Item, Item, Cat,
