@@ -434,7 +434,6 @@ Public Class OBJjQListview
     End Function
     Public Function BuildHTMLString(ByVal rgbString As String, ByVal preview As Boolean) As String
         Dim res As String
-        Dim _preview As Boolean = preview
         ' From here on, data-theme on the list and its dividers uses the object name, whatever
         ' theme was loaded. Save writes this value back.
         m_themeItem = ObjectName
@@ -536,7 +535,7 @@ Public Class OBJjQListview
                 If (item.m_imgVisible) Then
                     ' The preview passes isWeb = False, which returns the source path unchanged;
                     ' only export copies or converts the image.
-                    res &= "<img src=""" & GetImageFilenameForHTML(item.m_imgSrc, Not _preview) & """ class=""ui-li-icon"">"
+                    res &= "<img src=""" & GetImageFilenameForHTML(item.m_imgSrc, Not preview) & """ class=""ui-li-icon"">"
                 End If
                 res &= leadE
                 If m_splitbutton Then
