@@ -23,16 +23,16 @@ Public Class TabjQListview
 
   Public Sub New(ByVal objmanage As OBJjQListview, ByVal obj As CLMObject)
 
-    Dim value As String()
-    Dim str As String
+    Dim langParts As String()
+    Dim appLanguage As String
     m_jQListview = objmanage
     m_objwrp = obj
     m_objwrp.GetKernel(m_kernel)
-    m_kernel.GetAppliactionLanguage(str)
+    m_kernel.GetAppliactionLanguage(appLanguage)
     ' "fr-FR" gives lang "fr" and slang "FR"; without a hyphen, slang is empty.
-    value = str.Split("-"c)
-    lang = value(0)
-    If value.Length > 1 Then slang = value(1) Else slang = ""
+    langParts = appLanguage.Split("-"c)
+    lang = langParts(0)
+    If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
     ' Cet appel est requis par le concepteur.
     InitializeComponent()
