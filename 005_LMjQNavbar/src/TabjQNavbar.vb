@@ -21,19 +21,19 @@ Public Class TabjQNavbar
     ''' </summary>
     Public Sub New(ByVal objmanage As OBJjQNavbar, ByVal obj As LMHypKernelWrp9.CLMObject)
 
-        Dim ptabf() As String
+        Dim langParts() As String
 
         m_jQNavbar = objmanage
         m_objwrp = obj
 
 
         m_objwrp.GetKernel(m_kernel)
-        Dim res As String
-        m_kernel.GetAppliactionLanguage(res)
+        Dim appLanguage As String
+        m_kernel.GetAppliactionLanguage(appLanguage)
         ' For example "fr-FR" gives lang "fr" and slang "FR". With no dash, slang is empty.
-        ptabf = res.Split(New Char() {CChar("-")})
-        lang = ptabf(0)
-        If ptabf.Length > 1 Then slang = ptabf(1) Else slang = ""
+        langParts = appLanguage.Split(New Char() {CChar("-")})
+        lang = langParts(0)
+        If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
 
         InitializeComponent()
@@ -260,13 +260,13 @@ Public Class TabjQNavbar
 
     Private Sub butLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butLink.Click
         If (UcItemEditor1.mis_edit Is Nothing) Then Exit Sub
-        Dim res As String
-        m_kernel.GetAppliactionLanguage(res)
+        Dim appLanguage As String
+        m_kernel.GetAppliactionLanguage(appLanguage)
         Dim b As New CLMBranch
         ' The dialog edits a copy, so Cancel leaves the item unchanged. The copy is written back
         ' only after the undo snapshot on OK.
         UcItemEditor1.mis_edit.m_jQNavItem.m_branch.CopyTo(b)
-        Dim fo As New FormBranch(res, m_kernel)
+        Dim fo As New FormBranch(appLanguage, m_kernel)
         fo.SetKernelBranch(m_kernel, b)
         Dim p As Form = Application.OpenForms(0)
         If (fo.ShowDialog(p) = DialogResult.OK) Then
@@ -310,9 +310,9 @@ Public Class TabjQNavbar
         Dim ttlogfont As New CLogFont("", 0, 0)
         ttlogfont = m_jQNavbar.m_textFontNormal
 
-        Dim temp As New FormChooseFont(Me.m_kernel)
-        temp.ChooseFontStr(ttlogfont.fontcolorStr)
-        temp.Dispose()
+        Dim chooseFontForm As New FormChooseFont(Me.m_kernel)
+        chooseFontForm.ChooseFontStr(ttlogfont.fontcolorStr)
+        chooseFontForm.Dispose()
         m_jQNavbar.m_textFontNormal = ttlogfont
 
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
@@ -325,9 +325,9 @@ Public Class TabjQNavbar
         Dim ttlogfont As New CLogFont("", 0, 0)
         ttlogfont = m_jQNavbar.m_textFontActive
 
-        Dim temp As New FormChooseFont(Me.m_kernel)
-        temp.ChooseFontStr(ttlogfont.fontcolorStr)
-        temp.Dispose()
+        Dim chooseFontForm As New FormChooseFont(Me.m_kernel)
+        chooseFontForm.ChooseFontStr(ttlogfont.fontcolorStr)
+        chooseFontForm.Dispose()
         m_jQNavbar.m_textFontActive = ttlogfont
 
         m_kernel.ReflectPropertyChange(m_objwrp.objectname)
