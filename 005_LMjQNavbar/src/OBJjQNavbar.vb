@@ -432,8 +432,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Function
 
     Public Function BuildCSSString() As String
-        Dim temp As String = BuildCSSStringByState() & vbCrLf & BuildCSSStringByState(True)
-        Return temp
+        Return BuildCSSStringByState() & vbCrLf & BuildCSSStringByState(True)
     End Function
 
     Public Function BuildHTMLString(ByVal rgbString As String) As String
@@ -526,8 +525,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         If m_items.Count = 0 Then Return True
 
 
-        Dim temp As String = BuildHTMLString("")
-        fio.WriteString(temp)
+        fio.WriteString(BuildHTMLString(""))
 
         Return True
     End Function
