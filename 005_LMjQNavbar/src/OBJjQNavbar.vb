@@ -344,7 +344,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     ''' variant prefixes .ui-btn-active and uses the darkened colour.
     ''' </summary>
     Public Function BuildCSSStringByState(Optional ByVal isActive As Boolean = False) As String
-        Dim temp As String = ""
+        Dim css As String = ""
         Dim statestring As String = ""
         Dim backgroundNColorNormal As String = Me.m_ColorNormal
         Dim opacity As Double = 1
@@ -425,10 +425,10 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         If ffont.lfUnderline = 1 Then fontDecorN = "text-decoration: underline;"
 
 
-        temp = buttnState & " { " & bordN & vbCrLf & bord1N & vbCrLf & colorN & vbCrLf & textFontN & vbCrLf & fontFamilyN & vbCrLf & fontSizeN & vbCrLf & fontStyleN & vbCrLf & fontDecorN & vbCrLf & "} " & vbCrLf & spanState & " { " & fontSizeN & vbCrLf & fontDecorN & " } "
-        temp &= "#" & Me.ObjectName & " .ui-btn-inner {border-top: 0px !important;}"
+        css = buttnState & " { " & bordN & vbCrLf & bord1N & vbCrLf & colorN & vbCrLf & textFontN & vbCrLf & fontFamilyN & vbCrLf & fontSizeN & vbCrLf & fontStyleN & vbCrLf & fontDecorN & vbCrLf & "} " & vbCrLf & spanState & " { " & fontSizeN & vbCrLf & fontDecorN & " } "
+        css &= "#" & Me.ObjectName & " .ui-btn-inner {border-top: 0px !important;}"
 
-        Return temp
+        Return css
     End Function
 
     Public Function BuildCSSString() As String
@@ -436,7 +436,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
     End Function
 
     Public Function BuildHTMLString(ByVal rgbString As String) As String
-        Dim temp As String
+        Dim html As String
         Dim ffont As LMUtilRes9.CLogFont = m_textFontNormal
 
         Dim strFixed As String = ""
@@ -449,14 +449,14 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
             strIconpos = "data-iconpos=""" & m_iconpos & """ "
         End If
 
-        temp = "<div id=""" & Me.ObjectName & """ data-theme=""" & ObjectName & """ data-role=""navbar"" " & strFixed & strIconpos & ">" & vbCrLf
+        html = "<div id=""" & Me.ObjectName & """ data-theme=""" & ObjectName & """ data-role=""navbar"" " & strFixed & strIconpos & ">" & vbCrLf
         ' A non-empty rgbString wraps the bar in a coloured div for the preview; export passes "".
         If rgbString <> "" Then
-            temp = "<div style='" & rgbString & ";'>" & temp
+            html = "<div style='" & rgbString & ";'>" & html
         End If
 
 
-        temp &= "<ul>" & vbCrLf
+        html &= "<ul>" & vbCrLf
         Dim bempty As Boolean = False
 
         ' With no items, a temporary "???" item is added so the preview still renders a bar. It is
@@ -495,12 +495,12 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
             ' empty caption gets &nbsp; so the anchor is not empty.
             If m_iconpos <> "notext" Then
                 If item.m_caption <> "" Then
-                    temp &= strItem & ">" & item.m_caption & "</a></li>" & vbCrLf
+                    html &= strItem & ">" & item.m_caption & "</a></li>" & vbCrLf
                 Else
-                    temp &= strItem & ">&nbsp;</a></li>" & vbCrLf
+                    html &= strItem & ">&nbsp;</a></li>" & vbCrLf
                 End If
             Else
-                temp &= strItem & "></a></li>" & vbCrLf
+                html &= strItem & "></a></li>" & vbCrLf
             End If
         Next
 
@@ -508,14 +508,14 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
             m_items.RemoveAt(0)
         End If
 
-        temp &= "</ul>" & vbCrLf
-        temp &= "</div>" & vbCrLf
+        html &= "</ul>" & vbCrLf
+        html &= "</div>" & vbCrLf
 
         If rgbString <> "" Then
-            temp &= "</div>"
+            html &= "</div>"
         End If
 
-        Return temp
+        Return html
     End Function
 
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String, ByRef tab As Integer) As Boolean
