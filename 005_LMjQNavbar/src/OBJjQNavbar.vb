@@ -347,12 +347,12 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         Dim css As String = ""
         Dim statestring As String = ""
         Dim backgroundNColorNormal As String = Me.m_ColorNormal
-        Dim opacity As Double = 1
+        Dim shade As Double = 1
         Dim ffont As LMUtilRes9.CLogFont = m_textFontNormal
 
         If isActive Then
             statestring = ".ui-btn-active"
-            opacity = 0.75
+            shade = 0.75
         End If
 
         Dim buttnState As String = statestring & ".ui-btn-up-" & Me.ObjectName & ", " & statestring & ".ui-btn-down-" & Me.ObjectName & ", " & statestring & ".ui-btn-hover-" & Me.ObjectName
@@ -372,7 +372,7 @@ Public Class OBJjQNavbar : Inherits CLMManageObject
         m_kernel.FindColorInPalette(backgroundNColorNormal, alpha, r1, g1, b1, l1, -1)
         ' The active state darkens the palette colour before the gradient is derived, e.g.
         ' (200,100,40) * 0.75 -> (150,75,30).
-        Dim baseColor As Color = System.Drawing.Color.FromArgb(Convert.ToInt32(r1 * opacity), Convert.ToInt32(g1 * opacity), Convert.ToInt32(b1 * opacity))
+        Dim baseColor As Color = System.Drawing.Color.FromArgb(Convert.ToInt32(r1 * shade), Convert.ToInt32(g1 * shade), Convert.ToInt32(b1 * shade))
 
         ' l1 is treated as a 0–100 lightness. The gradient runs from 10 points lighter to 10
         ' points darker, clamped, e.g. l1 = 95 gives 100 and 85. GetHue returns degrees, so it is
