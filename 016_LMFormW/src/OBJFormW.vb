@@ -395,13 +395,10 @@ Public Class OBJFormW
 
     ' Save is called when the object is exported into a file
     Public Overrides Function Save(fio As KernFileIO.KernFileIO) As Boolean
-        Dim jsonString As String
-
         ' JsonMapper.ToJson(m_content) gives the JSON kept from its last call, without the changes made inside it since
         Dim writer As New JsonWriter
         m_content.ToJson(writer)
-        jsonString = writer.ToString
-        fio.WriteString(jsonString)
+        fio.WriteString(writer.ToString)
 
         Return True
     End Function
@@ -975,8 +972,7 @@ Public Class OBJFormW
         Dim other As OBJFormW = obj
         Dim writer As New JsonWriter ' fresh JSON, as in Save
         other.m_content.ToJson(writer)
-        Dim str As String = writer.ToString
-        m_content = JsonMapper.ToObject(str)
+        m_content = JsonMapper.ToObject(writer.ToString)
     End Sub
 
     Public Overrides Sub GetDefaultWH(ByRef w As Integer, ByRef h As Integer)
