@@ -422,14 +422,14 @@ Public Class OBJFormW
         ' and take measurements for red=top, green=(middle with red and blue, and blue = bottom)
         ' this results in the height of the record, because the regions have same bg color result
         ' in the height of the record
-        Dim strTHML As String = m_kernel.SetupjQTempDir()
+        Dim strTempDir As String = m_kernel.SetupjQTempDir()
 
         Dim strHTMLFILE As String = ""
         m_kernel.GetCurrentHTMLName(strHTMLFILE)
 
-        Dim fio As FileInfo = New FileInfo(strHTMLFILE)
+        Dim htmlFile As FileInfo = New FileInfo(strHTMLFILE)
 
-        Dim strTempFile As String = strTHML + fio.Name.Substring(0, fio.Name.Length - fio.Extension.Length) + "_" + ObjectName + "_draw.html"
+        Dim strTempFile As String = strTempDir + htmlFile.Name.Substring(0, htmlFile.Name.Length - htmlFile.Extension.Length) + "_" + ObjectName + "_draw.html"
 
         Dim strTopPage As String = m_CManagejQuery.BuildTopHTMLPageString(objwrp)
 
@@ -704,11 +704,11 @@ Public Class OBJFormW
         ' 2010 color notation and hex...
         Dim gradientFrom, gradientTo As String
 
-        Dim Col As System.Drawing.Color = System.Drawing.Color.FromArgb(alpha * 255, mycolor2.R, mycolor2.G, mycolor2.B)
-        Dim CL As System.Drawing.Color = System.Drawing.Color.FromArgb(alpha * 255, mycolor3.R, mycolor3.G, mycolor3.B)
+        Dim gradientFromColor As System.Drawing.Color = System.Drawing.Color.FromArgb(alpha * 255, mycolor2.R, mycolor2.G, mycolor2.B)
+        Dim gradientToColor As System.Drawing.Color = System.Drawing.Color.FromArgb(alpha * 255, mycolor3.R, mycolor3.G, mycolor3.B)
 
-        gradientFrom = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", Col.A, Col.R, Col.G, Col.B)
-        gradientTo = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", CL.A, CL.R, CL.G, CL.B)
+        gradientFrom = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", gradientFromColor.A, gradientFromColor.R, gradientFromColor.G, gradientFromColor.B)
+        gradientTo = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", gradientToColor.A, gradientToColor.R, gradientToColor.G, gradientToColor.B)
 
         ' IE should use gradient property: filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=#00FFFF,endColorstr=#FFFFFF); /* IE */
         ' Multiple background should be considered in the future
@@ -822,9 +822,9 @@ Public Class OBJFormW
 
             graf.DrawImage(m_bitmap, x, y, wid, hei)
         Else
-            Dim _b As Bitmap = CType(m_ResMan.GetObject("ImageThumbnail"), Bitmap)
-            _b.MakeTransparent(System.Drawing.Color.Magenta)
-            graf.DrawImage(_b, 0, 0, wi, hi)
+            Dim thumbnail As Bitmap = CType(m_ResMan.GetObject("ImageThumbnail"), Bitmap)
+            thumbnail.MakeTransparent(System.Drawing.Color.Magenta)
+            graf.DrawImage(thumbnail, 0, 0, wi, hi)
         End If
 
     End Sub
