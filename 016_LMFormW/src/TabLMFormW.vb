@@ -369,23 +369,23 @@ Public Class TabLMFormW
 
     ''' <summary>
     ''' Builds a new array in which the element at index trades places with the one before it.
-    ''' Adding 1 to temp inside the loop skips the slot already copied as part of the pair. For
+    ''' Adding 1 to pos inside the loop skips the slot already copied as part of the pair. For
     ''' example, [A, B, C] with index 2 gives [A, C, B]. With index 0 no pair matches and the order
     ''' is kept, and the Up button is disabled there. An empty list leaves everything untouched and
     ''' pushes no undo step.
     ''' </summary>
     Private Sub MoveElementUp(ByVal index As Integer)
-        Dim temp As Integer
+        Dim pos As Integer
         Dim tmp_j_elements As New LitJson.JsonData
         If m_form.m_content("elements").Count = 0 Then
         Else
-            For temp = 0 To m_form.m_content("elements").Count - 1
-                If temp = (index - 1) Then
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp + 1))
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp))
-                    temp += 1
+            For pos = 0 To m_form.m_content("elements").Count - 1
+                If pos = (index - 1) Then
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos + 1))
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos))
+                    pos += 1
                 Else
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp))
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos))
                 End If
             Next
             ' The undo step is pushed after the new order is built but before it is assigned, so
@@ -397,20 +397,20 @@ Public Class TabLMFormW
     ''' <summary>
     ''' Same pair swap as MoveElementUp, but between index and index + 1. For example, [A, B, C]
     ''' with index 0 gives [B, A, C]. The index must be below the last position, because element
-    ''' temp + 1 is read, and the Down button is disabled at the last row.
+    ''' pos + 1 is read, and the Down button is disabled at the last row.
     ''' </summary>
     Private Sub MoveElementDown(ByVal index As Integer)
-        Dim temp As Integer
+        Dim pos As Integer
         Dim tmp_j_elements As New LitJson.JsonData
         If m_form.m_content("elements").Count = 0 Then
         Else
-            For temp = 0 To m_form.m_content("elements").Count - 1
-                If temp = index Then
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp + 1))
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp))
-                    temp += 1
+            For pos = 0 To m_form.m_content("elements").Count - 1
+                If pos = index Then
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos + 1))
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos))
+                    pos += 1
                 Else
-                    tmp_j_elements.Add(m_form.m_content("elements")(temp))
+                    tmp_j_elements.Add(m_form.m_content("elements")(pos))
                 End If
             Next
             PushUndo()
@@ -445,7 +445,7 @@ Public Class TabLMFormW
 
     End Sub
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
-        Dim temp As Integer
+        Dim pos As Integer
         ' Switching to the custom type runs FormTypeList_SelectedIndexChanged if the selection
         ' changes. That pushes its own undo step and keeps the elements, so the type is recorded
         ' before the element is removed.
@@ -454,13 +454,13 @@ Public Class TabLMFormW
         index = Me.ElementsListbox.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
-        temp = 0
+        pos = 0
         ' Copies every element except the selected one. If the deleted row was the last one,
         ' FillElementsListbox finds the old index out of range and no row stays selected.
         ' Otherwise the row below moves up into the selected position.
-        For temp = 0 To m_form.m_content("elements").Count - 1
-            If temp <> index Then
-                tmp_j_elements.Add(m_form.m_content("elements")(temp))
+        For pos = 0 To m_form.m_content("elements").Count - 1
+            If pos <> index Then
+                tmp_j_elements.Add(m_form.m_content("elements")(pos))
             End If
         Next
         PushUndo()
@@ -880,20 +880,20 @@ Public Class TabLMFormW
     Private Sub EditSelectUpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSelectUpButton.Click
         If Me.EditSelectChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditSelectChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
         ' Same pair swap as MoveElementUp, applied to the choices of the selected element. For
         ' example, ["a", "b", "c"] with "c" selected gives ["a", "c", "b"].
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = (Me.EditSelectChoices.SelectedIndex - 1) Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1))
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
-                temp += 1
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = (Me.EditSelectChoices.SelectedIndex - 1) Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
+                pos += 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
             End If
         Next
         PushUndo()
@@ -912,20 +912,20 @@ Public Class TabLMFormW
     Private Sub EditSelectDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSelectDownButton.Click
         If Me.EditSelectChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditSelectChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
         ' Swaps the selected choice with the next one. The Down button is disabled on the last
-        ' row, where temp + 1 would be past the end. The choices are stored back as strings.
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = Me.EditSelectChoices.SelectedIndex Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1).ToString)
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
-                temp = temp + 1
+        ' row, where pos + 1 would be past the end. The choices are stored back as strings.
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = Me.EditSelectChoices.SelectedIndex Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
+                pos = pos + 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
             End If
         Next
         PushUndo()
@@ -972,7 +972,7 @@ Public Class TabLMFormW
     End Sub
     Private Sub FillCheckboxDefaultChoiceComboBox()
         Dim i, j, k As Integer
-        Dim temp As String
+        Dim choiceText As String
         EditCheckboxDefaultChoice.Items.Clear()
         For j = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
             EditCheckboxDefaultChoice.Items.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(j).ToString)
@@ -980,9 +980,9 @@ Public Class TabLMFormW
         ' The stored checkbox default is an array of choice texts, but the combo shows only one.
         ' If several texts match, the last matching item is selected.
         For i = 0 To EditCheckboxDefaultChoice.Items.Count - 1
-            temp = EditCheckboxDefaultChoice.Items(i).ToString
+            choiceText = EditCheckboxDefaultChoice.Items(i).ToString
             For k = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue").Count - 1
-                If temp = m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue")(k).ToString Then
+                If choiceText = m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("defaultValue")(k).ToString Then
                     EditCheckboxDefaultChoice.SelectedIndex = i
                 End If
             Next
@@ -1022,18 +1022,18 @@ Public Class TabLMFormW
     Private Sub EditRadioUpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditRadioUpButton.Click
         If Me.EditRadioChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditRadioChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = (Me.EditRadioChoices.SelectedIndex - 1) Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1))
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
-                temp += 1
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = (Me.EditRadioChoices.SelectedIndex - 1) Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
+                pos += 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
             End If
         Next
         PushUndo()
@@ -1052,18 +1052,18 @@ Public Class TabLMFormW
     Private Sub EditRadioDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditRadioDownButton.Click
         If Me.EditRadioChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditRadioChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = Me.EditRadioChoices.SelectedIndex Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1).ToString)
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
-                temp = temp + 1
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = Me.EditRadioChoices.SelectedIndex Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
+                pos = pos + 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
             End If
         Next
         PushUndo()
@@ -1165,18 +1165,18 @@ Public Class TabLMFormW
     Private Sub EditCheckboxUpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditCheckboxUpButton.Click
         If Me.EditCheckboxChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditCheckboxChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = (Me.EditCheckboxChoices.SelectedIndex - 1) Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1))
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
-                temp += 1
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = (Me.EditCheckboxChoices.SelectedIndex - 1) Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
+                pos += 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp))
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos))
             End If
         Next
         PushUndo()
@@ -1195,18 +1195,18 @@ Public Class TabLMFormW
     Private Sub EditCheckboxDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditCheckboxDownButton.Click
         If Me.EditCheckboxChoices.SelectedIndex = -1 Then Exit Sub
 
-        Dim temp As Integer
+        Dim pos As Integer
         Dim idx As Integer
         idx = Me.EditCheckboxChoices.SelectedIndex
         Dim tmp_j_elements As New LitJson.JsonData
         tmp_j_elements.InitArray()
-        For temp = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
-            If temp = Me.EditCheckboxChoices.SelectedIndex Then
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp + 1).ToString)
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
-                temp = temp + 1
+        For pos = 0 To m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices").Count - 1
+            If pos = Me.EditCheckboxChoices.SelectedIndex Then
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos + 1).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
+                pos = pos + 1
             Else
-                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(temp).ToString)
+                tmp_j_elements.Add(m_form.m_content("elements")(Me.ElementsListbox.SelectedIndex)("choices")(pos).ToString)
             End If
         Next
         PushUndo()
