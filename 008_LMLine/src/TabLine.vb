@@ -16,16 +16,16 @@ Public Class TabLine
     Public Sub New(ByVal objmanage As OBJLine, ByVal obj As CLMObject)
         m_line = objmanage
         m_objwrp = obj
-        Dim w As String()
-        Dim s As String
+        Dim langParts As String()
+        Dim appLanguage As String
 
         m_objwrp.GetKernel(m_kernel)
-        m_kernel.GetAppliactionLanguage(s)
+        m_kernel.GetAppliactionLanguage(appLanguage)
         ' The language is expected as two parts joined by "-", for example "fr-FR" gives "fr" and
-        ' "FR"; without a hyphen w(1) throws.
-        w = s.Split(New Char() {"-"c})
-        lang = w(0)
-        slang = w(1)
+        ' "FR"; without a hyphen langParts(1) throws.
+        langParts = appLanguage.Split(New Char() {"-"c})
+        lang = langParts(0)
+        slang = langParts(1)
 
         InitializeComponent()
         ' The name panel is shown only in the jQuery Mobile version.
