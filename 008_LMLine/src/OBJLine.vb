@@ -169,10 +169,10 @@ Public Class OBJLine
     Public Overrides Function ExportCSSObject(ByVal fio As KernFileIO.KernFileIO, ByVal strCSSObj As String, ByVal strCSSFrame As String, ByVal userid As String, ByVal zindex As Integer, ByVal visible As Boolean, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As Boolean
         Dim strhtml As String = ""
         m_kernel.GetCurrentHTMLName(strhtml)
-        Dim dir As New IO.FileInfo(strhtml)
-        Dim images As String = IO.Path.Combine(dir.DirectoryName, "images")
+        Dim pageFile As New IO.FileInfo(strhtml)
+        Dim images As String = IO.Path.Combine(pageFile.DirectoryName, "images")
         IO.Directory.CreateDirectory(images)
-        Dim name As String = IO.Path.GetFileNameWithoutExtension(dir.Name) & "_" & m_objectwrp.objectname
+        Dim name As String = IO.Path.GetFileNameWithoutExtension(pageFile.Name) & "_" & m_objectwrp.objectname
         Dim png As String = IO.Path.Combine(images, name & ".png")
         Dim pngtmp As String = IO.Path.Combine(images, name & "tmp.png")
         Using bmp As New Bitmap(Math.Max(1, w), Math.Max(1, h), Imaging.PixelFormat.Format32bppArgb)
@@ -239,11 +239,11 @@ Public Class OBJLine
     End Sub
 
     Public Overrides Sub SetTabActions(ByVal tab As Object)
-        Dim actions() As String = Nothing
-        Dim descactions() As String = Nothing
-        m_objectwrp.GetEventsName(actions)
-        m_objectwrp.GetEventsDescription(descactions)
-        tab.Init(m_objectwrp, "", True, True, actions, descactions)
+        Dim eventNames() As String = Nothing
+        Dim eventDescriptions() As String = Nothing
+        m_objectwrp.GetEventsName(eventNames)
+        m_objectwrp.GetEventsDescription(eventDescriptions)
+        tab.Init(m_objectwrp, "", True, True, eventNames, eventDescriptions)
         tab.Visible = True
     End Sub
 End Class
