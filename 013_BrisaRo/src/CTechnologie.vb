@@ -210,7 +210,7 @@ Public Class CTechnologieHTML5Video
         Else
             ' Browsers take the first source they can play, so this order sets the preference:
             ' ogg, then mp4, then webm.
-            fio.WriteString("    <source src='" & fileogv & "' type='video/ogg' />")   ' Cas num:58452 on desactive l'erreur FF -- Cas num:58563 on reactive l'erreur FF
+            fio.WriteString("    <source src='" & fileogv & "' type='video/ogg' />")
             fio.WriteString("    <source src='" & filemp4 & "' type='video/mp4' />")
             fio.WriteString("    <source src='" & filewebm & "' type='video/webm' />")
         End If
