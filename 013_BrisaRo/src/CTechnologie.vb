@@ -37,24 +37,24 @@ Public Class CTechnologie
     Sub DrawPreview(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         ' The black area and bar are painted first so the message appears on top of them.
         Draw(e.Graphics, 0, 0, m_panPreview.Width - 4, m_panPreview.Height - 5)
-        Dim strTemp As String
+        Dim strNoPrev As String
         Dim myFont As Font
         Dim h, hr, w, wr As Integer
         Dim sh, sw As Integer
-        strTemp = m_video.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
+        strNoPrev = m_video.m_ResMan.GetString("RES_PREVIEWUNAVAILABLE")
         myFont = New Font("Arial", 12, FontStyle.Regular, GraphicsUnit.Pixel)
         w = m_panPreview.Width
         ' The height leaves out the control bar, so the text is centred in the area above it. The
         ' bar is left out even when it is hidden.
         h = m_panPreview.Height - m_bmpCB1.Height
-        Dim siz As SizeF = e.Graphics.MeasureString(strTemp, myFont)
+        Dim siz As SizeF = e.Graphics.MeasureString(strNoPrev, myFont)
         sw = CInt(siz.Width)
         sh = CInt(siz.Height)
         ' For example, panel 320×240, bar 20 high and text 100×14 give wr = 110 and hr = (220 −
         ' 14) / 2 = 103.
         wr = CInt(Int((w - sw) / 2))
         hr = CInt(Int((h - sh) / 2))
-        TextRenderer.DrawText(e.Graphics, strTemp, myFont, New Point(wr, hr), Color.Silver)
+        TextRenderer.DrawText(e.Graphics, strNoPrev, myFont, New Point(wr, hr), Color.Silver)
         myFont.Dispose()
     End Sub
     Public Overridable Sub Draw(ByVal graf As Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
@@ -150,44 +150,44 @@ Public Class CTechnologieHTML5Video
     ''' </summary>
     Public Function ExportFilename(ByVal filename As String) As String
         ExportFilename = ""
-        Dim strtemp As String = ""
+        Dim exportName As String = ""
         If filename <> "" Then
             If filename.IndexOf("/") > 0 Then
-                strtemp = filename
+                exportName = filename
             ElseIf filename.IndexOf(m_kernel.WebPath) >= 0 Then
-                strtemp = filename
+                exportName = filename
             Else
-                Dim tmprep As Integer = m_kernel.GetExportName(filename, strtemp)
+                Dim tmprep As Integer = m_kernel.GetExportName(filename, exportName)
                 If Not (tmprep = 0) And Not (tmprep = 1) Then
-                    Dim fich As New IO.FileInfo(strtemp)
+                    Dim fich As New IO.FileInfo(exportName)
                     ' The target folder is created before the copy, so the copy has somewhere to
                     ' write.
                     IO.Directory.CreateDirectory(fich.DirectoryName)
-                    m_kernel.FCopyCheckDate(filename, strtemp)
+                    m_kernel.FCopyCheckDate(filename, exportName)
                 End If
             End If
-            strtemp = m_kernel.FileToRelatifPathWeb(strtemp)
+            exportName = m_kernel.FileToRelatifPathWeb(exportName)
         End If
-        ExportFilename = strtemp
+        ExportFilename = exportName
     End Function
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String) As Boolean
         fio.WriteString("<div id='" + userid + "'>")
         If strFrameStart.Count > 0 Then fio.WriteString(strFrameStart)
-        Dim strtemp As String
+        Dim extraparam As String
         Dim w, h As Integer
         With m_video.m_objectwrp
             w = .w : h = .h
         End With
-        Dim filetemp, fileogv, filemp4, filewebm As String
-        filetemp = "" : fileogv = "" : filemp4 = "" : filewebm = ""
+        Dim fileBase, fileogv, filemp4, filewebm As String
+        fileBase = "" : fileogv = "" : filemp4 = "" : filewebm = ""
         ' An empty name leaves all sources empty, and a name without a dot is used whole. For example,
         ' "C:\v\clip.flv" gives "C:\v\clip", which is then paired with .ogg, .mp4 and .webm.
         If m_video.m_filename <> "" Then
-            filetemp = m_video.m_filename
-            If filetemp.LastIndexOf(".") >= 0 Then filetemp = filetemp.Substring(0, filetemp.LastIndexOf("."))
-            fileogv = filetemp & ".ogg"
-            filemp4 = filetemp & ".mp4"
-            filewebm = filetemp & ".webm"
+            fileBase = m_video.m_filename
+            If fileBase.LastIndexOf(".") >= 0 Then fileBase = fileBase.Substring(0, fileBase.LastIndexOf("."))
+            fileogv = fileBase & ".ogg"
+            filemp4 = fileBase & ".mp4"
+            filewebm = fileBase & ".webm"
         End If
         ' Online videos use the sibling names as they are, without export or copy.
         If m_video.m_filename.IndexOf("/") > 0 Then ' online
@@ -198,12 +198,12 @@ Public Class CTechnologieHTML5Video
             filewebm = ExportFilename(filewebm)
         End If
         ' Create movie
-        strtemp = "  <video ID='" & userid & "Inner" & "' width='" & w & "' height='" & h & "' "
-        If m_video.m_loop Then strtemp = strtemp + "loop='true' "
-        If m_video.m_controlbar Then strtemp = strtemp + "controls='true' "
-        If m_video.m_autostart Then strtemp = strtemp + "autoplay='true' "
-        strtemp = strtemp + ">"
-        fio.WriteString(strtemp)
+        extraparam = "  <video ID='" & userid & "Inner" & "' width='" & w & "' height='" & h & "' "
+        If m_video.m_loop Then extraparam = extraparam + "loop='true' "
+        If m_video.m_controlbar Then extraparam = extraparam + "controls='true' "
+        If m_video.m_autostart Then extraparam = extraparam + "autoplay='true' "
+        extraparam = extraparam + ">"
+        fio.WriteString(extraparam)
         ' jQuery Mobile pages get only the mp4 source.
         If m_kernel.isjQueryMobileVersion() = True Then
             fio.WriteString("    <source src='" & filemp4 & "' type='video/mp4' />")   ' Compatibility iOS
@@ -233,10 +233,10 @@ Public Class CTechnologieHTML5Video
         Else
             ' This registers the object for the page script. The autostart flag and the technology
             ' tag are the last two arguments.
-            Dim strtemp As String = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
-            If m_video.m_autostart Then strtemp = strtemp & "true," Else strtemp = strtemp & "false,"
-            strtemp = strtemp & "'HTML5Video');"
-            fio.WriteString(strtemp)
+            Dim strJS As String = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
+            If m_video.m_autostart Then strJS = strJS & "true," Else strJS = strJS & "false,"
+            strJS = strJS & "'HTML5Video');"
+            fio.WriteString(strJS)
             If m_video.m_loop Then
                 ' Looping is also done by restarting playback on 'ended', besides the loop
                 ' attribute written in the layout.
@@ -337,40 +337,40 @@ Public Class CTechnologieQT
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String) As Boolean
         fio.WriteString("<div id='" + userid + "'>")
         If strFrameStart.Count > 0 Then fio.WriteString(strFrameStart)
-        Dim strtemp As String
+        Dim urlMovie As String
         Dim w, h As Integer
         With m_video.m_objectwrp
             w = .w : h = .h
         End With
         ' copy/export vers dossier web
-        strtemp = ""
+        urlMovie = ""
         If m_video.m_filename <> "" Then
             If m_video.m_filename.IndexOf("/") > 0 Then
-                strtemp = m_video.m_filename
+                urlMovie = m_video.m_filename
             ElseIf m_video.m_filename.IndexOf(m_kernel.WebPath) >= 0 Then
-                strtemp = m_video.m_filename
+                urlMovie = m_video.m_filename
             Else
-                Dim tmprep As Integer = m_kernel.GetExportName(m_video.m_filename, strtemp)
+                Dim tmprep As Integer = m_kernel.GetExportName(m_video.m_filename, urlMovie)
                 If Not (tmprep = 0) And Not (tmprep = 1) Then
-                    Dim fich As New IO.FileInfo(strtemp)
+                    Dim fich As New IO.FileInfo(urlMovie)
                     IO.Directory.CreateDirectory(fich.DirectoryName)
-                    m_kernel.FCopyCheckDate(m_video.m_filename, strtemp)
+                    m_kernel.FCopyCheckDate(m_video.m_filename, urlMovie)
                 End If
             End If
-            strtemp = m_kernel.FileToRelatifPathWeb(strtemp)
+            urlMovie = m_kernel.FileToRelatifPathWeb(urlMovie)
         End If
         ' Non-IE browsers parse only this object, with a data attribute. IE parses only the
         ' classid object below, with a src param. Both use the same ID, but a browser sees only
         ' one of them.
         fio.WriteString("<!--[if !IE]> <-->")
-        fio.WriteString("   <object ID='" + userid + "Inner' type='video/quicktime' data='" & strtemp & "'")
+        fio.WriteString("   <object ID='" + userid + "Inner' type='video/quicktime' data='" & urlMovie & "'")
         fio.WriteString("   pluginspage='http://www.apple.com/quicktime/download/'")
         fio.WriteString("   width='" & w & "'")
         fio.WriteString("   height='" & h & "'>")
         WriteParam(fio)
         ' The embed inside each object repeats the params as attributes, for browsers that ignore
         ' the object.
-        WriteEmbed(fio, userid, strtemp)
+        WriteEmbed(fio, userid, urlMovie)
         fio.WriteString("   </object>")
         fio.WriteString("<!--> <![endif]-->")
 
@@ -379,9 +379,9 @@ Public Class CTechnologieQT
         fio.WriteString("   codebase='http://www.apple.com/qtactivex/qtplugin.cab'")
         fio.WriteString("   width='" & w & "'")
         fio.WriteString("   height='" & h & "'>")
-        fio.WriteString("   <param name='src' value='" & strtemp & "'>")
+        fio.WriteString("   <param name='src' value='" & urlMovie & "'>")
         WriteParam(fio)
-        WriteEmbed(fio, userid, strtemp)
+        WriteEmbed(fio, userid, urlMovie)
         fio.WriteString("   </object>")
         fio.WriteString("<![endif]-->")
         If strFrameEnd.Count > 0 Then fio.WriteString(strFrameEnd)
@@ -393,10 +393,10 @@ Public Class CTechnologieQT
     Public Overrides Function ExportToDHTML(ByVal fio As KernFileIO.KernFileIO, ByVal userid As String, ByVal strBaseParam As String) As Boolean
         ' There is no 'ended' handler here. Looping comes from the Loop param written by
         ' WriteParam.
-        Dim strtemp As String = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
-        If m_video.m_autostart Then strtemp = strtemp & "true," Else strtemp = strtemp & "false,"
-        strtemp = strtemp & "'QT');"
-        fio.WriteString(strtemp)
+        Dim strJS As String = "LMObjects[objindex++] = LMVideoSound(" & strBaseParam & ","
+        If m_video.m_autostart Then strJS = strJS & "true," Else strJS = strJS & "false,"
+        strJS = strJS & "'QT');"
+        fio.WriteString(strJS)
         Return True
     End Function
     '//////////////////////////////////////////////////////
