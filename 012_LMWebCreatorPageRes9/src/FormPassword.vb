@@ -173,7 +173,6 @@ errHandler:
 
     Private Sub butExistingPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExistingPage.Click
         Dim frm As RalreRel.FormPageChooser
-        Dim strTemp As String
 
         frm = New RalreRel.FormPageChooser(m_kernel)
         frm.PageName = txtPageError.Text
@@ -181,8 +180,7 @@ errHandler:
 
         ' The chosen page replaces the text only when the chooser returns OK.
         If frm.DialogResult = DialogResult.OK Then
-            strTemp = frm.PageName
-            txtPageError.Text = strTemp
+            txtPageError.Text = frm.PageName
         End If
         frm.Dispose()
     End Sub
