@@ -158,7 +158,7 @@ Public Class TabPage
     End Sub
 
     Private Sub btnSelFromLib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelFromLib.Click
-        Dim inti As Object
+        Dim maskCount As Object
         Dim iMask As Object
         Dim LibImage As FormSelectImage.LibImage
         Dim mask As FormSelectImage.Mask
@@ -169,15 +169,15 @@ Public Class TabPage
             ' change.
             m_kernel.PushUndoModifyObject(m_objwrp, False)
 
-            inti = LibImage.Masks.Count
+            maskCount = LibImage.Masks.Count
             ' Count is held as an Object, so any non-zero count means an image with masks.
-            If inti Then
+            If maskCount Then
                 ' c'est une image
                 m_objwrp.BackgroundFile = ""
                 m_objwrp.ClearMasks()
                 m_objwrp.SetMaskSource(LibImage.Filename)
                 ' Library masks are read from index 1 to Count. Page masks are indexed from 0.
-                For iMask = 1 To inti
+                For iMask = 1 To maskCount
                     mask = LibImage.Masks(iMask)
                     m_objwrp.AddMask(mask.Filename, mask.Color)
                 Next
