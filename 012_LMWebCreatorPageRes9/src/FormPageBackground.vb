@@ -153,9 +153,9 @@ Public Class FormPageBackground
     'Global Background File
     '**********************
     Private Sub btnSelFromLib_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelFromLib.Click
-        Dim GetImageFile As New RalreRel.Util
+        Dim objUtil As New RalreRel.Util
         Dim tile As RalreRel.FormSelectImage.LibImage
-        If GetImageFile.GetImageTileFromLibrairie(Me, m_kernel, tile) Then
+        If objUtil.GetImageTileFromLibrairie(Me, m_kernel, tile) Then
             Dim nMasks
             nMasks = tile.Masks.Count()
             ' A library tile with masks becomes a mask source plus masks, and the file box is
@@ -181,7 +181,7 @@ Public Class FormPageBackground
             End If
         End If
 
-        GetImageFile = Nothing
+        objUtil = Nothing
 
 
     End Sub
