@@ -1160,11 +1160,11 @@ InvokeExit:
             ' time texts are refreshed at most every 2 seconds, or on the first event of the
             ' batch.
             Dim avgSpeed As Long = (m_totalTransfered + m_pbCurrentValue) / ((Environment.TickCount - m_transferStart) / 1000)
-            Dim totalLeftSecs As Long
+            Dim totalLeftBytes As Long
             Dim TotalLeftHrs As Long
             Dim TotalLeftMins As Long
             Dim TotalLeftSec As Long
-            Dim localLeftSecs As Long
+            Dim localLeftBytes As Long
             Dim localLeftHrs As Long
             Dim localLeftMins As Long
             Dim localLeftSec As Long
@@ -1176,9 +1176,9 @@ InvokeExit:
             Me.m_lblAvgSpeedText = CInt(avgSpeed / 1024) & " " & Me.m_resman.GetString("KBS")
             ' This holds remaining bytes, not seconds. Dividing by avgSpeed below turns it into
             ' seconds: 10,000,000 bytes left at 500,000 B/s gives 20 s.
-            totalLeftSecs = ((m_pbAllMaximum) - (m_totalTransfered + e.lBytesTransferred))
+            totalLeftBytes = ((m_pbAllMaximum) - (m_totalTransfered + e.lBytesTransferred))
 
-            DistributeSeconds(CInt(totalLeftSecs / avgSpeed), TotalLeftHrs, TotalLeftMins, TotalLeftSec)
+            DistributeSeconds(CInt(totalLeftBytes / avgSpeed), TotalLeftHrs, TotalLeftMins, TotalLeftSec)
             ' DistributeSeconds returns -1 hours for more than 59 hours, and that is shown as
             ' "NA".
             If TotalLeftHrs = -1 Then
@@ -1188,8 +1188,8 @@ InvokeExit:
                 Me.m_lblAllTimeText = CStr(TotalLeftHrs) & " " & Me.m_resman.GetString("Hours") & "  " & CStr(TotalLeftMins) & " " & Me.m_resman.GetString("Minutes") & "  " & CStr(TotalLeftSec) & " " & Me.m_resman.GetString("Seconds")
             End If
 
-            localLeftSecs = ((m_currentFileSize) - (e.lBytesTransferred))
-            DistributeSeconds(CInt(localLeftSecs / avgSpeed), localLeftHrs, localLeftMins, localLeftSec)
+            localLeftBytes = ((m_currentFileSize) - (e.lBytesTransferred))
+            DistributeSeconds(CInt(localLeftBytes / avgSpeed), localLeftHrs, localLeftMins, localLeftSec)
             If localLeftHrs = -1 Then
                 Me.m_lblCurrentTimeText = Me.m_resman.GetString("NA")
             Else
