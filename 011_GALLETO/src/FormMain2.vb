@@ -591,8 +591,8 @@ Public Class FormMain2
 
 
         ' List directories first
-        Dim LocalDirectory As String = Dir(path & "*.*", FileAttribute.Directory Or FileAttribute.Hidden)
-        Do While LocalDirectory <> ""
+        Dim entryName As String = Dir(path & "*.*", FileAttribute.Directory Or FileAttribute.Hidden)
+        Do While entryName <> ""
             ' we record here the local dir entres, and the ftpdirbuffer entreis
 
             ' record in the directory buffer
@@ -600,15 +600,15 @@ Public Class FormMain2
             ' filename is the path relative to the upload root and is used as the remote name.
             ' fullpath is the local path.
             If Me.m_relativeLocalPath <> "" Then
-                localEntry.filename = Me.m_relativeLocalPath & "\" & LocalDirectory
+                localEntry.filename = Me.m_relativeLocalPath & "\" & entryName
             Else
-                localEntry.filename = LocalDirectory
+                localEntry.filename = entryName
             End If
 
-            localEntry.fullpath = path & LocalDirectory
+            localEntry.fullpath = path & entryName
 
-            If (GetAttr(path & LocalDirectory) And FileAttribute.Directory) <> 0 Then
-                Dim localDirInfo As New DirectoryInfo(path & LocalDirectory)
+            If (GetAttr(path & entryName) And FileAttribute.Directory) <> 0 Then
+                Dim localDirInfo As New DirectoryInfo(path & entryName)
 
                 localEntry.dType = DirEntryType.DET_DIRECTORY
                 localEntry.lSize = 0
@@ -620,14 +620,14 @@ Public Class FormMain2
                 localDirInfo = Nothing
             Else
                 localEntry.dType = DirEntryType.DET_FILE
-                localEntry.lSize = FileLen(path & LocalDirectory)
-                localEntry.sDate = Format(FileDateTime(path & LocalDirectory), DATE_FORMAT)
+                localEntry.lSize = FileLen(path & entryName)
+                localEntry.sDate = Format(FileDateTime(path & entryName), DATE_FORMAT)
             End If
 
             colFiles.Add(localEntry)
 
             ' Get next directory
-            LocalDirectory = Dir()
+            entryName = Dir()
         Loop
 
     End Sub
@@ -660,7 +660,7 @@ Public Class FormMain2
     End Sub
 
 
-    Private Sub RemoteUploadFiles(ByRef colde As Collection)
+    Private Sub RemoteUploadFiles(ByRef colFiles As Collection)
         m_abortBatch = False
         m_uploadComplete = False
 
@@ -683,8 +683,8 @@ Public Class FormMain2
             Dim currentDirEntry As DirEntry
             Dim currentLocalColFiles As Collection
             Dim currentLocalDirEntry As DirEntry
-            For fileIndex = 1 To colde.Count()
-                currentDirEntry = colde(fileIndex)
+            For fileIndex = 1 To colFiles.Count()
+                currentDirEntry = colFiles(fileIndex)
                 colRetry.Add(currentDirEntry)
 
                 If currentDirEntry.dType = DirEntryType.DET_DIRECTORY Then
@@ -1300,11 +1300,11 @@ InvokeExit:
                 m_hosting.LoadProjectConnection()
             End If
 
-            For Each dta As DALSATIXHostingServer In m_hosting.m_servers
-                Me.ComboBox1.Items.Add(dta)
+            For Each server As DALSATIXHostingServer In m_hosting.m_servers
+                Me.ComboBox1.Items.Add(server)
                 ' The default connection is matched by display name, ignoring case.
-                If (dta.displayName.ToUpper() = m_hosting.m_defaultCon.ToUpper()) Then
-                    Me.ComboBox1.SelectedItem = dta
+                If (server.displayName.ToUpper() = m_hosting.m_defaultCon.ToUpper()) Then
+                    Me.ComboBox1.SelectedItem = server
                 End If
             Next
 
