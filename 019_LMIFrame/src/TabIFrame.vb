@@ -66,7 +66,7 @@ Public Class TabIFrame
     End Sub
 #End Region
 #Region "Set Interface"
-    Private Sub UcLibBorderColor_SettingChanged() Handles UcLibColorBackground.SettingChanged
+    Private Sub UcLibColorBackground_SettingChanged() Handles UcLibColorBackground.SettingChanged
         ' Setting control values in FillIFrameTab raises this event, so the guard keeps that from
         ' pushing undo steps or writing back.
         If Not m_blnInitDone Then
