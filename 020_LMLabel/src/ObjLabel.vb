@@ -220,7 +220,7 @@ Public Class OBJLabel
         lf = GetCurrentFont()
 
         Dim rc As Rectangle
-        Dim g As Font = lf.CreateFont
+        Dim textFont As Font = lf.CreateFont
         ' Only one alignment flag is ever added, so += gives the same result as Or here.
         Dim textopts As TextFormatFlags = TextFormatFlags.WordBreak Or TextFormatFlags.PreserveGraphicsClipping
         If Not m_kernel Is Nothing AndAlso m_kernel.isjQueryMobileVersion() Then
@@ -238,8 +238,8 @@ Public Class OBJLabel
             End If
         End If
         rc = New Rectangle(xi, yi, wi, hi)
-        TextRenderer.DrawText(graf, m_text, g, rc, lf.col, Color.Transparent, textopts)
-        g.Dispose()
+        TextRenderer.DrawText(graf, m_text, textFont, rc, lf.col, Color.Transparent, textopts)
+        textFont.Dispose()
     End Sub
 
 
@@ -392,9 +392,9 @@ Public Class OBJLabel
             w = 750
             h = 110
         Else
-            Dim x, y As Integer
-            m_kernel.GetWH(x, y)
-            w = x
+            Dim kernelW, kernelH As Integer
+            m_kernel.GetWH(kernelW, kernelH)
+            w = kernelW
             h = 40
         End If
     End Sub
