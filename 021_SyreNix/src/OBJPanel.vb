@@ -130,25 +130,25 @@ Public Class OBJPanel
     Public Overrides Sub Draw(ByVal graf As System.Drawing.Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         Dim alpha As Integer
         Dim alpha2 As Integer
-        Dim R1, G1, B1, alpha1 As Integer
-        Dim A2, R2, G2, B2 As Integer
+        Dim R1, G1, B1, luminosity1 As Integer
+        Dim luminosity2, R2, G2, B2 As Integer
         Dim col1 As Color
         Dim col2 As Color
 
         Dim prcent1 As Double
         Dim prcent2 As Double
 
-        m_kernel.FindColorInPalette(m_BackgroundColor1, prcent1, R1, G1, B1, alpha1, True)
+        m_kernel.FindColorInPalette(m_BackgroundColor1, prcent1, R1, G1, B1, luminosity1, True)
         ' prcent1 is the opacity as a fraction. Storing it in an Integer rounds it, e.g. 0.5 gives
         ' 128. Color.FromArgb rejects anything outside 0–255.
         alpha = prcent1 * &HFF
 
         col1 = Color.FromArgb(alpha, R1, G1, B1)
 
-        m_kernel.FindColorInPalette(m_BackgroundColor2, prcent2, R2, G2, B2, A2, True)
+        m_kernel.FindColorInPalette(m_BackgroundColor2, prcent2, R2, G2, B2, luminosity2, True)
         alpha2 = prcent2 * &HFF
 
-        'A2 Don't use
+        'luminosity2 Don't use
         col2 = Color.FromArgb(alpha2, R2, G2, B2)
 
         ' Nothing visible would be painted: alpha 0 for a solid panel, or both alphas 0 for a
@@ -200,15 +200,15 @@ Public Class OBJPanel
         Dim str2 As String
         Dim tp1 As String
         Dim tp2 As String
-        Dim GradientCount As Integer
+        Dim gradientType As Integer
         Dim strD As String
         Dim prcent1, prcent2 As Double
-        Dim alpha1, alpha2 As Integer
+        Dim luminosity1, luminosity2 As Integer
         Dim backgroundColor As String
         Dim R1, G1, B1 As Integer
 
-        m_kernel.FindColorInPalette(m_BackgroundColor1, prcent1, R1, G1, B1, alpha1, True)
-        m_kernel.FindColorInPalette(m_BackgroundColor2, prcent2, R2, G2, B2, alpha2, True)
+        m_kernel.FindColorInPalette(m_BackgroundColor1, prcent1, R1, G1, B1, luminosity1, True)
+        m_kernel.FindColorInPalette(m_BackgroundColor2, prcent2, R2, G2, B2, luminosity2, True)
 
         ' tp2 holds the first colour and tp1 the second, so every gradient below runs from tp2 to
         ' tp1. The invariant culture keeps "." as the decimal separator, e.g. 0.5 gives "0.500".
@@ -223,7 +223,7 @@ Public Class OBJPanel
         str1 = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", t_col1.A, t_col1.R, t_col1.G, t_col1.B)
         str2 = String.Format("#{0:X2}{1:X2}{2:X2}{3:X2}", t_col2.A, t_col2.R, t_col2.G, t_col2.B)
 
-        GradientCount = 1
+        gradientType = 1
         strD = ""
 
         ' Style 0 makes both colours equal, so the filter draws a flat colour. Style 2 is the only
@@ -237,7 +237,7 @@ Public Class OBJPanel
             Case 1
                 strD = "background-image: -ms-linear-gradient(left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-linear-gradient(left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-linear-gradient(left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-gradient(linear, left top, right top, color-stop(0, " + tp2 + "), color-stop(1, " + tp1 + "));background-image: -webkit-linear-gradient(left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: linear-gradient(to right, " + tp2 + " 0%, " + tp1 + " 100%);"
             Case 2
-                GradientCount = 0
+                gradientType = 0
                 strD = "background-image: -ms-linear-gradient(top, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-linear-gradient(top, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-linear-gradient(top, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-gradient(linear, left top, left bottom, color-stop(0, " + tp2 + "), color-stop(1, " + tp1 + "));background-image: -webkit-linear-gradient(top, " + tp2 + " 0%, " + tp1 + " 100%);background-image: linear-gradient(to bottom, " + tp2 + " 0%, " + tp1 + " 100%);"
             Case 3
                 strD = "background-image: -ms-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-gradient(linear, left top, right bottom, color-stop(0, " + tp2 + "), color-stop(1, " + tp1 + "));background-image: -webkit-linear-gradient(top left, " + tp2 + " 0%, " + tp1 + " 100%);background-image: linear-gradient(to bottom right, " + tp2 + " 0%, " + tp1 + " 100%);"
@@ -246,7 +246,7 @@ Public Class OBJPanel
             Case 5
                 strD = "background-image: -ms-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -moz-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -o-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: -webkit-radial-gradient(center, circle farthest-corner, " + tp2 + " 0%, " + tp1 + " 100%);background-image: radial-gradient(circle farthest-corner at center, " + tp2 + " 0%, " + tp1 + " 100%);"
         End Select
-        strD = strD + "filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" + str1 + ",endColorstr=" + str2 + ", gradientType=" & GradientCount & ");"
+        strD = strD + "filter:progid:DXImageTransform.Microsoft.gradient(startColorstr=" + str1 + ",endColorstr=" + str2 + ", gradientType=" & gradientType & ");"
         str = ""
         ' background-color is only emitted for style 0. Gradient styles rely on background-image
         ' and the filter alone.
@@ -621,12 +621,12 @@ Public Class OBJPanel
     End Sub
 
     Public Overrides Sub ShowTabElement(ByVal tab As System.Windows.Forms.TabPage)
-        Dim search_x As TabPanel
-        search_x = New TabPanel(Me, m_objectwrp)
-        search_x.BackColor = Color.FromKnownColor(KnownColor.Control)
-        search_x.ForeColor = Color.FromKnownColor(KnownColor.WindowText)
-        tab.Controls.Add(search_x)
-        search_x.Init()
+        Dim panelTab As TabPanel
+        panelTab = New TabPanel(Me, m_objectwrp)
+        panelTab.BackColor = Color.FromKnownColor(KnownColor.Control)
+        panelTab.ForeColor = Color.FromKnownColor(KnownColor.WindowText)
+        tab.Controls.Add(panelTab)
+        panelTab.Init()
     End Sub
 
     ''' <summary>
