@@ -26,7 +26,7 @@ Public Class PanelPropertyClass
             ' below.
             m_kernel.PushUndoPropertyBoolean(name, "autoheight", m_object.autoheight, True)
             Try
-                m_object.autoheight = CBool(Value)
+                m_object.autoheight = Value
                 Me.m_propertygrid.Refresh()
                 ' Auto height changes the panel's size, so the floating boxes are placed again.
                 m_kernel.PlaceFloatingBoxs()
