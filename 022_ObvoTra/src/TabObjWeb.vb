@@ -21,8 +21,8 @@ Public Class TabObjWeb
         m_objweb = objmanage : m_objwrp = obj
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(ln)
-        Dim tab() = ln.Split("-"c)
-        lang = tab(0) : If tab.Length > 1 Then slang = tab(1) Else slang = ""
+        Dim langParts() = ln.Split("-"c)
+        lang = langParts(0) : If langParts.Length > 1 Then slang = langParts(1) Else slang = ""
 
         InitializeComponent()
         If Not m_kernel.isjQueryMobileVersion Then
