@@ -77,13 +77,13 @@ Public Class OBJPaypal
     ''' language changes.
     ''' </summary>
     Public Sub LoadBitmap()
-        Dim bndle As String = GetLanguageCode().ToUpper
+        Dim languageCode As String = GetLanguageCode().ToUpper
 
-        m_bmpViewCart = CType(m_ResMan.GetObject(bndle & "_ImageViewCart"), Bitmap)
-        m_bmpAddToCart = CType(m_ResMan.GetObject(bndle & "_ImageAddToCart"), Bitmap)
-        m_bmpBuyNow = CType(m_ResMan.GetObject(bndle & "_ImageBuyNow"), Bitmap)
+        m_bmpViewCart = CType(m_ResMan.GetObject(languageCode & "_ImageViewCart"), Bitmap)
+        m_bmpAddToCart = CType(m_ResMan.GetObject(languageCode & "_ImageAddToCart"), Bitmap)
+        m_bmpBuyNow = CType(m_ResMan.GetObject(languageCode & "_ImageBuyNow"), Bitmap)
 
-        m_currentlang = bndle
+        m_currentlang = languageCode
 
         ' The object is resized to match the newly loaded images, which can differ in size between
         ' languages.
