@@ -93,9 +93,9 @@ Public Class OBJPaypal
     Public Sub UpdateSize()
         Dim bmp As Bitmap = Nothing
         Select Case m_buttype
-            Case ButType.BuyNow : m_buttype = 0 : bmp = m_bmpBuyNow
-            Case ButType.AddToCart : m_buttype = 1 : bmp = m_bmpAddToCart
-            Case ButType.ViewCart : m_buttype = 2 : bmp = m_bmpViewCart
+            Case ButType.BuyNow : m_buttype = ButType.BuyNow : bmp = m_bmpBuyNow
+            Case ButType.AddToCart : m_buttype = ButType.AddToCart : bmp = m_bmpAddToCart
+            Case ButType.ViewCart : m_buttype = ButType.ViewCart : bmp = m_bmpViewCart
         End Select
         ' In jQuery Mobile with full width, the width set by the layout is kept. The height always
         ' follows the image.
