@@ -99,7 +99,7 @@ Public Class OBJPaypal
         End Select
         ' In jQuery Mobile with full width, the width set by the layout is kept. The height always
         ' follows the image.
-        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = 1 Then
+        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = TRUE_ Then
         Else
             m_objectwrp.w = bmp.Width
         End If
@@ -210,7 +210,7 @@ Public Class OBJPaypal
         ' In full width the image keeps its natural width and is centred in the box. For example,
         ' wi = 300 and an image 100 wide start at xi + 100. Otherwise the image is stretched to
         ' the box.
-        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = 1 Then
+        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = TRUE_ Then
             graf.DrawImage(bmp, xi + CInt((wi - bmp.Width) / 2), yi, bmp.Width, hi)
         Else
             graf.DrawImage(bmp, xi, yi, wi, hi)
@@ -231,7 +231,7 @@ Public Class OBJPaypal
         ' Replaces the first "width...px;" declaration with width:100%. For example,
         ' "left:5px;width:120px;height:30px;" becomes "left:5px;width:100%;height:30px;".
         ' strCSSObj must contain "width" followed later by "px;", or Substring throws.
-        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = 1 Then
+        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = TRUE_ Then
             Dim i1, i2 As Integer
             Dim strDeb, strFin As String
             i1 = strCSSObj.IndexOf("width")
@@ -271,7 +271,7 @@ Public Class OBJPaypal
 
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String, ByRef tab As Integer) As Boolean
         Dim div_align As String = ""
-        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = 1 Then div_align = " align='center'"
+        If m_kernel.isjQueryMobileVersion And m_objectwrp.IsFullWidth = TRUE_ Then div_align = " align='center'"
         fio.WriteString("<div id='" & userid & "' " & div_align & ">")
         Dim languageCode = GetLanguageCode().ToUpper
 
