@@ -398,7 +398,7 @@ Public Class OBJjQButton
         ' comes from the kernel.
         If w = 0 And h = 0 Then
 
-            h = CInt(100 * 1)
+            h = 100 * 1
 
         End If
         m_kernel.GetWH(wk, hk)
