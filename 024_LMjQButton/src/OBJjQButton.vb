@@ -152,9 +152,7 @@ Public Class OBJjQButton
         ' Any earlier preview file with this name is overwritten on each reload.
         System.IO.File.WriteAllText(sFileTemp, strHTML)
 
-        Dim temp As String = "file:///" & sFileTemp.Replace("\", "/")
-
-        m_webView.Navigate(temp)
+        m_webView.Navigate("file:///" & sFileTemp.Replace("\", "/"))
 
     End Sub
     ''' <summary>
@@ -164,7 +162,6 @@ Public Class OBJjQButton
     Function BuildHTMLString() As String
 
         Dim jQButtonElement As String
-        Dim strHTMLString As String
 
         jQButtonElement = "id='" & ObjectName & "' "
 
@@ -217,8 +214,7 @@ Public Class OBJjQButton
             jQButtonElement += "href=""" & Link & """ data-transition=""" & br.jQEffect & """ "
         End If
 
-        strHTMLString = "   <a " + jQButtonElement + ">" + m_jQueryDrawParameter.m_label + "</a>"
-        Return strHTMLString
+        Return "   <a " + jQButtonElement + ">" + m_jQueryDrawParameter.m_label + "</a>"
 
 
     End Function
@@ -311,9 +307,7 @@ Public Class OBJjQButton
     ''' </summary>
     Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String, ByRef tab As Integer) As Boolean
 
-        Dim strHTMLString As String = BuildHTMLString()
-
-        fio.WriteString(strHTMLString)
+        fio.WriteString(BuildHTMLString())
 
         ExportHTMLLayoutObjectPre = True
 
