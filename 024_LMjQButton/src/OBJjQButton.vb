@@ -129,7 +129,7 @@ Public Class OBJjQButton
 
     Sub ReLoadInBrowser()
 
-        Dim dirtemp As FileInfo
+        Dim pageFile As FileInfo
 
         Dim sFileTemp As String
         Dim strHTML As String
@@ -140,12 +140,12 @@ Public Class OBJjQButton
 
         m_kernel.GetCurrentHTMLName(sHTMLName)
 
-        dirtemp = New FileInfo(sHTMLName)
+        pageFile = New FileInfo(sHTMLName)
 
         ' The base directory is concatenated directly, so it must end with a separator. Example:
         ' page "index.html" and object "Btn1" give "index_Btn1_draw.html". A second button on the
         ' same page gets its own file.
-        sFileTemp = basedir & dirtemp.Name.Substring(0, dirtemp.Name.Length - dirtemp.Extension.Length) & "_" & m_objectwrp.objectname & "_draw.html"
+        sFileTemp = basedir & pageFile.Name.Substring(0, pageFile.Name.Length - pageFile.Extension.Length) & "_" & m_objectwrp.objectname & "_draw.html"
 
         strHTML = m_CManagejQuery.BuildTopHTMLPageString() + Me.BuildHTMLString() + m_CManagejQuery.BuildBottomHTMLPageString()
 
@@ -226,7 +226,7 @@ Public Class OBJjQButton
     Overrides Function Load(ByVal fio As KernFileIO.KernFileIO) As Boolean
 
 
-        Dim suf As String = ""
+        Dim flags As String = ""
 
         fio.LoadStringW(m_jQueryDrawParameter.m_label)
         ' A stored label of "NULL" always loads as empty. A label typed as "NULL" therefore does
@@ -238,11 +238,11 @@ Public Class OBJjQButton
         fio.LoadStringW(m_jQueryDrawParameter.m_data_icon)
         fio.LoadStringW(m_jQueryDrawParameter.m_data_iconpos)
 
-        fio.LoadStringW(suf)
+        fio.LoadStringW(flags)
         ' Expects at least six space-separated tokens. Saved data ends with a trailing space,
         ' which gives a seventh empty token that is ignored. Fewer than six tokens throws. "1"
         ' converts to True and "0" to False.
-        Dim strboolean = suf.Split(" ")
+        Dim strboolean = flags.Split(" ")
         m_jQueryDrawParameter.m_data_inline = strboolean(0)
         m_jQueryDrawParameter.m_data_mini = strboolean(1)
         m_jQueryDrawParameter.m_data_iconshadow = strboolean(2)
