@@ -482,7 +482,7 @@ Public Class OBJBox
         Dim wi, he, x, y, strideShadow As Integer
         Dim matCoef(,) As Byte
         Dim matmid As Integer
-        Dim i, j, alphaShape As Integer
+        Dim i, j, bytesPerPixel As Integer
         Dim matmid_db As Double
         Dim ni, nj As Integer
         Dim coef As Byte
@@ -532,12 +532,12 @@ Public Class OBJBox
 
         ' 32bpp ARGB uses 4 bytes per pixel, stored in memory as blue, green, red, alpha, so
         ' offset 3 is alpha.
-        alphaShape = 4
+        bytesPerPixel = 4
 
         For y = 0 To he - 1
             Dim rowPtrShadow As System.IntPtr = srcBitsShadow.ToInt64 + y * strideShadow
             For x = 0 To wi - 1
-                Dim rowPtr As System.IntPtr = rowPtrShadow.ToInt64 + x * alphaShape
+                Dim rowPtr As System.IntPtr = rowPtrShadow.ToInt64 + x * bytesPerPixel
 
                 Dim shadowAlpha As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr, 3)
 
@@ -558,13 +558,13 @@ Public Class OBJBox
                             If nj < 0 Then Continue For
                             If nj >= wi Then Continue For
                             Try
-                                Dim rowPtr2 As System.IntPtr = rowPtrShape2.ToInt64 + nj * alphaShape
+                                Dim rowPtr2 As System.IntPtr = rowPtrShape2.ToInt64 + nj * bytesPerPixel
                                 Dim shapeAlpha As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr2, 3)
                                 ' Neighbours inside the unshifted shape are left alone. That area
                                 ' was cleared before the blur, and the box covers it.
                                 If shapeAlpha = Ashadow Then Continue For
 
-                                Dim rowPtr3 As System.IntPtr = rowPtrShadow2.ToInt64 + nj * alphaShape
+                                Dim rowPtr3 As System.IntPtr = rowPtrShadow2.ToInt64 + nj * bytesPerPixel
                                 Dim shadowAlpha2 As Integer = Runtime.InteropServices.Marshal.ReadByte(rowPtr3, 3)
                                 If shadowAlpha2 = Ashadow Then Continue For
 
@@ -788,7 +788,7 @@ Public Class OBJBox
         If Not m_bmpbox Is Nothing Then
             m_bmpbox = Nothing
         End If
-        Dim bracktmp As SolidBrush
+        Dim brushframe As SolidBrush
         Dim alpha As Double
         Dim brushbody As Brush
         Dim brushtop As Brush
@@ -814,9 +814,9 @@ Public Class OBJBox
         Dim xbox As Integer
         Dim ybox As Integer
         Dim x, y As Integer
-        Dim mini As Integer
+        Dim alphaByte As Integer
 
-        Dim GradientW As Integer
+        Dim luminosity As Integer
 
         ' 3.14159 approximates pi to turn degrees into radians. With the defaults, 135° and
         ' elevation 14, leftshadow = Int(9.90) = 9 and topshadow = Int(9.90) = 9, so the shadow
@@ -849,11 +849,11 @@ Public Class OBJBox
         wishadow = Int(wishadow - (m_ShadowBlur / 2 + 0.5))
         hishadow = Int(hishadow - (m_ShadowBlur / 2 + 0.5))
 
-        m_kernel.FindColorInPalette(m_BorderColor, alpha, r, g, b, GradientW, -1)
+        m_kernel.FindColorInPalette(m_BorderColor, alpha, r, g, b, luminosity, -1)
         ' Color.FromArgb needs 0–255, so the palette alpha is scaled from 0–1. The same pattern
         ' repeats for every colour below.
-        mini = alpha * 255
-        Dim colbox As Color = Color.FromArgb(mini, r, g, b)
+        alphaByte = alpha * 255
+        Dim colbox As Color = Color.FromArgb(alphaByte, r, g, b)
 
         Dim thick As Integer = m_BorderThickness
         ' A fully transparent border takes no space. The inner fill then covers the whole shape,
@@ -911,29 +911,29 @@ Public Class OBJBox
                 pathtrans.AddEllipse(New Rectangle(x + 1, y + 1, wibox - 2, hibox - 2))
         End Select
 
-        m_kernel.FindColorInPalette(m_BodyGradientColor1, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        colbody1 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_BodyGradientColor1, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        colbody1 = Color.FromArgb(alphaByte, r, g, b)
 
-        m_kernel.FindColorInPalette(m_BodyGradientColor2, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        colbody2 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_BodyGradientColor2, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        colbody2 = Color.FromArgb(alphaByte, r, g, b)
 
-        m_kernel.FindColorInPalette(m_HeaderGradientColor1, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        coltop1 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_HeaderGradientColor1, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        coltop1 = Color.FromArgb(alphaByte, r, g, b)
 
-        m_kernel.FindColorInPalette(m_HeaderGradientColor2, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        coltop2 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_HeaderGradientColor2, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        coltop2 = Color.FromArgb(alphaByte, r, g, b)
 
-        m_kernel.FindColorInPalette(m_FooterGradientColor1, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        colbottom1 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_FooterGradientColor1, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        colbottom1 = Color.FromArgb(alphaByte, r, g, b)
 
-        m_kernel.FindColorInPalette(m_FooterGradientColor2, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        colbottom2 = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_FooterGradientColor2, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        colbottom2 = Color.FromArgb(alphaByte, r, g, b)
 
 
         brushbody = GetBrush(m_BodyGradientStyle, colbody1, colbody2, x, y, wibox + 1, hibox + 1)
@@ -972,13 +972,13 @@ Public Class OBJBox
         ' hibox 236 and footer 15, footer_y is 222.
         brushbottom = GetBrush(m_FooterGradientStyle, colbottom1, colbottom2, x, y + hibox - m_FooterHeight, wibox + 1, m_FooterHeight + 1)
 
-        m_kernel.FindColorInPalette(m_ShadowColor, alpha, r, g, b, GradientW, -1)
-        mini = alpha * 255
-        colbordershadow = Color.FromArgb(mini, r, g, b)
+        m_kernel.FindColorInPalette(m_ShadowColor, alpha, r, g, b, luminosity, -1)
+        alphaByte = alpha * 255
+        colbordershadow = Color.FromArgb(alphaByte, r, g, b)
 
-        bracktmp = New SolidBrush(colbox)
+        brushframe = New SolidBrush(colbox)
         m_bmpbox = BuildObjectPathAndShadow(pathshape, pathopaque, pathtrans, wi, hi, leftshadow, topshadow, _
-                                            colbordershadow, m_ShadowBlur, bracktmp _
+                                            colbordershadow, m_ShadowBlur, brushframe _
                                             , brushbody, m_Header, y, m_HeaderHeight _
                                             , brushtop, m_Footer, y + hibox - m_FooterHeight, m_FooterHeight, brushbottom, thick)
     End Sub
