@@ -35,9 +35,9 @@ Partial Public Class TabBox
         m_objwrp.GetKernel(m_kernel)
         m_kernel.GetAppliactionLanguage(lang)
         ' For "en-US", lang becomes "en" and slang becomes "US". Without a hyphen, slang is empty.
-        Dim temp() As String = lang.Split("-"c)
-        Me.lang = temp(0)
-        If temp.Length > 1 Then Me.slang = temp(1) Else Me.slang = ""
+        Dim langParts() As String = lang.Split("-"c)
+        Me.lang = langParts(0)
+        If langParts.Length > 1 Then Me.slang = langParts(1) Else Me.slang = ""
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
