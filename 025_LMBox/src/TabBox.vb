@@ -115,7 +115,7 @@ Partial Public Class TabBox
 
         ' Only shapes 0 and 1 use corner roundness. For the other shapes, the box and its label
         ' are disabled.
-        If cbShape.SelectedIndex = 0 Or cbShape.SelectedIndex = 1 Then
+        If cbShape.SelectedIndex = KernelManageObject.BoxShape.BoxShapeSquare Or cbShape.SelectedIndex = KernelManageObject.BoxShape.BoxShapeRoundRectangle Then
             Me.txtCornerRoundness.Enabled = True
         Else
             Me.txtCornerRoundness.Enabled = False
@@ -314,7 +314,7 @@ Partial Public Class TabBox
         m_box.m_Shape = cbShape.SelectedIndex
 
         ' This is the same rule as in FillBoxTab. Both places must change together.
-        If cbShape.SelectedIndex = 0 Or cbShape.SelectedIndex = 1 Then
+        If cbShape.SelectedIndex = KernelManageObject.BoxShape.BoxShapeSquare Or cbShape.SelectedIndex = KernelManageObject.BoxShape.BoxShapeRoundRectangle Then
             Me.txtCornerRoundness.Enabled = True
         Else
             Me.txtCornerRoundness.Enabled = False
