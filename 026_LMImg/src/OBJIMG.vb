@@ -1169,8 +1169,7 @@ Public Class OBJImg
             If m_filename <> "" Then
                 Dim utils As New LMUtilCOM9.CLMUtil()
                 Dim loc As Integer = utils.GetFileLocation(m_filename)
-                ' Locations 1 and 4 match the GFL_LOCAL and GFL_UNC constants.
-                If (loc = 1 Or loc = 4) Then
+                If (loc = GFL_LOCAL Or loc = GFL_UNC) Then
                     dossier = New System.IO.FileInfo(m_filename)
                     Dim ext As String = dossier.Extension.ToLower()
 
@@ -1256,7 +1255,7 @@ Public Class OBJImg
         If m_filename <> "" Then
             Dim utils As New LMUtilCOM9.CLMUtil()
             Dim loc As Integer = utils.GetFileLocation(m_filename)
-            If (loc = 1 Or loc = 4) Then
+            If (loc = GFL_LOCAL Or loc = GFL_UNC) Then
                 dossier = New System.IO.FileInfo(m_filename)
                 Dim ext As String = dossier.Extension.ToLower()
 
