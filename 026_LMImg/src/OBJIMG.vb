@@ -692,9 +692,9 @@ Public Class OBJImg
             Dim r As Integer
             Dim g As Integer
             Dim b As Integer
-            Dim paletteIndex As Integer
+            Dim luminosity As Integer
             Dim col As Color
-            m_kernel.FindColorInPalette(m_border_color, trans, r, g, b, paletteIndex, -1)
+            m_kernel.FindColorInPalette(m_border_color, trans, r, g, b, luminosity, -1)
             ' The palette returns transparency as 0..1, which is scaled to a 0..255 alpha.
             col = Color.FromArgb(trans * 255, r, g, b)
             Dim radius As Integer = m_border_radius
@@ -858,9 +858,9 @@ Public Class OBJImg
         ' The shadow is painted before the image so the image covers it.
         If m_shadow_check Then
 
-            Dim dialogimg As Bitmap
-            dialogimg = BuildShadow(w, h)
-            graf.DrawImage(dialogimg, x, y)
+            Dim shadowBitmap As Bitmap
+            shadowBitmap = BuildShadow(w, h)
+            graf.DrawImage(shadowBitmap, x, y)
         End If
         If m_border_radius_check Or m_shadow_check Then
             Dim w2 As Integer = w
@@ -1019,9 +1019,9 @@ Public Class OBJImg
             Dim r As Integer
             Dim g As Integer
             Dim b As Integer
-            Dim paletteIndex As Integer
+            Dim luminosity As Integer
             Dim trans As Double
-            m_kernel.FindColorInPalette(m_border_color, trans, r, g, b, paletteIndex, -1)
+            m_kernel.FindColorInPalette(m_border_color, trans, r, g, b, luminosity, -1)
             col = Color.FromArgb(trans * 255, r, g, b)
             Dim alpha As String
             ' Formats to one decimal and turns a locale comma into a dot for CSS.
@@ -1282,18 +1282,18 @@ Public Class OBJImg
         End If
         Dim anomfile As String
         Dim anomtmp As String
-        Dim bolorder As Boolean
-        Dim boldraw As Boolean
-        Dim intborderstyle As Integer
+        Dim savedBorderRadiusCheck As Boolean
+        Dim savedShadowCheck As Boolean
+        Dim savedBorderStyle As Integer
         m_kernel.GetCurrentHTMLName(anomfile)
         dossier = New System.IO.FileInfo(anomfile)
         System.IO.Directory.CreateDirectory(dossier.DirectoryName & "\images")
         anomfile = dossier.DirectoryName & "\images\" & dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & ".png"
         anomtmp = dossier.DirectoryName & "\images\" & dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png"
         globexpfilename = m_kernel.FileToRelatifPathWeb(anomfile)
-        boldraw = m_shadow_check
-        bolorder = m_border_radius_check
-        intborderstyle = m_border_style
+        savedShadowCheck = m_shadow_check
+        savedBorderRadiusCheck = m_border_radius_check
+        savedBorderStyle = m_border_style
         ' Shadow, rounded corners and border are switched off while rendering, because the CSS on
         ' the Inner element draws them; the PNG holds only the picture.
         m_shadow_check = False
@@ -1315,9 +1315,9 @@ Public Class OBJImg
             bmpTempLayo.Export(anomtmp, Imaging.ImageFormat.Png)
             bmpTempLayo.Clear()
             bmpTempLayo = Nothing
-            m_shadow_check = boldraw
-            m_border_radius_check = bolorder
-            m_border_style = intborderstyle
+            m_shadow_check = savedShadowCheck
+            m_border_radius_check = savedBorderRadiusCheck
+            m_border_style = savedBorderStyle
         Catch e As Exception
             Return ""
         End Try
@@ -1461,10 +1461,10 @@ Public Class OBJImg
             Dim blue As Integer
             Dim green As Integer
             Dim red As Integer
-            Dim paletteIndex As Integer
+            Dim luminosity As Integer
 
             For i = 0 To UBound(m_masks)
-                m_kernel.FindColorInPalette(m_masks(i).maskcolor.name, alpha, red, green, blue, paletteIndex, -1)
+                m_kernel.FindColorInPalette(m_masks(i).maskcolor.name, alpha, red, green, blue, luminosity, -1)
 
                 m_masks(i).maskcolor.transparence = alpha
                 m_masks(i).maskcolor.r = red
