@@ -514,9 +514,9 @@ Public Class TabImage
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_img.m_PopupH = CInt(TextExpHeight.Text)
             If chkKeepAspect.Checked Then
-                Dim neww As Integer
-                neww = CInt(TextExpHeight.Text)
-                TextExpWidth.Text = Int((neww / m_objwrp.h) * m_objwrp.w)
+                Dim newh As Integer
+                newh = CInt(TextExpHeight.Text)
+                TextExpWidth.Text = Int((newh / m_objwrp.h) * m_objwrp.w)
                 m_img.m_PopupW = CInt(TextExpWidth.Text)
             End If
         Catch
