@@ -182,7 +182,6 @@ Public Class OBJjQIconButton
 
     Public Function getTextHTMLValue(Optional emptyText As Boolean = False)
         Dim label = m_jQueryDrawParameter.m_label
-        Dim returnValue
 
         Dim emptyDiv = "<div class='empty-div'></div>"
 
@@ -195,9 +194,7 @@ Public Class OBJjQIconButton
             emptyDiv = "<div class='ui-btn-text icon-button-text'>" & label & "</div>"
         End If
 
-        returnValue = emptyDiv
-
-        Return returnValue
+        Return emptyDiv
     End Function
 
     ''' <summary>
@@ -675,7 +672,6 @@ Public Class OBJjQIconButton
         Dim inaalpha As Double
         Dim inactiveColorLight, hoverColorLight As Color
         Dim inactiveRgbaStringLight, hoverRgbaStringLight As String
-        Dim result As String
 
         Dim hoverString As String = ".ui-btn-up-" & ObjectName & " .ui-btn-inner, .ui-btn-down-" & ObjectName & " .ui-btn-inner, .ui-btn-hover-" & ObjectName & " .ui-btn-inner, #" & ObjectName & ".ui-btn-active .ui-btn-inner"
 
@@ -726,9 +722,7 @@ Public Class OBJjQIconButton
 
         inactiveRgbaColorLight = "background-image: -ms-linear-gradient(top, " & rgbaInactiveColor & " 0%, " & rgbaHoverColor & " 100%);background-image: -moz-linear-gradient(top, " & rgbaInactiveColor & " 0%, " & rgbaHoverColor & " 100%);background-image: -o-linear-gradient(top, " & rgbaInactiveColor & " 0%, " & rgbaHoverColor & " 100%);background-image: -webkit-gradient(linear, left top, left bottom, color-stop(0, " & rgbaInactiveColor & "), color-stop(1, " & rgbaHoverColor & "));background-image: -webkit-linear-gradient(top, " & rgbaInactiveColor & " 0%, " & rgbaHoverColor & " 100%);background-image: linear-gradient(to bottom, " & rgbaInactiveColor & " 0%, " & rgbaHoverColor & " 100%);"
 
-        result = "GlobalRollover"
-
-        m_kernel.FindColorInPalette(result, hoverAlpha, hovred, hovgreen, hovblue, hovlight, -1)
+        m_kernel.FindColorInPalette("GlobalRollover", hoverAlpha, hovred, hovgreen, hovblue, hovlight, -1)
 
         ' Only the RGB of the rollover palette entry is used. Its alpha and lightness are replaced
         ' by the button colour's own.
@@ -860,9 +854,7 @@ Public Class OBJjQIconButton
                                             ByVal userid As String, _
                                             ByVal strBaseParam As String) As Boolean
 
-        Dim aString As String = strBaseParam
-
-        fio.WriteString(aString)
+        fio.WriteString(strBaseParam)
         Return True
 
     End Function
@@ -1084,7 +1076,7 @@ Public Class OBJjQIconButton
     End Sub
 
     Public Function GetImageFilenameForHTML(Optional isWeb As Boolean = True) As String
-        Dim imgbase, fname, imgtempname, ret_fname As String
+        Dim imgbase, fname, imgtempname As String
         Dim ext As String
 
 
@@ -1141,9 +1133,7 @@ Public Class OBJjQIconButton
         fname = fi.DirectoryName + "\images\" + fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + ".png"
         imgtempname = fi.DirectoryName + "\images\" + fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + "tmp.png"
         imgbase = m_kernel.FileToRelatifPathWeb(fname)
-        ret_fname = m_vbh.OptimiseFileCompare(m_kernel, fname, imgtempname)
-
-        GetImageFilenameForHTML = ret_fname
+        GetImageFilenameForHTML = m_vbh.OptimiseFileCompare(m_kernel, fname, imgtempname)
 
     End Function
 
