@@ -333,7 +333,7 @@ Public Class OBJjQIconButton
     Public Overrides Function Load(ByVal fio As KernFileIO.KernFileIO) As Boolean
 
         Load = False
-        Dim booleandata As String = ""
+        Dim fieldText As String = ""
         Try
 
             ' "NULL" is the marker Save writes for an empty or missing label, so a label that
@@ -347,8 +347,8 @@ Public Class OBJjQIconButton
             fio.LoadStringW(m_jQueryDrawParameter.m_data_iconpos)
             fio.LoadStringW(m_Color)
 
-            fio.LoadStringW(booleandata)
-            Dim data() As String = booleandata.Split(" ")
+            fio.LoadStringW(fieldText)
+            Dim data() As String = fieldText.Split(" ")
             ' Token 0 is read and never used. It only keeps the later flags at the positions Save
             ' writes them to.
             Dim size As Boolean = CBool(data(0))
@@ -366,20 +366,20 @@ Public Class OBJjQIconButton
                 m_iconClassName = ""
             End If
 
-            fio.LoadStringW(booleandata)
+            fio.LoadStringW(fieldText)
             ' Save writes the member name, so renaming a TextPosition member makes saved projects
             ' fail to parse here.
-            m_textPos = [Enum].Parse(GetType(TextPosition), booleandata)
+            m_textPos = [Enum].Parse(GetType(TextPosition), fieldText)
 
             ' "True" maps to IMAGE and "False" to ICON. Any other text must be an IconType member
             ' name.
-            fio.LoadStringW(booleandata)
-            If (booleandata = "True") Then
+            fio.LoadStringW(fieldText)
+            If (fieldText = "True") Then
                 m_iconType = IconType.IMAGE
-            ElseIf (booleandata = "False") Then
+            ElseIf (fieldText = "False") Then
                 m_iconType = IconType.ICON
             Else
-                m_iconType = [Enum].Parse(GetType(IconType), booleandata)
+                m_iconType = [Enum].Parse(GetType(IconType), fieldText)
             End If
 
             fio.LoadStringW(m_iconImgSrc)
@@ -393,15 +393,15 @@ Public Class OBJjQIconButton
             End If
 
 
-            fio.LoadStringW(booleandata)
+            fio.LoadStringW(fieldText)
             ' This is an implicit conversion from the stored digits. Non-numeric text throws and
             ' fails the load.
-            m_iconSize = booleandata
+            m_iconSize = fieldText
 
-            fio.LoadStringW(booleandata)
+            fio.LoadStringW(fieldText)
             ' Enum.Parse accepts the digits Save writes as well as a member name. Other text
             ' throws, and Load returns False.
-            m_buttonSize = [Enum].Parse(GetType(ButtonSize), booleandata)
+            m_buttonSize = [Enum].Parse(GetType(ButtonSize), fieldText)
         Catch
             Return False
         End Try
@@ -490,7 +490,7 @@ Public Class OBJjQIconButton
 
 
         objectwrpParent = m_objectwrp.GetParentObject
-        Dim wanted_w As Integer
+        Dim wanted_h As Integer
 
         Dim tmpdir = m_kernel.SetupjQTempDir()
 
@@ -574,13 +574,13 @@ Public Class OBJjQIconButton
             full_w = False
         End If
         ' CUSTOM passes the object's height and presets their table height. AUTO passes 1.
-        wanted_w = 1
+        wanted_h = 1
         If m_buttonSize = ButtonSize.CUSTOM Then
-            wanted_w = m_objectwrp.h
+            wanted_h = m_objectwrp.h
         ElseIf m_buttonSize <> ButtonSize.AUTO Then
-            wanted_w = buttonHeights(m_buttonSize)
+            wanted_h = buttonHeights(m_buttonSize)
         End If
-        m_bitmap = imageSnap.CapureWebPage(filename, all_w, full_w, wanted_w)
+        m_bitmap = imageSnap.CapureWebPage(filename, all_w, full_w, wanted_h)
 
         CalculateSize()
     End Sub
@@ -955,7 +955,7 @@ Public Class OBJjQIconButton
         Dim screenwidth As Integer
         Dim screenheight As Integer
 
-        m_kernel.GetWH(screenheight, screenwidth)
+        m_kernel.GetWH(screenwidth, screenheight)
 
         ' AUTO reports 0x0. CUSTOM falls back to the NORMAL size, 86x86.
         If m_buttonSize = ButtonSize.AUTO Then
@@ -1085,13 +1085,13 @@ Public Class OBJjQIconButton
         If m_iconImgSrc <> "" Then
 
             Dim util As LMUtilCOM9.CLMUtil = New LMUtilCOM9.CLMUtilClass
-            Dim folder As Integer
+            Dim location As Integer
 
-            folder = util.GetFileLocation(m_iconImgSrc)
+            location = util.GetFileLocation(m_iconImgSrc)
 
             ' And binds tighter than Or. The source path is returned unchanged when it is neither
             ' local nor UNC, and whenever the call is not for the web.
-            If (folder <> GFL_LOCAL And folder <> GFL_UNC Or Not isWeb) Then
+            If (location <> GFL_LOCAL And location <> GFL_UNC Or Not isWeb) Then
                 GetImageFilenameForHTML = m_iconImgSrc
                 Return GetImageFilenameForHTML
             End If
