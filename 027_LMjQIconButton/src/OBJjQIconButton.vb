@@ -808,7 +808,7 @@ Public Class OBJjQIconButton
             Dim Container_width, Container_height As String
             Container_width = m_objectwrp.w & "px"
             ' Full width uses the caller's value, which ExportCSSObject takes from the frame CSS.
-            If m_objectwrp.IsFullWidth = 1 Then
+            If m_objectwrp.IsFullWidth = TRUE_ Then
                 Container_width = fullWidthVal
             End If
             Dim w, h As Integer
@@ -827,7 +827,7 @@ Public Class OBJjQIconButton
             css = css & "#" & ObjectName & "_Container_table{display: table; width:100%; height:100%;}"
             css = css & "#" & ObjectName & "{display: table-row;}"
             css = css & "#" & ObjectName & " .ui-btn-inner{display: table-cell; vertical-align: middle;}"
-        ElseIf m_objectwrp.IsFullWidth = 1 Then
+        ElseIf m_objectwrp.IsFullWidth = TRUE_ Then
             css = css & "#" & ObjectName & "_Container {width: " & fullWidthVal & ";}"
         End If
 
