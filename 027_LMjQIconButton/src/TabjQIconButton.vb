@@ -624,21 +624,21 @@ Public Class TabjQIconButton
     Private Sub setButtonSizeSelectionIndex()
         Dim strKey As String = ""
         Select Case m_jQButton.m_buttonSize
-            Case 0
+            Case OBJjQIconButton.ButtonSize.CUSTOM
                 ' GetObject returns Object, and the assignment converts it to String at run time.
                 strKey = ResMan.GetObject("RES_CUSTOM")
 
-            Case 1
+            Case OBJjQIconButton.ButtonSize.AUTO
                 strKey = ResMan.GetObject("RES_AUTO")
-            Case 2
+            Case OBJjQIconButton.ButtonSize.VERY_SMALL
                 strKey = ResMan.GetObject("RES_VERY_SMALL")
-            Case 3
+            Case OBJjQIconButton.ButtonSize.SMALL
                 strKey = ResMan.GetObject("RES_SMALL")
-            Case 4
+            Case OBJjQIconButton.ButtonSize.NORMAL
                 strKey = ResMan.GetObject("RES_NORMAL")
-            Case 5
+            Case OBJjQIconButton.ButtonSize.BIG
                 strKey = ResMan.GetObject("RES_BIG")
-            Case 6
+            Case OBJjQIconButton.ButtonSize.VERY_BIG
                 strKey = ResMan.GetObject("RES_VERY_BIG")
         End Select
 
@@ -666,19 +666,19 @@ Public Class TabjQIconButton
         ' the same text the smaller size would be stored.
         Select Case ButtonSizeSelection.Items(ButtonSizeSelection.SelectedIndex)
             Case ResMan.GetObject("RES_CUSTOM")
-                buttonSize = 0
+                buttonSize = OBJjQIconButton.ButtonSize.CUSTOM
             Case ResMan.GetObject("RES_AUTO")
-                buttonSize = 1
+                buttonSize = OBJjQIconButton.ButtonSize.AUTO
             Case ResMan.GetObject("RES_VERY_SMALL")
-                buttonSize = 2
+                buttonSize = OBJjQIconButton.ButtonSize.VERY_SMALL
             Case ResMan.GetObject("RES_SMALL")
-                buttonSize = 3
+                buttonSize = OBJjQIconButton.ButtonSize.SMALL
             Case ResMan.GetObject("RES_NORMAL")
-                buttonSize = 4
+                buttonSize = OBJjQIconButton.ButtonSize.NORMAL
             Case ResMan.GetObject("RES_BIG")
-                buttonSize = 5
+                buttonSize = OBJjQIconButton.ButtonSize.BIG
             Case ResMan.GetObject("RES_VERY_BIG")
-                buttonSize = 6
+                buttonSize = OBJjQIconButton.ButtonSize.VERY_BIG
 
         End Select
         ' buttonSize is 0 both for RES_CUSTOM and for a text that matched no Case.
