@@ -888,7 +888,7 @@ Public Class TabjQIconButton
     ''' text drawn in the FontAwesome font at 16 points. When that font is not installed, GDI+
     ''' substitutes a default font.
     ''' </summary>
-    Private Sub ComboBox1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
+    Private Sub IconSelectionComboBox_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles IconSelectionComboBox.DrawItem
 
         e.DrawBackground()
         Using f As New Font("FontAwesome", 16, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
@@ -902,7 +902,7 @@ Public Class TabjQIconButton
         End Using
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
+    Private Sub IconSelectionComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IconSelectionComboBox.SelectedIndexChanged
         If Not m_blnInitDone Then
             Exit Sub
         End If
