@@ -499,17 +499,17 @@ Public Class OBJSimpleForm
 
         ' Background main color
         Dim colstr As String = m_content("config")("color").ToString
-		Dim c1 As Double, r, g, b, strokealpha As Integer
-		m_kernel.FindColorInPalette(colstr, c1, r, g, b, strokealpha, -1)
+		Dim c1 As Double, r, g, b, luminosity As Integer
+		m_kernel.FindColorInPalette(colstr, c1, r, g, b, luminosity, -1)
         colstr = m_content("config")("color").ToString
-        m_kernel.FindColorInPalette(colstr, c1, r, g, b, strokealpha, -1)
+        m_kernel.FindColorInPalette(colstr, c1, r, g, b, luminosity, -1)
         Dim rgb As String = "rgb(" + CStr(r) + ", " + CStr(g) + ", " + CStr(b) + ")"
         css += "#" + ObjectName + " input[type=submit]{background: " + rgb + ";}" + vbLf
 
 
         Dim originalcolor As System.Drawing.Color = System.Drawing.Color.FromArgb(r, g, b)
-        Dim luminanceplus As Integer = Math.Min(strokealpha + 10, 100)
-        Dim luminanceminus As Integer = Math.Max(strokealpha - 10, 0)
+        Dim luminanceplus As Integer = Math.Min(luminosity + 10, 100)
+        Dim luminanceminus As Integer = Math.Max(luminosity - 10, 0)
         Dim pstroke As System.Drawing.Color = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceplus / 100D)
         Dim mstroke As System.Drawing.Color = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceminus / 100D)
         Dim srgb As String = "rgba(" + CStr(r) + ", " + CStr(g) + ", " + CStr(b) + "," + c1.ToString("N3", System.Globalization.CultureInfo.InvariantCulture) + ")"
@@ -530,28 +530,28 @@ Public Class OBJSimpleForm
         css += "#" + ObjectName + "{text-align: left;}" + vbLf
 
 		colstr = m_content("config")("fontcolor").ToString
-		m_kernel.FindColorInPalette(colstr, c1, r, g, b, strokealpha, -1)
+		m_kernel.FindColorInPalette(colstr, c1, r, g, b, luminosity, -1)
         originalcolor = System.Drawing.Color.FromArgb(r, g, b)
-        luminanceplus = Math.Min(strokealpha + 10, 100)
-        luminanceminus = Math.Max(strokealpha - 10, 0)
+        luminanceplus = Math.Min(luminosity + 10, 100)
+        luminanceminus = Math.Max(luminosity - 10, 0)
         pstroke = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceplus / 100D)
         mstroke = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceminus / 100D)
         rgb = "rgb(" + CStr(r) + ", " + CStr(g) + ", " + CStr(b) + ")"
         css += "#" + ObjectName + " .form-text-label{color: " + rgb + "; font-weight: bold;}" + vbLf
 
         colstr = m_content("config")("submitfontcolor").ToString
-        m_kernel.FindColorInPalette(colstr, c1, r, g, b, strokealpha, -1)
+        m_kernel.FindColorInPalette(colstr, c1, r, g, b, luminosity, -1)
         rgb = "rgb(" + CStr(r) + ", " + CStr(g) + ", " + CStr(b) + ")"
         colstr = rgb
         css += "#" + ObjectName + " input[type=submit]{color: " + colstr + ";}" + vbLf
 
         ' Background color
         colstr = m_content("config")("backgroundcolor").ToString
-        m_kernel.FindColorInPalette(colstr, c1, r, g, b, strokealpha, -1)
+        m_kernel.FindColorInPalette(colstr, c1, r, g, b, luminosity, -1)
         If c1 > 0 Then
             originalcolor = System.Drawing.Color.FromArgb(r, g, b)
-            luminanceplus = Math.Min(strokealpha + 10, 100)
-            luminanceminus = Math.Max(strokealpha - 10, 0)
+            luminanceplus = Math.Min(luminosity + 10, 100)
+            luminanceminus = Math.Max(luminosity - 10, 0)
             pstroke = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceplus / 100D)
             mstroke = HSL.ToRGB(originalcolor.GetHue() / 360F, originalcolor.GetSaturation(), luminanceminus / 100D)
             srgb = "rgba(" + CStr(r) + ", " + CStr(g) + ", " + CStr(b) + "," + c1.ToString("N3", System.Globalization.CultureInfo.InvariantCulture) + ")"
@@ -755,10 +755,10 @@ Public Class OBJSimpleForm
 
     Overrides Sub CopyFrom(obj As CLMManageObject)
         Dim jstr As String
-        Dim manseq As OBJSimpleForm = DirectCast(obj, OBJSimpleForm)
+        Dim source As OBJSimpleForm = DirectCast(obj, OBJSimpleForm)
 
         Dim writer As New JsonWriter ' fresh JSON, as in Save
-        manseq.m_content.ToJson(writer)
+        source.m_content.ToJson(writer)
         jstr = writer.ToString
         m_content = JsonMapper.ToObject(jstr)
     End Sub
