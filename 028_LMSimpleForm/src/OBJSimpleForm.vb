@@ -327,12 +327,10 @@ Public Class OBJSimpleForm
 	End Function
 
 	Overrides Function Save(ByVal fio As KernFileIO.KernFileIO) As Boolean
-		Dim content As String
 		' JsonMapper.ToJson(m_content) gives the JSON kept from its last call, without the changes made inside it since
 		Dim writer As New JsonWriter
 		m_content.ToJson(writer)
-		content = writer.ToString
-		fio.WriteString(content)
+		fio.WriteString(writer.ToString)
 		Return True
 	End Function
 
@@ -688,16 +686,14 @@ Public Class OBJSimpleForm
 		strCSSObj = updateStrCSSObj(strCSSObj, usedClasses)
 
 
-        Dim strCSSCode = BuildCSSString()
-		fio.WriteString(strCSSObj + strCSSCode)
+		fio.WriteString(strCSSObj + BuildCSSString())
 
 		Return True
 	End Function
 
 	Public Overrides Function ExportHTMLLayoutObjectPre(fio As KernFileIO.KernFileIO, strFrameStart As String, strFrameEnd As String, alt As String, userid As String, ByRef tab As Integer) As Boolean
 
-		Dim strHTMLCode = BuildHTMLString("")
-		fio.WriteString(strHTMLCode)
+		fio.WriteString(BuildHTMLString(""))
 
 		Return True
 	End Function
