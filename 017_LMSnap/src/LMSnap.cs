@@ -76,7 +76,7 @@ namespace LMSnap
 			int[] k;
 			int sk;
 			bool gk;
-			int l, l2, rgb, lo, lg, lw;
+			int l, visible, rgb, top, bottom, height;
 			int first, last;
 			float fl;
 			byte bl;
@@ -170,55 +170,55 @@ namespace LMSnap
 			first = -1;
 			for (x = 0; x < bmp.Width; x++)
 			{
-				l2 = 0;
+				visible = 0;
 				for (y = 0; y < step; y++)
 				{
 					rgb = ((y) * bpp / 8) * bmp.Width + x * bpp / 8;
 					a = raw[rgb + 3];
-					if (a != 0) l2 = 1; else continue;
+					if (a != 0) visible = 1; else continue;
 				}
-				if (first == -1 && l2 == 1) first = x;
+				if (first == -1 && visible == 1) first = x;
 			}
 			if (first == -1) first = 0;
 			last = -1;
 			for (x = bmp.Width - 1; x >= 0; x--)
 			{
-				l2 = 0;
+				visible = 0;
 				for (y = 0; y < step; y++)
 				{
 					rgb = ((y) * bpp / 8) * bmp.Width + x * bpp / 8;
 					a = raw[rgb + 3];
-					if (a != 0) l2 = 1; else continue;
+					if (a != 0) visible = 1; else continue;
 				}
-				if (last == -1 && l2 == 1) last = x;
+				if (last == -1 && visible == 1) last = x;
 			}
 			if (last == -1) last = bmp.Width - 1;
-			lo = -1;
+			top = -1;
 			for (y = 0; y < step; y++)
 			{
-				l2 = 0;
+				visible = 0;
 				for (x = 0; x < bmp.Width; x++)
 				{
 					rgb = ((y) * bpp / 8) * bmp.Width + x * bpp / 8;
 					a = raw[rgb + 3];
-					if (a != 0) l2 = 1; else continue;
+					if (a != 0) visible = 1; else continue;
 				}
-				if (lo == -1 && l2 == 1) lo = y;
+				if (top == -1 && visible == 1) top = y;
 			}
-			if (lo == -1) lo = 0;
-			lg = -1;
+			if (top == -1) top = 0;
+			bottom = -1;
 			for (y = step - 1; y > 0; y--)
 			{
-				l2 = 0;
+				visible = 0;
 				for (x = 0; x < bmp.Width; x++)
 				{
 					rgb = ((y) * bpp / 8) * bmp.Width + x * bpp / 8;
 					a = raw[rgb + 3];
-					if (a != 0) l2 = 1; else continue;
+					if (a != 0) visible = 1; else continue;
 				}
-				if (lg == -1 && l2 == 1) lg = y;
+				if (bottom == -1 && visible == 1) bottom = y;
 			}
-			if (lg == -1) lg = step - 1;
+			if (bottom == -1) bottom = step - 1;
 			if (forceWidth)
 			{
 				first = 0;
@@ -226,23 +226,23 @@ namespace LMSnap
 			}
 			if (forceHeight)
 			{
-				lo = 0;
-				lg = bmp.Height - 1;
+				top = 0;
+				bottom = bmp.Height - 1;
 			}
 			// Edits must be copied back before UnlockBits.
 			Marshal.Copy(raw, 0, bmpdata.Scan0, raw.Length);
 			bmp.UnlockBits(bmpdata);
-			lw = lg - lo + 1;
-			if (lw > step)
+			height = bottom - top + 1;
+			if (height > step)
 			{
-				lw = step;
+				height = step;
 			}
-			Bitmap ice = new Bitmap(last - first + 1, lw);
-			System.Drawing.Graphics graphics = System.Drawing.Graphics.FromImage(ice);
-			graphics.DrawImage(bmp, new System.Drawing.Rectangle(0, 0, last - first + 1, lw), new System.Drawing.Rectangle(first, lo, last - first + 1, lw), GraphicsUnit.Pixel);
+			Bitmap cropped = new Bitmap(last - first + 1, height);
+			System.Drawing.Graphics graphics = System.Drawing.Graphics.FromImage(cropped);
+			graphics.DrawImage(bmp, new System.Drawing.Rectangle(0, 0, last - first + 1, height), new System.Drawing.Rectangle(first, top, last - first + 1, height), GraphicsUnit.Pixel);
 			graphics.Dispose();
 			bmp.Dispose();
-			return ice;
+			return cropped;
 		}
 	}
 }
