@@ -1231,7 +1231,6 @@ internal partial class Module1
     internal static unsafe System.Xml.XmlDocument ReleaseXmlDocument(msclr.en* root)
     {
         System.Xml.XmlDocument document = null;
-        System.Xml.XmlDocument result;
         nint clearPointer;
         nint readPointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle clearHandle;
@@ -1242,8 +1241,7 @@ internal partial class Module1
         clearPointer = new System.IntPtr(*((int*)(root)));
         clearHandle = ((System.Runtime.InteropServices.GCHandle)(clearPointer));
         clearHandle.Target = null;
-        result = document;
-        return result;
+        return document;
     }
     
     /// <summary>
@@ -1253,7 +1251,6 @@ internal partial class Module1
     [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
     internal static unsafe bool HasXmlDocument(msclr.en* root)
     {
-        bool result;
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
         int hasTarget;
@@ -1265,8 +1262,7 @@ internal partial class Module1
         {
             hasTarget = 0;
         }
-        result = (hasTarget != 0);
-        return result;
+        return (hasTarget != 0);
     }
     
     /// <summary>
@@ -1286,7 +1282,6 @@ internal partial class Module1
     internal static unsafe string ReleaseString(msclr.eo* root)
     {
         string text = null;
-        string result;
         nint clearPointer;
         nint readPointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle clearHandle;
@@ -1295,8 +1290,7 @@ internal partial class Module1
         clearPointer = new System.IntPtr(*((int*)(root)));
         clearHandle = ((System.Runtime.InteropServices.GCHandle)(clearPointer));
         clearHandle.Target = null;
-        result = text;
-        return result;
+        return text;
     }
     
     /// <summary>
@@ -1305,11 +1299,9 @@ internal partial class Module1
     [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
     internal static unsafe bool HasString(msclr.eo* root)
     {
-        bool result;
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
-        result = (((string)(handle.Target)) != ((string)(null)));
-        return result;
+        return (((string)(handle.Target)) != ((string)(null)));
     }
     
     /// <summary>
@@ -1331,11 +1323,9 @@ internal partial class Module1
     /// </summary>
     internal static unsafe string GetRootString(eq* root)
     {
-        string result;
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
-        result = ((string)(handle.Target));
-        return result;
+        return ((string)(handle.Target));
     }
     
     /// <summary>
@@ -1398,12 +1388,10 @@ internal partial class Module1
     [System.Diagnostics.DebuggerStepThrough()]
     internal static unsafe eq* AssignString(eq* root, string value)
     {
-        eq* result;
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
         handle.Target = value;
-        result = root;
-        return result;
+        return root;
     }
     
     /// <summary>
@@ -1577,12 +1565,10 @@ internal partial class Module1
     /// </summary>
     internal static unsafe int PreSaveManagedObject(OBJET_WRP_MANAGE* self)
     {
-        int result;
         nint pointer = new System.IntPtr(*((int*)(((nint)self + 6416))));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
         ((KernelManageObject.CLMManageObject)(handle.Target)).PreSave();
-        result = 0;
-        return result;
+        return 0;
     }
     
     /// <summary>
@@ -1613,7 +1599,6 @@ internal partial class Module1
     [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
     internal static unsafe bool HasManagedObject(msclr.ff* root)
     {
-        bool result;
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
         int hasTarget;
@@ -1625,8 +1610,7 @@ internal partial class Module1
         {
             hasTarget = 0;
         }
-        result = (hasTarget != 0);
-        return result;
+        return (hasTarget != 0);
     }
     
     /// <summary>
