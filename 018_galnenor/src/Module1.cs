@@ -1301,7 +1301,7 @@ internal partial class Module1
     {
         nint pointer = new System.IntPtr(*((int*)(root)));
         System.Runtime.InteropServices.GCHandle handle = ((System.Runtime.InteropServices.GCHandle)(pointer));
-        return (((string)(handle.Target)) != ((string)(null)));
+        return (((string)(handle.Target)) != null);
     }
     
     /// <summary>
@@ -1401,7 +1401,7 @@ internal partial class Module1
     /// </summary>
     internal static unsafe void DrawManagedObject(OBJET_WRP_MANAGE* self, HDC__* hdc, int xi, int yi, int wi, int hi)
     {
-        nint hdcPointer = new System.IntPtr(((void*)(hdc)));
+        nint hdcPointer = new System.IntPtr(hdc);
         System.Drawing.Graphics graphics = System.Drawing.Graphics.FromHdc(hdcPointer);
         BORDERFRAME* border = KernFindFrameBorder(((ushort*)(((nint)self + 2084))));
         if ((border != null))
@@ -1957,7 +1957,7 @@ internal partial class Module1
         if ((lockHandle != null))
         {
             nint pointer = new System.IntPtr(lockHandle);
-            return ((System.ValueType)(System.Runtime.InteropServices.GCHandle.FromIntPtr(pointer)));
+            return System.Runtime.InteropServices.GCHandle.FromIntPtr(pointer);
         }
         return null;
     }
