@@ -16,17 +16,17 @@ namespace galnenor
     internal struct LMSTRING
     {
         [SpecialName]
-        public unsafe static void CopyConstruct(LMSTRING* t, LMSTRING* @as)
+        public unsafe static void CopyConstruct(LMSTRING* destination, LMSTRING* source)
         {
             // Copying is left to native code because the 2056-byte contents are opaque to managed
             // code.
-            Module1.bnw(t, @as);
+            Module1.bnw(destination, source);
         }
 
         [SpecialName]
-        public unsafe static void Destroy(LMSTRING* t)
+        public unsafe static void Destroy(LMSTRING* target)
         {
-            Module1.bnx(t);
+            Module1.bnx(target);
         }
     }
 }
