@@ -384,11 +384,10 @@ namespace LMHypKernelWrp9
 			ref string[] parents, ref string[] groupnames, ref int[] isgroup)
 		{
 			var list = Objects;
-			int tw = w, th = h;
 			names = list.Select(o => o.objectname).ToArray();
 			checksedit = list.Select(o => o.IsEditVisible ? 1 : 0).ToArray();
 			checkslock = list.Select(o => o.IsLock ? 1 : 0).ToArray();
-			hbitmaps = list.Select(o => o.GetThumnail(tw, th)).ToArray();
+			hbitmaps = list.Select(o => o.GetThumnail(w, h)).ToArray();
 			parents = list.Select(o => o.ParentName).ToArray();
 			groupnames = list.Select(o => o.groupName).ToArray();
 			isgroup = list.Select(o => o.isGroup ? 1 : 0).ToArray();
