@@ -190,11 +190,11 @@ namespace SolreLor
 
         private void Dropped()
         {
-            bool was = state != EXFState.exfNotInitialized;
+            bool wasConnected = state != EXFState.exfNotInitialized;
             if (client != null) client.Dispose();
             client = null;
             state = EXFState.exfNotInitialized;
-            if (was) Raise(s => s.Disconnected());
+            if (wasConnected) Raise(s => s.Disconnected());
         }
 
         private static COMException Error(EXFError code, string message) { return new COMException(message, (int)code); }
