@@ -134,7 +134,7 @@ namespace LMHypAppWRP9
 			m_hn.Clear();
 			if (blocks.TryGetValue("TagH", out var tags))
 				for (int i = 0; i < 6 && i < tags.Count; i++) if (tags[i].Trim() != "NULL") m_hn[i + 1] = tags[i].Trim();
-			var lib = blocks.TryGetValue("LIB_FROM", out var l2) ? l2.Where(x => x.Trim() != "").ToList() : new List<string>();
+			var lib = blocks.TryGetValue("LIB_FROM", out var libFrom) ? libFrom.Where(x => x.Trim() != "").ToList() : new List<string>();
 			LMLFilename = lib.Count > 0 && lib[0] != "NULL" ? lib[0].Trim() : "";
 			LMLDescription = lib.Count > 1 && lib[1] != "NULL" ? lib[1].Trim() : "";
 
