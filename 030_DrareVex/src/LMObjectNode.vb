@@ -588,7 +588,6 @@ suite:
         Dim masterName As String = ""
         Dim isMaster As Boolean = False
         size = GetIndentation(groupMode)
-        matching = False
         If Not m_kernel Is Nothing Then
             m_kernel.GetListNameSelect(list)
 

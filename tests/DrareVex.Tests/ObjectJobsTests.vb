@@ -178,6 +178,27 @@ Public Class ObjectJobsTests
         Assert.AreEqual(second, TreeField("m_foundNode"))
     End Sub
 
+    ' A row of the object tree whose name is the text of the find box is painted with its name on
+    ' red (the tree passes that match to the row's painting).
+    <Test>
+    Public Sub ATreeRowMatchingTheFindBoxIsPaintedWithItsNameOnRed()
+        Dim name As String = AddFromRibbon("ribObjLabel")
+        SelectObjects("Page")
+        Dim node As Object = CType(TreeField("m_nodeList"), ArrayList).Cast(Of Object)().First(Function(n) n.Text = name)
+        Using bmp As New Bitmap(400, 36)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                node.PaintNode(g, New Rectangle(0, 0, 400, 36), False, False, True, False)
+            End Using
+            Dim red As Integer = 0
+            For x As Integer = 0 To bmp.Width - 1
+                For y As Integer = 0 To bmp.Height - 1
+                    If bmp.GetPixel(x, y).ToArgb() = Color.Red.ToArgb() Then red += 1
+                Next
+            Next
+            Assert.Greater(red, 0)
+        End Using
+    End Sub
+
     ' The element panel: a selected object shows its tabs, and a value edited in the property
     ' grid reaches the object.
     <Test>
