@@ -237,8 +237,8 @@ Public Class FormChooseFont
         End If
         lf.lfFaceName = strKern
 
-        '----size
-        lf.lfHeight = CType(-(CType(cboFontSize.Text, Double) * sr / 72), Long)
+        '----size (a size that is not a number keeps the stored size)
+        If IsNumeric(cboFontSize.Text) Then lf.lfHeight = CType(-(CType(cboFontSize.Text, Double) * sr / 72), Long)
 
         '----boolean flags
         If chkBold.Checked Then
@@ -331,8 +331,8 @@ Public Class FormChooseFont
         End If
         lf.lfFaceName = strKern
 
-        '----size
-        lf.lfHeight = CType(-(CType(cboFontSize.Text, Double) * sr / 72), Long)
+        '----size (a size that is not a number keeps the stored size)
+        If IsNumeric(cboFontSize.Text) Then lf.lfHeight = CType(-(CType(cboFontSize.Text, Double) * sr / 72), Long)
 
         '----boolean flags
         If chkBold.Checked Then

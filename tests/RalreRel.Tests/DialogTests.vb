@@ -40,6 +40,28 @@ Public Class DialogTests
         End Using
     End Sub
 
+    ' Font row of a plug-in's grid: a size left empty when OK is pressed keeps the font's size,
+    ' and the other choices are still written.
+    <Test>
+    Public Sub EmptyFontSizeKeepsTheSizeOnOK()
+        Dim obj As CLMObject
+        Dim row As New FontRow()
+        row.Kernel = KernelWithObject(obj)
+        Using mainWindow As New Form()
+            mainWindow.Show()
+            WhenShown(Of FormChooseFont)(Sub(f)
+                                             Find(Of ComboBox)(f, "cboFontSize").Text = ""
+                                             Find(Of CheckBox)(f, "chkBold").Checked = True
+                                             f.DialogResult = DialogResult.OK
+                                         End Sub)
+            row.EditValue(New GridContext(obj), Nothing, "")
+            Dim lf As New LMUtilRes9.CLogFont("", 0, 0)
+            lf.fontStr = row.Written
+            Assert.AreEqual(700, lf.lfWeight)
+            Assert.AreEqual(-21, lf.lfHeight)
+        End Using
+    End Sub
+
     ' Meta tag generator of the metatags box: a double quote typed in a text stays inside the
     ' tag's CONTENT value.
     <Test>
