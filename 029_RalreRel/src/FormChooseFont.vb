@@ -203,9 +203,11 @@ Public Class FormChooseFont
         chkItalic.Checked = (lf.lfItalic <> 0)
         chkUnderline.Checked = (lf.lfUnderline <> 0)
         '----color
+        txt = CType(ComboTextColor.Items(16), TextColor)
+        txt.r = lf.col.R : txt.g = lf.col.G : txt.b = lf.col.B
         ComboTextColor.SelectedIndex = 16
-        ' The custom entry is the default. The first preset with exactly the same RGB wins, so
-        ' white selects the preset, not the custom entry.
+        ' The custom entry, set to the stored colour, is the default. The first preset with exactly
+        ' the same RGB wins, so white selects the preset, not the custom entry.
         For i = 0 To 15
             txt = CType(ComboTextColor.Items(i), TextColor)
             col = Color.FromArgb(255, txt.r, txt.g, txt.b)

@@ -62,6 +62,22 @@ Public Class DialogTests
         End Using
     End Sub
 
+    ' Font dialog over a font whose colour is none of the listed ones: OK without touching the
+    ' colour keeps that colour.
+    <Test>
+    Public Sub FontColourOutsideTheListIsKeptOnOK()
+        Dim lf As New LMUtilRes9.CLogFont("Arial", -16, 400)
+        lf.col = Color.FromArgb(255, 10, 20, 30)
+        Dim fontStr As String = lf.fontcolorStr
+        Using mainWindow As New Form()
+            mainWindow.Show()
+            WhenShown(Of FormChooseFont)(Sub(f) Find(Of Button)(f, "butOK").PerformClick())
+            Assert.IsTrue(New FormChooseFont(New CLMKernel()).ChooseFontStr(fontStr))
+            lf.fontcolorStr = fontStr
+            Assert.AreEqual(Color.FromArgb(255, 10, 20, 30), lf.col)
+        End Using
+    End Sub
+
     ' Meta tag generator of the metatags box: a double quote typed in a text stays inside the
     ' tag's CONTENT value.
     <Test>
