@@ -505,7 +505,7 @@ Public Class CManagejQuery
     Public Sub Draw(ByVal graf As Graphics, ByVal param As CjQueryDrawParameter, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         If param.m_data_shadow Then
             Dim shadow As Bitmap = BuildShadow(param, wi - 1, hi - 1)
-            graf.DrawImage(shadow, xi + param.m_shadow_hozizontal, yi + param.m_shadow_vertical)
+            graf.DrawImage(shadow, xi, yi)
         End If
         If param.m_data_roundedcorners = True Or param.m_data_shadow = True Then
             Dim wir As Integer

@@ -130,4 +130,19 @@ Public Class HelperTests
         Dim jq As New CManagejQuery(k)
         Assert.AreEqual("</div>" & vbCrLf & "</div>" & vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf, jq.BuildBottomHTMLPageString())
     End Sub
+
+    ' Mobile button drawing (CManagejQuery.Draw): the button and its shadow stay inside the area
+    ' given, the shadow's offset being already in the shadow bitmap.
+    <Test>
+    Public Sub ButtonShadowStaysInsideTheArea()
+        Dim param As New CjQueryDrawParameter()
+        param.m_label = "OK"
+        param.m_shadow_vertical = 8
+        Dim jq As New CManagejQuery(New CLMKernel())
+        Dim bmp As New Bitmap(100, 60, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            jq.Draw(g, param, 0, 0, 100, 40)
+        End Using
+        Assert.AreEqual(0, bmp.GetPixel(50, 44).A)
+    End Sub
 End Class
