@@ -42,7 +42,12 @@ Public Class FormPaletteName
         End If
 
         Dim fi As System.IO.FileInfo
-        fi = New System.IO.FileInfo(Filename)
+        Try
+            fi = New System.IO.FileInfo(Filename)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
+            Exit Sub
+        End Try
         If (fi.Exists) Then
             MsgBox(ResMan.GetString("RES_PALETTE_ALREADY_EXISTS"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
             Exit Sub
