@@ -125,8 +125,17 @@ Public Class UCExplorerBrowser
 
             Dim di As New DirectoryInfo(m_fullPath)
             Dim subDI As DirectoryInfo
+            Dim subDIs() As DirectoryInfo
+            ' A folder that may not be listed is left without children, as New leaves it without
+            ' an arrow.
+            Try
+                subDIs = di.GetDirectories
+            Catch
+                uc.Cursor = Cursors.Default
+                Return
+            End Try
 
-            For Each subDI In di.GetDirectories
+            For Each subDI In subDIs
                 Dim displayName As String = ""
                 Dim nImageIndex As Integer = uc.GetBitmap(subDI.FullName, displayName)
                 Nodes.Add(New LMTreeNode(displayName, nImageIndex, LM_ENTRY_LEVEL.FOLDER, subDI.FullName))
