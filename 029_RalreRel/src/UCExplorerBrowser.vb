@@ -309,7 +309,7 @@ Public Class UCExplorerBrowser
     ''' This overload takes a pidl instead of a path, and is only used together with SHGFI_PIDL.
     ''' </summary>
     <DllImport("shell32.dll", CharSet:=CharSet.Auto)> _
-    Public Shared Function SHGetFileInfo(ByVal pidl As Integer, _
+    Public Shared Function SHGetFileInfo(ByVal pidl As IntPtr, _
             ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, _
             ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
     End Function
@@ -321,9 +321,9 @@ Public Class UCExplorerBrowser
         Dim Y As Integer
     End Structure
 
-    Private Declare Function SHGetSpecialFolderLocation Lib "shell32" (ByVal hwndOwner As Integer, _
-      ByVal nFolder As Integer, ByRef pidl As Integer) As Integer
-    Private Declare Sub CoTaskMemFree Lib "ole32" (ByVal pv As Integer)
+    Private Declare Function SHGetSpecialFolderLocation Lib "shell32" (ByVal hwndOwner As IntPtr, _
+      ByVal nFolder As Integer, ByRef pidl As IntPtr) As Integer
+    Private Declare Sub CoTaskMemFree Lib "ole32" (ByVal pv As IntPtr)
 
     Private permanentDisplayNames(2) As String
 
@@ -440,7 +440,7 @@ Public Class UCExplorerBrowser
     Private Function GetBitmapFromCLSID(ByVal clsid As Integer, ByRef displayName As String) As Integer
         Dim hImgSmall As IntPtr     'the handle to the SystemImageList
         Dim shfi As New SHFILEINFO()
-        Dim pidlDesktop As Integer
+        Dim pidlDesktop As IntPtr
         Dim largeIcon As Icon = Nothing
 
         ' The native calls sit in the Try: where kernel32/shell32/user32/ole32 are missing (Mono),
@@ -453,7 +453,7 @@ Public Class UCExplorerBrowser
         ' to get the desktop folder(virtual folder) it is done
         '  in two stages
         'get the pidl for the folder
-        SHGetSpecialFolderLocation(Me.Handle.ToInt32(), clsid, pidlDesktop)
+        SHGetSpecialFolderLocation(Me.Handle, clsid, pidlDesktop)
 
         SetLastError(0)
         'get the System imagelist and pass the folder pidl
