@@ -265,9 +265,6 @@ Public Class OBJHeader
 
         If (m_objectwrp.autoheight = True) Then
             strHeightCSS = "auto;"
-            ' This lowers the stored min_height on the object itself, and it does so again on
-            ' every call.
-            m_objectwrp.min_height = m_objectwrp.min_height - Top - Right
         Else
             ' A fixed height excludes vertical padding, for example h = 100 with 10 px top and
             ' bottom gives "80px".

@@ -87,6 +87,20 @@ Public Class HeaderTests
         Assert.AreEqual(New String() {}, Written("frame.css", Sub(f) header.ExportCSSObject(f, "#" & id & "{width:400px;}", "border:1px;", id, 1, True, 0, 0, 400, 100)))
     End Sub
 
+    ' jQuery Mobile, auto height with padding top and bottom: the page published twice (a preview,
+    ' then the site) keeps the header's minimum height of 44 in the header and in the CSS.
+    <Test>
+    Public Sub PublishingTwiceKeepsTheMinimumHeight()
+        Dim k As CLMKernel = Open(True)
+        Dim header As OBJHeader = Add(k, "LMHeader", onPage:=True)
+        header.m_objectwrp.padding_top = 10
+        header.m_objectwrp.padding_bottom = 10
+        k.SaveClick()
+        k.SaveClick()
+        Assert.AreEqual(44, header.m_objectwrp.min_height)
+        StringAssert.Contains("min-height:44px;", WebText(".css"))
+    End Sub
+
     ' The central gradient (style 5), drawn from the middle out in the editor, is a radial gradient
     ' in the published CSS.
     <Test>
