@@ -245,8 +245,9 @@ Public Class OBJGoogleMap
 
         ' Center and marker are "lat,lng" text written unquoted, so each becomes two numeric
         ' arguments; for example "48.85,2.35" gives
-        ' InitGoogleMap('id',48.85,2.35,48.85,2.35,15,'addr').
-        fio.WriteString("InitGoogleMap('" + userid + "'," + Me.m_strCenterLatLng + "," + Me.m_strMarkerLatLng + "," + Me.m_strZoom + ",'" + strAddressDirection + "');")
+        ' InitGoogleMap('id',48.85,2.35,48.85,2.35,15,'addr'). A map never looked up has them
+        ' empty (Save writes NULL); null is written for each number so the call stays valid script.
+        fio.WriteString("InitGoogleMap('" + userid + "'," + If(Me.m_strCenterLatLng = "", "null,null", Me.m_strCenterLatLng) + "," + If(Me.m_strMarkerLatLng = "", "null,null", Me.m_strMarkerLatLng) + "," + If(Me.m_strZoom = "", "null", Me.m_strZoom) + ",'" + strAddressDirection + "');")
 
         If m_directions Then
             Dim strTranslation As String

@@ -61,6 +61,16 @@ Public Class GoogleMapTests
         StringAssert.DoesNotContain("daddr", js)
     End Sub
 
+    ' A map whose address was never looked up (no tab shown, nothing stored) is published with an
+    ' InitGoogleMap call that stays valid script: null for its positions and zoom.
+    <Test>
+    Public Sub MapNeverLookedUpIsPublishedWithAValidCall()
+        Dim k As CLMKernel = Open()
+        Dim id As String = Add(k, "LMGOOGLEMAP").ObjectName
+        k.SaveClick()
+        StringAssert.Contains("InitGoogleMap('" & id & "',null,null,null,null,null,'');", File.ReadAllText(m_dir & "Web/index.js"))
+    End Sub
+
     ' jQuery Mobile: the map spans the page and shows the directions link, whose label follows the
     ' page's language; the address is escaped for the link (%27) and for the script (\'); the
     ' setting is saved and loaded back, and the tab's box turns the link off.
