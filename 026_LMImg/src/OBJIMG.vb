@@ -1315,11 +1315,12 @@ Public Class OBJImg
             bmpTempLayo.Export(anomtmp, Imaging.ImageFormat.Png)
             bmpTempLayo.Clear()
             bmpTempLayo = Nothing
+        Catch e As Exception
+            Return ""
+        Finally
             m_shadow_check = savedShadowCheck
             m_border_radius_check = savedBorderRadiusCheck
             m_border_style = savedBorderStyle
-        Catch e As Exception
-            Return ""
         End Try
         Return m_vbh.OptimiseFileCompare(m_kernel, anomfile, anomtmp)
 

@@ -97,6 +97,21 @@ Public Class ImageTests
         Assert.IsTrue(File.Exists(copied))
     End Sub
 
+    ' An image without a file is published as a PNG of the element; when that PNG cannot be written
+    ' (a folder holds its name), nothing is referenced and the border, rounded corners and shadow
+    ' stay set on the image.
+    <Test>
+    Public Sub FailedRenderKeepsBorderCornersAndShadow()
+        Dim kernel As CLMKernel = Nothing
+        Dim img As OBJImg = AddImage(0, kernel)
+        img.m_border_style = 1
+        img.m_border_radius_check = True
+        img.m_shadow_check = True
+        Directory.CreateDirectory(Path.Combine(m_dir, "site", "images", "index_Img1tmp.png"))
+        Assert.AreEqual("", img.GetImageFilenameForHTML())
+        Assert.AreEqual({1, True, True}, {img.m_border_style, img.m_border_radius_check, img.m_shadow_check})
+    End Sub
+
     ' FormDocument's file drop: a fresh OBJImg says which files it takes, then the image added by
     ' the engine gets the file and the picture's own size.
     <Test>
