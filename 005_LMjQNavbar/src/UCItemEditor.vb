@@ -233,6 +233,7 @@ Public Class UCItemEditor
 
             If pastedItem Is Nothing Then
                 MsgBox("TODO: Item is nothing???")
+                Exit Sub
             Else
                 If pastedItem.m_itemID <> e.Data.GetData(DataFormats.Text) Then
                     MsgBox("TODO: Item does not match??? expected: " + m_itemID + " but got: " + e.Data.GetData(DataFormats.Text))

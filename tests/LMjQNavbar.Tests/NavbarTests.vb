@@ -69,6 +69,26 @@ Public Class NavbarTests
         Assert.AreEqual("top", n.m_iconpos)
     End Sub
 
+    ' The tab's item editor: text dragged in from elsewhere and dropped on a row names no row of the
+    ' bar; the editor's message is closed and the bar keeps its items.
+    <Test>
+    Public Sub DroppedTextNamingNoRowMovesNothing()
+        Dim k As CLMKernel = NewKernel(True)
+        Dim n As OBJjQNavbar = Add(k, "LMjQNavbar")
+        Using page As New TabPage(), tm As New Timer() With {.Interval = 50}
+            n.ShowTabElement(page)
+            AddHandler tm.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms
+                                        If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then tm.Stop() : f.Close() : Exit For
+                                    Next
+                                End Sub
+            tm.Start()
+            Raise(CType(UCItemEditor.MIstruct.root.children(1), UCItemEditor.MIstruct).m_panel, "OnDragDrop",
+                  New DragEventArgs(New DataObject(DataFormats.Text, "Some text"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+        End Using
+        Assert.AreEqual({"Item1", "Item2"}, n.m_items.Cast(Of jQNavItem).Select(Function(i) i.m_caption).ToArray())
+    End Sub
+
     ' "notext": no data-iconpos and anchors without text; an empty bar previews a "???" item but
     ' exports nothing and keeps no item.
     <Test>
