@@ -423,9 +423,13 @@ Public Class OBJjQListview
                     m_kernel.GetCurrentHTMLName(dest)
                     imgFile = New FileInfo(dest)
                     Directory.CreateDirectory(imgFile.DirectoryName & "\images")
-                    dest = imgFile.DirectoryName & "\images\" & imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & ".png"
-                    outFile = imgFile.DirectoryName & "\images\" & imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png"
+                    dest = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & ".png")
+                    outFile = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png")
                     exportUri = m_kernel.FileToRelatifPathWeb(dest)
+                    ' The picture is converted to the PNG the page refers to.
+                    Dim bmp As New CBmp(imgSrc)
+                    bmp.Export(outFile, Imaging.ImageFormat.Png)
+                    bmp.Clear()
                     Return m_vbh.OptimiseFileCompare(m_kernel, dest, outFile)
             End Select
         Else

@@ -105,6 +105,25 @@ Public Class ListviewTests
         Assert.AreEqual(0, list.GetListItemCount())
     End Sub
 
+    ' An item's image in another format (a .bmp) is published as a PNG in the web folder's images,
+    ' and the page refers to that file.
+    <Test>
+    Public Sub ItemImageInAnotherFormatIsPublishedAsPng()
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
+        Dim item As jQListItem = list.GetListItem(1)
+        item.m_imgVisible = True
+        item.m_imgSrc = m_dir & "photo.bmp"
+        Using bmp As New Bitmap(4, 4)
+            bmp.Save(item.m_imgSrc, Imaging.ImageFormat.Bmp)
+        End Using
+        k.SaveClick()
+        StringAssert.Contains("<img src=""./images/index_" & list.ObjectName & ".png"" class=""ui-li-icon"">", WebText(".html"))
+        Using png As Image = Image.FromFile(m_dir & "Web/images/index_" & list.ObjectName & ".png")
+            Assert.AreEqual({4, 4}, {png.Width, png.Height})
+        End Using
+    End Sub
+
     ' The tab (030's element panel): the search box is ticked; in the item editor the add-item row
     ' adds "Item3", which is renamed and given a bubble, and the list is drawn again from its
     ' snapshot; undo takes the bubble back. The snapshot page needs the program's jquerymobile
