@@ -1288,8 +1288,8 @@ Public Class OBJImg
         m_kernel.GetCurrentHTMLName(anomfile)
         dossier = New System.IO.FileInfo(anomfile)
         System.IO.Directory.CreateDirectory(dossier.DirectoryName & "\images")
-        anomfile = dossier.DirectoryName & "\images\" & dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & ".png"
-        anomtmp = dossier.DirectoryName & "\images\" & dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png"
+        anomfile = System.IO.Path.Combine(dossier.DirectoryName, "images", dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & ".png")
+        anomtmp = System.IO.Path.Combine(dossier.DirectoryName, "images", dossier.Name.Substring(0, dossier.Name.Length - dossier.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png")
         globexpfilename = m_kernel.FileToRelatifPathWeb(anomfile)
         savedShadowCheck = m_shadow_check
         savedBorderRadiusCheck = m_border_radius_check

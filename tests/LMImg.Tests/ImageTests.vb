@@ -112,6 +112,22 @@ Public Class ImageTests
         Assert.AreEqual({1, True, True}, {img.m_border_style, img.m_border_radius_check, img.m_shadow_check})
     End Sub
 
+    ' A picture in another format (a .bmp) is published as a PNG of the element, which the page
+    ' refers to.
+    <Test>
+    Public Sub BmpPictureIsPublishedAsAPng()
+        Dim kernel As CLMKernel = Nothing
+        Dim img As OBJImg = AddImage(0, kernel)
+        img.Filename = Path.Combine(m_dir, "pic.bmp")
+        Using bmp As New Bitmap(10, 10)
+            bmp.Save(img.Filename, ImageFormat.Bmp)
+        End Using
+        kernel.SaveClick()
+        Dim html() As String = File.ReadAllLines(Path.Combine(m_dir, "site", "index.html"))
+        Assert.That(html, Has.Member("   <img id='Img1Inner' src='./images/index_Img1.png' alt="""" />"))
+        Assert.IsTrue(File.Exists(Path.Combine(m_dir, "site", "images", "index_Img1.png")))
+    End Sub
+
     ' FormDocument's file drop: a fresh OBJImg says which files it takes, then the image added by
     ' the engine gets the file and the picture's own size.
     <Test>
