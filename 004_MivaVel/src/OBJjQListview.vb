@@ -423,8 +423,8 @@ Public Class OBJjQListview
                     m_kernel.GetCurrentHTMLName(dest)
                     imgFile = New FileInfo(dest)
                     Directory.CreateDirectory(imgFile.DirectoryName & "\images")
-                    dest = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & ".png")
-                    outFile = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & "tmp.png")
+                    dest = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & "_" & Path.GetFileNameWithoutExtension(imgSrc) & ".png")
+                    outFile = Path.Combine(imgFile.DirectoryName, "images", imgFile.Name.Substring(0, imgFile.Name.Length - imgFile.Extension.Length) & "_" & m_objectwrp.objectname & "_" & Path.GetFileNameWithoutExtension(imgSrc) & "tmp.png")
                     exportUri = m_kernel.FileToRelatifPathWeb(dest)
                     ' The picture is converted to the PNG the page refers to.
                     Dim bmp As New CBmp(imgSrc)

@@ -118,10 +118,34 @@ Public Class ListviewTests
             bmp.Save(item.m_imgSrc, Imaging.ImageFormat.Bmp)
         End Using
         k.SaveClick()
-        StringAssert.Contains("<img src=""./images/index_" & list.ObjectName & ".png"" class=""ui-li-icon"">", WebText(".html"))
-        Using png As Image = Image.FromFile(m_dir & "Web/images/index_" & list.ObjectName & ".png")
+        StringAssert.Contains("<img src=""./images/index_" & list.ObjectName & "_photo.png"" class=""ui-li-icon"">", WebText(".html"))
+        Using png As Image = Image.FromFile(m_dir & "Web/images/index_" & list.ObjectName & "_photo.png")
             Assert.AreEqual({4, 4}, {png.Width, png.Height})
         End Using
+    End Sub
+
+    ' Two items with pictures in another format (a red and a blue .bmp): each is published as its
+    ' own PNG, so each item shows its own picture.
+    <Test>
+    Public Sub TwoItemImagesInAnotherFormatKeepTheirOwnPictures()
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
+        For i As Integer = 1 To 2
+            list.GetListItem(i).m_imgVisible = True
+            list.GetListItem(i).m_imgSrc = m_dir & "photo" & i & ".bmp"
+            Using bmp As New Bitmap(4, 4), g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(If(i = 1, Color.Red, Color.Blue))
+                bmp.Save(list.GetListItem(i).m_imgSrc, Imaging.ImageFormat.Bmp)
+            End Using
+        Next
+        k.SaveClick()
+        Dim colours As New List(Of Integer)
+        For Each part As String In WebText(".html").Split({"<img src=""."}, StringSplitOptions.None).Skip(1)
+            Using png As New Bitmap(m_dir & "Web" & part.Substring(0, part.IndexOf("""")))
+                colours.Add(png.GetPixel(0, 0).ToArgb())
+            End Using
+        Next
+        Assert.AreEqual({Color.Red.ToArgb(), Color.Blue.ToArgb()}, colours.ToArray())
     End Sub
 
     ' The tab (030's element panel): the search box is ticked; in the item editor the add-item row
