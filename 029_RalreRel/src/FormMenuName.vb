@@ -44,7 +44,13 @@ Public Class FormMenuName
             Exit Sub
         End If
 
-        Dim sFile As New FileInfo(Me.Filename)
+        Dim sFile As FileInfo
+        Try
+            sFile = New FileInfo(Me.Filename)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
+            Exit Sub
+        End Try
 
         ' An existing file is refused, and the dialog stays open until a free name is typed or it
         ' is cancelled.
