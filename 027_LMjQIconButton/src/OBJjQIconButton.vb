@@ -1130,9 +1130,13 @@ Public Class OBJjQIconButton
         m_kernel.GetCurrentHTMLName(fname)
         fi = New IO.FileInfo(fname)
         IO.Directory.CreateDirectory(fi.DirectoryName + "\images")
-        fname = fi.DirectoryName + "\images\" + fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + ".png"
-        imgtempname = fi.DirectoryName + "\images\" + fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + "tmp.png"
+        fname = IO.Path.Combine(fi.DirectoryName, "images", fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + ".png")
+        imgtempname = IO.Path.Combine(fi.DirectoryName, "images", fi.Name.Substring(0, fi.Name.Length - fi.Extension.Length) + "_" + Me.m_objectwrp.objectname + "tmp.png")
         imgbase = m_kernel.FileToRelatifPathWeb(fname)
+        ' The picture is converted to the PNG the page refers to.
+        Dim bmp As New CBmp(m_iconImgSrc)
+        bmp.Export(imgtempname, Imaging.ImageFormat.Png)
+        bmp.Clear()
         GetImageFilenameForHTML = m_vbh.OptimiseFileCompare(m_kernel, fname, imgtempname)
 
     End Function

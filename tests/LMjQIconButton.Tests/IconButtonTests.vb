@@ -92,6 +92,26 @@ Public Class IconButtonTests
         StringAssert.EndsWith("link-enabled ""><div></div><div class='empty-div'></div></a></span></span></div>", html)
     End Sub
 
+    ' An image icon in another format (a .bmp) is published as a PNG in the page's images folder,
+    ' and the page refers to that file.
+    <Test>
+    Public Sub BmpIconImageIsPublishedAsAPng()
+        Assume.That(File.Exists(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "jquerymobile", "include.txt")),
+                    "jquerymobile\include.txt must be beside the executable")
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
+        b.m_iconType = OBJjQIconButton.IconType.IMAGE
+        b.m_iconImgSrc = Path.Combine(m_dir, "icon.bmp")
+        Using bmp As New Bitmap(4, 4)
+            bmp.Save(b.m_iconImgSrc, Imaging.ImageFormat.Bmp)
+        End Using
+        k.SaveClick()
+        StringAssert.Contains("src='./images/index_" & b.ObjectName & ".png'", WebText(".html"))
+        Using png As Image = Image.FromFile(Path.Combine(m_dir, "images", "index_" & b.ObjectName & ".png"))
+            Assert.AreEqual({4, 4}, {png.Width, png.Height})
+        End Using
+    End Sub
+
     ' CSS: the frame rule moves to the container without its size; a preset size gives the table
     ' height and the container the object's width; the pressed state takes the rollover colour as
     ' its own declaration; an automatic size gets inner padding and no table layout, full width the
