@@ -195,7 +195,7 @@ Partial Public Class FormApp
                 Catch ex As Exception
 
                 End Try
-                Dim sz As String = Format("0.0", CStr(sz1))
+                Dim sz As String = Format(sz1, "0.0")
                 If sz = ribTextFontSizeCombo.Text Then
                     textObject.RaiseTextToolbarEvent(TTB_FONTSIZE, ribTextFontSizeCombo.Text)
                     Accept = True
