@@ -22,7 +22,7 @@ Public Class FormChooseFont
     ''' A zero window handle gives the device context of the whole screen.
     ''' </summary>
     Public Declare Auto Function GetDC Lib "User32.dll" (ByVal hwnd As IntPtr) As Int32
-    Public Declare Auto Function ReleaseDC Lib "User32.dll" (ByVal hDC As IntPtr) As Int32
+    Public Declare Auto Function ReleaseDC Lib "User32.dll" (ByVal hwnd As IntPtr, ByVal hDC As IntPtr) As Int32
 
     Public Sub New(ByVal kern As LMHypKernelWrp9.CLMKernel)
         m_kernel = kern
