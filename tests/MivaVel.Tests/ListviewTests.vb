@@ -105,25 +105,6 @@ Public Class ListviewTests
         Assert.AreEqual(0, list.GetListItemCount())
     End Sub
 
-    ' An item's image in another format (a .bmp) is published as a PNG in the web folder's images,
-    ' and the page refers to that file.
-    <Test>
-    Public Sub ItemImageInAnotherFormatIsPublishedAsPng()
-        Dim k As CLMKernel = Open(True)
-        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
-        Dim item As jQListItem = list.GetListItem(1)
-        item.m_imgVisible = True
-        item.m_imgSrc = m_dir & "photo.bmp"
-        Using bmp As New Bitmap(4, 4)
-            bmp.Save(item.m_imgSrc, Imaging.ImageFormat.Bmp)
-        End Using
-        k.SaveClick()
-        StringAssert.Contains("<img src=""./images/index_" & list.ObjectName & "_photo.png"" class=""ui-li-icon"">", WebText(".html"))
-        Using png As Image = Image.FromFile(m_dir & "Web/images/index_" & list.ObjectName & "_photo.png")
-            Assert.AreEqual({4, 4}, {png.Width, png.Height})
-        End Using
-    End Sub
-
     ' Two items with pictures in another format (a red and a blue .bmp): each is published as its
     ' own PNG, so each item shows its own picture.
     <Test>

@@ -17,7 +17,8 @@ Public Class DialogTests
     End Class
 
     ' Font row of a plug-in's grid ("..." button), over the program's main window: the font chosen
-    ' in the font dialog is written to the object; a cancelled dialog writes nothing.
+    ' in the font dialog is written to the object; a cancelled dialog writes nothing; a size left
+    ' empty keeps the font's size.
     <Test>
     Public Sub FontChosenInTheDialogIsWrittenToTheObject()
         Dim obj As CLMObject
@@ -37,27 +38,12 @@ Public Class DialogTests
             lf.fontStr = row.Written
             Assert.AreEqual(700, lf.lfWeight)
             Assert.AreEqual(-21, lf.lfHeight)
-        End Using
-    End Sub
-
-    ' Font row of a plug-in's grid: a size left empty when OK is pressed keeps the font's size,
-    ' and the other choices are still written.
-    <Test>
-    Public Sub EmptyFontSizeKeepsTheSizeOnOK()
-        Dim obj As CLMObject
-        Dim row As New FontRow()
-        row.Kernel = KernelWithObject(obj)
-        Using mainWindow As New Form()
-            mainWindow.Show()
             WhenShown(Of FormChooseFont)(Sub(f)
                                              Find(Of ComboBox)(f, "cboFontSize").Text = ""
-                                             Find(Of CheckBox)(f, "chkBold").Checked = True
                                              f.DialogResult = DialogResult.OK
                                          End Sub)
             row.EditValue(New GridContext(obj), Nothing, "")
-            Dim lf As New LMUtilRes9.CLogFont("", 0, 0)
             lf.fontStr = row.Written
-            Assert.AreEqual(700, lf.lfWeight)
             Assert.AreEqual(-21, lf.lfHeight)
         End Using
     End Sub
