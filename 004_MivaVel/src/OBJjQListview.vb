@@ -632,8 +632,8 @@ Public Class OBJjQListview
         Next
         m_ColorItem = m_obj.m_ColorItem
         m_ColorCategory = m_obj.m_ColorCategory
-        m_textFontItem = m_obj.m_textFontItem
-        m_textFontCategory = m_obj.m_textFontCategory
+        m_textFontItem.fontcolorStr = m_obj.m_textFontItem.fontcolorStr
+        m_textFontCategory.fontcolorStr = m_obj.m_textFontCategory.fontcolorStr
 
     End Sub
     Public Overrides Sub GetDefaultWH(ByRef w As Integer, ByRef h As Integer)

@@ -937,7 +937,7 @@ Public Class OBJjQIconButton
 
         m_disabled = objjQIconButton.m_disabled
         m_Color = objjQIconButton.m_Color
-        m_textFont = objjQIconButton.m_textFont
+        m_textFont.fontcolorStr = objjQIconButton.m_textFont.fontcolorStr
         m_iconColor = objjQIconButton.m_iconColor
 
         m_iconClassName = objjQIconButton.m_iconClassName

@@ -163,4 +163,31 @@ Public Class IconButtonTests
         again.GetAnchorFlags(move, prop, left, top, right, bottom)
         Assert.IsTrue(right And bottom)
     End Sub
+
+    ' Copy and paste twice; bold chosen in the font dialog of the second pasted button leaves the
+    ' first one's font as it was.
+    <Test>
+    Public Sub FontChosenForAPastedButtonLeavesTheOtherCopy()
+        Dim k As CLMKernel = NewKernel(True)
+        Dim b As OBJjQIconButton = Add(k, "LMjQIconButton")
+        k.SetListNameSelect({b.ObjectName})
+        k.CopyClick()
+        Dim sel() As String = Nothing
+        k.PasteClick()
+        k.GetListNameSelect(sel)
+        Dim first As OBJjQIconButton = Named(k, sel(0))
+        k.PasteClick()
+        k.GetListNameSelect(sel)
+        Dim second As OBJjQIconButton = Named(k, sel(0))
+        Using mainWindow As New Form(), page As New TabPage()
+            mainWindow.Show()
+            second.ShowTabElement(page)
+            WhenShown(Of RalreRel.FormChooseFont)(Sub(f)
+                                                      Find(Of CheckBox)(f, "chkBold").Checked = True
+                                                      f.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Raise(Find(Of Button)(page, "ButPrjH1"), "OnClick", EventArgs.Empty)
+        End Using
+        Assert.AreEqual({700, 400}, {second.m_textFont.lfWeight, first.m_textFont.lfWeight})
+    End Sub
 End Class

@@ -185,4 +185,31 @@ Public Class ListviewTests
             Assert.AreEqual({"0", "0"}, {box.Text, CStr(list.GetListItem(1).m_bubbleCount)})
         End Using
     End Sub
+
+    ' Copy and paste twice (ribHomeCopy, ribHomePaste); bold chosen in the item font dialog of the
+    ' second pasted list leaves the first one's item font as it was.
+    <Test>
+    Public Sub ItemFontChosenForAPastedListLeavesTheOtherCopy()
+        Dim k As CLMKernel = Open(True)
+        Dim list As OBJjQListview = Add(k, "MivaVel", onPage:=True)
+        k.SetListNameSelect({list.ObjectName})
+        k.CopyClick()
+        Dim sel() As String = Nothing
+        k.PasteClick()
+        k.GetListNameSelect(sel)
+        Dim first As OBJjQListview = Named(k, sel(0))
+        k.PasteClick()
+        k.GetListNameSelect(sel)
+        Dim second As OBJjQListview = Named(k, sel(0))
+        Using mainWindow As New Form(), page As New TabPage()
+            mainWindow.Show()
+            second.ShowTabElement(page)
+            WhenShown(Of RalreRel.FormChooseFont)(Sub(f)
+                                                      Find(Of CheckBox)(f, "chkBold").Checked = True
+                                                      f.DialogResult = DialogResult.OK
+                                                  End Sub)
+            Raise(Find(Of Button)(page, "ButPrjH1"), "OnClick", EventArgs.Empty)
+        End Using
+        Assert.AreEqual({700, 400}, {second.m_textFontItem.lfWeight, first.m_textFontItem.lfWeight})
+    End Sub
 End Class
