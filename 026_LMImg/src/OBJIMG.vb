@@ -1223,9 +1223,11 @@ Public Class OBJImg
                                         g.Dispose()
                                         ' The source Bitmap is disposed before saving over the
                                         ' same path, because GDI+ keeps a file opened with New
-                                        ' Bitmap(path) locked until it is disposed.
+                                        ' Bitmap(path) locked until it is disposed; its format is
+                                        ' kept so the copy stays a GIF, JPEG or PNG.
+                                        Dim sourceFormat As Imaging.ImageFormat = bmp.RawFormat
                                         bmp.Dispose()
-                                        newBmp.Save(expfilename)
+                                        newBmp.Save(expfilename, sourceFormat)
                                         newBmp.Dispose()
                                     End If
                                 End If

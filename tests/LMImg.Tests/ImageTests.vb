@@ -128,6 +128,24 @@ Public Class ImageTests
         Assert.IsTrue(File.Exists(Path.Combine(m_dir, "site", "images", "index_Img1.png")))
     End Sub
 
+    ' jQuery Mobile save of a JPEG over the medium output size: the published copy is shrunk and
+    ' stays a JPEG under its .jpg name.
+    <Test>
+    Public Sub LargeJpegIsShrunkForMobileAndStaysAJpeg()
+        Dim kernel As CLMKernel = Nothing
+        Dim img As OBJImg = AddImage(1, kernel)
+        img.Filename = Path.Combine(m_dir, "big.jpg")
+        Using bmp As New Bitmap(1600, 1200)
+            bmp.Save(img.Filename, ImageFormat.Jpeg)
+        End Using
+        kernel.SaveClick()
+        Dim copied As String = ""
+        kernel.GetExportName(img.Filename, copied)
+        Using published As New Bitmap(copied)
+            Assert.AreEqual({819, ImageFormat.Jpeg.Guid}, {published.Width, published.RawFormat.Guid})
+        End Using
+    End Sub
+
     ' FormDocument's file drop: a fresh OBJImg says which files it takes, then the image added by
     ' the engine gets the file and the picture's own size.
     <Test>
