@@ -76,6 +76,20 @@ Public MustInherit Class PageEditorTest(Of T As KernelManageObject.CLMManageObje
         Return Named(k, k.AddObjectNoDlgDim0(typeName))
     End Function
 
+    ' Selected, copied (ribHomeCopy) and pasted twice (ribHomePaste): the two pasted objects.
+    Protected Function PastedTwice(ByVal k As CLMKernel, ByVal name As String) As T()
+        Dim sel() As String = Nothing
+        Dim pasted(1) As T
+        k.SetListNameSelect({name})
+        k.CopyClick()
+        For i As Integer = 0 To 1
+            k.PasteClick()
+            k.GetListNameSelect(sel)
+            pasted(i) = Named(k, sel(0))
+        Next
+        Return pasted
+    End Function
+
     ' Runs use on a file writer/reader over m_dir\name (created when write is True); returns its lines.
     Protected Function OnFile(ByVal name As String, ByVal write As Boolean, ByVal use As Action(Of KernFileIO.KernFileIO)) As String()
         Dim file As String = Path.Combine(m_dir, name)
